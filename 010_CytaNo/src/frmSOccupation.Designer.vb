@@ -1,0 +1,409 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmSOccupation
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSOccupation))
+        Me.tbPages = New C1.Win.C1Command.C1DockingTab()
+        Me.chart = New C1.Win.C1Command.C1DockingTabPage()
+        Me.ch = New C1.Win.C1Chart.C1Chart()
+        Me.Table = New C1.Win.C1Command.C1DockingTabPage()
+        Me.VS = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btGetStatistiek = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.BezettingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WeekToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MaandToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KwartaalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BezettingaantallenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WeekToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MaandToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KwartaalToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BezettingaantallencumulatiefToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WeekToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MaandToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KwartaalToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btPrint = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btColumn = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.mnSections = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.ToolStripDropDownButton1 = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.TitelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpmaakdatumToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LegendeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WizardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PropertiesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btExit = New System.Windows.Forms.ToolStripButton()
+        CType(Me.tbPages, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tbPages.SuspendLayout()
+        Me.chart.SuspendLayout()
+        CType(Me.ch, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Table.SuspendLayout()
+        CType(Me.VS, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'tbPages
+        '
+        Me.tbPages.Controls.Add(Me.chart)
+        Me.tbPages.Controls.Add(Me.Table)
+        Me.tbPages.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tbPages.Location = New System.Drawing.Point(0, 39)
+        Me.tbPages.Name = "tbPages"
+        Me.tbPages.Size = New System.Drawing.Size(984, 559)
+        Me.tbPages.TabIndex = 37
+        Me.tbPages.TabsSpacing = 5
+        Me.tbPages.TabStyle = C1.Win.C1Command.TabStyleEnum.OutlookCrossLine
+        Me.tbPages.VisualStyle = C1.Win.C1Command.VisualStyle.Office2007Blue
+        Me.tbPages.VisualStyleBase = C1.Win.C1Command.VisualStyle.Office2007Blue
+        '
+        'chart
+        '
+        Me.chart.Controls.Add(Me.ch)
+        Me.chart.Location = New System.Drawing.Point(1, 24)
+        Me.chart.Name = "chart"
+        Me.chart.Size = New System.Drawing.Size(982, 534)
+        Me.chart.TabIndex = 0
+        Me.chart.Text = "Grafiek"
+        '
+        'ch
+        '
+        Me.ch.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.ch.BackColor = System.Drawing.Color.FromArgb(CType(CType(234, Byte), Integer), CType(CType(241, Byte), Integer), CType(CType(250, Byte), Integer))
+        Me.ch.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.ch.Location = New System.Drawing.Point(4, 3)
+        Me.ch.Name = "ch"
+        Me.ch.PropBag = resources.GetString("ch.PropBag")
+        Me.ch.Size = New System.Drawing.Size(974, 528)
+        Me.ch.TabIndex = 1
+        '
+        'Table
+        '
+        Me.Table.Controls.Add(Me.VS)
+        Me.Table.Location = New System.Drawing.Point(1, 24)
+        Me.Table.Name = "Table"
+        Me.Table.Size = New System.Drawing.Size(982, 534)
+        Me.Table.TabIndex = 1
+        Me.Table.Text = "Tabel"
+        '
+        'VS
+        '
+        Me.VS.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.VS.ColumnInfo = "10,1,0,0,0,85,Columns:"
+        Me.VS.Location = New System.Drawing.Point(7, 5)
+        Me.VS.Name = "VS"
+        Me.VS.Rows.DefaultSize = 17
+        Me.VS.Size = New System.Drawing.Size(966, 515)
+        Me.VS.StyleInfo = resources.GetString("VS.StyleInfo")
+        Me.VS.TabIndex = 0
+        Me.VS.VisualStyle = C1.Win.C1FlexGrid.VisualStyle.Office2007Blue
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.BackgroundImage = Global.CytaNo.My.Resources.Resources.Toolbarstrip
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btGetStatistiek, Me.ToolStripSeparator1, Me.btPrint, Me.ToolStripSeparator2, Me.btColumn, Me.mnSections, Me.ToolStripDropDownButton1, Me.ToolStripSeparator3, Me.btExit})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(984, 39)
+        Me.ToolStrip1.TabIndex = 36
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btGetStatistiek
+        '
+        Me.btGetStatistiek.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btGetStatistiek.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BezettingToolStripMenuItem, Me.BezettingaantallenToolStripMenuItem, Me.BezettingaantallencumulatiefToolStripMenuItem})
+        Me.btGetStatistiek.Image = Global.CytaNo.My.Resources.Resources.find_32
+        Me.btGetStatistiek.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btGetStatistiek.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btGetStatistiek.Name = "btGetStatistiek"
+        Me.btGetStatistiek.Size = New System.Drawing.Size(45, 36)
+        Me.btGetStatistiek.Text = "ToolStripDropDownButton2"
+        '
+        'BezettingToolStripMenuItem
+        '
+        Me.BezettingToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WeekToolStripMenuItem, Me.MaandToolStripMenuItem, Me.KwartaalToolStripMenuItem})
+        Me.BezettingToolStripMenuItem.Name = "BezettingToolStripMenuItem"
+        Me.BezettingToolStripMenuItem.Size = New System.Drawing.Size(250, 22)
+        Me.BezettingToolStripMenuItem.Text = "Bezetting (%)"
+        '
+        'WeekToolStripMenuItem
+        '
+        Me.WeekToolStripMenuItem.Name = "WeekToolStripMenuItem"
+        Me.WeekToolStripMenuItem.Size = New System.Drawing.Size(119, 22)
+        Me.WeekToolStripMenuItem.Text = "Week"
+        '
+        'MaandToolStripMenuItem
+        '
+        Me.MaandToolStripMenuItem.Name = "MaandToolStripMenuItem"
+        Me.MaandToolStripMenuItem.Size = New System.Drawing.Size(119, 22)
+        Me.MaandToolStripMenuItem.Text = "Maand"
+        '
+        'KwartaalToolStripMenuItem
+        '
+        Me.KwartaalToolStripMenuItem.Name = "KwartaalToolStripMenuItem"
+        Me.KwartaalToolStripMenuItem.Size = New System.Drawing.Size(119, 22)
+        Me.KwartaalToolStripMenuItem.Text = "Kwartaal"
+        '
+        'BezettingaantallenToolStripMenuItem
+        '
+        Me.BezettingaantallenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WeekToolStripMenuItem1, Me.MaandToolStripMenuItem1, Me.KwartaalToolStripMenuItem1})
+        Me.BezettingaantallenToolStripMenuItem.Name = "BezettingaantallenToolStripMenuItem"
+        Me.BezettingaantallenToolStripMenuItem.Size = New System.Drawing.Size(250, 22)
+        Me.BezettingaantallenToolStripMenuItem.Text = "Bezetting (aantallen)"
+        '
+        'WeekToolStripMenuItem1
+        '
+        Me.WeekToolStripMenuItem1.Name = "WeekToolStripMenuItem1"
+        Me.WeekToolStripMenuItem1.Size = New System.Drawing.Size(119, 22)
+        Me.WeekToolStripMenuItem1.Text = "Week"
+        '
+        'MaandToolStripMenuItem1
+        '
+        Me.MaandToolStripMenuItem1.Name = "MaandToolStripMenuItem1"
+        Me.MaandToolStripMenuItem1.Size = New System.Drawing.Size(119, 22)
+        Me.MaandToolStripMenuItem1.Text = "Maand"
+        '
+        'KwartaalToolStripMenuItem1
+        '
+        Me.KwartaalToolStripMenuItem1.Name = "KwartaalToolStripMenuItem1"
+        Me.KwartaalToolStripMenuItem1.Size = New System.Drawing.Size(119, 22)
+        Me.KwartaalToolStripMenuItem1.Text = "Kwartaal"
+        '
+        'BezettingaantallencumulatiefToolStripMenuItem
+        '
+        Me.BezettingaantallencumulatiefToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WeekToolStripMenuItem2, Me.MaandToolStripMenuItem2, Me.KwartaalToolStripMenuItem2})
+        Me.BezettingaantallencumulatiefToolStripMenuItem.Name = "BezettingaantallencumulatiefToolStripMenuItem"
+        Me.BezettingaantallencumulatiefToolStripMenuItem.Size = New System.Drawing.Size(250, 22)
+        Me.BezettingaantallencumulatiefToolStripMenuItem.Text = "Bezetting (aantallen) (cumulatief)"
+        '
+        'WeekToolStripMenuItem2
+        '
+        Me.WeekToolStripMenuItem2.Name = "WeekToolStripMenuItem2"
+        Me.WeekToolStripMenuItem2.Size = New System.Drawing.Size(119, 22)
+        Me.WeekToolStripMenuItem2.Text = "Week"
+        '
+        'MaandToolStripMenuItem2
+        '
+        Me.MaandToolStripMenuItem2.Name = "MaandToolStripMenuItem2"
+        Me.MaandToolStripMenuItem2.Size = New System.Drawing.Size(119, 22)
+        Me.MaandToolStripMenuItem2.Text = "Maand"
+        '
+        'KwartaalToolStripMenuItem2
+        '
+        Me.KwartaalToolStripMenuItem2.Name = "KwartaalToolStripMenuItem2"
+        Me.KwartaalToolStripMenuItem2.Size = New System.Drawing.Size(119, 22)
+        Me.KwartaalToolStripMenuItem2.Text = "Kwartaal"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 39)
+        '
+        'btPrint
+        '
+        Me.btPrint.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btPrint.Image = Global.CytaNo.My.Resources.Resources.print_32
+        Me.btPrint.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPrint.Name = "btPrint"
+        Me.btPrint.Size = New System.Drawing.Size(36, 36)
+        Me.btPrint.Text = "Afdrukken"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 39)
+        '
+        'btColumn
+        '
+        Me.btColumn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btColumn.Image = Global.CytaNo.My.Resources.Resources.column_32
+        Me.btColumn.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btColumn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btColumn.Name = "btColumn"
+        Me.btColumn.Size = New System.Drawing.Size(46, 36)
+        Me.btColumn.Text = "Tonen/Verbergen van kolommen"
+        '
+        'mnSections
+        '
+        Me.mnSections.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.mnSections.Image = CType(resources.GetObject("mnSections.Image"), System.Drawing.Image)
+        Me.mnSections.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnSections.Name = "mnSections"
+        Me.mnSections.Size = New System.Drawing.Size(56, 36)
+        Me.mnSections.Text = "Secties"
+        '
+        'ToolStripDropDownButton1
+        '
+        Me.ToolStripDropDownButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TitelToolStripMenuItem, Me.OpmaakdatumToolStripMenuItem, Me.LegendeToolStripMenuItem, Me.WizardToolStripMenuItem, Me.PropertiesToolStripMenuItem})
+        Me.ToolStripDropDownButton1.Image = CType(resources.GetObject("ToolStripDropDownButton1.Image"), System.Drawing.Image)
+        Me.ToolStripDropDownButton1.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripDropDownButton1.Name = "ToolStripDropDownButton1"
+        Me.ToolStripDropDownButton1.Size = New System.Drawing.Size(54, 36)
+        Me.ToolStripDropDownButton1.Text = "Opties"
+        Me.ToolStripDropDownButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'TitelToolStripMenuItem
+        '
+        Me.TitelToolStripMenuItem.Checked = True
+        Me.TitelToolStripMenuItem.CheckOnClick = True
+        Me.TitelToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.TitelToolStripMenuItem.Name = "TitelToolStripMenuItem"
+        Me.TitelToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+        Me.TitelToolStripMenuItem.Text = "Titel"
+        '
+        'OpmaakdatumToolStripMenuItem
+        '
+        Me.OpmaakdatumToolStripMenuItem.Checked = True
+        Me.OpmaakdatumToolStripMenuItem.CheckOnClick = True
+        Me.OpmaakdatumToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.OpmaakdatumToolStripMenuItem.Name = "OpmaakdatumToolStripMenuItem"
+        Me.OpmaakdatumToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+        Me.OpmaakdatumToolStripMenuItem.Text = "Opmaakdatum"
+        '
+        'LegendeToolStripMenuItem
+        '
+        Me.LegendeToolStripMenuItem.Checked = True
+        Me.LegendeToolStripMenuItem.CheckOnClick = True
+        Me.LegendeToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.LegendeToolStripMenuItem.Name = "LegendeToolStripMenuItem"
+        Me.LegendeToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+        Me.LegendeToolStripMenuItem.Text = "Legende"
+        '
+        'WizardToolStripMenuItem
+        '
+        Me.WizardToolStripMenuItem.Name = "WizardToolStripMenuItem"
+        Me.WizardToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+        Me.WizardToolStripMenuItem.Text = "Wizard"
+        '
+        'PropertiesToolStripMenuItem
+        '
+        Me.PropertiesToolStripMenuItem.Name = "PropertiesToolStripMenuItem"
+        Me.PropertiesToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+        Me.PropertiesToolStripMenuItem.Text = "Properties"
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel1.Location = New System.Drawing.Point(0, 598)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(984, 66)
+        Me.Panel1.TabIndex = 35
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(13, 11)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(324, 39)
+        Me.Label1.TabIndex = 12
+        Me.Label1.Text = "Deze statistieken worden gegeneerd op de huidige sectie instelling." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Indien de sectie in" & _
+    "stellingen gewijzigd zijn, kunnen verschillen in de" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "historiek optreden."
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.ToolStripSeparator3.Size = New System.Drawing.Size(6, 39)
+        '
+        'btExit
+        '
+        Me.btExit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btExit.Image = Global.CytaNo.My.Resources.Resources.exit_32
+        Me.btExit.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExit.Name = "btExit"
+        Me.btExit.Size = New System.Drawing.Size(36, 36)
+        Me.btExit.Text = "Sluiten"
+        '
+        'frmSOccupation
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(984, 664)
+        Me.Controls.Add(Me.tbPages)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.Panel1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmSOccupation"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Bezetting"
+        CType(Me.tbPages, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tbPages.ResumeLayout(False)
+        Me.chart.ResumeLayout(False)
+        CType(Me.ch, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Table.ResumeLayout(False)
+        CType(Me.VS, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents tbPages As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents chart As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ch As C1.Win.C1Chart.C1Chart
+    Friend WithEvents Table As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents VS As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btGetStatistiek As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btColumn As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents TitelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpmaakdatumToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LegendeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WizardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PropertiesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents mnSections As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents BezettingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BezettingaantallenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeekToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaandToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KwartaalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BezettingaantallencumulatiefToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeekToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaandToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KwartaalToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeekToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaandToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KwartaalToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btExit As System.Windows.Forms.ToolStripButton
+End Class

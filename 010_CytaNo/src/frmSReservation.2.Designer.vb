@@ -1,0 +1,57 @@
+Partial Class frmSReservation
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbPages As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents chart As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ch As C1.Win.C1Chart.C1Chart
+    Friend WithEvents Table As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents VS As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btGetStatistiek As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btColumn As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents TitelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpmaakdatumToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LegendeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WizardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PropertiesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnTypes As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents JaarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SeizoenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PeriodeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DagberekeningToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MidWeekEndToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TouroperatorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BezoekerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AantalReserveringenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AantalBoekingenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AantalPersonenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents C1SuperTooltip1 As C1.Win.C1SuperTooltip.C1SuperTooltip
+    Friend WithEvents GemiddeldeVerblijfsduurToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GemiddeldeBoekingsPeriodeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ObjectenPerNachtToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GemiddeldeOpbrengstPerReserveringToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AantalAankomersVertrekkersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AantalReserveringenCumulatiefToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AantalBoekingenCumulatiefToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NieuweKlantenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TerugKerendeKlantenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CoëfficientTussenNieuwEnTerugkerendToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GemiddeldeLeeftijdKlantenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GemiddeldeLeeftijdKlantenPersonenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AantalPersonenLeeftijdsgroepXYToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GemiddeldAantalPersonenPerReserveringToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReserveringViaInternetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReserveringenViaInternetCumulatiefToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReserveringenViaManueleIngaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReserveringenViaManueleIngaveCumulatiefToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CoëfficientTussenInternetEnManueleReserveringenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeekToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaandToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KwartaalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeekToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaandToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmCustomer
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,273 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmListCleaning
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmListCleaning))
+        Me.vs = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btSearch = New System.Windows.Forms.ToolStripButton()
+        Me.btSections = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btPrint = New System.Windows.Forms.ToolStripButton()
+        Me.btPreview = New System.Windows.Forms.ToolStripSplitButton()
+        Me.SchermToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btExport = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel()
+        Me.txtPeriod = New System.Windows.Forms.ToolStripTextBox()
+        Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripLabel2 = New System.Windows.Forms.ToolStripLabel()
+        Me.txtSections = New System.Windows.Forms.ToolStripTextBox()
+        Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSplitButton1 = New System.Windows.Forms.ToolStripSplitButton()
+        Me.AankomersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BlijversToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.VertrekkersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btExit = New System.Windows.Forms.ToolStripButton()
+        CType(Me.vs, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'vs
+        '
+        Me.vs.AllowMerging = C1.Win.C1FlexGrid.AllowMergingEnum.Free
+        Me.vs.AllowResizing = C1.Win.C1FlexGrid.AllowResizingEnum.Both
+        Me.vs.AllowSorting = C1.Win.C1FlexGrid.AllowSortingEnum.None
+        Me.vs.ColumnInfo = "2,2,0,0,0,85,Columns:0{Width:17;}" & Global.Microsoft.VisualBasic.ChrW(9) & "1{Width:113;Name:""object"";Caption:""Object"";AllowEditing:False;Style:""TextAl" & _
+            "ign:GeneralCenter;"";}" & Global.Microsoft.VisualBasic.ChrW(9)
+        Me.vs.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.vs.Location = New System.Drawing.Point(0, 39)
+        Me.vs.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.vs.Name = "vs"
+        Me.vs.Rows.DefaultSize = 17
+        Me.vs.Rows.Fixed = 2
+        Me.vs.Size = New System.Drawing.Size(1476, 986)
+        Me.vs.StyleInfo = resources.GetString("vs.StyleInfo")
+        Me.vs.TabIndex = 35
+        Me.vs.VisualStyle = C1.Win.C1FlexGrid.VisualStyle.Office2007Blue
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.BackgroundImage = Global.ZenneRo.My.Resources.Resources.Toolbarstrip
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(24, 24)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btSearch, Me.btSections, Me.ToolStripSeparator6, Me.btPrint, Me.btPreview, Me.btExport, Me.ToolStripLabel1, Me.txtPeriod, Me.ToolStripSeparator4, Me.ToolStripLabel2, Me.txtSections, Me.ToolStripSeparator5, Me.ToolStripSplitButton1, Me.ToolStripSeparator1, Me.btExit})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Padding = New System.Windows.Forms.Padding(0, 0, 2, 0)
+        Me.ToolStrip1.Size = New System.Drawing.Size(1476, 39)
+        Me.ToolStrip1.TabIndex = 34
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btSearch
+        '
+        Me.btSearch.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btSearch.Image = Global.ZenneRo.My.Resources.Resources.kalender_32
+        Me.btSearch.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btSearch.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btSearch.Name = "btSearch"
+        Me.btSearch.Size = New System.Drawing.Size(36, 36)
+        Me.btSearch.Text = "veranderen datums"
+        Me.btSearch.ToolTipText = "Zoeken"
+        '
+        'btSections
+        '
+        Me.btSections.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btSections.Image = Global.ZenneRo.My.Resources.Resources.sections_32
+        Me.btSections.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btSections.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btSections.Name = "btSections"
+        Me.btSections.Size = New System.Drawing.Size(36, 36)
+        Me.btSections.Text = "Selecteer secties"
+        '
+        'ToolStripSeparator6
+        '
+        Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
+        Me.ToolStripSeparator6.Size = New System.Drawing.Size(6, 39)
+        '
+        'btPrint
+        '
+        Me.btPrint.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btPrint.Image = Global.ZenneRo.My.Resources.Resources.print_32
+        Me.btPrint.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPrint.Name = "btPrint"
+        Me.btPrint.Size = New System.Drawing.Size(36, 36)
+        Me.btPrint.Text = "Afdrukken"
+        '
+        'btPreview
+        '
+        Me.btPreview.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btPreview.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SchermToolStripMenuItem})
+        Me.btPreview.Image = Global.ZenneRo.My.Resources.Resources.preview_32
+        Me.btPreview.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPreview.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPreview.Name = "btPreview"
+        Me.btPreview.Size = New System.Drawing.Size(53, 36)
+        Me.btPreview.Text = "Afdrukvoorbeeld"
+        '
+        'SchermToolStripMenuItem
+        '
+        Me.SchermToolStripMenuItem.Name = "SchermToolStripMenuItem"
+        Me.SchermToolStripMenuItem.Size = New System.Drawing.Size(153, 30)
+        Me.SchermToolStripMenuItem.Text = "scherm"
+        '
+        'btExport
+        '
+        Me.btExport.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btExport.Image = Global.ZenneRo.My.Resources.Resources.excell_32
+        Me.btExport.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExport.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExport.Name = "btExport"
+        Me.btExport.Size = New System.Drawing.Size(36, 36)
+        Me.btExport.Text = "Export naar Excel"
+        Me.btExport.Visible = False
+        '
+        'ToolStripLabel1
+        '
+        Me.ToolStripLabel1.Name = "ToolStripLabel1"
+        Me.ToolStripLabel1.Size = New System.Drawing.Size(71, 36)
+        Me.ToolStripLabel1.Text = "Periode"
+        '
+        'txtPeriod
+        '
+        Me.txtPeriod.BackColor = System.Drawing.Color.White
+        Me.txtPeriod.Name = "txtPeriod"
+        Me.txtPeriod.ReadOnly = True
+        Me.txtPeriod.Size = New System.Drawing.Size(223, 39)
+        Me.txtPeriod.TextBoxTextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'ToolStripSeparator4
+        '
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        Me.ToolStripSeparator4.Size = New System.Drawing.Size(6, 39)
+        '
+        'ToolStripLabel2
+        '
+        Me.ToolStripLabel2.Name = "ToolStripLabel2"
+        Me.ToolStripLabel2.Size = New System.Drawing.Size(66, 36)
+        Me.ToolStripLabel2.Text = "Secties"
+        '
+        'txtSections
+        '
+        Me.txtSections.BackColor = System.Drawing.Color.White
+        Me.txtSections.Name = "txtSections"
+        Me.txtSections.ReadOnly = True
+        Me.txtSections.Size = New System.Drawing.Size(450, 39)
+        '
+        'ToolStripSeparator5
+        '
+        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
+        Me.ToolStripSeparator5.Size = New System.Drawing.Size(6, 39)
+        '
+        'ToolStripSplitButton1
+        '
+        Me.ToolStripSplitButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AankomersToolStripMenuItem, Me.BlijversToolStripMenuItem, Me.VertrekkersToolStripMenuItem})
+        Me.ToolStripSplitButton1.Image = CType(resources.GetObject("ToolStripSplitButton1.Image"), System.Drawing.Image)
+        Me.ToolStripSplitButton1.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripSplitButton1.Name = "ToolStripSplitButton1"
+        Me.ToolStripSplitButton1.Size = New System.Drawing.Size(70, 36)
+        Me.ToolStripSplitButton1.Text = "Type"
+        '
+        'AankomersToolStripMenuItem
+        '
+        Me.AankomersToolStripMenuItem.Checked = True
+        Me.AankomersToolStripMenuItem.CheckOnClick = True
+        Me.AankomersToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.AankomersToolStripMenuItem.Name = "AankomersToolStripMenuItem"
+        Me.AankomersToolStripMenuItem.Size = New System.Drawing.Size(186, 30)
+        Me.AankomersToolStripMenuItem.Text = "Aankomers"
+        '
+        'BlijversToolStripMenuItem
+        '
+        Me.BlijversToolStripMenuItem.Checked = True
+        Me.BlijversToolStripMenuItem.CheckOnClick = True
+        Me.BlijversToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.BlijversToolStripMenuItem.Name = "BlijversToolStripMenuItem"
+        Me.BlijversToolStripMenuItem.Size = New System.Drawing.Size(186, 30)
+        Me.BlijversToolStripMenuItem.Text = "Blijvers"
+        '
+        'VertrekkersToolStripMenuItem
+        '
+        Me.VertrekkersToolStripMenuItem.Checked = True
+        Me.VertrekkersToolStripMenuItem.CheckOnClick = True
+        Me.VertrekkersToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.VertrekkersToolStripMenuItem.Name = "VertrekkersToolStripMenuItem"
+        Me.VertrekkersToolStripMenuItem.Size = New System.Drawing.Size(186, 30)
+        Me.VertrekkersToolStripMenuItem.Text = "Vertrekkers"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 39)
+        '
+        'btExit
+        '
+        Me.btExit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btExit.Image = Global.ZenneRo.My.Resources.Resources.exit_32
+        Me.btExit.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExit.Name = "btExit"
+        Me.btExit.Size = New System.Drawing.Size(36, 36)
+        Me.btExit.Text = "Sluiten"
+        '
+        'frmListCleaning
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(9.0!, 20.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1476, 1025)
+        Me.Controls.Add(Me.vs)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.Name = "frmListCleaning"
+        Me.Text = "Poetslijst"
+        CType(Me.vs, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents vs As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btSearch As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btPreview As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SchermToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btExport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents txtPeriod As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btSections As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents txtSections As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripSplitButton1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents AankomersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VertrekkersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BlijversToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btExit As System.Windows.Forms.ToolStripButton
+End Class

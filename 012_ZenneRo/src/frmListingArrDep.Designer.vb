@@ -1,0 +1,195 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmListingArrDep
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmListingArrDep))
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btSelectedDates = New System.Windows.Forms.ToolStripButton()
+        Me.btSections = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btPrint = New System.Windows.Forms.ToolStripButton()
+        Me.btPreview = New System.Windows.Forms.ToolStripSplitButton()
+        Me.SchermToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btExport = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btColumn = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btExit = New System.Windows.Forms.ToolStripButton()
+        Me.vs = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.vs, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.BackgroundImage = My.Resources.Resources.Toolbarstrip
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btSelectedDates, Me.btSections, Me.ToolStripSeparator1, Me.btPrint, Me.btPreview, Me.btExport, Me.ToolStripSeparator2, Me.btColumn, Me.ToolStripSeparator3, Me.btExit})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(984, 39)
+        Me.ToolStrip1.TabIndex = 32
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btSelectedDates
+        '
+        Me.btSelectedDates.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btSelectedDates.Image = My.Resources.Resources.kalender_32
+        Me.btSelectedDates.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btSelectedDates.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btSelectedDates.Name = "btSelectedDates"
+        Me.btSelectedDates.Size = New System.Drawing.Size(36, 36)
+        Me.btSelectedDates.Text = "Selecteer datum/periode"
+        '
+        'btSections
+        '
+        Me.btSections.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btSections.Image = My.Resources.Resources.sections_32
+        Me.btSections.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btSections.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btSections.Name = "btSections"
+        Me.btSections.Size = New System.Drawing.Size(36, 36)
+        Me.btSections.Text = "Selecteer secties"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 39)
+        '
+        'btPrint
+        '
+        Me.btPrint.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btPrint.Image = My.Resources.Resources.print_32
+        Me.btPrint.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPrint.Name = "btPrint"
+        Me.btPrint.Size = New System.Drawing.Size(36, 36)
+        Me.btPrint.Text = "Afdrukken"
+        '
+        'btPreview
+        '
+        Me.btPreview.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btPreview.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SchermToolStripMenuItem})
+        Me.btPreview.Image = My.Resources.Resources.preview_32
+        Me.btPreview.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPreview.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPreview.Name = "btPreview"
+        Me.btPreview.Size = New System.Drawing.Size(48, 36)
+        Me.btPreview.Text = "Afdrukvoorbeeld"
+        '
+        'SchermToolStripMenuItem
+        '
+        Me.SchermToolStripMenuItem.Name = "SchermToolStripMenuItem"
+        Me.SchermToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.SchermToolStripMenuItem.Text = "scherm"
+        '
+        'btExport
+        '
+        Me.btExport.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btExport.Image = My.Resources.Resources.excell_32
+        Me.btExport.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExport.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExport.Name = "btExport"
+        Me.btExport.Size = New System.Drawing.Size(36, 36)
+        Me.btExport.Text = "Export naar Excel"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 39)
+        '
+        'btColumn
+        '
+        Me.btColumn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btColumn.Image = My.Resources.Resources.column_32
+        Me.btColumn.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btColumn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btColumn.Name = "btColumn"
+        Me.btColumn.Size = New System.Drawing.Size(46, 36)
+        Me.btColumn.Text = "Tonen/Verbergen van kolommen"
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.ToolStripSeparator3.Size = New System.Drawing.Size(6, 39)
+        '
+        'btExit
+        '
+        Me.btExit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btExit.Image = My.Resources.Resources.exit_32
+        Me.btExit.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExit.Name = "btExit"
+        Me.btExit.Size = New System.Drawing.Size(36, 36)
+        Me.btExit.Text = "Sluiten"
+        '
+        'vs
+        '
+        Me.vs.AllowDragging = C1.Win.C1FlexGrid.AllowDraggingEnum.None
+        Me.vs.AllowEditing = False
+        Me.vs.AllowSorting = C1.Win.C1FlexGrid.AllowSortingEnum.None
+        Me.vs.ColumnInfo = resources.GetString("vs.ColumnInfo")
+        Me.vs.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.vs.EditOptions = C1.Win.C1FlexGrid.EditFlags.None
+        Me.vs.Location = New System.Drawing.Point(0, 39)
+        Me.vs.Name = "vs"
+        Me.vs.Rows.DefaultSize = 17
+        Me.vs.Rows.Fixed = 2
+        Me.vs.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.Cell
+        Me.vs.ShowSort = False
+        Me.vs.Size = New System.Drawing.Size(984, 575)
+        Me.vs.TabIndex = 33
+        Me.vs.VisualStyle = C1.Win.C1FlexGrid.VisualStyle.Office2007Blue
+        '
+        'frmListingArrDep
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(984, 614)
+        Me.Controls.Add(Me.vs)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmListingArrDep"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Vertrekkers / Aankomers"
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.vs, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btSelectedDates As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btSections As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btPreview As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SchermToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btExport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btColumn As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents vs As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btExit As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,54 @@
+Imports JalveRix
+Imports JalveRix.clGlobal
+
+Public Class frmpdfinput
+    Public blncancel As Boolean = False
+    Public dtDate As DateTime = Now.Date
+    Public ltype As PDFtype = 0
+    Public Description1 As String = 0
+    Private Sub frmpdfinput_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pcDate.Value = Now.Date
+    End Sub
+
+    Private Sub btSelectDatum_Click(sender As Object, e As EventArgs) Handles btSelectDatum.Click
+
+        Dim ddd As New clCommon
+        ' When SelectDate returns False, pcDate keeps its current value.
+        If ddd.SelectDate(pcDate.Value) = True Then
+            pcDate.Value = ddd.GetSelectedDate
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Hide, not Close, keeps the form and its fields readable afterwards. blncancel is how the
+    ''' caller learns the dialog was cancelled.
+    ''' </summary>
+    Private Sub btCancel_Click(sender As Object, e As EventArgs) Handles btCancel.Click
+        blncancel = True
+        Me.Hide()
+    End Sub
+
+    ''' <summary>
+    ''' All fields are set before Hide, so the caller finds them filled once the dialog returns.
+    ''' </summary>
+    Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click
+        dtDate = pcDate.Value
+        ' If no option is checked, ltype keeps its previous value.
+        If optDefault.Checked = True Then
+            ltype = PDFtype.Standaard
+        ElseIf optinvoice.Checked = True Then
+            ltype = PDFtype.Factuur
+        ElseIf optreport.Checked = True Then
+            ltype = PDFtype.Werkbon
+        ElseIf optBestelling.Checked = True Then
+            ltype = PDFtype.Bestelling
+        ElseIf optFax.Checked = True Then
+            ltype = PDFtype.Fax
+        ElseIf optOther.Checked = True Then
+            ltype = PDFtype.Overig
+        End If
+
+        Description1 = txtDescription1.Text
+        Me.Hide()
+    End Sub
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmReservation
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btReadfromCard As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents PartnerInlezenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btAgenda As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chkInternet As System.Windows.Forms.CheckBox
+    Friend WithEvents vsInvoices As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents vsPay As C1.Win.C1FlexGrid.C1FlexGrid
+    Public WithEvents lstObjects As System.Windows.Forms.ListBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents btCountPersons As System.Windows.Forms.Button
+    Friend WithEvents btPaymentForTo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btCompuBonus As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents KaartAanmakenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KlantUitlezenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BlokkeerKaartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeblokkeerKaartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToevoegenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TerugKopenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents KaartKoppelenAanDezeKlantToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlleKaartenLoskoppelenVanDezeKlantToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LoskoppelenVanEenKaartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtInvoiced As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents mnbtCustomer As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents AndereKlantAanDezeReserveringKoppelenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsRenting As System.Windows.Forms.ToolStrip
+    Friend WithEvents vsRent As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents btRentDetect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btRentAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btRentDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btSaveRent As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btrentrefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbRent As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents btcheckRenting As System.Windows.Forms.Button
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents vsOverview As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents btCalcPayterms As System.Windows.Forms.Button
+    Friend WithEvents nmPay1 As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents nmPay2 As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents vsInvoiceDetail As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents C1DockingTab2 As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents tbRemark As C1.Win.C1Command.C1DockingTabPage
+End Class

@@ -1,0 +1,177 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmlistingtickets
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmlistingtickets))
+        Me.btExit = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btExport = New System.Windows.Forms.ToolStripButton()
+        Me.SchermToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btPreview = New System.Windows.Forms.ToolStripSplitButton()
+        Me.btPrint = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btSelectedDates = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.vs = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.vs, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'btExit
+        '
+        Me.btExit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btExit.Image = Global.ZenneRo.My.Resources.Resources.exit_32
+        Me.btExit.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExit.Name = "btExit"
+        Me.btExit.Size = New System.Drawing.Size(36, 36)
+        Me.btExit.Text = "Sluiten"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 39)
+        '
+        'btExport
+        '
+        Me.btExport.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btExport.Image = Global.ZenneRo.My.Resources.Resources.excell_32
+        Me.btExport.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExport.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExport.Name = "btExport"
+        Me.btExport.Size = New System.Drawing.Size(36, 36)
+        Me.btExport.Text = "Export naar Excel"
+        '
+        'SchermToolStripMenuItem
+        '
+        Me.SchermToolStripMenuItem.Name = "SchermToolStripMenuItem"
+        Me.SchermToolStripMenuItem.Size = New System.Drawing.Size(181, 26)
+        Me.SchermToolStripMenuItem.Text = "scherm"
+        '
+        'btPreview
+        '
+        Me.btPreview.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btPreview.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SchermToolStripMenuItem})
+        Me.btPreview.Image = Global.ZenneRo.My.Resources.Resources.print_32
+        Me.btPreview.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPreview.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPreview.Name = "btPreview"
+        Me.btPreview.Size = New System.Drawing.Size(51, 36)
+        Me.btPreview.Text = "Afdrukvoorbeeld"
+        '
+        'btPrint
+        '
+        Me.btPrint.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btPrint.Image = Global.ZenneRo.My.Resources.Resources.print_32
+        Me.btPrint.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPrint.Name = "btPrint"
+        Me.btPrint.Size = New System.Drawing.Size(36, 36)
+        Me.btPrint.Text = "Afdrukken"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 39)
+        '
+        'btSelectedDates
+        '
+        Me.btSelectedDates.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btSelectedDates.Image = Global.ZenneRo.My.Resources.Resources.kalender_32
+        Me.btSelectedDates.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btSelectedDates.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btSelectedDates.Name = "btSelectedDates"
+        Me.btSelectedDates.Size = New System.Drawing.Size(36, 36)
+        Me.btSelectedDates.Text = "Selecteer datum/periode"
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.BackgroundImage = Global.ZenneRo.My.Resources.Resources.Toolbarstrip
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btSelectedDates, Me.ToolStripSeparator1, Me.btPrint, Me.btPreview, Me.btExport, Me.ToolStripSeparator2, Me.btExit})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(1202, 39)
+        Me.ToolStrip1.TabIndex = 31
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'vs
+        '
+        Me.vs.AllowDelete = True
+        Me.vs.AllowDragging = C1.Win.C1FlexGrid.AllowDraggingEnum.None
+        Me.vs.AllowEditing = False
+        Me.vs.ColumnInfo = resources.GetString("vs.ColumnInfo")
+        Me.vs.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.vs.Location = New System.Drawing.Point(0, 0)
+        Me.vs.Margin = New System.Windows.Forms.Padding(4)
+        Me.vs.Name = "vs"
+        Me.vs.Rows.DefaultSize = 17
+        Me.vs.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox
+        Me.vs.ShowCursor = True
+        Me.vs.Size = New System.Drawing.Size(1202, 631)
+        Me.vs.StyleInfo = resources.GetString("vs.StyleInfo")
+        Me.vs.SubtotalPosition = C1.Win.C1FlexGrid.SubtotalPositionEnum.BelowData
+        Me.vs.TabIndex = 32
+        Me.vs.VisualStyle = C1.Win.C1FlexGrid.VisualStyle.Office2007Blue
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.vs)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(0, 39)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(1202, 631)
+        Me.Panel1.TabIndex = 33
+        '
+        'frmlistingtickets
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1202, 670)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Name = "frmlistingtickets"
+        Me.Text = "overzicht rekeningen "
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.vs, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Panel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents btExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btExport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SchermToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btPreview As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents btPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btSelectedDates As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents vs As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmPlanning
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents cbSections As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnbtnSelectDates As System.Windows.Forms.ToolStripButton
+    Friend WithEvents vsPlanning As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents C1SuperTooltip1 As C1.Win.C1SuperTooltip.C1SuperTooltip
+    Friend WithEvents tmrrefresh As System.Windows.Forms.Timer
+    Friend WithEvents mnbtnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnbtnpreview As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents HuidigeGrootteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PaginaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PaginaBreedteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btCrosshair As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btToolTip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSplitButton1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ReserveringVerwijderenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btCancelAction As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ReserveringVerplaatsenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents OpenenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerwijderenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerplaatsenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SluitenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdRefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents cbTarief As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btGoToDate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cboyear As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents btexit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtSection As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents btSelectSection As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents txtTariff As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents btSelectTariff As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtYear As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents btSelectYear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,175 @@
+Imports JalveRix.clGlobal
+Public Class frmReminders
+
+    Private mysql As New JalveRix.clMySQL
+    Private cCustomerid As Long = 0
+    Private cReservation As Long = 0
+    Private CM As New JalveRix.clCommon
+
+
+    Private Sub frmReminders_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Translate()
+        vs.Cols("reservation").Visible = ST1(2)
+        LoadItems()
+    End Sub
+
+    Sub LoadItems()
+        Dim db As ADODB.Connection
+
+        Try
+            vs.Redraw = False
+
+
+            db = mysql.open("", "", "", "", True)
+            Dim rs As New ADODB.Recordset
+            ' The customer name comes only from the contact with fldindex 0.
+            rs.Open(" SELECT fldid,fldstart,fldsubject,fldid,fldlinkedcustomer,fldlinkedreservation," & _
+                    "(select trim(concat(fldname,' ',fldfirstname1)) " & _
+                       "from tblcustomercontacts" & _
+                       " WHERE tblschedule.fldlinkedcustomer = tblcustomercontacts.fldcustomerid and tblcustomercontacts.fldindex = 0)" & _
+                    "as customer" & _
+                    " FROM tblschedule WHERE flddismiss = 0 and fldstart < now() AND fldreminder = 1" & _
+                    " ORDER BY fldstart,fldsubject;", db)
+
+            ' Row 0 is the header, so the grid needs one row more than there are records. For
+            ' example, 3 due appointments give 4 rows, filled from row 1.
+            vs.Rows.Count = rs.RecordCount + 1
+            Dim Row As Integer = 1
+
+            While Not rs.EOF
+                vs(Row, "datetime") = rs.Fields("fldstart").Value
+                vs(Row, "subject") = rs.Fields("fldsubject").Value
+                vs(Row, "id") = rs.Fields("fldid").Value
+                ' Only a link above 0 fills the cell. An empty cell is what keeps the matching
+                ' button hidden.
+                If rs.Fields("fldlinkedcustomer").Value > 0 Then
+                    vs(Row, "customer") = New JalveRix.clsLibrary.lstItem(rs.Fields("fldlinkedcustomer").Value, rs.Fields("customer").Value)
+                End If
+                If rs.Fields("fldlinkedreservation").Value > 0 Then
+                    vs(Row, "reservation") = New JalveRix.clsLibrary.lstItem(rs.Fields("fldlinkedreservation").Value, CM.getReservationDescription(db, rs.Fields("fldlinkedreservation").Value))
+                End If
+                Row += 1
+                rs.MoveNext()
+            End While
+            rs.Close()
+
+
+            mysql.Close(db)
+
+            ' A reload loses the selection, so the buttons and ids are cleared until a row is
+            ' picked again.
+            btcustomer.Visible = False
+            btReservation.Visible = False
+            cCustomerid = 0
+            cReservation = 0
+
+            ' A count of 1 means only the header is left, so nothing is due.
+            If vs.Rows.Count = 1 Then
+                WindowState = FormWindowState.Minimized     'Laat de form niet zien zonder events.
+            Else
+                WindowState = FormWindowState.Normal
+            End If
+
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            ' This runs even when loading fails, so the grid is never left with redraw switched
+            ' off.
+            vs.AutoSizeCols(1)
+            vs.Redraw = True
+        End Try
+
+    End Sub
+
+    Private Sub vs_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles vs.AfterEdit
+        'dismiss.
+        Try
+            If e.Row > 0 Then
+                Dim ID As Long = vs(e.Row, "id")
+                ' The tick is written as 1 or 0, so unticking brings the appointment back.
+                Dim newdismiss As Boolean = vs(e.Row, "flddismiss")
+                Dim newval As String = "0"
+                If newdismiss = True Then
+                    newval = "1"
+                End If
+                Dim db As ADODB.Connection = mysql.open("", "", "", "", True)
+                db.Execute("update tblschedule set flddismiss = " & newval & " WHERE fldid = " & ID & ";")
+                mysql.Close(db)
+            End If
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+        End Try
+    End Sub
+
+
+    Private Sub vs_AfterRowColChange(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles vs.AfterRowColChange
+        Try
+            If e.NewRange.r1 > 0 Then
+
+                Dim Cust As JalveRix.clsLibrary.lstItem = vs(e.NewRange.r1, "customer")
+                ' The buttons are only ever switched on here. Only LoadItems hides them again and
+                ' resets the stored ids.
+                If Not IsNothing(Cust) Then
+                    btcustomer.Visible = True
+                    cCustomerid = Cust.GetID
+                End If
+
+                Dim Res As JalveRix.clsLibrary.lstItem = vs(e.NewRange.r1, "reservation")
+                If Not IsNothing(Res) Then
+                    btReservation.Visible = True
+                    cReservation = Res.GetID
+                End If
+
+            End If
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' The designer sets 60000 ms, so the whole list reloads once a minute.
+    ''' </summary>
+    Private Sub tmrRefresh_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRefresh.Tick
+        LoadItems()
+    End Sub
+
+
+    Private Sub btMove_Click(sender As Object, e As EventArgs)
+        Close()
+    End Sub
+
+    Private Sub btOK_Click(sender As Object, e As EventArgs)
+        Close()
+    End Sub
+
+
+    Private Sub Translate()
+        Try
+
+            If _ML Then
+                Me.Text = _TL(420)
+                btNew.ToolTipText = _TL(421)
+                btOpen.ToolTipText = _TL(422)
+                btDelete.ToolTipText = _TL(423)
+                btcustomer.ToolTipText = _TL(424)
+                btReservation.ToolTipText = _TL(425)
+
+                vs.Cols("flddismiss").Caption = _TL(426)
+                vs.Cols("datetime").Caption = _TL(427)
+                vs.Cols("subject").Caption = _TL(428)
+                vs.Cols("customer").Caption = _TL(429)
+                vs.Cols("reservation").Caption = _TL(430)
+
+                btok.Text = _TL(432)
+
+            End If
+
+
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, False)
+        End Try
+
+    End Sub
+
+End Class
