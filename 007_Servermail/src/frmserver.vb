@@ -4,11 +4,11 @@ Imports System.Threading
 Public Class frmserver
     Dim inttimer As Integer = 0
     Dim buzy As Boolean = False
-    Dim mailbox As String = "C:\presysfolder\outbox"
+    Dim mailbox As String = IO.Path.Combine(My.Settings.presysfolder, "outbox")
     Dim SMTP As String = "uit.telenet.be"
     Dim SMTPUID As String = ""
     Dim SMTPPWD As String = ""
-    Dim logdir As String = "c:\presysfolder\outbox\log"
+    Dim logdir As String = IO.Path.Combine(mailbox, "log")
     ''' <summary>
     ''' SendMessages sets the port to 25 before it is used, so this initial value never reaches the
     ''' SMTP client.
@@ -69,7 +69,7 @@ Public Class frmserver
     Private Sub WriteLog(ByVal log As String)
         Dim logfile As String
         ' One log file per day, named yyyyMMdd.log. Each call appends and closes the file.
-        logfile = logdir & "\" & Format(Now, "yyyyMMdd") & ".log"
+        logfile = IO.Path.Combine(logdir, Format(Now, "yyyyMMdd") & ".log")
         Dim writer As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(logfile, True)
         writer.WriteLine(log)
         writer.Close()
@@ -86,7 +86,7 @@ Public Class frmserver
                 Dim toaddress As String = mail.GetToAddr(0)
                 Dim emlname As String = IO.Path.GetFileNameWithoutExtension(eml)
                 Dim folder As String = IO.Path.GetDirectoryName(eml)
-                Dim filename As String = folder & "\" & emlname & ".txt"
+                Dim filename As String = IO.Path.Combine(folder, emlname & ".txt")
                 Dim txt As String = IO.File.ReadAllText(filename)
                 ' The companion .txt holds server;database;uid;pwd. A missing file or fewer than
                 ' four fields throws to the outer Catch, which ends this run and leaves the .eml

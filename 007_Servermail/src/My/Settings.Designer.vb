@@ -43,6 +43,14 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("/var/lib/presysfolder")> _
+        Public ReadOnly Property presysfolder() As String
+            Get
+                Return CType(Me("presysfolder"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,17 @@
+#!/bin/bash
+# Starts what the suite needs on this machine, all on 127.0.0.1: MariaDB with the schema
+# (.ci/mariadb.sh) and the server stand-ins from stubs/ (built by the solution).
+set -e
+ROOT="$(cd "$(dirname "$0")/.." && pwd)"
+bash "$ROOT/.ci/mariadb.sh"
+mkdir -p /var/lib/presysfolder /var/lib/smtpsink
+start() { # name port command...
+  local name=$1 port=$2; shift 2
+  if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
+    (nohup "$@" >"/tmp/$name.log" 2>&1 &)
+    for i in $(seq 1 30); do (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 0.5; done
+  fi
+}
+dotnet build "$ROOT/stubs/SmtpSink/SmtpSink.vbproj" -v q -nologo >/dev/null
+start smtpsink 2525 dotnet "$ROOT/stubs/SmtpSink/bin/Debug/SmtpSink.dll" 2525 /var/lib/smtpsink refused.example
+echo "stand-ins ready"
