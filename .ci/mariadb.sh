@@ -25,5 +25,9 @@ DROP DATABASE IF EXISTS velsarix;
 CREATE DATABASE velsarix CHARACTER SET utf8mb4;
 FLUSH PRIVILEGES;
 SQL
-for f in "$ROOT"/db/*.sql; do [ -f "$f" ] && mysql -uroot velsarix < "$f"; done
+# The main schema first, then the other databases (each file starts with CREATE DATABASE/USE),
+# then the parts' additions.
+for f in "$ROOT"/db/schema.sql "$ROOT"/db/[!s]*.sql "$ROOT"/db/parts/*.sql; do
+  [ -f "$f" ] && mysql -uroot velsarix < "$f"
+done
 echo "MariaDB ready: 127.0.0.1:3306 db velsarix user velsarix/velsarix"
