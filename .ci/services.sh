@@ -5,6 +5,12 @@ set -e
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 bash "$ROOT/.ci/mariadb.sh"
 mkdir -p /var/lib/presysfolder /var/lib/smtpsink
+# A printer queue: Mono prints and previews only when one is installed. cups-pdf writes the
+# pages as PDF files (~/PDF), the plainest printer this machine has.
+if ! lpstat -d 2>/dev/null | grep -q PDF; then
+  (cupsd || true); sleep 1
+  lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_noopt.ppd && lpadmin -d PDF
+fi
 start() { # name port command...
   local name=$1 port=$2; shift 2
   if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
