@@ -37,6 +37,8 @@ Public Class frmCommunication
             ' processing window messages, and with a 10 ms interval the timer would fire again
             ' while the first run is still busy.
             Timer1.Enabled = False
+            ' Under Mono the service calls must not hand their replies to this (blocked) UI thread.
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
             If Communication() = True Then
                 Dim receiveinfo As String
                 Dim datetowrite As String
@@ -91,7 +93,7 @@ Public Class frmCommunication
 
                             writecustomer(emp, keyinfo)
 
-                            Dim destination As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\telnorex\" & nn
+                            Dim destination As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "telnorex", nn)
                             ' DeleteFile throws if the local file for this code is missing. That
                             ' ends the run in the outer catch, after the update has already been
                             ' sent, and no log is written.
@@ -253,13 +255,13 @@ Public Class frmCommunication
         Return result
     End Function
     Private Sub CreateLog(ByVal log As String)
-        Dim logfile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\log"
+        Dim logfile As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "log")
         If Not My.Computer.FileSystem.DirectoryExists(logfile) Then
             My.Computer.FileSystem.CreateDirectory(logfile)
         End If
 
         ' The yyyyMMdd pattern gives one log file per calendar day.
-        logfile = logfile & "\" & Format(Now, "yyyyMMdd") & ".log"
+        logfile = IO.Path.Combine(logfile, Format(Now, "yyyyMMdd") & ".log")
         ' Opening in append mode collects every run of the same day in one file.
         Dim logkweg As New System.IO.StreamWriter(logfile, True)
         logkweg.Write(log)

@@ -49,7 +49,7 @@ Public Class frmEmployees
 
         ' The tool writes the contact's data for fromFile to read. WaitForExit returns after at
         ' most 5000 ms whether or not it has finished, and fromFile runs either way.
-        Dim myprocess As Process = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "r" & lCode)
+        Dim myprocess As Process = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "r" & lCode)
         myprocess.WaitForExit(5000)
 
         ' Keeps only the header row; the cards are refilled from the file below.
@@ -180,7 +180,7 @@ Public Class frmEmployees
                 dbconn.Close()
                 ' The tool is started only after tofile and after the key table is updated, with
                 ' "w" and the same 20-character number.
-                Dim myprocess As Process = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "w" & lNumber)
+                Dim myprocess As Process = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "w" & lNumber)
                 myprocess.WaitForExit(5000)
                 Result = True
             End If
@@ -305,13 +305,13 @@ Public Class frmEmployees
                     ' tblkeys row is deleted.
                     Dim ln As String = clGlobal.Database.Substring(0, 7) & "-" & telnorex.CreateCustomerSearch(lcustid, lcustindex)
                     ln = ln.Substring(0, 20)
-                    Dim myprocess As Process = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "r" & ln)
+                    Dim myprocess As Process = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "r" & ln)
                     myprocess.WaitForExit(5000)
                     Dim ltelnorexcustomer As New telnorex.TelnorexCustomer(ln)
                     ltelnorexcustomer.fromFile()
                     ltelnorexcustomer.DeleteBadge(number)
                     ltelnorexcustomer.tofile()
-                    myprocess = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "w" & ln)
+                    myprocess = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "w" & ln)
                     myprocess.WaitForExit(5000)
 
                     Dim sn As String = number
@@ -462,7 +462,7 @@ Public Class frmEmployees
                                 lcustomerid = hlp(1)
                             End If
                         End If
-                        Dim myprocess As Process = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "d" & lcustomer)
+                        Dim myprocess As Process = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "d" & lcustomer)
                         myprocess.WaitForExit(5000)
                     Next
 

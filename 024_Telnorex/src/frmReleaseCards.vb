@@ -38,7 +38,7 @@ Public Class frmReleaseCards
 
                 ' The file must be read before DeleteBadge edits it and written back after. Each
                 ' wait ends after 5 seconds even if the tool still runs.
-                Dim pProces As Process = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "r" & scardsearch)
+                Dim pProces As Process = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "r" & scardsearch)
                 pProces.WaitForExit(5000)
 
                 Dim telnorexcustomer As New telnorex.TelnorexCustomer(scardsearch)
@@ -46,7 +46,7 @@ Public Class frmReleaseCards
                 telnorexcustomer.DeleteBadge(sCard)
                 telnorexcustomer.ToFile()
 
-                pProces = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "w" & scardsearch)
+                pProces = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "w" & scardsearch)
                 pProces.WaitForExit(5000)
 
                 sSQL = "delete from tblkeys where fldcustomerid = " & rs.Fields("fldcustomerid").Value & " and fldcustomerindex = " & rs.Fields("fldcustomerindex").Value & " and fldkey = '" & sCardSql & "';"
@@ -59,7 +59,7 @@ Public Class frmReleaseCards
                 rsx.Open(sSQL, conn)
                 Dim bdeleted As Boolean = False
                 If rsx.Fields("qty").Value = 0 Then
-                    pProces = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "d" & scardsearch)
+                    pProces = Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "d" & scardsearch)
                     pProces.WaitForExit(5000)
                     bdeleted = True
                 End If

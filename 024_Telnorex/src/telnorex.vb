@@ -57,13 +57,13 @@ Public Class telnorex
         ''' </summary>
         Public Function FromFile() As String
             Dim returnvalue As String = ""
-            Dim tmppath As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\telnorex"
+            Dim tmppath As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "telnorex")
             If Not My.Computer.FileSystem.DirectoryExists(tmppath) Then
                 My.Computer.FileSystem.CreateDirectory(tmppath)
             End If
             ' The customer code becomes the file name, so it must be a valid file name and unique
             ' per customer.
-            tmppath &= "\" & code
+            tmppath = IO.Path.Combine(tmppath, code)
             If My.Computer.FileSystem.FileExists(tmppath) Then
                 Dim SR As New IO.StreamReader(tmppath)
                 Dim Filecontent As String = SR.ReadToEnd()
@@ -109,11 +109,11 @@ Public Class telnorex
         End Function
         Public Function ToFile() As String
             Dim returnvalue As String = ""
-            Dim tmppath As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\telnorex"
+            Dim tmppath As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "telnorex")
             If Not My.Computer.FileSystem.DirectoryExists(tmppath) Then
                 My.Computer.FileSystem.CreateDirectory(tmppath)
             End If
-            tmppath &= "\" & code
+            tmppath = IO.Path.Combine(tmppath, code)
             Dim Filecontent As String = ""
             Filecontent &= Firstname
             Filecontent &= "#;#" & Lastname

@@ -247,6 +247,17 @@ Namespace ServiceReference1
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="createEmployeeResponse", WrapperNamespace:="http://employee.webservice.syntegro.be/", IsWrapped:=true)>  _
+    Public Class createEmployeeResponse
+
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
      System.ServiceModel.MessageContractAttribute(WrapperName:="updateEmployee", WrapperNamespace:="http://employee.webservice.syntegro.be/", IsWrapped:=true)>  _
     Public Class updateEmployeeRequest
         
@@ -270,6 +281,32 @@ Namespace ServiceReference1
             MyBase.New
             Me.employeeKeyInfo = employeeKeyInfo
             Me.employeeInfo = employeeInfo
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="updateEmployeeResponse", WrapperNamespace:="http://employee.webservice.syntegro.be/", IsWrapped:=true)>  _
+    Public Class updateEmployeeResponse
+
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="deleteEmployee", WrapperNamespace:="http://employee.webservice.syntegro.be/", IsWrapped:=true)>  _
+    Public Class deleteEmployeeRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://employee.webservice.syntegro.be/", Order:=0)>  _
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public employeeKeyInfo As employeeKeyInfo
+        
+        Public Sub New()
+            MyBase.New
         End Sub
     End Class
     
