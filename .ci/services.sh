@@ -22,4 +22,6 @@ dotnet build "$ROOT/stubs/SmtpSink/SmtpSink.vbproj" -v q -nologo >/dev/null
 start smtpsink 2525 dotnet "$ROOT/stubs/SmtpSink/bin/Debug/SmtpSink.dll" 2525 /var/lib/smtpsink refused.example
 dotnet build "$ROOT/stubs/EmployeeService/EmployeeService.vbproj" -v q -nologo >/dev/null
 start employeeservice 27030 dotnet "$ROOT/stubs/EmployeeService/bin/Debug/EmployeeService.dll" 27030
+dotnet build "$ROOT/stubs/AxisCamera/AxisCamera.vbproj" -v q -nologo >/dev/null
+start axiscamera 27040 dotnet "$ROOT/stubs/AxisCamera/bin/Debug/AxisCamera.dll" axis axispass 27040,27041
 echo "stand-ins ready"

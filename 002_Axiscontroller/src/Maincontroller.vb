@@ -18,7 +18,7 @@ Public Class Maincontroller
             ' Defaults that the pwd and uid lines of the connection file override.
             PWD = "DB_PASSWORD"
             UID = "dbuser"
-            Dim filenaam As String = "c:\presysfolder\axiscontroller.pdn"
+            Dim filenaam As String = IO.Path.Combine(PRESYSFOLDER, "axiscontroller.pdn")
             Application.DoEvents()
             If My.Computer.FileSystem.FileExists(filenaam) Then
                 Dim s As String = My.Computer.FileSystem.ReadAllText(filenaam)
@@ -45,7 +45,7 @@ Public Class Maincontroller
                 mysetup.LoadSettings(db, False, False)
                 Me.Text = "Axis communication controller" & ST3(3)
                 db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','Startup','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
-                moduledir = GlobalDir & "\automail"
+                moduledir = IO.Path.Combine(GlobalDir, "automail")
                 If Not My.Computer.FileSystem.DirectoryExists(moduledir) Then My.Computer.FileSystem.CreateDirectory(moduledir)
                 Mainform = Me
                 mysql.Close(db)

@@ -28,7 +28,7 @@ Public Class frmConvert
                     Dim g As New C1.Win.C1FlexGrid.C1FlexGrid
                     Dim fheader As String = ""
                     g.LoadGrid(fPath, CType(3, C1.Win.C1FlexGrid.FileFormatEnum), CType(57, C1.Win.C1FlexGrid.FileFlags))
-                    Dim fname As String = Path.GetDirectoryName(fPath) + "\" + Path.GetFileNameWithoutExtension(fPath)
+                    Dim fname As String = Path.Combine(Path.GetDirectoryName(fPath), Path.GetFileNameWithoutExtension(fPath))
                     If My.Computer.FileSystem.FileExists(fname + ".txt") Then
                         Using vText As New StreamReader(fname + ".txt")
                             fheader = vText.ReadToEnd
@@ -98,7 +98,7 @@ Public Class frmConvert
         Dim spath As String = Path.GetDirectoryName(lfile)
 
         ' C:\a\b.prn becomes C:\a\b.pdf.
-        sret = spath + "\" + Path.GetFileNameWithoutExtension(lfile) & ".pdf"
+        sret = Path.Combine(spath, Path.GetFileNameWithoutExtension(lfile) & ".pdf")
 
         Return sret
     End Function
