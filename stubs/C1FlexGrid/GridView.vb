@@ -470,6 +470,7 @@ Namespace C1.Win.C1FlexGrid
                 Using b As New SolidBrush(style.BackColor)
                     g.FillRectangle(b, rect)
                 End Using
+                Recorder?.Record("fill", rect, style.BackColor)
             End If
             If (flags And DrawCellFlags.Content) <> 0 Then
                 Dim inner = Rectangle.Inflate(rect, -2, 0)
@@ -480,6 +481,7 @@ Namespace C1.Win.C1FlexGrid
                 If img IsNot Nothing Then
                     Dim ih = Math.Min(img.Height, rect.Height - 2), iw = If(img.Height = 0, 0, img.Width * ih \ Math.Max(img.Height, 1))
                     g.DrawImage(img, New Rectangle(inner.Left, rect.Top + (rect.Height - ih) \ 2, iw, ih))
+                    Recorder?.Record("image", New Rectangle(inner.Left, rect.Top + (rect.Height - ih) \ 2, iw, ih), Color.Empty, image:=img)
                     inner = Rectangle.FromLTRB(inner.Left + iw + 2, inner.Top, inner.Right, inner.Bottom)
                 End If
                 Dim v = If(r >= 0 AndAlso r < _rows.Count AndAlso c >= 0 AndAlso c < _cols.Count, GetData(r, c), Nothing)
@@ -487,10 +489,18 @@ Namespace C1.Win.C1FlexGrid
                 If isBool Then
                     Dim box = New Rectangle(rect.Left + (rect.Width - 13) \ 2, rect.Top + (rect.Height - 13) \ 2, 13, 13)
                     ControlPaint.DrawCheckBox(g, box, If(v IsNot Nothing AndAlso CBool(v), ButtonState.Checked Or ButtonState.Flat, ButtonState.Flat))
+                    If Recorder IsNot Nothing Then
+                        Dim bmp As New Bitmap(13, 13)
+                        Using bg = Graphics.FromImage(bmp)
+                            ControlPaint.DrawCheckBox(bg, New Rectangle(0, 0, 13, 13), If(v IsNot Nothing AndAlso CBool(v), ButtonState.Checked Or ButtonState.Flat, ButtonState.Flat))
+                        End Using
+                        Recorder.Record("image", box, Color.Empty, image:=bmp)
+                    End If
                 ElseIf text <> "" Then
                     Dim numeric = v IsNot Nothing AndAlso TypeOf v IsNot String AndAlso IsNumeric(v)
                     Using sf = AlignFormat(style.TextAlign, numeric, style.WordWrap), b As New SolidBrush(style.ForeColor)
                         g.DrawString(text, style.Font, b, inner, sf)
+                        Recorder?.Record("text", inner, style.ForeColor, text, style.Font, sf)
                     End Using
                 End If
             End If
@@ -498,6 +508,8 @@ Namespace C1.Win.C1FlexGrid
                 Using p As New Pen(If(fixedCell, SystemColors.ControlDark, Color.FromArgb(208, 215, 229)))
                     g.DrawLine(p, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1)
                     g.DrawLine(p, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1)
+                    Recorder?.Record("line", RectangleF.FromLTRB(rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1), p.Color)
+                    Recorder?.Record("line", RectangleF.FromLTRB(rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1), p.Color)
                 End Using
             End If
         End Sub

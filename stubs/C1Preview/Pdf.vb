@@ -1,7 +1,10 @@
 ' Stands in for ComponentOne C1Preview's PDF output and its page rendering of PrintDocuments.
 ' Backed by PDFsharp 6.2.4 (with a font resolver over the TrueType files under /usr/share/fonts,
 ' or the Windows font folder) and by System.Drawing.Printing: a PrintDocument's own BeginPrint /
-' PrintPage / EndPrint run onto bitmaps, which needs no installed printer.
+' PrintPage / EndPrint run onto bitmaps, which needs no installed printer. A PrintDocument with a
+' public PrintedPages property (the C1FlexGrid stand-in's GridPrintDocument: per page a list of
+' steps with Kind "fill"/"line"/"text"/"image", Rect, Clip, Color, Text, Font, FontSize, Align,
+' LineAlign, Image, in hundredths of an inch) is written as PDF text and vector graphics instead.
 Imports System.Drawing.Printing
 Imports System.IO
 Imports System.Reflection
@@ -140,10 +143,12 @@ Namespace C1.C1Preview
             streams.ForEach(Sub(s) s.Dispose())
         End Sub
 
-        ''' <summary>Writes any PrintDocument as PDF: each page it prints becomes a 150 dpi image.</summary>
+        ''' <summary>Writes any PrintDocument as PDF: each page it prints becomes a 150 dpi image, or
+        ''' the steps it recorded in PrintedPages.</summary>
         Sub SavePrintDocument(ByVal pd As PrintDocument, ByVal fileName As String)
             Dim sizes As New List(Of SizeF)
-            Dim pages = PageRenderer.Render(pd, 150, sizes)
+            Dim recorded = pd.GetType().GetProperty("PrintedPages")
+            Dim pages = PageRenderer.Render(pd, If(recorded Is Nothing, 150, 96), sizes)
             Dim streams As New List(Of MemoryStream)
             Using pdf As New PdfDocument
                 pdf.Info.Title = pd.DocumentName
@@ -151,6 +156,13 @@ Namespace C1.C1Preview
                     Dim p = pdf.AddPage()
                     p.Width = XUnit.FromPoint(sizes(i).Width)
                     p.Height = XUnit.FromPoint(sizes(i).Height)
+                    If recorded IsNot Nothing Then
+                        Using gfx = XGraphics.FromPdfPage(p)
+                            DrawSteps(gfx, recorded.GetValue(pd)(i), streams)
+                        End Using
+                        pages(i).Dispose()
+                        Continue For
+                    End If
                     Dim ms As New MemoryStream
                     pages(i).Save(ms, Imaging.ImageFormat.Png)
                     ms.Position = 0
@@ -163,6 +175,38 @@ Namespace C1.C1Preview
                 pdf.Save(fileName)
             End Using
             streams.ForEach(Sub(s) s.Dispose())
+        End Sub
+
+        ''' <summary>Draws one page's recorded steps (late bound, in hundredths of an inch).</summary>
+        Private Sub DrawSteps(ByVal gfx As XGraphics, ByVal steps As IEnumerable, ByVal streams As List(Of MemoryStream))
+            FontFinder.Install()
+            gfx.ScaleTransform(0.72)
+            For Each s In steps
+                Dim r As RectangleF = s.Rect, c As RectangleF = s.Clip
+                Dim col = XColor.FromArgb(CInt(s.Color.ToArgb()))
+                Select Case s.Kind
+                    Case "fill" : gfx.DrawRectangle(New XSolidBrush(col), r.X, r.Y, r.Width, r.Height)
+                    Case "line" : gfx.DrawLine(New XPen(col, 1), r.Left, r.Top, r.Right, r.Bottom)
+                    Case Else
+                        Dim state = gfx.Save()
+                        gfx.IntersectClip(New XRect(c.X, c.Y, c.Width, c.Height))
+                        If s.Kind = "text" Then
+                            Dim font = New XFont(s.Font.Name, s.FontSize / 0.72, CType(s.Font.Style, XFontStyleEx), New XPdfFontOptions(PdfFontEncoding.Unicode))
+                            Dim fmt As New XStringFormat With {.Alignment = CType(CInt(s.Align), XStringAlignment), .LineAlignment = CType(CInt(s.LineAlign), XLineAlignment)}
+                            Dim lines = CStr(s.Text).Replace(vbCr, "").Split(ControlChars.Lf)
+                            For k = 0 To lines.Length - 1
+                                If lines(k) <> "" Then gfx.DrawString(lines(k), font, New XSolidBrush(col), New XRect(r.X, r.Y + k * font.GetHeight(), r.Width, r.Height), fmt)
+                            Next
+                        Else
+                            Dim ms As New MemoryStream
+                            s.Image.Save(ms, Imaging.ImageFormat.Png)
+                            ms.Position = 0
+                            streams.Add(ms)
+                            gfx.DrawImage(XImage.FromStream(ms), r.X, r.Y, r.Width, r.Height)
+                        End If
+                        gfx.Restore(state)
+                End Select
+            Next
         End Sub
     End Module
 

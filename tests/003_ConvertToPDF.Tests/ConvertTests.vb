@@ -48,10 +48,13 @@ Public Class ConvertTests
         File.WriteAllText(Path.Combine(Dir, "lijst.txt"), "Openstaande facturen")
         File.WriteAllText(Path.Combine(Dir, "lijst.set"), "0;True")
         Convert(flx)
-        ' The grid's pages are images in the PDF; the companions were read (and deleted) and the
-        ' page lies in landscape.
+        ' The companions were read (and deleted), the page lies in landscape and the PDF's text
+        ' holds the header and the grid's cells.
         Assert.Equal({"lijst.pdf"}, Directory.GetFiles(Dir).Select(AddressOf Path.GetFileName))
         Assert.Contains("841.68 x 595.44 pts", Run("pdfinfo", Path.Combine(Dir, "lijst.pdf")))
+        Dim text = Run("pdftotext", Path.Combine(Dir, "lijst.pdf") & " -")
+        Assert.Contains("Openstaande facturen", text)
+        Assert.Contains("Peeters", text)
     End Sub
 
     <Fact>
