@@ -24,4 +24,6 @@ dotnet build "$ROOT/stubs/EmployeeService/EmployeeService.vbproj" -v q -nologo >
 start employeeservice 27030 dotnet "$ROOT/stubs/EmployeeService/bin/Debug/EmployeeService.dll" 27030
 dotnet build "$ROOT/stubs/AxisCamera/AxisCamera.vbproj" -v q -nologo >/dev/null
 start axiscamera 27040 dotnet "$ROOT/stubs/AxisCamera/bin/Debug/AxisCamera.dll" axis axispass 27040,27041
+dotnet build "$ROOT/stubs/CompuBonus/CompuBonus.vbproj" -v q -nologo >/dev/null
+start compubonus 27020 dotnet "$ROOT/stubs/CompuBonus/bin/Debug/CompuBonus.dll" 27020 velsarix velsarix
 echo "stand-ins ready"

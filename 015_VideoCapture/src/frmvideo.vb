@@ -28,11 +28,6 @@ Public Class frmvideo
     Private hWnd As Integer
 
     Private blnPhotook As Boolean = False
-    Public Declare Function capGetDriverDescriptionA Lib "avicap32.dll" (ByVal wDriverIndex As Short, ByVal lpszName As String, ByVal cbName As Integer, ByVal lpszVer As String, ByVal cbVer As Integer) As Boolean
-    Public Declare Function capCreateCaptureWindowA Lib "avicap32.dll" (ByVal lpszWindowName As String, ByVal dwStyle As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Short, ByVal hWnd As Integer, ByVal nID As Integer) As Integer
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Object) As Integer
-    Public Declare Function SetWindowPos Lib "user32" Alias "SetWindowPos" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
-    Public Declare Function DestroyWindow Lib "user32" (ByVal hndw As Integer) As Boolean
 #End Region
 #Region "Translate"
     Private Sub Translate()
@@ -98,7 +93,7 @@ Public Class frmvideo
     End Sub
     'Preview Video
     Private Sub PreviewVideo(pbCtrl As PictureBox)
-        hWnd = Me.capCreateCaptureWindowA(VideoSource,
+        hWnd = capCreateCaptureWindowA(VideoSource,
         WS_VISIBLE Or WS_CHILD, 0, 0, 0, 0, pbCtrl.Handle.ToInt32, 0)
 
         ' A failed connect destroys the empty capture window again.
@@ -165,7 +160,7 @@ Public Class frmvideo
         btnStartRecording.Enabled = True
         btnStopRecording.Enabled = False
 
-        SendMessage(hWnd, WM_CAP_FILE_SAVEAS, 0, "C:\RecordedVideo.avi")
+        SendMessage(hWnd, WM_CAP_FILE_SAVEAS, 0, IO.Path.Combine(clGlobal.PRESYSFOLDER, "RecordedVideo.avi"))
     End Sub
 
     Private Sub btnStopCamera_Click(sender As Object, e As EventArgs) Handles btnStopCamera.Click

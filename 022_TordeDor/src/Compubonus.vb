@@ -5,7 +5,7 @@ Imports ADODB
 ''' string. Keeps the card-to-customer links in tblcompubonuscards.
 ''' </summary>
 Public Class Compubonus
-    Public Const CompuBonusGateway As String = "https://xmlgate.CompuBonus.dk/XmlGate.asp"
+    Public ReadOnly CompuBonusGateway As String = My.Settings.compubonusgateway
     Private CompuBonusUserName As String = ""
     Private CompubonusPassword As String = ""
     Private Mysql As New JalveRix.clMySQL

@@ -290,13 +290,13 @@ Public Class frmAppointement
 
     End Sub
 
-    Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
         SaveItem()
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
-    Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btcancel.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -339,7 +339,7 @@ Public Class frmAppointement
         Try
             ' A returned ID of 0 means no customer was chosen and clears the link. The reservation
             ' link is left as it is.
-            cCustomerID = CM.GetCustomerID(clGlobal.enCustomerType.All, "")
+            cCustomerID = CM.GetCustomerID(clGlobal.enCustomerType.Common, "")
             If cCustomerID = 0 Then
                 txtCustomer.Clear()
             Else
@@ -379,7 +379,7 @@ Public Class frmAppointement
                 cReservationID = 0
                 txtReservation.Clear()
             End If
-            cCustomerID = CM.GetCustomerID(clGlobal.enCustomerType.All, "")
+            cCustomerID = CM.GetCustomerID(clGlobal.enCustomerType.Common, "")
             Dim myCn As Connection = MySQL.open("", "", "", "", True)
             If cCustomerID > 0 Then
                 txtCustomer.Text = CM.GetCustomerName(myCn, cCustomerID)

@@ -135,12 +135,71 @@ Public Class frmReminders
     End Sub
 
 
-    Private Sub btMove_Click(sender As Object, e As EventArgs)
+    Private Sub btMove_Click(sender As Object, e As EventArgs) Handles btcancel.Click
         Close()
     End Sub
 
-    Private Sub btOK_Click(sender As Object, e As EventArgs)
+    Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btok.Click
         Close()
+    End Sub
+
+    Private Sub btNew_Click(sender As Object, e As EventArgs) Handles btNew.Click
+        Dim frm As New frmAppointement
+        frm.PrepareNewItem(0, 0)
+        If frm.ShowDialog() = DialogResult.OK Then LoadItems()
+    End Sub
+
+    Private Sub btOpen_Click(sender As Object, e As EventArgs) Handles btOpen.Click
+        If vs.Row > 0 Then
+            Dim frm As New frmAppointement
+            frm.LoadItem(vs(vs.Row, "id"))
+            If frm.ShowDialog() = DialogResult.OK Then LoadItems()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Soft delete as in the agenda; the reminder is dismissed with it, since the list shows
+    ''' deleted rows too.
+    ''' </summary>
+    Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
+        Try
+            If vs.Row > 0 Then
+                If MessageBox.Show(IIf(_ML, _TL(381), "Agenda punt verwijderen?"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                    Dim db As ADODB.Connection = mysql.open("", "", "", "", True)
+                    Dim cmd As New ADODB.Command
+                    cmd.ActiveConnection = db
+                    cmd.CommandText = " UPDATE tblschedule set flddeleted = 1,flddismiss = 1,fldupdate = now() where fldid = ?;"
+                    cmd.Parameters.Append(cmd.CreateParameter("fldid", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, vs(vs.Row, "id")))
+                    cmd.Execute()
+                    mysql.Close(db)
+                    LoadItems()
+                End If
+            End If
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+        End Try
+    End Sub
+
+    Private Sub btcustomer_Click(sender As Object, e As EventArgs) Handles btcustomer.Click
+        Try
+            If cCustomerid > 0 Then
+                Dim db As ADODB.Connection = mysql.open("", "", "", "", True)
+                Mainform.ShowCustomer(db, cCustomerid)
+                mysql.Close(db)
+            End If
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+        End Try
+    End Sub
+
+    Private Sub btReservation_Click(sender As Object, e As EventArgs) Handles btReservation.Click
+        Try
+            If cReservation > 0 Then
+                Mainform.ShowReservation(cReservation)
+            End If
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+        End Try
     End Sub
 
 

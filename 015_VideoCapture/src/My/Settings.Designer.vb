@@ -17,6 +17,14 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("/var/lib/presysfolder/webcam.jpg")>  _
+        Public ReadOnly Property webcamframe() As String
+            Get
+                Return CType(Me("webcamframe"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -17,6 +17,14 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:27020/XmlGate.asp")>  _
+        Public ReadOnly Property compubonusgateway() As String
+            Get
+                Return CType(Me("compubonusgateway"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
