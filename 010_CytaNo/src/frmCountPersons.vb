@@ -25,7 +25,7 @@ Public Class frmCountPersons
         cm.InsertReservationType(lstType)
 
         'Fill reservation status combobox
-        cm.InsertReservationStatus(lstStatus, False, True, ResStatus.all)
+        cm.InsertReservationStatus(lstStatus, False, True, ResStatus.Onbepaald)
         cm.GetTariffs(lstTarieven)
         mv.TodayDate = Now.Date
         vs.Cols("animals").Visible = ST1(229)

@@ -101,4 +101,7 @@ Public Class frmGeoGraphCountry
         Dim cPP As New clPrintPreview
         Call cPP.PrintFlex(vs, Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, True, Me.Text, False)
     End Sub
+    Private Sub btExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExit.Click
+        Me.Close()
+    End Sub
 End Class

@@ -58,11 +58,11 @@ Public Class frmGeoGraphSearch
         For Each lc In clGlobal.Country
             ' The stored "0" or "1" string converts implicitly to the check state; an ID with
             ' nothing stored starts unchecked.
-            lstcountry.Items.Add(lc, CM.GetRegister(MyBase.Name, "country" & lc.GetID, "0"))
+            lstcountry.Items.Add(lc, CBool(CM.GetRegister(MyBase.Name, "country" & lc.GetID, "0")))
         Next
         Dim ls As clsLibrary.lstItem
         For Each ls In clGlobal.cCriteria
-            lstCriteria.Items.Add(ls, CM.GetRegister(MyBase.Name, "cCriteria" & ls.GetID, "0"))
+            lstCriteria.Items.Add(ls, CBool(CM.GetRegister(MyBase.Name, "cCriteria" & ls.GetID, "0")))
         Next
         ' Unlike the lists, both age options default to checked.
         chkAverageAge.Checked = CM.GetRegister(MyBase.Name, "AverageAge", "1")

@@ -41,9 +41,9 @@ Public Class frmNIS
 
                 ' Each reservation type is reported only while its ST1 switch is on. When a switch
                 ' is off, that fldtype is filtered out here.
-                If Not ST1(46) Then Sql = Sql & " AND fldtype <> " & clReservation.W_Reservationtype.TYPE_RESERVATION & " "
-                If Not ST1(47) Then Sql = Sql & " and fldtype <> " & clReservation.W_Reservationtype.TYPE_RESERVATION_GROUP & " "
-                If Not ST1(272) Then Sql = Sql & " and fldtype <> " & clReservation.W_Reservationtype.TYPE_APARTHOTEL & " "
+                If Not ST1(46) Then Sql = Sql & " AND fldtype <> " & clGlobal.ReservationType.Type_Year & " "
+                If Not ST1(47) Then Sql = Sql & " and fldtype <> " & clGlobal.ReservationType.Type_SeaSon & " "
+                If Not ST1(272) Then Sql = Sql & " and fldtype <> " & clGlobal.ReservationType.Visitor & " "
                 Sql = Sql & " ORDER BY fldenddate;"
 
                 Dim rs As New ADODB.Recordset
@@ -75,7 +75,7 @@ Public Class frmNIS
                     ' named by ST3(116), created if absent, and a message box shows the path.
                     If Not VIRTUAL Then
                         downloaddir = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-                        downloaddir += "\" + ST3(116)
+                        downloaddir = IO.Path.Combine(downloaddir, ST3(116))
 
                         If Not My.Computer.FileSystem.DirectoryExists(downloaddir) Then
                             My.Computer.FileSystem.CreateDirectory(downloaddir)
@@ -84,7 +84,7 @@ Public Class frmNIS
                         downloaddir = cm.GetDownloadDir
                     End If
                     '20122013 add group to NIS file
-                    downloaddir += "\NIS_" + Trim(Str(lYear)) + "_" + Trim(Str(lmonth)) + "_" & rsg.Fields("fldgroup").Value & ".csv"
+                    downloaddir = IO.Path.Combine(downloaddir, "NIS_" + Trim(Str(lYear)) + "_" + Trim(Str(lmonth)) + "_" & rsg.Fields("fldgroup").Value & ".csv")
 
                     ' The file name is NIS_<year>_<month>_<group>.csv, with the month not
                     ' zero-padded. Example: March 2014, group A gives NIS_2014_3_A.csv. Str puts a
@@ -118,7 +118,7 @@ Public Class frmNIS
                 Dim downloaddir As String = ""
                 If Not VIRTUAL Then
                     downloaddir = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-                    downloaddir += "\" + ST3(116)
+                    downloaddir = IO.Path.Combine(downloaddir, ST3(116))
 
                     If Not My.Computer.FileSystem.DirectoryExists(downloaddir) Then
                         My.Computer.FileSystem.CreateDirectory(downloaddir)
@@ -126,7 +126,7 @@ Public Class frmNIS
                 Else
                     downloaddir = cm.GetDownloadDir
                 End If
-                downloaddir += "\NIS_" + Trim(Str(lYear)) + "_" + Trim(Str(lmonth)) + ".csv"
+                downloaddir = IO.Path.Combine(downloaddir, "NIS_" + Trim(Str(lYear)) + "_" + Trim(Str(lmonth)) + ".csv")
 
                 If My.Computer.FileSystem.FileExists(downloaddir) Then
                     My.Computer.FileSystem.DeleteFile(downloaddir)
@@ -232,10 +232,10 @@ Public Class frmNIS
                         & " (select fldreservationid from tblreservationobjects left join tblobjects on tblreservationobjects.fldobjectid = tblobjects.fldobjectid where tblreservationobjects.fldreservationid = tblreservation.fldreservationid and tblobjects.fldnis <> 0)"
 
 
-            If Not ST1(46) Then Sql = Sql + " AND fldtype <> " & clReservation.W_Reservationtype.TYPE_RESERVATION & " "
-            If Not ST1(47) Then Sql = Sql + " and fldtype <> " & clReservation.W_Reservationtype.TYPE_RESERVATION_GROUP & " "
+            If Not ST1(46) Then Sql = Sql + " AND fldtype <> " & clGlobal.ReservationType.Type_Year & " "
+            If Not ST1(47) Then Sql = Sql + " and fldtype <> " & clGlobal.ReservationType.Type_SeaSon & " "
             '01072013 add aparthotel also
-            If Not ST1(272) Then Sql = Sql + " and fldtype <> " & clReservation.W_Reservationtype.TYPE_APARTHOTEL & " "
+            If Not ST1(272) Then Sql = Sql + " and fldtype <> " & clGlobal.ReservationType.Visitor & " "
 
             Sql = Sql + " ORDER BY fldenddate;"
 

@@ -169,7 +169,7 @@ Public Class frmProducts
     ''' Only clicks on a legend entry act. Left cycles the series style, right restores it and
     ''' middle shows or hides the series.
     ''' </summary>
-    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ch.MouseUp
         ' determine which series are involved
         Dim ch As C1.Win.C1Chart.C1Chart = CType(sender, C1.Win.C1Chart.C1Chart)
         Dim group As Integer = 0

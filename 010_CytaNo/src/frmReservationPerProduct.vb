@@ -112,7 +112,7 @@ Public Class frmReservationPerProduct
         Dim conn As Connection = mysql.open("", "", "", "", True)
         Try
             Dim errormessage As String = ""
-            Dim id As Long = cm.SelectProduct(conn, errormessage, clGlobal.enTypeProduct.PRODUCT, False)
+            Dim id As Long = cm.SelectProduct(conn, errormessage, clGlobal.enTypeProduct.Normal, False)
             ' Only an id above 0 is added, and never twice.
             If id > 0 Then
                 Dim exist As Boolean = False

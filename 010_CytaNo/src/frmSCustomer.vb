@@ -145,14 +145,14 @@ Public Class frmSCustomer
 
     Private Sub ToggleSeriesDisplay(ByVal s As Integer)
         Dim cds As ChartDataSeries = ch.ChartGroups(0).ChartData(s)
-        If cds.Display.Equals(SeriesDisplayEnum.Normal) Then
-            cds.Display = SeriesDisplayEnum.Hidden
+        If cds.Display.Equals(SeriesDisplayEnum.Show) Then
+            cds.Display = SeriesDisplayEnum.Hide
         Else
-            cds.Display = SeriesDisplayEnum.Normal
+            cds.Display = SeriesDisplayEnum.Show
         End If
     End Sub
 
-    Private Sub ch_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub ch_MouseUp(sender As Object, e As MouseEventArgs) Handles ch.MouseUp
         Dim c1c As C1.Win.C1Chart.C1Chart = DirectCast(sender, C1.Win.C1Chart.C1Chart)
 
         Dim g As Integer = 0
@@ -189,7 +189,7 @@ Public Class frmSCustomer
                     Dim pgSet As New System.Drawing.Printing.PageSettings
                     pgSet.Landscape = True
                     Dim printArea As Rectangle = New Rectangle(0, 0, 1120, 790)
-                    ch.PrintChart(PrintScaleEnum.Fit, printArea, pgSet)
+                    ch.PrintChart(PrintScaleEnum.ScaleToFit, printArea, pgSet)
                 Else
                     Dim prn As New clPrintPreview
                     prn.Printimage(ch.GetImage, clGlobal.Mainform, False, False, "", True)

@@ -148,10 +148,10 @@ Public Class frmSOccupation
 
         ' Middle-click in the legend flips a series between visible and hidden without removing
         ' its data.
-        If csd.Display.Equals(SeriesDisplayEnum.Visible) Then
-            csd.Display = SeriesDisplayEnum.Hidden
+        If csd.Display.Equals(SeriesDisplayEnum.Show) Then
+            csd.Display = SeriesDisplayEnum.Hide
         Else
-            csd.Display = SeriesDisplayEnum.Visible
+            csd.Display = SeriesDisplayEnum.Show
         End If
     End Sub
 
@@ -159,7 +159,7 @@ Public Class frmSOccupation
     ''' Legend clicks: left cycles the series style, right restores it, middle toggles visibility.
     ''' csIdx stays -1 when the click is not on a series.
     ''' </summary>
-    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ch.MouseUp
         Dim ch As C1Chart = CType(sender, C1Chart)
 
         Dim idx As Integer = 0
@@ -202,7 +202,7 @@ Public Class frmSOccupation
                     Dim ps As New Drawing.Printing.PageSettings
                     ps.Landscape = True
                     Dim rc As Rectangle = New Rectangle(0, 0, 1120, 790) ' papier letter landscape
-                    ch.PrintChart(PrintScaleEnum.FitPageIfExceed, rc, ps)
+                    ch.PrintChart(PrintScaleEnum.ScaleToFit, rc, ps)
                 Else
                     Dim pp As New clPrintPreview
                     pp.Printimage(ch.GetImage(), Mainform, False, False, "", True)

@@ -141,7 +141,7 @@ Partial Public Class frmSReservation
         End If
     End Sub
 
-    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ch.MouseUp
         ' This local variable hides the form's chart field, so the handler works on whichever
         ' chart raised the event.
         Dim ch As C1.Win.C1Chart.C1Chart = CType(sender, C1.Win.C1Chart.C1Chart)
@@ -191,7 +191,7 @@ Partial Public Class frmSReservation
                 If Not cbWeek.Text = "52" Then
                     tekst += "  " + ToolStripLabel2.Text + " " + cbWeek.Text
                 End If
-                pp.PrintFlex(VS, clGlobal.Mainform, , , tekst)
+                pp.PrintFlex(VS, clGlobal.Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, , tekst)
         End Select
     End Sub
 
@@ -204,4 +204,7 @@ Partial Public Class frmSReservation
     End Sub
 
 
+    Private Sub btExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExit.Click
+        Me.Close()
+    End Sub
 End Class

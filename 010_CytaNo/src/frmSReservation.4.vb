@@ -125,19 +125,19 @@ Partial Public Class frmSReservation
                         Dim lValue As Double = 0
                         Dim cLabel As String = ""
                         Select Case lStatistic
-                            Case Enums.TypeStatistic.CountReservations
+                            Case Enums.TypeStatistic._Reservations
                                 ' Reservations are counted by begin date, while bookings below are
                                 ' counted by make date. Both are limited to those made on or
                                 ' before lastDate.
                                 cLabel = " SELECT count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
-                            Case Enums.TypeStatistic.CountBookings
+                            Case Enums.TypeStatistic._Input
                                 cLabel = " SELECT count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 AND fldmakedate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldmakedate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
-                            Case Enums.TypeStatistic.CountPersons
+                            Case Enums.TypeStatistic._Persons
                                 cLabel = " SELECT sum(fldadults+fldchild1+fldchild2) as qty from tblreservation WHERE flddeleted = 0 AND fldmakedate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldmakedate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
-                            Case Enums.TypeStatistic.AverageNights
+                            Case Enums.TypeStatistic._AverageDuration
                                 cLabel = " SELECT avg(datediff(fldenddate,fldbegindate)) as qty from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
-                            Case Enums.TypeStatistic.LeadTimes
-                                cLabel = " SELECT avg(datediff(fldbegindate,fldmakedate)) as qty from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldbookingdate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
+                            Case Enums.TypeStatistic._AverageInput
+                                cLabel = " SELECT avg(datediff(fldbegindate,fldmakedate)) as qty from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
                             Case Enums.TypeStatistic._UsedObjects
                                 ' The scratch table is named after intTerminal, so each terminal
                                 ' works in its own table. It is dropped and rebuilt for every
@@ -154,49 +154,49 @@ Partial Public Class frmSReservation
                                 ' counted. A stay from 28 Mar to 4 Apr counts 1 Apr–4 Apr, which
                                 ' is 3 nights, in April.
                                 dbMain.Execute("update `" & intTerminal & "_tmp` set fldbegindate = '" & Format(firstDate, "yyyy-MM-dd") & "' WHERE fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "';")
-                                dbMain.Execute("update `" & intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM)dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
+                                dbMain.Execute("update `" & intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM-dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
                                 cLabel = " select ((select count(fldobjectid) from tblreservationobjects where tblreservationobjects.fldreservationid = " & intTerminal & "_tmp.fldreservationid)*datediff(fldenddate,fldbegindate))as qty FROM " & intTerminal & "_tmp;"
-                            Case Enums.TypeStatistic.AverageSellingPrice_Booking
+                            Case Enums.TypeStatistic._AveragePerReservation
                                 ' A reservation's total is the sum of nights*qty*price over its
                                 ' invoice lines, and those totals are averaged here.
                                 cLabel = " select avg((select sum(fldnights*fldqty*fldprice) as qty from tblinvoice LEFT JOIN tblinvoicedetail ON tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid WHERE tblinvoice.fldreservationid = tblreservation.fldreservationid)) as qty  from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
-                            Case Enums.TypeStatistic.AverageDayPrice_Booking
+                            Case Enums.TypeStatistic._TotalAllReservation
                                 ' Adds up the same per-reservation totals instead of averaging
                                 ' them.
                                 cLabel = " select sum((select sum(fldnights*fldqty*fldprice) as qty from tblinvoice LEFT JOIN tblinvoicedetail ON tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid WHERE tblinvoice.fldreservationid = tblreservation.fldreservationid)) as qty  from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & ";"
-                            Case Enums.TypeStatistic.CountCustomers
+                            Case Enums.TypeStatistic._QTYArrDep
                                 ' Arrivals in the period plus departures in the period. A stay
                                 ' that starts and ends inside the period is counted twice.
                                 cLabel = " SELECT (select count(fldreservationid) from tblreservation where flddeleted = 0 and fldcustomer <> 0 and fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' " & WhereClause & ")+(select count(fldreservationid) from tblreservation where flddeleted = 0 and fldcustomer <> 0 AND fldenddate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldenddate < '" & Format(endDate, "yyyy-MM-dd") & "' " & WhereClause & sectionClause & ") as qty"
-                            Case Enums.TypeStatistic.DwindlingCustomers
+                            Case Enums.TypeStatistic._NewCustomer
                                 ' Counts only customers with no earlier non-deleted reservation
                                 ' beginning before the period.
                                 cLabel = "select count(fldreservationid)as qty from tblreservation where flddeleted = 0  and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' and fldcustomer <> 0 " & WhereClause & sectionClause & " and fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' and fldenddate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldcustomer not in (select fldcustomer from tblreservation where flddeleted = 0 and fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "')"
-                            Case Enums.TypeStatistic.AmountCustomers
+                            Case Enums.TypeStatistic._OldCustomer
                                 ' The complement of the query above: customers who already had a
                                 ' reservation beginning before the period.
                                 cLabel = "select count(fldreservationid)as qty from tblreservation where flddeleted = 0 and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' and fldcustomer <> 0 " & WhereClause & sectionClause & " and fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' and fldenddate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldcustomer in (select fldcustomer from tblreservation where flddeleted = 0 and fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "')"
-                            Case Enums.TypeStatistic.RepeatRatio
+                            Case Enums.TypeStatistic._CustomerCoeffient
                                 ' Divides the first count by the second. In MySQL, division by
                                 ' zero yields NULL, which leaves lValue at 0.
                                 cLabel = "select (select count(fldreservationid) from tblreservation where flddeleted = 0 and fldcustomer <> 0 " & WhereClause & sectionClause & " and fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' and fldenddate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldcustomer not in (select fldcustomer from tblreservation where flddeleted = 0 and fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "'))/(select count(fldreservationid) from tblreservation where flddeleted = 0 and fldcustomer <> 0 " & WhereClause & " and fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' and fldenddate < '" & Format(endDate, "yyyy-MM-dd") & "' and fldcustomer in (select fldcustomer from tblreservation where flddeleted = 0 and fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "')) as qty;"
-                            Case Enums.TypeStatistic.AverageAge
+                            Case Enums.TypeStatistic._AverageAge
                                 ' Age is approximated as days divided by 365.
                                 cLabel = "select avg(datediff(now(),fldbirthdate)/365) as qty from tblcustomercontacts where fldbirthdate is not null and fldindex = 0 and fldcustomerid in (select fldcustomer from tblreservation WHERE tblreservation.flddeleted = 0 AND tblreservation.fldcustomer <> 0 " & WhereClause & sectionClause & " AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "');"
-                            Case Enums.TypeStatistic.AverageAge_MainContact
+                            Case Enums.TypeStatistic._AverageAgeAll
                                 cLabel = "select avg(datediff(now(),fldbirthdate)/365) as qty from tblcustomercontacts where fldbirthdate is not null and fldcustomerid in (select fldcustomer from tblreservation WHERE tblreservation.flddeleted = 0 AND tblreservation.fldcustomer <> 0 " & WhereClause & sectionClause & " AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "');"
-                            Case Enums.TypeStatistic.AmountAge
+                            Case Enums.TypeStatistic._AgeGroup
                                 ' Both bounds are exclusive and compare fractional ages. With 30
                                 ' and 40, an age of 30.5 counts but exactly 30.0 does not. Val
                                 ' turns non-numeric input into 0, so only numbers reach the SQL.
                                 cLabel = "select count(fldcustomerid) as qty from tblcustomercontacts where fldbirthdate is not null and datediff(now(),fldbirthdate)/365 > " & Str(Val(VAR1)) & " and datediff(now(),fldbirthdate)/365 < " & Str(Val(VAR2)) & " and fldcustomerid in (select fldcustomer from tblreservation WHERE tblreservation.flddeleted = 0 AND tblreservation.fldcustomer <> 0 " & WhereClause & sectionClause & " AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "');"
-                            Case Enums.TypeStatistic.AverageCustomerContacts
+                            Case Enums.TypeStatistic._AveragePersonsPerReservation
                                 cLabel = "select avg((select count(fldcustomerid) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tblreservation.fldreservationid))as qty from tblreservation WHERE tblreservation.flddeleted = 0 and tblreservation.fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND tblreservation.fldcustomer <> 0 " & WhereClause & sectionClause & " AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "';"
-                            Case Enums.TypeStatistic.MailByEmailAmount
+                            Case Enums.TypeStatistic._Internet
                                 cLabel = "select count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & " AND fldemailimported = 1;"
-                            Case Enums.TypeStatistic.MailByOmnilodgeAmount
+                            Case Enums.TypeStatistic._Manual
                                 cLabel = "select count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & " AND fldemailimported = 0;"
-                            Case Enums.TypeStatistic.MailByEmailRatio 'Bereken mail by email
+                            Case Enums.TypeStatistic._InternetCoefficient 'Bereken mail by email
                                 ' If the denominator is zero, the result is NULL and the value
                                 ' stays 0.
                                 cLabel = "select (select count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 and fldmakedate <= '" & Format(lastDate, "yyyy-MM-dd") & "' AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & sectionClause & " AND fldemailimported = 1)/(select count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(firstDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 " & WhereClause & " AND fldemailimported = 0) as qty;"
@@ -224,7 +224,7 @@ Partial Public Class frmSReservation
                                 cLabel = "insert into `" & intTerminal & "_tmp` (fldreservationid,fldbegindate,fldenddate) select tblreservation.fldreservationid,tblreservation.fldbegindate,tblreservation.fldenddate from tblreservationobjects left join tblreservation on tblreservationobjects.fldreservationid = tblreservation.fldreservationid left join tblobjectsections on tblreservationobjects.fldobjectid = tblobjectsections.fldobjectid and tblobjectsections.fldyear = " & firstDate.Year & " where tblreservation.flddeleted = 0 and tblreservation.fldcustomer <> 0  AND tblreservation.fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND tblreservation.fldenddate > '" & Format(firstDate, "yyyy-MM-dd") & "' " & WhereClause & " " & sectionClauses & ";"
                                 dbMain.Execute(cLabel)
                                 dbMain.Execute("update `" & intTerminal & "_tmp` set fldbegindate = '" & Format(firstDate, "yyyy-MM-dd") & "' WHERE fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "';")
-                                dbMain.Execute("update `" & intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM)dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
+                                dbMain.Execute("update `" & intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM-dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
 
                                 cLabel = " SELECT sum(datediff(fldenddate,fldbegindate)) as qty from `" & intTerminal & "_tmp`;"
 
@@ -247,7 +247,7 @@ Partial Public Class frmSReservation
                                 cLabel = "insert into `" & intTerminal & "_tmp` (fldreservationid,fldbegindate,fldenddate,fldqty) select tblreservation.fldreservationid,tblreservation.fldbegindate,tblreservation.fldenddate,(tblreservation.fldadults+tblreservation.fldchild1+tblreservation.fldchild2) from tblreservationobjects left join tblreservation on tblreservationobjects.fldreservationid = tblreservation.fldreservationid left join tblobjectsections on tblreservationobjects.fldobjectid = tblobjectsections.fldobjectid and tblobjectsections.fldyear = " & firstDate.Year & " where tblreservation.flddeleted = 0 and tblreservation.fldcustomer <> 0  AND tblreservation.fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND tblreservation.fldenddate > '" & Format(firstDate, "yyyy-MM-dd") & "' " & WhereClause & " " & sectionClauses & ";"
                                 dbMain.Execute(cLabel)
                                 dbMain.Execute("update `" & intTerminal & "_tmp` set fldbegindate = '" & Format(firstDate, "yyyy-MM-dd") & "' WHERE fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "';")
-                                dbMain.Execute("update `" & intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM)dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
+                                dbMain.Execute("update `" & intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM-dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
                                 ' Nights multiplied by persons: 3 nights with 4 persons gives 12.
                                 cLabel = " SELECT sum(datediff(fldenddate,fldbegindate)*fldqty) as qty from `" & intTerminal & "_tmp` ;"
 

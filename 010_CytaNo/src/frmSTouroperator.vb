@@ -131,7 +131,7 @@ Public Class frmSTouroperator
         End If
     End Sub
 
-    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ch.MouseUp
         ' you cannot identify the series from the points or the axes
         '
         ' we have to figure out solely from the legend object
@@ -283,7 +283,7 @@ Public Class frmSTouroperator
                                         sql = " SELECT count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(startDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 and fldtoid = " & tiTO.Tag & ";"
                                     ' Same count, but windowed on fldmakedate (booking date)
                                     ' instead of fldbegindate.
-                                    Case Enums.TypeStatistic._MakeReservations
+                                    Case Enums.TypeStatistic._Input
                                         'Reservations
                                         sql = " SELECT count(fldreservationid) as qty from tblreservation WHERE flddeleted = 0 AND fldmakedate >= '" & Format(startDate, "yyyy-MM-dd") & "' AND fldmakedate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 and fldtoid = " & tiTO.Tag & ";"
                                     ' Sums adults and both child fields per reservation, windowed
@@ -299,7 +299,7 @@ Public Class frmSTouroperator
 
                                     ' Average days between booking and arrival, windowed on begin
                                     ' date.
-                                    Case Enums.TypeStatistic._AverageWaiting
+                                    Case Enums.TypeStatistic._AverageInput
                                         '_AverageWaiting
                                         sql = " SELECT avg(datediff(fldbegindate,fldmakedate)) as qty from tblreservation WHERE flddeleted = 0 AND fldbegindate >= '" & Format(startDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "' AND fldcustomer <> 0 and fldtoid = " & tiTO.Tag & ";"
 
@@ -570,5 +570,8 @@ Public Class frmSTouroperator
     End Sub
     Private Sub KwartaalToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KwartaalToolStripMenuItem10.Click
         getStatistic(Enums.XChart.quarter, Enums.TypeStatistic._Total, True, description:="Opbrengst (Cumulatief)")
+    End Sub
+    Private Sub btExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExit.Click
+        Me.Close()
     End Sub
 End Class

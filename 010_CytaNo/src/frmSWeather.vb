@@ -518,4 +518,27 @@ Public Class frmSWeather
         lasttype = 5
         Call Stat(lasttype)
     End Sub
+    Private Sub btExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub WizardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WizardToolStripMenuItem.Click
+        ch.ShowWizard()
+    End Sub
+
+    Private Sub PropertiesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PropertiesToolStripMenuItem.Click
+        ch.ShowProperties()
+    End Sub
+
+    Private Sub TitelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TitelToolStripMenuItem.Click
+        ch.Header.Visible = TitelToolStripMenuItem.Checked
+    End Sub
+
+    Private Sub LegendeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LegendeToolStripMenuItem.Click
+        ch.Legend.Visible = LegendeToolStripMenuItem.Checked
+    End Sub
+
+    Private Sub OpmaakdatumToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpmaakdatumToolStripMenuItem.Click
+        ch.Footer.Visible = OpmaakdatumToolStripMenuItem.Checked
+    End Sub
 End Class

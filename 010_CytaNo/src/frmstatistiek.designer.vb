@@ -74,7 +74,7 @@ Partial Class frmStatistiek
         Me.tbPages.Size = New System.Drawing.Size(984, 625)
         Me.tbPages.TabIndex = 34
         Me.tbPages.TabsSpacing = 5
-        Me.tbPages.TabStyle = C1.Win.C1Command.TabStyleEnum.Office2
+        Me.tbPages.TabStyle = C1.Win.C1Command.TabStyleEnum.Office2007
         Me.tbPages.VisualStyle = C1.Win.C1Command.VisualStyle.Office2007Blue
         Me.tbPages.VisualStyleBase = C1.Win.C1Command.VisualStyle.Office2007Blue
         '

@@ -132,7 +132,7 @@ Public Class frmStatistiek
     ''' Works on legend clicks only: the left button cycles the series look, the right button
     ''' restores it, and the middle button shows or hides the series.
     ''' </summary>
-    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ch_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ch.MouseUp
         Dim ch As C1.Win.C1Chart.C1Chart = CType(sender, C1.Win.C1Chart.C1Chart)
 
 

@@ -49,6 +49,62 @@ Namespace Global.C1.Win.C1Chart
                 If Owner IsNot Nothing Then Owner.Invalidate()
             End Set
         End Property
+        Public ReadOnly Property LineStyle As New ChartLineStyle(Me)
+        Public ReadOnly Property SymbolStyle As New ChartSymbolStyle(Me)
+        Friend Sub Changed()
+            If Owner IsNot Nothing Then Owner.Invalidate()
+        End Sub
+    End Class
+
+    Public Enum LinePatternEnum
+        Solid
+        Dash
+        Dot
+        DashDot
+    End Enum
+
+    Public Enum SymbolShapeEnum
+        None
+        Dot
+        Box
+        Tri
+        Diamond
+    End Enum
+
+    ''' <summary>How a series' line is drawn (its colour comes from the chart's palette).</summary>
+    Public Class ChartLineStyle
+        Private ReadOnly _series As ChartDataSeries
+        Private _pattern As LinePatternEnum
+        Friend Sub New(series As ChartDataSeries)
+            _series = series
+        End Sub
+        Public Property Pattern As LinePatternEnum
+            Get
+                Return _pattern
+            End Get
+            Set(value As LinePatternEnum)
+                _pattern = value
+                _series.Changed()
+            End Set
+        End Property
+    End Class
+
+    ''' <summary>The marker drawn at each point of a series.</summary>
+    Public Class ChartSymbolStyle
+        Private ReadOnly _series As ChartDataSeries
+        Private _shape As SymbolShapeEnum = SymbolShapeEnum.Box
+        Friend Sub New(series As ChartDataSeries)
+            _series = series
+        End Sub
+        Public Property Shape As SymbolShapeEnum
+            Get
+                Return _shape
+            End Get
+            Set(value As SymbolShapeEnum)
+                _shape = value
+                _series.Changed()
+            End Set
+        End Property
     End Class
 
     Public Class ChartDataSeriesCollection
@@ -327,7 +383,7 @@ Namespace Global.C1.Win.C1Chart
                     For i = 0 To all.Count - 1
                         Dim entry As New Rectangle(_legendRect.X + 3, _legendRect.Y + 3 + i * lineH, w - 6, lineH)
                         LegendEntries.Add(entry)
-                        Using p As New Pen(Palette(i Mod Palette.Length), 2)
+                        Using p As New Pen(Palette(i Mod Palette.Length), 2) With {.DashStyle = CType(all(i).LineStyle.Pattern, DashStyle)}
                             g.DrawLine(p, entry.X, entry.Y + lineH \ 2, entry.X + 16, entry.Y + lineH \ 2)
                         End Using
                         g.DrawString(all(i).Label, Font, If(all(i).Display = SeriesDisplayEnum.Show, textBrush, Brushes.Gray), entry.X + 20, entry.Y + 1)
@@ -387,10 +443,16 @@ Namespace Global.C1.Win.C1Chart
                 For i = 0 To all.Count - 1
                     If all(i).Display <> SeriesDisplayEnum.Show OrElse all(i).PointData.Count = 0 Then Continue For
                     Dim pts = all(i).PointData.Select(Function(p) New PointF(px(p.X), py(p.Y))).ToArray()
-                    Using p As New Pen(Palette(i Mod Palette.Length), 2), b As New SolidBrush(Palette(i Mod Palette.Length))
+                    Using p As New Pen(Palette(i Mod Palette.Length), 2) With {.DashStyle = CType(all(i).LineStyle.Pattern, DashStyle)}, b As New SolidBrush(Palette(i Mod Palette.Length))
                         If pts.Length > 1 Then g.DrawLines(p, pts)
                         For Each pt In pts
-                            g.FillRectangle(b, pt.X - 3, pt.Y - 3, 6, 6)
+                            Select Case all(i).SymbolStyle.Shape
+                                Case SymbolShapeEnum.None
+                                Case SymbolShapeEnum.Dot : g.FillEllipse(b, pt.X - 3, pt.Y - 3, 6, 6)
+                                Case SymbolShapeEnum.Tri : g.FillPolygon(b, {New PointF(pt.X, pt.Y - 4), New PointF(pt.X + 4, pt.Y + 3), New PointF(pt.X - 4, pt.Y + 3)})
+                                Case SymbolShapeEnum.Diamond : g.FillPolygon(b, {New PointF(pt.X, pt.Y - 4), New PointF(pt.X + 4, pt.Y), New PointF(pt.X, pt.Y + 4), New PointF(pt.X - 4, pt.Y)})
+                                Case Else : g.FillRectangle(b, pt.X - 3, pt.Y - 3, 6, 6)
+                            End Select
                         Next
                     End Using
                 Next
