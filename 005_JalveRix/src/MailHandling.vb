@@ -40,11 +40,11 @@ Public Class MailHandling
             ' Loop over the email one at a time.
             Dim i As Long
 
-            Dim lDir As String = GlobalDir & "\mail"
+            Dim lDir As String = IO.Path.Combine(GlobalDir, "mail")
             If My.Computer.FileSystem.DirectoryExists(lDir) = False Then
                 My.Computer.FileSystem.CreateDirectory(lDir)
             End If
-            lDir = lDir & "\New"
+            lDir = IO.Path.Combine(lDir, "New")
             If My.Computer.FileSystem.DirectoryExists(lDir) = False Then
                 My.Computer.FileSystem.CreateDirectory(lDir)
             End If
@@ -65,7 +65,7 @@ Public Class MailHandling
 
                     ' Every message passes through this one file, so the previous message's copy
                     ' is deleted before the next one is saved.
-                    Dim lFileLocationEML As String = lDir & "\tmp.eml"
+                    Dim lFileLocationEML As String = IO.Path.Combine(lDir, "tmp.eml")
 
                     lstStatusMessages.Add(Now & " : " & email.FromName)
 
@@ -133,12 +133,12 @@ Public Class MailHandling
         Try
             ' Sending is skipped entirely when ST3(104) is empty.
             If ST3(104).Length > 0 Then
-                Dim lDir As String = GlobalDir & "\mail"
+                Dim lDir As String = IO.Path.Combine(GlobalDir, "mail")
                 If My.Computer.FileSystem.DirectoryExists(lDir) = False Then
                     My.Computer.FileSystem.CreateDirectory(lDir)
                 End If
 
-                lDir = lDir & "\output"
+                lDir = IO.Path.Combine(lDir, "output")
                 If My.Computer.FileSystem.DirectoryExists(lDir) = False Then
                     My.Computer.FileSystem.CreateDirectory(lDir)
                 End If
@@ -263,13 +263,13 @@ Public Class MailHandling
                             My.Computer.FileSystem.DeleteFile(File)
                         End If
                     Else
-                        Dim lNewFile As String = GlobalDir & "\mail\errormail"
+                        Dim lNewFile As String = IO.Path.Combine(GlobalDir, "mail", "errormail")
                         If My.Computer.FileSystem.DirectoryExists(lNewFile) = False Then
                             My.Computer.FileSystem.CreateDirectory(lNewFile)
                         End If
                         ' Failed messages leave the output folder, so later runs do not retry
                         ' them; a file with the same name already in errormail is overwritten.
-                        My.Computer.FileSystem.MoveFile(File, lNewFile & "\" & My.Computer.FileSystem.GetName(File), True)
+                        My.Computer.FileSystem.MoveFile(File, IO.Path.Combine(lNewFile, My.Computer.FileSystem.GetName(File)), True)
                     End If
                     ' Three pauses of 995 ms give roughly 3 seconds (2985 ms) between messages.
                     For p As Byte = 0 To 2

@@ -34,11 +34,11 @@ Partial Public Class clCommon
                     "(SELECT DATEDIFF('" & Format(lFrom, "yyyy-MM-dd") & "',max(fldenddate)) FROM tblreservation" &
                     " LEFT JOIN tblreservationobjects ON tblreservation.fldreservationid = tblreservationobjects.fldreservationid" &
                     " WHERE tblreservationobjects.fldobjectid = tblobjects.fldobjectid AND fldenddate <= '" & Format(lFrom, "yyyy-MM-dd") & "'" &
-                    " AND tblreservation.flddeleted = 0 AND tblreservation.fldtype <> " & enumReservationType.classConcept & ") as fldBefore," &
+                    " AND tblreservation.flddeleted = 0 AND tblreservation.fldtype <> " & ReservationType.Other & ") as fldBefore," &
                     "(SELECT DATEDIFF(MIN(fldbegindate),'" & Format(lTill, "yyyy-MM-dd") & "') FROM tblreservation" &
                     " LEFT JOIN tblreservationobjects ON tblreservation.fldreservationid = tblreservationobjects.fldreservationid" &
                     " WHERE tblreservationobjects.fldobjectid = tblobjects.fldobjectid AND fldbegindate >= '" & Format(lTill, "yyyy-MM-dd") & "'" &
-                    " AND tblreservation.fldDeleted = 0 AND tblreservation.fldtype <> " & enumReservationType.classConcept & ") as fldAfter" &
+                    " AND tblreservation.fldDeleted = 0 AND tblreservation.fldtype <> " & ReservationType.Other & ") as fldAfter" &
                     " FROM tblobjects LEFT JOIN tblobjectsections on tblobjects.fldobjectid = tblobjectsections.fldobjectid and fldyear = " & lFrom.Year &
                     " WHERE fldDeleted = 0 "
             ' Section rows are joined only for the year of lFrom. With Sectionid 0 there is no
@@ -64,7 +64,7 @@ Partial Public Class clCommon
             strSQL &= " AND NOT EXISTS ( SELECT fldobjectid from tblreservationobjects " &
                "LEFT JOIN tblreservation ON tblreservationobjects.fldreservationid = tblreservation.fldreservationid  " &
                     "WHERE fldbegindate < '" & Format(lTill, "yyyy-MM-dd") & "' AND fldenddate > '" & Format(lFrom, "yyyy-MM-dd") & "'" &
-                    " AND tblreservation.flddeleted = 0 AND tblreservation.fldtype <> " & enumReservationType.classConcept &
+                    " AND tblreservation.flddeleted = 0 AND tblreservation.fldtype <> " & ReservationType.Other &
                     " AND tblreservation.fldreservationid > 0 AND tblobjects.fldobjectid = tblreservationobjects.fldobjectid GROUP BY tblreservationobjects.fldobjectid )"
 
             'Add Order

@@ -407,7 +407,7 @@ Partial Public Class clCommon
         clGlobal.PWD = ""
         clGlobal.MysqlPort = 3306
         Try
-            Dim lastpresysmoved As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\last_presys_connection.pdn"
+            Dim lastpresysmoved As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "last_presys_connection.pdn")
             Dim lastpresys As String = clGlobal.PRESYSFOLDER & "last_presys_connection.pdn"
             If My.Computer.FileSystem.FileExists(lastpresysmoved) Then
                 My.Computer.FileSystem.CopyFile(lastpresysmoved, lastpresys, True)

@@ -55,11 +55,11 @@ Partial Public Class clCommon
                 Select Case Customerlanguage
                     Case Languages.Dutch
                         lblproduct = "Beginstand : "
-                    Case Languages.Frans
+                    Case Languages.French
                         lblproduct = "La valeur début : "
-                    Case Languages.English, clGlobal.Languages.Anglais
+                    Case Languages.English, clGlobal.Languages.English
                         lblproduct = "Begin value : "
-                    Case Languages.Deutsch
+                    Case Languages.German
                         lblproduct = "der Angang Wert : "
                     Case Else
                         lblproduct = "Beginstand : "
@@ -80,11 +80,11 @@ Partial Public Class clCommon
                 Select Case Customerlanguage
                     Case Languages.Dutch
                         lblproduct = "Eindstand : "
-                    Case Languages.Frans
+                    Case Languages.French
                         lblproduct = "La valeur fin : "
-                    Case Languages.English, clGlobal.Languages.Anglais
+                    Case Languages.English, clGlobal.Languages.English
                         lblproduct = "End value : "
-                    Case Languages.Deutsch
+                    Case Languages.German
                         lblproduct = "der Ende Wert : "
                     Case Else
                         lblproduct = "Eindstand : "
@@ -105,9 +105,9 @@ Partial Public Class clCommon
             ' own ST2 slot per energy type. GetEnergyAmount sums exactly the product slots read
             ' here, so both lists must be changed together.
             Select Case lType
-                Case enEnergy.Electry
+                Case enEnergy.Electricity
                     totalfreeunits = ST2(169)
-                Case enEnergy.Tappy
+                Case enEnergy.ElectricityNight
                     totalfreeunits = ST2(174)
                 Case enEnergy.Water
                     totalfreeunits = ST2(179)
@@ -121,11 +121,11 @@ Partial Public Class clCommon
                     Select Case Customerlanguage
                         Case Languages.Dutch
                             lblproduct = "Vrijgestelde eenheden : "
-                        Case Languages.Frans
+                        Case Languages.French
                             lblproduct = "Unités exonérées : "
-                        Case Languages.English, clGlobal.Languages.Anglais
+                        Case Languages.English, clGlobal.Languages.English
                             lblproduct = "Free units : "
-                        Case Languages.Deutsch
+                        Case Languages.German
                             lblproduct = "Freigestellte einheiten : "
                         Case Else
                             lblproduct = "Vrijgestelde eenheden : "
@@ -147,9 +147,9 @@ Partial Public Class clCommon
             freeed1 = 0
 
             Select Case lType
-                Case enEnergy.Electry
+                Case enEnergy.Electricity
                     freeed1 = ST2(167)
-                Case enEnergy.Tappy
+                Case enEnergy.ElectricityNight
                     freeed1 = ST2(172)
                 Case enEnergy.Water
                     freeed1 = ST2(177)
@@ -171,11 +171,11 @@ Partial Public Class clCommon
                         Select Case Customerlanguage
                             Case Languages.Dutch
                                 lblproduct = "" & advancedeposit.Fields("flddescnl").Value
-                            Case Languages.Frans
+                            Case Languages.French
                                 lblproduct = "" & advancedeposit.Fields("flddescfr").Value
-                            Case Languages.English, clGlobal.Languages.Anglais
+                            Case Languages.English, clGlobal.Languages.English
                                 lblproduct = "" & advancedeposit.Fields("flddescen").Value
-                            Case Languages.Deutsch
+                            Case Languages.German
                                 lblproduct = "" & advancedeposit.Fields("flddescdu").Value
                             Case Else
                                 lblproduct = "" & advancedeposit.Fields("flddescription").Value
@@ -210,9 +210,9 @@ Partial Public Class clCommon
             lEnergyProduct = 0
 
             Select Case lType
-                Case enEnergy.Electry
+                Case enEnergy.Electricity
                     lEnergyProduct = ST2(168)
-                Case enEnergy.Tappy
+                Case enEnergy.ElectricityNight
                     lEnergyProduct = ST2(173)
                 Case enEnergy.Water
                     lEnergyProduct = ST2(178)
@@ -227,11 +227,11 @@ Partial Public Class clCommon
                         Select Case Customerlanguage
                             Case Languages.Dutch
                                 lblproduct = "" & energydeposit.Fields("flddescnl").Value
-                            Case Languages.Frans
+                            Case Languages.French
                                 lblproduct = "" & energydeposit.Fields("flddescfr").Value
-                            Case Languages.English, clGlobal.Languages.Anglais
+                            Case Languages.English, clGlobal.Languages.English
                                 lblproduct = "" & energydeposit.Fields("flddescen").Value
-                            Case Languages.Deutsch
+                            Case Languages.German
                                 lblproduct = "" & energydeposit.Fields("flddescdu").Value
                             Case Else
                                 lblproduct = "" & energydeposit.Fields("flddescription").Value

@@ -145,7 +145,7 @@ Partial Public Class clCommon
                     If Sum1 > Sum2 And Sum2 > 0 Then
                         Select Case ResStatus
                             Case 0, 1, 4, 7, 8
-                                dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Optie & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
+                                dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Prospect & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
                             Case 2
                             Case 5
                             Case 3
@@ -156,9 +156,9 @@ Partial Public Class clCommon
                             Case 0, 1, 2, 7, 8
                                 ' InOutStatus 2 gives Vertrokken, anything else gives Bezet.
                                 If InOutStatus = 2 Then
-                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Vertrokken & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
+                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Afgewerkt & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
                                 Else
-                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Bezet & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
+                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Aangekomen & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
                                 End If
                             Case 4
                             Case 5
@@ -166,9 +166,9 @@ Partial Public Class clCommon
                                 ' Status 3 with InOutStatus 0 becomes Vertrokken, otherwise
                                 ' Onder_optie.
                                 If InOutStatus = 0 Then
-                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Vertrokken & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
+                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Afgewerkt & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
                                 Else
-                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Onder_optie & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
+                                    dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Prospect & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
                                 End If
                             Case 6
                         End Select

@@ -15,12 +15,12 @@ Partial Public Class clCommon
             Dim frm As New frmSearchCustomerSimple()
             frm.vsResult.SelectionMode = SelectionModeEnum.Row
             Select Case lType
-                Case enCustomerType.Prospect
+                Case enCustomerType.contact
                 Case enCustomerType.Customer
-                Case enCustomerType.Instant
+                Case enCustomerType.customer
                 Case enCustomerType.Company
                     frm.blnCompany = True
-                Case enCustomerType.Discount
+                Case enCustomerType.Common
             End Select
 
             If lName.Length > 0 Then
@@ -53,12 +53,12 @@ Partial Public Class clCommon
             Dim frm As New frmSearchCustomerSimple()
             frm.vsResult.SelectionMode = SelectionModeEnum.ListBox
             Select Case lType
-                Case enCustomerType.Prospect
+                Case enCustomerType.contact
                 Case enCustomerType.Customer
-                Case enCustomerType.Instant
+                Case enCustomerType.customer
                 Case enCustomerType.Company
                     frm.blnCompany = True
-                Case enCustomerType.Discount
+                Case enCustomerType.Common
             End Select
             If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 For j = 1 To frm.vsResult.Rows.Count - 1

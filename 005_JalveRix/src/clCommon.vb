@@ -6,7 +6,7 @@ Partial Public Class clCommon
     Dim mysql As New clMySQL
 
     Public Function GetDownloadDir() As String
-        Return clGlobal.PRESYSFOLDER & clGlobal.Database & "\download"
+        Return IO.Path.Combine(clGlobal.PRESYSFOLDER, clGlobal.Database, "download")
     End Function
     Public Function get_qty_keys(ByVal dbconn As ADODB.Connection, ByVal lcustomerid As Long) As Integer
         ' Stays 0 when no row comes back or the query fails.
@@ -170,19 +170,19 @@ Partial Public Class clCommon
     Public Sub WriteLog(ByVal log As String, Optional ByVal lfile As String = "")
         Try
             Dim lTextwriter As System.IO.StreamWriter
-            Dim llog As String = "c:\presysfolder"
+            Dim llog As String = clGlobal.PRESYSFOLDER
             Dim lFilelog As String
             If Not My.Computer.FileSystem.DirectoryExists(llog) Then
                 My.Computer.FileSystem.CreateDirectory(llog)
             End If
-            llog = llog & "\log"
+            llog = IO.Path.Combine(llog, "log")
             If Not My.Computer.FileSystem.DirectoryExists(llog) Then
                 My.Computer.FileSystem.CreateDirectory(llog)
             End If
 
             ' One log file per day, named yyyyMMdd.log. A non-empty lfile replaces this path, but
             ' the default folders are still created.
-            lFilelog = llog & "\" & Format(Date.Now, "yyyyMMdd") & ".log"
+            lFilelog = IO.Path.Combine(llog, Format(Date.Now, "yyyyMMdd") & ".log")
             If lfile.Length > 0 Then
                 lFilelog = lfile
             End If

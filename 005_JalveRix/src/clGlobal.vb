@@ -1699,7 +1699,7 @@ Public Class clGlobal
     ''' <summary>
     ''' The trailing backslash lets a file name be appended directly.
     ''' </summary>
-    Public Shared PRESYSFOLDER As String = "c:\presysfolder\"
+    Public Shared PRESYSFOLDER As String = "/var/lib/presysfolder/"
 
     ''' <summary>
     ''' These are compiled-in numbers. S2.DBversion is a separate key stored with the settings.

@@ -113,6 +113,20 @@ Partial Public Class clMySQL
         Return CONN
 
     End Function
+    ''' <summary>
+    ''' Opens a new connection; empty arguments take clGlobal's Server, Database, UID, PWD (and MysqlPort).
+    ''' lClient True asks for a client cursor.
+    ''' </summary>
+    Public Function open(Optional ByVal lServer As String = "", Optional ByVal lDatabase As String = "", Optional ByVal lUID As String = "", Optional ByVal lPWD As String = "", Optional ByVal lClient As Boolean = True) As ADODB.Connection
+        Dim dbconn As New ADODB.Connection
+        If lClient Then dbconn.CursorLocation = CursorLocationEnum.adUseClient
+        If lServer = "" Then lServer = Server & ";PORT=" & MysqlPort
+        dbconn.Open("DRIVER={MySQL ODBC " & IIf(ODBC5, "5.1", "3.51") & " Driver};SERVER=" & lServer & ";DATABASE=" & IIf(lDatabase = "", Database, lDatabase) & ";UID=" & IIf(lUID = "", UID, lUID) & ";PWD=" & IIf(lPWD = "", PWD, lPWD) & ";OPTION=" & 18475)
+        Return dbconn
+    End Function
+    Public Function open(ByVal lClient As Boolean) As ADODB.Connection
+        Return open("", "", "", "", lClient)
+    End Function
     Public Sub CloseConnection()
         If IsNothing(CONN) = False Then
             If CONN.State = ADODB.ObjectStateEnum.adStateOpen Then CONN.Close()

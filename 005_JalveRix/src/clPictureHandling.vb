@@ -8,14 +8,14 @@ Public Class clPictureHandling
         Dim ssql As String = ""
         Try
 
-            If ((My.Computer.FileSystem.DirectoryExists(GlobalDir & "\cpictures") = False)) Then
-                My.Computer.FileSystem.CreateDirectory(GlobalDir & "\cpictures")
+            If ((My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(GlobalDir, "cpictures")) = False)) Then
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(GlobalDir, "cpictures"))
             End If
-            If ((My.Computer.FileSystem.FileExists(GlobalDir & "\cpictures\thumps") = False)) Then
-                My.Computer.FileSystem.CreateDirectory(GlobalDir & "\cpictures\thumps")
+            If ((My.Computer.FileSystem.FileExists(IO.Path.Combine(GlobalDir, "cpictures", "thumps")) = False)) Then
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(GlobalDir, "cpictures", "thumps"))
             End If
-            If ((My.Computer.FileSystem.FileExists(GlobalDir & "\cpictures\pictures") = False)) Then
-                My.Computer.FileSystem.CreateDirectory(GlobalDir & "\cpictures\pictures")
+            If ((My.Computer.FileSystem.FileExists(IO.Path.Combine(GlobalDir, "cpictures", "pictures")) = False)) Then
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(GlobalDir, "cpictures", "pictures"))
             End If
 
             Dim cm As Connection = mysql.open("", "", "", "", True)
@@ -25,8 +25,8 @@ Public Class clPictureHandling
             rs.Open(ssql, cm, 0, 1)
 
             While rs.EOF = False
-                Dim lpicture As String = GlobalDir & "\cpictures\pictures\" & rs.Fields("fldid").Value & ".jpg"
-                Dim lthumbpicture As String = GlobalDir & "\cpictures\thumps\" & rs.Fields("fldid").Value & ".jpg"
+                Dim lpicture As String = IO.Path.Combine(GlobalDir, "cpictures", "pictures", rs.Fields("fldid").Value & ".jpg")
+                Dim lthumbpicture As String = IO.Path.Combine(GlobalDir, "cpictures", "thumps", rs.Fields("fldid").Value & ".jpg")
 
                 ' Ids already cached locally are listed without querying their stored picture.
                 If My.Computer.FileSystem.FileExists(lpicture) = False Then
@@ -53,14 +53,14 @@ Public Class clPictureHandling
                             ' VIRTUAL replaces the ST3(128) folder with a per-database pictures
                             ' folder.
                             If VIRTUAL Then
-                                picturedir = PRESYSFOLDER & Database & "\pictures"
+                                picturedir = IO.Path.Combine(PRESYSFOLDER, Database, "pictures")
                             End If
 
                             If picturedir.Length > 0 Then
                                 If My.Computer.FileSystem.DirectoryExists(picturedir) Then
                                     ' The old folder names files pic<id>. Extensions are tried in
                                     ' the order jpg, gif, bmp, png, and the first one found wins.
-                                    Dim lstring As String = picturedir & "\pic" & rs.Fields("fldid").Value
+                                    Dim lstring As String = IO.Path.Combine(picturedir, "pic" & rs.Fields("fldid").Value)
                                     If My.Computer.FileSystem.FileExists(lstring & ".jpg") Then
                                         lstring &= ".jpg"
                                     ElseIf My.Computer.FileSystem.FileExists(lstring & ".gif") Then
@@ -132,7 +132,7 @@ Public Class clPictureHandling
     End Function
     Sub SaveBitmapToCustomer(ByVal Customerid As Long, ByVal Photo As System.Drawing.Bitmap)
         ' The photo goes through a JPEG file so the ADODB stream can load it as bytes.
-        Dim lfilepath As String = GlobalDir & "\cpictures\tmp.jpg"
+        Dim lfilepath As String = IO.Path.Combine(GlobalDir, "cpictures", "tmp.jpg")
         If My.Computer.FileSystem.FileExists(lfilepath) Then My.Computer.FileSystem.DeleteFile(lfilepath)
         Photo.Save(lfilepath, ImageFormat.Jpeg)
 

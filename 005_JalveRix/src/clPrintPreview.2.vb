@@ -146,7 +146,7 @@ Partial Public Class clPrintPreview
                     Else
                         If CBool(Templates(77)) = True Then
                             doc.doc.NewPage()
-                            Dim fout As String = GlobalDir & "\conditions.rtf"
+                            Dim fout As String = IO.Path.Combine(GlobalDir, "conditions.rtf")
                             Dim str As String = CStr(IIf(clGlobal._ML, clGlobal._TL(2202), "Voorwaarden zijn niet gekend voor dit systeem!"))
                             ' The built-in message is shown only when conditions.rtf is
                             ' absent. Otherwise the file's rich text replaces it.
@@ -169,14 +169,14 @@ Partial Public Class clPrintPreview
                     ' with width Templates(4). KeepAspectRatio lets the height follow from
                     ' that width.
                     If CBool(Templates(3)) = True Then
-                        If My.Computer.FileSystem.FileExists(GlobalDir & "\customerlogo.bmp") Then
+                        If My.Computer.FileSystem.FileExists(IO.Path.Combine(GlobalDir, "customerlogo.bmp")) Then
                             Dim imgalign As New C1.C1Preview.ImageAlign
                             imgalign.KeepAspectRatio = True
                             imgalign.StretchHorz = True
                             imgalign.StretchVert = True
 
                             Dim img As Bitmap
-                            img = New Bitmap(GlobalDir & "\customerlogo.bmp")
+                            img = New Bitmap(IO.Path.Combine(GlobalDir, "customerlogo.bmp"))
                             doc.doc.RenderDirectImage(Calcmm(Px(CInt(Templates(74)))), Calcmm(Px(CInt(Templates(75)))), img, Calcmm(Px(CInt(Templates(4)))), "", imgalign)
                         End If
                     End If
@@ -483,7 +483,7 @@ Partial Public Class clPrintPreview
                 ' terms page.
                 If CBool(Templates(77)) = True Then
                     doc.doc.NewPage()
-                    Dim fout As String = GlobalDir & "\conditions.rtf"
+                    Dim fout As String = IO.Path.Combine(GlobalDir, "conditions.rtf")
                     Dim str As String = CStr(IIf(clGlobal._ML, clGlobal._TL(2202), "Voorwaarden zijn niet gekend voor dit systeem!"))
                     If My.Computer.FileSystem.FileExists(fout) = True Then
                         Dim sr As New StreamReader(fout)
@@ -537,10 +537,10 @@ Partial Public Class clPrintPreview
                 Else
 
                     Select Case Destination
-                        Case InvoiceDestination.email
+                        Case InvoiceDestination.maildirect
                             doc.SendAsMail(_customerEmail)
                             Application.DoEvents()
-                        Case InvoiceDestination.overview
+                        Case InvoiceDestination.mailinvoice
                             _secondarylanguage = doc.SaveAsPDF(lID, False)
                             Application.DoEvents()
                         Case InvoiceDestination.preview
@@ -549,8 +549,8 @@ Partial Public Class clPrintPreview
                                 doc.Show()
                             End If
                         ' default_format builds the document but neither shows nor saves it.
-                        Case InvoiceDestination.default_format
-                        Case InvoiceDestination.overview_preview
+                        Case InvoiceDestination.print
+                        Case InvoiceDestination.pfd
                             ' Only the two overview destinations set the return value.
                             _secondarylanguage = doc.SaveAsPDF(lID, True)
                             Application.DoEvents()

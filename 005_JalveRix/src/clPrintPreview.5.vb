@@ -7,11 +7,6 @@ Imports C1.Win.C1Command
 
 Partial Public Class clPrintPreview
 
-    ''' <summary>
-    ''' Prefixed only to the product amount rows in PrintCalculation. TicketInvoice right-aligns
-    ''' those rows by padding them to maxchar instead.
-    ''' </summary>
-    Private Const TicketRight = Chr(27) + "|rA"
 
     ''' <summary>
     ''' Prints the cost summary for one reservation. If no reservation row is found, the header,

@@ -103,16 +103,16 @@ dwRop As Int32) As Boolean
     End Sub
     Public Shared Sub PrintVirtual(ByVal prn As frmPreview)
         Dim pdfFile As String
-        Dim folder As String = PRESYSFOLDER + "\" + Database + "\printqueue"
+        Dim folder As String = IO.Path.Combine(PRESYSFOLDER, Database, "printqueue")
         ' File names come from the time, down to ten-thousandths of a second. The printqueue
         ' folder is not created here, so it must already exist.
         pdfFile = Format(Now, "yyyyMMddhhmmssffff")
         Dim pdfExp As C1.C1Preview.Export.PdfExporter = TryCast(C1.C1Preview.Export.ExportProviders.PdfExportProvider.NewExporter(), C1.C1Preview.Export.PdfExporter)
         pdfExp.Document = prn.C1PrintPreviewControl1.Document
         pdfExp.ShowOptions = False
-        pdfExp.Export(folder + "\" + pdfFile + ".pdf")
+        pdfExp.Export(IO.Path.Combine(folder, pdfFile + ".pdf"))
         pdfExp = Nothing
-        Mainform.SendPDFToBrowser(folder + "\" + pdfFile + ".pdf")
+        Mainform.SendPDFToBrowser(IO.Path.Combine(folder, pdfFile + ".pdf"))
     End Sub
     Public Sub PrintFlex(ByVal lflex As C1.Win.C1FlexGrid.C1FlexGrid, ByVal lParent As Form, ByVal lPrintflags As C1.Win.C1FlexGrid.PrintGridFlags, Optional ByVal lPreview As Boolean = True, Optional ByVal lHeader As String = "", Optional ByVal lLandscape As Boolean = False)
         Dim prnUnit As Unit

@@ -149,17 +149,17 @@ Partial Public Class clSetup
                     My.Computer.FileSystem.CreateDirectory(strQuery)
                 End If
                 If clGlobal.VIRTUAL = False Then
-                    strQuery &= "\" & clGlobal.Server
+                    strQuery = IO.Path.Combine(strQuery, clGlobal.Server)
                     If My.Computer.FileSystem.DirectoryExists(strQuery) = False Then
                         My.Computer.FileSystem.CreateDirectory(strQuery)
                     End If
                     ' For example, with Server "srv1" and Database "park", GlobalDir becomes
                     ' PRESYSFOLDER & "park\srv1\park". In virtual mode it stays PRESYSFOLDER &
                     ' "park".
-                    strQuery &= "\" & clGlobal.Database
+                    strQuery = IO.Path.Combine(strQuery, clGlobal.Database)
                 Else
-                    If My.Computer.FileSystem.DirectoryExists(strQuery & "\register") = False Then
-                        My.Computer.FileSystem.CreateDirectory(strQuery & "\register")
+                    If My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(strQuery, "register")) = False Then
+                        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(strQuery, "register"))
                     End If
                 End If
 
@@ -167,15 +167,15 @@ Partial Public Class clSetup
                 ' its path on GlobalDir, so it must be set before the blnFullLoad section runs.
                 clGlobal.GlobalDir = strQuery
 
-                strQuery &= "\layouts"
+                strQuery = IO.Path.Combine(strQuery, "layouts")
                 If My.Computer.FileSystem.DirectoryExists(strQuery) = False Then
                     My.Computer.FileSystem.CreateDirectory(strQuery)
                 End If
-                Dim strDocs As String = clGlobal.GlobalDir & "\defaultdocuments"
+                Dim strDocs As String = IO.Path.Combine(clGlobal.GlobalDir, "defaultdocuments")
                 If My.Computer.FileSystem.DirectoryExists(strDocs) = False Then
                     My.Computer.FileSystem.CreateDirectory(strDocs)
                 End If
-                strDocs = clGlobal.GlobalDir & "\documents"
+                strDocs = IO.Path.Combine(clGlobal.GlobalDir, "documents")
                 If My.Computer.FileSystem.DirectoryExists(strDocs) = False Then
                     My.Computer.FileSystem.CreateDirectory(strDocs)
                 End If
@@ -197,7 +197,7 @@ Partial Public Class clSetup
                         ' The cached file name includes the layout version, so a new version in
                         ' the database produces a new name and is downloaded. An existing file for
                         ' the same version is reused.
-                        Dim file1 As String = clGlobal.GlobalDir & "\layouts\" & getVersionFilename(rs.Fields("fldfilename").Value, rs.Fields("fldversion").Value)
+                        Dim file1 As String = IO.Path.Combine(clGlobal.GlobalDir, "layouts", getVersionFilename(rs.Fields("fldfilename").Value, rs.Fields("fldversion").Value))
                         If My.Computer.FileSystem.FileExists(file1) = False Then
                             Dim rsLayout As New Recordset
                             ' The picture blob is fetched in a second query, only for layouts
@@ -236,7 +236,7 @@ Partial Public Class clSetup
                             stream.Type = StreamTypeEnum.adTypeBinary
                             stream.Open()
                             stream.Write(rs4.Fields("fldpicture").Value)
-                            stream.SaveToFile(clGlobal.GlobalDir & "\customerlogo.bmp", SaveOptionsEnum.adSaveCreateOverWrite)
+                            stream.SaveToFile(IO.Path.Combine(clGlobal.GlobalDir, "customerlogo.bmp"), SaveOptionsEnum.adSaveCreateOverWrite)
                             stream.Close()
                             stream = Nothing
                         Catch ex As Exception
@@ -258,13 +258,13 @@ Partial Public Class clSetup
                     strQuery = " SELECT fldpicture from tblpictures where fldpictureid = " & 1 & ";"
                     rs.Open(strQuery, dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                     If Not rs.EOF Then
-                        Dim file1 As String = clGlobal.GlobalDir & "\logement"
+                        Dim file1 As String = IO.Path.Combine(clGlobal.GlobalDir, "logement")
                         If Not IsDBNull(rs.Fields("fldpicture").Value) Then
 
                             If My.Computer.FileSystem.DirectoryExists(file1) = False Then
                                 My.Computer.FileSystem.CreateDirectory(file1)
                             End If
-                            file1 &= "\fiche.bmp"
+                            file1 = IO.Path.Combine(file1, "fiche.bmp")
                             ' Unlike the conditions and attachments, fiche.bmp is rewritten on
                             ' every full load and does not compare versions.
                             If My.Computer.FileSystem.FileExists(file1) = True Then
@@ -293,7 +293,7 @@ Partial Public Class clSetup
                     strQuery = " SELECT fldversion from tblpictures where fldpictureid = " & 5 & ";"
                     rs.Open(strQuery, dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                     If Not rs.EOF Then
-                        Dim file1 As String = clGlobal.GlobalDir & "\conditions.rtf"
+                        Dim file1 As String = IO.Path.Combine(clGlobal.GlobalDir, "conditions.rtf")
                         Dim lngversionServer As Integer = rs.Fields("fldversion").Value
                         Dim cs As New clCommon
                         ' The conditions are downloaded again when the server version differs from
@@ -331,12 +331,12 @@ Partial Public Class clSetup
                 Try
 
                     Dim attachement As String
-                    Dim folder As String = clGlobal.GlobalDir & "\mail"
+                    Dim folder As String = IO.Path.Combine(clGlobal.GlobalDir, "mail")
 
                     If My.Computer.FileSystem.DirectoryExists(folder) = False Then
                         My.Computer.FileSystem.CreateDirectory(folder)
                     End If
-                    folder &= "\globalattachements"
+                    folder = IO.Path.Combine(folder, "globalattachements")
                     If My.Computer.FileSystem.DirectoryExists(folder) = False Then
                         My.Computer.FileSystem.CreateDirectory(folder)
                     End If
@@ -346,7 +346,7 @@ Partial Public Class clSetup
                     strQuery = " select fldpictureid,fldversion,fldfilename,fldwidth from tblpictures where fldpictureid = " & 6 & " or fldpictureid = " & 7 & " or fldpictureid = " & 8 & " or fldpictureid = " & 9 & " or fldpictureid = " & 10 & ";"
                     rs2.Open(strQuery, dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                     Do While Not rs2.EOF
-                        Dim filename As String = folder & "\" & rs2.Fields("fldfilename").Value
+                        Dim filename As String = IO.Path.Combine(folder, rs2.Fields("fldfilename").Value)
                         ' Only rows with fldwidth 0 are handled as attachments. Other rows are
                         ' neither downloaded nor added to the attachment list.
                         If rs2.Fields("fldwidth").Value = 0 Then

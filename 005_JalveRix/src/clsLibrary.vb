@@ -1,5 +1,13 @@
 Public Class clsLibrary
 
+    Public Enum Sturing_ValvaDex
+        Unit_Output_Mode = 1
+        reset_unit = 2
+        Add_Power = 3
+        Set_Venster = 4
+        Start_Measurement = 5
+    End Enum
+
     ''' <summary>
     ''' The id is stored as a Long but enters and leaves as an Integer, so only Integer-range ids
     ''' pass through.

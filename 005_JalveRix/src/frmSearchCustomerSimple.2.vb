@@ -1,4 +1,4 @@
-Imports clsLibrary
+Imports JalveRix.clsLibrary
 
 Partial Public Class frmSearchCustomerSimple
     Inherits System.Windows.Forms.Form
@@ -217,6 +217,71 @@ Partial Public Class frmSearchCustomerSimple
     ''' </summary>
     Private Sub btmnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btmnRefresh.Click
         RefreshResult()
+    End Sub
+
+    Private Sub btSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btSearch.Click, btmnSearch.Click
+        SearchResult()
+    End Sub
+
+    Private Sub btOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btOK.Click, vsResult.DoubleClick
+        DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub btCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btCancel.Click
+        DialogResult = DialogResult.Cancel
+    End Sub
+
+    Private Sub btmnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btmnPrint.Click
+        Dim pp As New clPrintPreview
+        pp.PrintFlex(vsResult, Me, C1.Win.C1FlexGrid.PrintGridFlags.FitToPageWidth, False, Text)
+    End Sub
+
+    Private Sub mnbtPreview_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnbtPreview.ButtonClick, SchermToolStripMenuItem.Click
+        Dim pp As New clPrintPreview
+        pp.PrintFlex(vsResult, Me, C1.Win.C1FlexGrid.PrintGridFlags.FitToPageWidth, True, Text)
+    End Sub
+
+    Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        CM.ExportExcel(vsResult, Text)
+    End Sub
+
+    Private Sub btSelectProduct_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btSelectProduct.Click
+        Dim dbconn As ADODB.Connection = mysql.open()
+        Dim description As String = ""
+        Productid = CM.SelectProduct(dbconn, description)
+        txtProduct.Text = description
+        mysql.Close(dbconn)
+    End Sub
+
+    Private Sub chkExtraPersons_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkExtraPersons.CheckedChanged
+        vsResult.Cols("index").Visible = chkExtraPersons.Checked
+    End Sub
+
+    Private Sub reservation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles reservation.Click
+        If cboReservationtype.Items.Count = 0 Then CM.InsertReservationType(cboReservationtype)
+        If cboReservationState.Items.Count = 0 Then CM.InsertReservationStatus(cboReservationState, True)
+        If cboTarifName.Items.Count = 0 Then CM.GetTariffs(cboTarifName)
+    End Sub
+
+    Private Sub simple_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles simple.GotFocus
+        txtName.Focus()
+    End Sub
+
+    Private Sub tbAssurance_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbAssurance.GotFocus
+        If cbAssurance.Items.Count > 0 Then Exit Sub
+        Dim dbconn As ADODB.Connection = mysql.open()
+        Dim rs As New ADODB.Recordset
+        rs.Open("select distinct fldvendor from tblassurance order by fldvendor;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Do While Not rs.EOF
+            cbAssurance.Items.Add(rs.Fields("fldvendor").Value.ToString)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        mysql.Close(dbconn)
+    End Sub
+
+    Private Sub vsResult_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles vsResult.Click
+        txtSelected.Text = vsResult.Rows.Selected.Count
     End Sub
 
 End Class

@@ -58,7 +58,7 @@ Public Class frmSelectReservation
 
             oRs = New ADODB.Recordset
             ' The LEFT JOIN keeps consolidator customers that have no contact row.
-            oRs.Open(" SELECT tblcustomerids.fldcustomerid,trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1))as name from tblcustomerids LEFt JOIN tblcustomercontacts ON tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid WHERE fldtypecustomer = " & clGlobal.enCustomerType.Consolidator & " AND tblcustomerids.flddeleted = 0;", cn, 0, 1)
+            oRs.Open(" SELECT tblcustomerids.fldcustomerid,trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1))as name from tblcustomerids LEFt JOIN tblcustomercontacts ON tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid WHERE fldtypecustomer = " & clGlobal.enCustomerType.Touroperator & " AND tblcustomerids.flddeleted = 0;", cn, 0, 1)
             While oRs.EOF = False
                 lstTO.Items.Add(New clsLibrary.lstItem(oRs.Fields("fldcustomerid").Value, oRs.Fields("name").Value))
                 oRs.MoveNext()
@@ -76,7 +76,7 @@ Public Class frmSelectReservation
             Next
 
             ' While hidden, the box cannot be ticked, so the guarantee clause is never added.
-            chkGuarantee.Visible = ST1(parST1.guarantee)
+            chkGuarantee.Visible = ST1(S1.WarrantyInUse)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try

@@ -11,7 +11,7 @@ Namespace My.Resources
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
      Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(), _
      Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
-    Friend Module Resources
+    Public Module Resources
 
         Private resourceMan As Global.System.Resources.ResourceManager
 
@@ -21,7 +21,7 @@ Namespace My.Resources
         '''   Gibt die zwischengespeicherte ResourceManager-Instanz zurück, die von dieser Klasse verwendet wird.
         '''</summary>
         <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
-        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+        Public ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
                     Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("JalveRix.Resources", GetType(Resources).Assembly)
@@ -36,7 +36,7 @@ Namespace My.Resources
         '''   Ressourcenzuordnungen, die diese stark typisierte Ressourcenklasse verwenden.
         '''</summary>
         <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
-        Friend Property Culture() As Global.System.Globalization.CultureInfo
+        Public Property Culture() As Global.System.Globalization.CultureInfo
             Get
                 Return resourceCulture
             End Get
@@ -48,7 +48,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property addcustomer_32() As System.Drawing.Bitmap
+        Public ReadOnly Property addcustomer_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("addcustomer_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -58,7 +58,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property arrow_combo_24() As System.Drawing.Bitmap
+        Public ReadOnly Property arrow_combo_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("arrow_combo_24", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -68,7 +68,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property valvadex01() As System.Drawing.Bitmap
+        Public ReadOnly Property valvadex01() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("valvadex01", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -78,7 +78,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property valvadex02() As System.Drawing.Bitmap
+        Public ReadOnly Property valvadex02() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("valvadex02", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -88,7 +88,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property valvadex03() As System.Drawing.Bitmap
+        Public ReadOnly Property valvadex03() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("valvadex03", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -98,7 +98,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property valvadex04() As System.Drawing.Bitmap
+        Public ReadOnly Property valvadex04() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("valvadex04", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -108,7 +108,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property valvadex05() As System.Drawing.Bitmap
+        Public ReadOnly Property valvadex05() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("valvadex05", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -118,7 +118,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property cancel_32() As System.Drawing.Bitmap
+        Public ReadOnly Property cancel_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("cancel_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -128,7 +128,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property customer_32() As System.Drawing.Bitmap
+        Public ReadOnly Property customer_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("customer_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -138,7 +138,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property excell_32() As System.Drawing.Bitmap
+        Public ReadOnly Property excell_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("excell_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -148,7 +148,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property find_32() As System.Drawing.Bitmap
+        Public ReadOnly Property find_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("find_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -158,7 +158,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property kalender_32() As System.Drawing.Bitmap
+        Public ReadOnly Property kalender_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("kalender_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -168,7 +168,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property logo32() As System.Drawing.Bitmap
+        Public ReadOnly Property logo32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("logo32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -178,7 +178,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property mail_32() As System.Drawing.Bitmap
+        Public ReadOnly Property mail_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("mail_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -188,7 +188,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property new_32() As System.Drawing.Bitmap
+        Public ReadOnly Property new_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("new_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -198,7 +198,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property ok_32() As System.Drawing.Bitmap
+        Public ReadOnly Property ok_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("ok_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -208,7 +208,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property preview_32() As System.Drawing.Bitmap
+        Public ReadOnly Property preview_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("preview_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -218,7 +218,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property print_32() As System.Drawing.Bitmap
+        Public ReadOnly Property print_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("print_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -228,7 +228,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property products_32() As System.Drawing.Bitmap
+        Public ReadOnly Property products_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("products_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -238,7 +238,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property refresh_32() As System.Drawing.Bitmap
+        Public ReadOnly Property refresh_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("refresh_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -248,7 +248,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property save_32() As System.Drawing.Bitmap
+        Public ReadOnly Property save_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("save_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -258,7 +258,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property select_all_30() As System.Drawing.Bitmap
+        Public ReadOnly Property select_all_30() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("select_all_30", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -268,7 +268,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property Toolbarstrip() As System.Drawing.Bitmap
+        Public ReadOnly Property Toolbarstrip() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Toolbarstrip", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
@@ -278,7 +278,7 @@ Namespace My.Resources
         '''<summary>
         '''   Sucht eine lokalisierte Ressource vom Typ System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property waste_32() As System.Drawing.Bitmap
+        Public ReadOnly Property waste_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("waste_32", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
