@@ -4,7 +4,7 @@
 set -e
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 bash "$ROOT/.ci/mariadb.sh"
-mkdir -p /var/lib/presysfolder /var/lib/smtpsink
+mkdir -p /var/lib/presysfolder/log /var/lib/presysfolder/zenvanex/bookdirect.example/zenvanex/defaultdocuments /var/lib/smtpsink
 # A printer queue: Mono prints and previews only when one is installed. cups-pdf writes the
 # pages as PDF files (~/PDF), the plainest printer this machine has.
 if ! lpstat -d 2>/dev/null | grep -q PDF; then

@@ -15,11 +15,11 @@ Public Class frmcatautomation
     ''' </summary>
     Dim lstemail As New List(Of String)
     Private Sub frmcatautomation_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        clGlobal.GlobalDir = "C:\presysfolder\zenvanex\bookdirect.example\zenvanex"
-        clGlobal.Server = "db.webhost.example"
-        clGlobal.Database = "database_name"
-        clGlobal.UID = "database_user"
-        clGlobal.PWD = "<password>"
+        clGlobal.GlobalDir = IO.Path.Combine(clGlobal.PRESYSFOLDER, "zenvanex", "bookdirect.example", "zenvanex")
+        clGlobal.Server = My.Settings.server
+        clGlobal.Database = My.Settings.database
+        clGlobal.UID = My.Settings.uid
+        clGlobal.PWD = My.Settings.pwd
         clGlobal.Mainform = Me
         txthost.Text = clGlobal.Server
         txtdatabase.Text = clGlobal.Database
@@ -66,7 +66,7 @@ Public Class frmcatautomation
             ' Picks today's arrivals with a customer. The document id comes from one of settings
             ' 313 to 315 by language, or 312 otherwise, and docname is empty when no letter has
             ' that id.
-            Dim strsql3 As String = " SELECT fldkey, fldbegindate, fldenddate, tblreservation.fldreservationid,tblreservation.fldcustomer,tblcustomerids.fldemail1, fldlanguage, concat(fldname,' ',fldfirstname1) as cusname,         @doc :=(CASE tblcustomerids.fldlanguage                 WHEN 1 THEN (SELECT fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 313)                 WHEN 2 Or 4 Or 255 THEN (SELECT fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 314)                 WHEN 3  THEN (SELECT fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 315)                 Else (Select fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 312)                 End)As document,          IFNULL((SELECT fldlettername FROM tbldefaultletters WHERE fldletterid = @doc),'') AS docname  FROM tblkeys LEFT Join tblreservation On tblkeys.fldcustomerid = tblreservation.fldcustomer  LEFT JOIN tblcustomerids ON tblreservation.fldcustomer = tblcustomerids.fldcustomerid   LEFT JOIN tblcustomercontacts on tblreservation.fldcustomer = tblcustomercontacts.fldcustomerid and tblcustomercontacts.fldindex = 0  WHERE tblreservation.flddeleted = 0 And fldbegindate = CURDATE() and fldcustomer <> 0 and tblkeys.fldkey=" & 0 & ";"
+            Dim strsql3 As String = " SELECT fldkey, fldbegindate, fldenddate, tblreservation.fldreservationid,tblreservation.fldcustomer,tblcustomerids.fldemail1, fldlanguage, concat(fldname,' ',fldfirstname1) as cusname,         @doc :=(CASE tblcustomerids.fldlanguage                 WHEN 1 THEN (SELECT fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 313)                 WHEN 2 Or 4 Or 255 THEN (SELECT fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 314)                 WHEN 3  THEN (SELECT fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 315)                 Else (Select fldvalue FROM tblsettings2 WHERE fldterminal = 0 And fldid = 312)                 End)As document,          IFNULL((SELECT fldlettername FROM tbldefaultletters WHERE fldletterid = @doc),'') AS docname  FROM tblkeys LEFT Join tblreservation On tblkeys.fldcustomerid = tblreservation.fldcustomer  LEFT JOIN tblcustomerids ON tblreservation.fldcustomer = tblcustomerids.fldcustomerid   LEFT JOIN tblcustomercontacts on tblreservation.fldcustomer = tblcustomercontacts.fldcustomerid and tblcustomercontacts.fldindex = 0  WHERE tblreservation.flddeleted = 0 And fldbegindate = CURDATE() and fldcustomer <> 0 and tblkeys.fldtype=" & 0 & ";"
             rs.Open(strsql3, db, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockOptimistic)
             While Not rs.EOF
                 Dim sleutel As String = rs.Fields("fldkey").Value
@@ -122,9 +122,9 @@ Public Class frmcatautomation
                             strupdate += "<masterkey>" & rs.Fields("fldreservationid").Value & "</masterkey>"
                             ' Languages not listed here add no language element.
                             Select Case CType(rs.Fields("fldlanguage").Value, clGlobal.Languages)
-                                Case clGlobal.Languages.neutral, clGlobal.Languages.none
+                                Case clGlobal.Languages.Dutch, clGlobal.Languages.Undefined
                                     strupdate += "<language>NL</language>"
-                                Case clGlobal.Languages.english, clGlobal.Languages.engelsstalig
+                                Case clGlobal.Languages.english, clGlobal.Languages.Danish
                                     strupdate += "<language>EN</language>"
                                 Case clGlobal.Languages.french
                                     strupdate += "<language>FR</language>"
@@ -181,7 +181,7 @@ Public Class frmcatautomation
         End Try
         ' The log is saved after the connection is closed, even after an error, because the End
         ' that follows ends the process.
-        cm.SaveTextToFile(txtreport.Text, "c:\presysfolder\log\" & Format(Now, "yyyyMMddhhmmss") & ".log", "", False)
+        cm.SaveTextToFile(txtreport.Text, IO.Path.Combine(clGlobal.PRESYSFOLDER, "log", Format(Now, "yyyyMMddhhmmss") & ".log"), "", False)
         End
     End Sub
     ''' <summary>

@@ -1,0 +1,24 @@
+Option Strict On
+Option Explicit On
+
+Namespace My
+
+    'The start of the program: an unattended daily run (scheduled): its Load does the whole job and ends the process.
+    'frmcatautomation is the main form.
+    Partial Friend Class MyApplication
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutDownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.CAT_auto.frmcatautomation
+        End Sub
+    End Class
+End Namespace
