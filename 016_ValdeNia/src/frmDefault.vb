@@ -1,6 +1,6 @@
 Imports JalveRix
 Imports ADODB
-Imports Local
+Imports ValdeNia.Local
 
 Public Class frmDefault
     Dim mysql As New clMySQL
@@ -11,19 +11,19 @@ Public Class frmDefault
     Dim currentlanguage As clGlobal.Languages = 255
     Public lResult As Document
     Dim blnLoaded As Boolean = False
-    Public DocAction As clGlobal.DocumentAction = clGlobal.DocumentAction.SendDocument
+    Public DocAction As clGlobal.DocumentAction = clGlobal.DocumentAction.Open
     Dim CM As New clCommon()
 
     ''' <summary>
     ''' Fills the combos at once and starts the timer, which loads the document list on its first
     ''' tick.
     ''' </summary>
-    Public Sub Getdocuments(dbConn As ADODB.Connection, Optional lLanguage As clGlobal.Languages = 255, Optional ByVal lDocAction As clGlobal.DocumentAction = clGlobal.DocumentAction.SendDocument)
+    Public Sub Getdocuments(dbConn As ADODB.Connection, Optional lLanguage As clGlobal.Languages = 255, Optional ByVal lDocAction As clGlobal.DocumentAction = clGlobal.DocumentAction.Open)
         currentlanguage = lLanguage
         PreLoad(dbConn)
         tmrload.Enabled = True
         DocAction = lDocAction
-        If DocAction = clGlobal.DocumentAction.SaveDocument Then
+        If DocAction = clGlobal.DocumentAction.SaveAS Then
             ToolStripLabel3.Visible = True
             txtSaveAs.Visible = True
         End If
@@ -116,14 +116,14 @@ Public Class frmDefault
 
     Private Sub SelectDocument(dbconn As ADODB.Connection)
         Try
-            If DocAction = clGlobal.DocumentAction.SendDocument Then
+            If DocAction = clGlobal.DocumentAction.Open Then
                 ' With no document selected nothing happens and the dialog stays open. Setting
                 ' DialogResult closes a modal dialog.
                 If lstDocuments.SelectedIndex > -1 Then
                     lResult = CType(lstDocuments.SelectedItem, Document)
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 End If
-            ElseIf DocAction = clGlobal.DocumentAction.DeleteDocument Then
+            ElseIf DocAction = clGlobal.DocumentAction.Delete Then
                 If lstDocuments.SelectedIndex > -1 Then
                     If MsgBox(IIf(clGlobal._ML, clGlobal._TL(458), "Document verwijderen?"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, IIf(clGlobal._ML, clGlobal._TL(17), "Waarschuwing")) = MsgBoxResult.Yes Then
                         ' Deletes the row at once after confirmation. lResult is left unchanged,
@@ -132,7 +132,7 @@ Public Class frmDefault
                         Me.DialogResult = Windows.Forms.DialogResult.OK
                     End If
                 End If
-            ElseIf DocAction = clGlobal.DocumentAction.SaveDocument Then
+            ElseIf DocAction = clGlobal.DocumentAction.SaveAS Then
                 If txtSaveAs.Text.Length > 0 Then
                     ' A new template gets id "0" and version 0. Language and category come from
                     ' the current combo selections, not from a listed document.

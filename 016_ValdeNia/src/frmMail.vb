@@ -25,7 +25,7 @@ SendNow:
             Me.Cursor = Cursors.WaitCursor
             Dim sqlQuery As String = ""
             Dim prtname As String = "d_" & Format(Now, "yyyyMMddhhmmss") & ".pdf"
-            Dim filename As String = ClGlobal.GlobalDir & "\maildocuments\" & prtname
+            Dim filename As String = IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", prtname)
 
             Try
                 Dim eom_template As String = ""
@@ -45,7 +45,7 @@ SendNow:
                     rs.Close()
                     If lastfactuur > 0 Then
                         Dim pv As New clPrintPreview
-                        eom_template = pv.PrintTemplate(conn, ClGlobal.TemplateType.Factuur, lastfactuur, True, ClGlobal.InvoiceDestination.permanentfile, False)
+                        eom_template = pv.PrintTemplate(conn, ClGlobal.TemplateType.Invoice, lastfactuur, True, ClGlobal.InvoiceDestination.mailinvoice, False)
                     End If
 
                     mysql.Close(conn)
@@ -54,11 +54,11 @@ SendNow:
 
                 ' The folder is emptied first so images exported for an earlier message are not
                 ' picked up when this HTML is converted.
-                If My.Computer.FileSystem.DirectoryExists(ClGlobal.GlobalDir & "\maildocuments\mail") Then _
-                    My.Computer.FileSystem.DeleteDirectory(ClGlobal.GlobalDir & "\maildocuments\mail", FileIO.DeleteDirectoryOption.DeleteAllContents)
-                My.Computer.FileSystem.CreateDirectory(ClGlobal.GlobalDir & "\maildocuments\mail")
+                If My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "mail")) Then _
+                    My.Computer.FileSystem.DeleteDirectory(IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "mail"), FileIO.DeleteDirectoryOption.DeleteAllContents)
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "mail"))
 
-                Dim sAttachImageName As String = ClGlobal.GlobalDir & "\maildocuments\mail\document.htm"
+                Dim sAttachImageName As String = IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "mail", "document.htm")
 
                 Dim mailSaveSettings As New SaveSettings
                 mailSaveSettings.PageMargins = txMail.PageMargins
@@ -66,7 +66,7 @@ SendNow:
                 mailSaveSettings.ImageMaxResolution = 300
                 ' Images saved with the HTML land in this folder, next to document.htm, which is
                 ' where the converter reads them from.
-                mailSaveSettings.DocumentBasePath = ClGlobal.GlobalDir & "\maildocuments\mail"
+                mailSaveSettings.DocumentBasePath = IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "mail")
 
                 For Each tImage As TXTextControl.Image In txMail.Images
                     tImage.ExportFilterIndex = 4
@@ -102,11 +102,11 @@ SendNow:
 
                 If AllowAttachements Then
                     If ClGlobal.ST1(267) = False Then
-                        If My.Computer.FileSystem.FileExists(ClGlobal.GlobalDir & "\maildocuments\document.pdf") Then
+                        If My.Computer.FileSystem.FileExists(IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "document.pdf")) Then
                             ' RenameFile takes only a new name, so the PDF stays in maildocuments
                             ' and its full path becomes exactly filename, which is what gets
                             ' attached and later deleted.
-                            My.Computer.FileSystem.RenameFile(ClGlobal.GlobalDir & "\maildocuments\document.pdf", prtname)
+                            My.Computer.FileSystem.RenameFile(IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "document.pdf"), prtname)
                             mailMsg.AddFileAttachment(filename)
                         End If
                     End If
@@ -170,10 +170,10 @@ SendNow:
                     mailMsg.AddHeaderField("Disposition-Notification-To", "<" & ClGlobal.ST3(105) & ">")
                 End If
 
-                Dim ePath As String = ClGlobal.GlobalDir & "\mail"
+                Dim ePath As String = IO.Path.Combine(ClGlobal.GlobalDir, "mail")
                 If Not My.Computer.FileSystem.DirectoryExists(ePath) Then _
                     My.Computer.FileSystem.CreateDirectory(ePath)
-                ePath += "\output"
+                ePath = IO.Path.Combine(ePath, "output")
                 If Not My.Computer.FileSystem.DirectoryExists(ePath) Then _
                     My.Computer.FileSystem.CreateDirectory(ePath)
                 ' Includes ten-thousandths of a second so mails saved within the same second get
@@ -181,14 +181,14 @@ SendNow:
                 Dim eFileName As String = Format(Now, "yyyyMMddhhmmssffff") + ".eml"
 
                 If Not ClGlobal.VIRTUAL Then
-                    mailMsg.SaveEml(ePath & "\" & eFileName)
+                    mailMsg.SaveEml(IO.Path.Combine(ePath, eFileName))
                 Else
                     ' The outbox gets the .eml plus a .txt with the same base name holding server,
                     ' database, user and password separated by semicolons, in that order.
-                    If mailMsg.SaveEml(ClGlobal.PRESYSFOLDER & "\outbox\" & eFileName) Then
+                    If mailMsg.SaveEml(IO.Path.Combine(ClGlobal.PRESYSFOLDER, "outbox", eFileName)) Then
                         ' The base name must match the .eml file name so the two files can be
                         ' paired.
-                        Dim fName As String = ClGlobal.PRESYSFOLDER + "\outbox\" + Path.GetFileNameWithoutExtension(eFileName) + ".txt"
+                        Dim fName As String = IO.Path.Combine(ClGlobal.PRESYSFOLDER, "outbox", Path.GetFileNameWithoutExtension(eFileName)) + ".txt"
                         System.IO.File.WriteAllText(fName, ClGlobal.Server & ";" & ClGlobal.Database & ";" & ClGlobal.UID & ";" & ClGlobal.PWD)
 
 
@@ -214,7 +214,7 @@ SendNow:
                 ' Runs on every exit, including the early Exit Sub lines, so neither the unrenamed
                 ' document.pdf nor its timestamped copy is left behind to be attached to a later
                 ' mail.
-                If My.Computer.FileSystem.FileExists(ClGlobal.GlobalDir & "\maildocuments\document.pdf") Then My.Computer.FileSystem.DeleteFile(ClGlobal.GlobalDir & "\maildocuments\document.pdf")
+                If My.Computer.FileSystem.FileExists(IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "document.pdf")) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(ClGlobal.GlobalDir, "maildocuments", "document.pdf"))
                 If My.Computer.FileSystem.FileExists(filename) Then                                               'indien de file bestaat
                     My.Computer.FileSystem.DeleteFile(filename)                                                   'verwijder dan
                 End If
@@ -332,7 +332,7 @@ SendNow:
 
     End Sub
 
-    Private Sub btDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDelete.Click
         If Me.listAttachements.SelectedIndex > -1 Then Me.listAttachements.Items.RemoveAt(Me.listAttachements.SelectedIndex)
     End Sub
 
@@ -344,13 +344,13 @@ SendNow:
         Dim lng As ClGlobal.Languages = cm.CustomerLanguage(conn, cCustomer)
         Dim itemid As Long = 0
         Select Case lng
-            Case ClGlobal.Languages.Engels, ClGlobal.Languages.Onbekend
+            Case ClGlobal.Languages.English, ClGlobal.Languages.Undefined
                 itemid = ClGlobal.ST2(220)
-            Case ClGlobal.Languages.Nederlands
+            Case ClGlobal.Languages.Dutch
                 itemid = ClGlobal.ST2(221)
-            Case ClGlobal.Languages.Duits, ClGlobal.Languages.Oostenrijks
+            Case ClGlobal.Languages.German
                 itemid = ClGlobal.ST2(222)
-            Case ClGlobal.Languages.Italiaans
+            Case ClGlobal.Languages.Danish
                 itemid = ClGlobal.ST2(223)
         End Select
 
@@ -386,7 +386,7 @@ SendNow:
     Private Sub btDocument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDocument.Click
         Dim fDef As New frmDefault
         Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
-        fDef.Getdocuments(conn, ClGlobal.Languages.alles, ClGlobal.DocumentAction.Openen)
+        fDef.Getdocuments(conn, ClGlobal.Languages.Undefined, ClGlobal.DocumentAction.Open)
         If fDef.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim cm As New Local
             Dim defaultname As String = cm.DefaultDocument(fDef.lResult.GetID, fDef.lResult.getVersion)

@@ -15,7 +15,7 @@ Public Class frmMailing
     Private Sub frmMailing_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Translate()
-        TextControl1.Load(GlobalDir & "\maildocuments\mailing.doc", TXTextControl.StreamType.WordprocessingML)
+        TextControl1.Load(IO.Path.Combine(GlobalDir, "maildocuments", "mailing.doc"), TXTextControl.StreamType.WordprocessingML)
 
         cbType.Items.Add(IIf(_ML, _TL(509), "Afdrukken"))
         cbType.Items.Add(IIf(_ML, _TL(510), "E-mail"))
@@ -55,7 +55,7 @@ Public Class frmMailing
                 TextControl1.ResetContents()
                 Application.DoEvents()
 
-                TextControl1.Load(GlobalDir & "\maildocuments\mailing.doc", TXTextControl.StreamType.WordprocessingML)
+                TextControl1.Load(IO.Path.Combine(GlobalDir, "maildocuments", "mailing.doc"), TXTextControl.StreamType.WordprocessingML)
 
                 Application.DoEvents()
 
@@ -181,13 +181,13 @@ Public Class frmMailing
     Private Sub Mail(ByVal lTo As String, ByVal lSubject As String, Optional ByVal AddPDFAttachement As Boolean = True, Optional lCustomerid As Long = 0)
 
         ' The PDF is deleted in Finally on every path, including the early Exit Sub paths.
-        Dim Filetoremove As String = clGlobal.GlobalDir & "\maildocuments\d_" & Format(Now(), "yyyyMMddhhmmss") & ".pdf"
+        Dim Filetoremove As String = IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "d_") & Format(Now(), "yyyyMMddhhmmss") & ".pdf"
 
         Try
-            If Not My.Computer.FileSystem.DirectoryExists(clGlobal.GlobalDir & "\maildocuments") Then
-                My.Computer.FileSystem.CreateDirectory(clGlobal.GlobalDir & "\maildocuments")
+            If Not My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments")) Then
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments"))
             End If
-            Dim Filename As String = clGlobal.GlobalDir & "\maildocuments\document.doc"
+            Dim Filename As String = IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.doc")
             If My.Computer.FileSystem.FileExists(Filename) Then
                 My.Computer.FileSystem.DeleteFile(Filename)
             End If
@@ -211,17 +211,17 @@ Public Class frmMailing
             Dim mailinghtm As String
 
             'remove directory
-            If My.Computer.FileSystem.DirectoryExists(GlobalDir & "\maildocuments\mail") Then
+            If My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(GlobalDir, "maildocuments", "mail")) Then
                 ' The folder starts empty for each message before the HTML and its images are
                 ' exported into it.
-                My.Computer.FileSystem.DeleteDirectory(GlobalDir & "\maildocuments\mail", FileIO.DeleteDirectoryOption.DeleteAllContents)
+                My.Computer.FileSystem.DeleteDirectory(IO.Path.Combine(GlobalDir, "maildocuments", "mail"), FileIO.DeleteDirectoryOption.DeleteAllContents)
             End If
 
-            My.Computer.FileSystem.CreateDirectory(GlobalDir & "\maildocuments\mail")
-            Filename = GlobalDir & "\maildocuments\mail\document.htm"
+            My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(GlobalDir, "maildocuments", "mail"))
+            Filename = IO.Path.Combine(GlobalDir, "maildocuments", "mail", "document.htm")
             ' Exported images are written relative to this folder, where the HTML file refers to
             ' them.
-            Settings.DocumentBasePath = GlobalDir & "\maildocuments\mail"
+            Settings.DocumentBasePath = IO.Path.Combine(GlobalDir, "maildocuments", "mail")
             Dim img As TXTextControl.Image
             For Each img In TextControl1.Images
                 img.ExportFilterIndex = 4
@@ -262,9 +262,9 @@ Public Class frmMailing
             ChilkatMail.FromName = ST3(3)
             ChilkatMail.Subject = lSubject
 
-            Dim OutputFolder As String = clGlobal.GlobalDir & "\mail"
+            Dim OutputFolder As String = IO.Path.Combine(clGlobal.GlobalDir, "mail")
             If Not My.Computer.FileSystem.DirectoryExists(OutputFolder) Then My.Computer.FileSystem.CreateDirectory(OutputFolder)
-            OutputFolder = OutputFolder & "\output"
+            OutputFolder = IO.Path.Combine(OutputFolder, "output")
             If Not My.Computer.FileSystem.DirectoryExists(OutputFolder) Then My.Computer.FileSystem.CreateDirectory(OutputFolder)
 
             ' Unlike the PDF name, this name adds four digits of fractional seconds.
@@ -274,13 +274,13 @@ Public Class frmMailing
             If Not clGlobal.VIRTUAL Then ' Does only work seperately when Has Virtual licentie
 
                 'save locally
-                ChilkatMail.SaveEml(OutputFolder & "\" & emlFileName)
+                ChilkatMail.SaveEml(IO.Path.Combine(OutputFolder, emlFileName))
             Else
 
-                ChilkatMail.SaveEml(clGlobal.PRESYSFOLDER & "\outbox\" & emlFileName)
+                ChilkatMail.SaveEml(IO.Path.Combine(clGlobal.PRESYSFOLDER, "outbox", emlFileName))
 
                 ' The .txt file shares the .eml base name and holds server;database;user;password.
-                Dim ConString As String = clGlobal.PRESYSFOLDER & "\outbox\" & System.IO.Path.GetFileNameWithoutExtension(emlFileName) & ".txt"
+                Dim ConString As String = IO.Path.Combine(clGlobal.PRESYSFOLDER, "outbox", System.IO.Path.GetFileNameWithoutExtension(emlFileName)) & ".txt"
 
                 IO.File.WriteAllText(ConString, clGlobal.Server & ";" & clGlobal.Database & ";" & clGlobal.UID & ";" & clGlobal.PWD)
 
@@ -304,7 +304,7 @@ Public Class frmMailing
 
             ' Rows are appended, not replaced, so selecting the same customers twice lists them
             ' twice.
-            Dim lCustomerIDs() As Long = cm.getCustomerIDs(clGlobal.enCustomerType.All)
+            Dim lCustomerIDs() As Long = cm.getCustomerIDs(clGlobal.enCustomerType.Common)
             Cursor = Cursors.WaitCursor
 
             Dim Conxx As ADODB.Connection = Mysql.open()

@@ -15,7 +15,7 @@ Partial Public Class frmMain
     Private cInvoiceid As Long = 0
     Private cLanguage As Languages = 0
     Private cSheetid As Long = 0
-    Private blnDirty As Boolean = False
+    Public blnDirty As Boolean = False
     Private CM As New clCommon
     Private blnChangefont As Boolean = False
     Private c_documentname As String = ""

@@ -99,7 +99,7 @@ Partial Public Class frmMain
                     blnSuccess = 11
                     Dim narrativegroupcontrol As New frmDefault
                     blnSuccess = 12
-                    narrativegroupcontrol.Getdocuments(dbconn, My.Settings.LastDocumentLanguage, JalveRix.clGlobal.DocumentAction.nieuw)
+                    narrativegroupcontrol.Getdocuments(dbconn, My.Settings.LastDocumentLanguage, JalveRix.clGlobal.DocumentAction.SaveAS)
                     blnSuccess = 13
                     ' On Cancel nothing is inserted and Currentdocument stays Nothing.
                     If (narrativegroupcontrol.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
@@ -237,14 +237,14 @@ Partial Public Class frmMain
 
         ' The folder is wiped first so image files from an earlier export cannot be picked up by
         ' this one.
-        If My.Computer.FileSystem.DirectoryExists(clGlobal.GlobalDir & "\converthtml\") Then
-            My.Computer.FileSystem.DeleteDirectory(clGlobal.GlobalDir & "\converthtml\", FileIO.DeleteDirectoryOption.DeleteAllContents)
+        If My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(clGlobal.GlobalDir, "converthtml")) Then
+            My.Computer.FileSystem.DeleteDirectory(IO.Path.Combine(clGlobal.GlobalDir, "converthtml"), FileIO.DeleteDirectoryOption.DeleteAllContents)
         End If
-        My.Computer.FileSystem.CreateDirectory(clGlobal.GlobalDir & "\converthtml")
+        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(clGlobal.GlobalDir, "converthtml"))
 
 
-        Dim sDoc1 = clGlobal.GlobalDir & "\converthtml"
-        Dim sDoc As String = sDoc1 & "\document.htm"
+        Dim sDoc1 = IO.Path.Combine(clGlobal.GlobalDir, "converthtml")
+        Dim sDoc As String = IO.Path.Combine(sDoc1, "document.htm")
 
 
         Dim sre1 As New SaveSettings
@@ -296,7 +296,7 @@ Partial Public Class frmMain
             l = sBase.IndexOf("file:///")
             If l > -1 Then
                 s1 = l + 8
-                sBasePath = sBase.Substring(s1, sBase.IndexOf(""""c, s1) - s1).Replace("/", "\")
+                sBasePath = sBase.Substring(s1, sBase.IndexOf(""""c, s1) - s1).Replace("/", IO.Path.DirectorySeparatorChar)
             End If
             ' The <base> tag is removed because the images are inlined below and no longer need a
             ' base path.
@@ -316,7 +316,7 @@ Partial Public Class frmMain
             Dim sImg As String = sImage.Substring(s1, sImage.IndexOf(""""c, s1) - s1)
             ' Every image is embedded as a data URI labelled image/jpg, so the HTML no longer
             ' depends on files in converthtml.
-            Dim sImgbase As String = "data:image/jpg;base64," & c.ConvertX64Base(sBasePath & sImg.Replace("file:///", "").Replace("/", "\"))
+            Dim sImgbase As String = "data:image/jpg;base64," & c.ConvertX64Base(sBasePath & sImg.Replace("file:///", "").Replace("/", IO.Path.DirectorySeparatorChar))
             sTemp = sTemp.Replace(sImg, sImgbase)
         Next
 

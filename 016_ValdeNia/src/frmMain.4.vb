@@ -60,12 +60,12 @@ Partial Public Class frmMain
                     ' "lastdocumentlanguage" (default "255"). Merge uses cLanguage.
                     frm.Getdocuments(dbconn, _
                                      CM.GetRegister("editor", "lastdocumentlanguage", "255"), _
-                                     clGlobal.DocumentAction.Load)
+                                     clGlobal.DocumentAction.Open)
                 ElseIf eType = Enums.EditorType.Merge Then
                     strStep = 202
                     frm.Getdocuments(dbconn, _
                                      cLanguage, _
-                                     clGlobal.DocumentAction.Load)
+                                     clGlobal.DocumentAction.Open)
                 End If
                 strStep = 203
                 If frm.ShowDialog = DialogResult.OK Then
@@ -216,7 +216,7 @@ Partial Public Class frmMain
             ' "0000004200000003.doc". Strings.Right keeps only the last eight digits, so ids above
             ' 99999999 share names with smaller ones. On an exception the empty string is
             ' returned.
-            strResult = GlobalDir & "\documents\" & Strings.Right("00000000" & lID, 8) & Strings.Right("00000000" & lVersion, 8) & ".doc"
+            strResult = IO.Path.Combine(GlobalDir, "documents", Strings.Right("00000000" & lID, 8)) & Strings.Right("00000000" & lVersion, 8) & ".doc"
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try

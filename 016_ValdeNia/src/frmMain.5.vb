@@ -57,13 +57,13 @@ Partial Public Class frmMain
 
             ' The folder is created on demand. The document is written to a fixed path under
             ' GlobalDir before frmMailing opens.
-            If Not My.Computer.FileSystem.DirectoryExists(clGlobal.GlobalDir & "\maildocuments") Then
-                My.Computer.FileSystem.CreateDirectory(clGlobal.GlobalDir & "\maildocuments")
+            If Not My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments")) Then
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments"))
             End If
             ss = New TXTextControl.SaveSettings
             ss.PageMargins = TextControl1.PageMargins
             ss.PageSize = TextControl1.PageSize
-            TextControl1.Save(clGlobal.GlobalDir & "\maildocuments\mailing.doc", TXTextControl.StreamType.InternalUnicodeFormat)
+            TextControl1.Save(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "mailing.doc"), TXTextControl.StreamType.InternalUnicodeFormat)
             ofm = New frmMailing
             ofm.MdiParent = clGlobal.Mainform
             ofm.Show()
@@ -79,11 +79,11 @@ Partial Public Class frmMain
         ' how far the mail preparation got.
         Dim istp As Integer = 0
         Try
-            If Not My.Computer.FileSystem.DirectoryExists(clGlobal.GlobalDir & "\maildocuments") Then
-                My.Computer.FileSystem.CreateDirectory(clGlobal.GlobalDir & "\maildocuments")
+            If Not My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments")) Then
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments"))
             End If
             istp = 1
-            Dim strFile As String = clGlobal.GlobalDir & "\maildocuments\document.doc"
+            Dim strFile As String = IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.doc")
             ' The old file is deleted first, so a save that fails leaves no earlier document at
             ' this path.
             If My.Computer.FileSystem.FileExists(strFile) Then My.Computer.FileSystem.DeleteFile(strFile)
@@ -93,7 +93,7 @@ Partial Public Class frmMain
             ss.PageSize = TextControl1.PageSize
             TextControl1.Save(strFile, TXTextControl.StreamType.InternalUnicodeFormat)
             istp = 3
-            Dim strPDFFile As String = clGlobal.GlobalDir & "\maildocuments\document.pdf"
+            Dim strPDFFile As String = IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf")
             If My.Computer.FileSystem.FileExists(strPDFFile) Then My.Computer.FileSystem.DeleteFile(strPDFFile)
             ' Only the PDF save receives ss. The 300 cap limits image resolution in the
             ' attachment.
@@ -153,7 +153,7 @@ Partial Public Class frmMain
         Try
             ' SendAsMail deletes this PDF again before writing it, so btSend_Click reaches the
             ' same state without this line.
-            If My.Computer.FileSystem.FileExists(clGlobal.GlobalDir & "\maildocuments\document.pdf") Then My.Computer.FileSystem.DeleteFile(clGlobal.GlobalDir & "\maildocuments\document.pdf")
+            If My.Computer.FileSystem.FileExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf")) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf"))
             Dim dbconn As ADODB.Connection
             dbconn = mysql.open()
             ' The document is stored first so the mail refers to the current version. The same

@@ -57,17 +57,17 @@ Public Class frmmailque
         Dim cn As ADODB.Connection
 
         Dim sSQL As String = ""
-        If lsearch = clGlobal.Search.Last Then
+        If lsearch = clGlobal.Search._Last Then
             sSQL = "select max(fldid) as fldid from tblmailque;"
-        ElseIf lsearch = clGlobal.Search.Previous Then
+        ElseIf lsearch = clGlobal.Search._Previous Then
             ' Moves to the next higher id, or stays on the highest. With ids 5, 8, 12 and 8 loaded
             ' this gives 12; with 12 loaded it gives 12 again.
             sSQL = " select fldid from tblmailque where fldid > " & current_mail_que & " or fldid =(select max(fldid) from tblmailque)  order by fldid limit 1;"
-        ElseIf lsearch = clGlobal.Search.Following Then
+        ElseIf lsearch = clGlobal.Search._Next Then
             ' Moves to the next lower id, or stays on the lowest. With ids 5, 8, 12 and 8 loaded
             ' this gives 5; with 5 loaded it gives 5 again.
             sSQL = " select fldid from tblmailque where fldid < " & current_mail_que & " or fldid = (select min(fldid) from tblmailque) order by fldid desc limit 1;"
-        ElseIf lsearch = clGlobal.Search.First Then
+        ElseIf lsearch = clGlobal.Search._First Then
             sSQL = "select min(fldid) as fldid from tblmailque;"
         End If
 
@@ -97,8 +97,8 @@ Public Class frmmailque
         Dim cn As ADODB.Connection
         cn = mysql.open("", "", "", "", True)
         Try
-            If Not (My.Computer.FileSystem.DirectoryExists(JalveRix.clGlobal.GlobalDir & "\maildocuments")) Then My.Computer.FileSystem.CreateDirectory(JalveRix.clGlobal.GlobalDir & "\maildocuments")
-            Dim docname As String = JalveRix.clGlobal.GlobalDir & "\maildocuments\document.doc"
+            If Not (My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "maildocuments"))) Then My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "maildocuments"))
+            Dim docname As String = IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "maildocuments", "document.doc")
             ' The stream below is saved with option 1, which does not overwrite, so the previous
             ' mail's file must be removed first.
             If My.Computer.FileSystem.FileExists(docname) Then My.Computer.FileSystem.DeleteFile(docname)
@@ -132,7 +132,7 @@ Public Class frmmailque
             tt.PageSize = TextControl1.PageSize
             ' This PDF is the copy SendMail later renames and attaches, so getmail must have run
             ' for the current mail before sending.
-            Dim pdfName As String = JalveRix.clGlobal.GlobalDir & "\maildocuments\document.pdf"
+            Dim pdfName As String = IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "maildocuments", "document.pdf")
             If My.Computer.FileSystem.FileExists(pdfName) Then My.Computer.FileSystem.DeleteFile(pdfName)
             tt.ImageMaxResolution = 300
             TextControl1.Save(pdfName, TXTextControl.StreamType.AdobePDF, tt)
@@ -166,7 +166,7 @@ Public Class frmmailque
         Dim sSQL As String = ""
         ' A per-send name, so the attachment does not carry the fixed name document.pdf.
         Dim delpdf_name As String = "d_" & Format(Now, "yyyyMMddhhmmss") & ".pdf"
-        Dim tdocname As String = JalveRix.clGlobal.GlobalDir & "\maildocuments\" & delpdf_name
+        Dim tdocname As String = IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "maildocuments", delpdf_name)
         Try
             Dim invoicename As String = ""
             If chkSendInvoiceAsAttachment.Checked = True Then
@@ -184,21 +184,21 @@ Public Class frmmailque
                 If Not IsDBNull(dbRecordset.Fields(0).Value) Then invoiceid = dbRecordset.Fields(0).Value
                 If invoiceid > 0 Then
                     Dim lp As New clPrintPreview
-                    invoicename = lp.PrintTemplate(cn2, JalveRix.clGlobal.TemplateType.invoice, invoiceid, True, clGlobal.InvoiceDestination.other, False)
+                    invoicename = lp.PrintTemplate(cn2, JalveRix.clGlobal.TemplateType.invoice, invoiceid, True, clGlobal.InvoiceDestination.mailinvoice, False)
                 End If
                 mysql.Close(cn2)
             End If
 
             'save the file as an htm file, the images are saved beside it
-            If My.Computer.FileSystem.DirectoryExists(clGlobal.GlobalDir & "\maildocuments\mail") Then My.Computer.FileSystem.DeleteDirectory(clGlobal.GlobalDir & "\maildocuments\mail", FileIO.DeleteDirectoryOption.DeleteAllContents)
-            My.Computer.FileSystem.CreateDirectory(clGlobal.GlobalDir & "\maildocuments\mail")
-            Dim docname As String = JalveRix.clGlobal.GlobalDir & "\maildocuments\mail\document.htm"
+            If My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "mail")) Then My.Computer.FileSystem.DeleteDirectory(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "mail"), FileIO.DeleteDirectoryOption.DeleteAllContents)
+            My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "mail"))
+            Dim docname As String = IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "maildocuments", "mail", "document.htm")
             Dim tt As New TXTextControl.SaveSettings
             tt.PageMargins = TextControl1.PageMargins
             tt.PageSize = TextControl1.PageSize
             tt.ImageMaxResolution = 300
             ' Images are written beside document.htm and referenced from it.
-            tt.DocumentBasePath = clGlobal.GlobalDir & "\maildocuments\mail"
+            tt.DocumentBasePath = IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "mail")
             For Each img As TXTextControl.Image In TextControl1.Images
                 img.ExportFilterIndex = 4
             Next
@@ -225,10 +225,10 @@ Public Class frmmailque
                 ' The PDF copy is attached only when attachments are allowed and setting ST1(267)
                 ' is off.
                 If Not clGlobal.ST1(267) Then
-                    If My.Computer.FileSystem.FileExists(clGlobal.GlobalDir & "\maildocuments\document.pdf") Then
+                    If My.Computer.FileSystem.FileExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf")) Then
                         ' RenameFile takes only the new file name, not a path, so the file stays
                         ' in maildocuments and becomes tdocname.
-                        My.Computer.FileSystem.RenameFile(clGlobal.GlobalDir & "\maildocuments\document.pdf", delpdf_name)
+                        My.Computer.FileSystem.RenameFile(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf"), delpdf_name)
                         email.AddFileAttachment(tdocname)
                     End If
                 End If
@@ -254,19 +254,19 @@ Public Class frmmailque
             email.FromName = clGlobal.ST3(3)
             email.Subject = txtSubject.Text
 
-            Dim mailfolder As String = clGlobal.GlobalDir & "\mail"
+            Dim mailfolder As String = IO.Path.Combine(clGlobal.GlobalDir, "mail")
             If Not My.Computer.FileSystem.DirectoryExists(mailfolder) Then My.Computer.FileSystem.CreateDirectory(mailfolder)
-            mailfolder &= "\output"
+            mailfolder = IO.Path.Combine(mailfolder, "output")
             If Not My.Computer.FileSystem.DirectoryExists(mailfolder) Then My.Computer.FileSystem.CreateDirectory(mailfolder)
             ' Fractions of a second keep two mails saved in the same second apart.
             Dim fname As String = Format(Now, "yyyyMMddhhmmssffff") & ".eml"
             ' In virtual mode the .eml goes to the outbox with a .txt of the same base name
             ' holding the connection fields, separated by semicolons.
             If clGlobal.VIRTUAL = False Then
-                email.SaveEml(mailfolder & "\" & fname)
+                email.SaveEml(IO.Path.Combine(mailfolder, fname))
             Else
-                email.SaveEml(clGlobal.PRESYSFOLDER & "\outbox\" & fname)
-                Dim fnamei As String = clGlobal.PRESYSFOLDER & "\outbox\" & System.IO.Path.GetFileNameWithoutExtension(fname) & ".txt"
+                email.SaveEml(IO.Path.Combine(clGlobal.PRESYSFOLDER, "outbox", fname))
+                Dim fnamei As String = IO.Path.Combine(clGlobal.PRESYSFOLDER, "outbox", System.IO.Path.GetFileNameWithoutExtension(fname)) & ".txt"
                 System.IO.File.WriteAllText(fnamei, clGlobal.Server & ";" & clGlobal.Database & ";" & clGlobal.UID & ";" & clGlobal.PWD)
             End If
             ' The invoice PDF is generated for each send and removed once it is in the saved .eml.
@@ -281,26 +281,26 @@ Public Class frmmailque
         Finally
             ' Both names are cleared because the rename may or may not have happened before an
             ' exit or error.
-            If My.Computer.FileSystem.FileExists(clGlobal.GlobalDir & "\maildocuments\document.pdf") Then My.Computer.FileSystem.DeleteFile(clGlobal.GlobalDir & "\maildocuments\document.pdf")
+            If My.Computer.FileSystem.FileExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf")) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf"))
             If My.Computer.FileSystem.FileExists(tdocname) Then My.Computer.FileSystem.DeleteFile(tdocname)
         End Try
         Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Selectmail(JalveRix.clGlobal.Search.First)
+        Selectmail(JalveRix.clGlobal.Search._First)
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
-        Selectmail(JalveRix.clGlobal.Search.Following)
+        Selectmail(JalveRix.clGlobal.Search._Next)
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        Selectmail(JalveRix.clGlobal.Search.Previous)
+        Selectmail(JalveRix.clGlobal.Search._Previous)
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
-        Selectmail(JalveRix.clGlobal.Search.Last)
+        Selectmail(JalveRix.clGlobal.Search._Last)
     End Sub
 
     Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
@@ -321,7 +321,7 @@ Public Class frmmailque
                 ' Resetting to 0 first lets the check below see an empty queue: if Selectmail
                 ' finds no id, the value stays 0 and the form closes.
                 current_mail_que = 0
-                Selectmail(JalveRix.clGlobal.Search.First)
+                Selectmail(JalveRix.clGlobal.Search._First)
                 If current_mail_que = 0 Then
                     Me.Close()
                 End If

@@ -1,0 +1,48 @@
+' The part's images, all blank placeholders (My/Resources/blank.png) in Resources.resx.
+Namespace My.Resources
+    <Global.Microsoft.VisualBasic.HideModuleName()>
+    Friend Module Resources
+        Friend ReadOnly Property ResourceManager As New Global.System.Resources.ResourceManager("ValdeNia.Resources", GetType(Resources).Assembly)
+        Private Function Bitmap(name As String) As System.Drawing.Bitmap
+            Return CType(ResourceManager.GetObject(name), System.Drawing.Bitmap)
+        End Function
+        Friend ReadOnly Property Toolbarstrip As System.Drawing.Bitmap = Bitmap("Toolbarstrip")
+        Friend ReadOnly Property _1485794688_link As System.Drawing.Bitmap = Bitmap("_1485794688_link")
+        Friend ReadOnly Property add_document_32 As System.Drawing.Bitmap = Bitmap("add_document_32")
+        Friend ReadOnly Property addcustomer_32 As System.Drawing.Bitmap = Bitmap("addcustomer_32")
+        Friend ReadOnly Property afbeelding_32 As System.Drawing.Bitmap = Bitmap("afbeelding_32")
+        Friend ReadOnly Property arrow_combo_24 As System.Drawing.Bitmap = Bitmap("arrow_combo_24")
+        Friend ReadOnly Property cancel_32 As System.Drawing.Bitmap = Bitmap("cancel_32")
+        Friend ReadOnly Property cancel_321 As System.Drawing.Bitmap = Bitmap("cancel_321")
+        Friend ReadOnly Property copy_32 As System.Drawing.Bitmap = Bitmap("copy_32")
+        Friend ReadOnly Property customer_32 As System.Drawing.Bitmap = Bitmap("customer_32")
+        Friend ReadOnly Property cut_32 As System.Drawing.Bitmap = Bitmap("cut_32")
+        Friend ReadOnly Property exit_32 As System.Drawing.Bitmap = Bitmap("exit_32")
+        Friend ReadOnly Property file_32 As System.Drawing.Bitmap = Bitmap("file_32")
+        Friend ReadOnly Property find_32 As System.Drawing.Bitmap = Bitmap("find_32")
+        Friend ReadOnly Property first_32 As System.Drawing.Bitmap = Bitmap("first_32")
+        Friend ReadOnly Property hyperlink As System.Drawing.Bitmap = Bitmap("hyperlink")
+        Friend ReadOnly Property last_32 As System.Drawing.Bitmap = Bitmap("last_32")
+        Friend ReadOnly Property mail_32 As System.Drawing.Bitmap = Bitmap("mail_32")
+        Friend ReadOnly Property new_32 As System.Drawing.Bitmap = Bitmap("new_32")
+        Friend ReadOnly Property next_32 As System.Drawing.Bitmap = Bitmap("next_32")
+        Friend ReadOnly Property ok_32 As System.Drawing.Bitmap = Bitmap("ok_32")
+        Friend ReadOnly Property open_32 As System.Drawing.Bitmap = Bitmap("open_32")
+        Friend ReadOnly Property open_321 As System.Drawing.Bitmap = Bitmap("open_321")
+        Friend ReadOnly Property page_end_32 As System.Drawing.Bitmap = Bitmap("page_end_32")
+        Friend ReadOnly Property page_setup_32 As System.Drawing.Bitmap = Bitmap("page_setup_32")
+        Friend ReadOnly Property paste_32 As System.Drawing.Bitmap = Bitmap("paste_32")
+        Friend ReadOnly Property pdf_32 As System.Drawing.Bitmap = Bitmap("pdf_32")
+        Friend ReadOnly Property preview_32 As System.Drawing.Bitmap = Bitmap("preview_32")
+        Friend ReadOnly Property previous_32 As System.Drawing.Bitmap = Bitmap("previous_32")
+        Friend ReadOnly Property print_32 As System.Drawing.Bitmap = Bitmap("print_32")
+        Friend ReadOnly Property redo_32__1_ As System.Drawing.Bitmap = Bitmap("redo_32__1_")
+        Friend ReadOnly Property redo_32__2_ As System.Drawing.Bitmap = Bitmap("redo_32__2_")
+        Friend ReadOnly Property replace_32 As System.Drawing.Bitmap = Bitmap("replace_32")
+        Friend ReadOnly Property reservation_32 As System.Drawing.Bitmap = Bitmap("reservation_32")
+        Friend ReadOnly Property save_32 As System.Drawing.Bitmap = Bitmap("save_32")
+        Friend ReadOnly Property tekstframe_32 As System.Drawing.Bitmap = Bitmap("tekstframe_32")
+        Friend ReadOnly Property upload_32 As System.Drawing.Bitmap = Bitmap("upload_32")
+        Friend ReadOnly Property waste_32 As System.Drawing.Bitmap = Bitmap("waste_32")
+    End Module
+End Namespace
