@@ -24,7 +24,7 @@ Partial Public Class Calculation
 
                         itemqty = CInt(frmactivate.vsproducts.Item(i, "fldqty"))
                         price = Convert.ToDouble(CDec(frmactivate.vsproducts.Item(i, "fldprice")))
-                        Addproduct(dbconnection, frmactivate.vsproducts.Item(i, "fldproductid"), calcType.Discount, productqty, itemqty, price, "", 0)
+                        Addproduct(dbconnection, frmactivate.vsproducts.Item(i, "fldproductid"), calcType.enManual, productqty, itemqty, price, "", 0)
                     Next
 
                     Dim printpreview As New JalveRix.clPrintPreview

@@ -181,7 +181,7 @@ Partial Public Class Calculation
                 ' TYPE_PRODUCT.
                 If sProductid = "" Then
                     vs(e.Row, "productid") = "0"
-                    vs.Rows(e.Row).UserData = clGlobal.calcType.TYPE_PRODUCT
+                    vs.Rows(e.Row).UserData = clGlobal.calcType.enAutomatic
                 End If
             End If
         Catch ex As Exception
@@ -221,7 +221,7 @@ Partial Public Class Calculation
             ' 400, the label shows TO 100 / Res 300, and 300 is returned.
             For row = 1 To vs.Rows.Count - 1
                 rowsum = vs.GetData(row, 7)
-                If vs.Rows(row).UserData = clGlobal.calcType.TYPE_DISCOUNT Then
+                If vs.Rows(row).UserData = clGlobal.calcType.enTO Then
                     discountedsum += rowsum
                 End If
                 total += rowsum
@@ -364,7 +364,7 @@ Partial Public Class Calculation
                 Else
                     If CustomerID > 0 Then
                         step1 = "2000"
-                        stm = " INSERT INTO tblcustomerproducts (fldreservationid,fldsequence,fldproductid,flddescription,fldqty,fldsum,fldcalc) values "
+                        stm = " INSERT INTO tblcustomerproducts (fldcustomerid,fldsequence,fldproductid,flddescription,fldqty,fldsum,fldcalc) values "
                         Dim i As Integer
                         step1 = "2010"
                         For i = 1 To .Rows.Count - 2

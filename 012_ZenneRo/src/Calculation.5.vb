@@ -78,7 +78,7 @@ Partial Public Class Calculation
                         ' tell comments from products by this value.
                         .Rows(icount).UserData = lType
                     Else
-                        .Rows(icount).UserData = JalveRix.clGlobal.calcType.comment
+                        .Rows(icount).UserData = JalveRix.clGlobal.calcType.enComment
                     End If
                     icount = icount + 1
                 Next
@@ -143,9 +143,9 @@ Partial Public Class Calculation
                         .Item(icount, 7) = lLinetotal
                         num = CInt(data.Fields("fldcalc").Value)
                         mTotal(num) = mTotal(num) + lLinetotal
-                        If data.Fields("fldcalc").Value = JalveRix.clGlobal.calcType.manual Then
+                        If data.Fields("fldcalc").Value = JalveRix.clGlobal.calcType.enManual Then
                             .Rows(icount).Style = .Styles("manual")
-                        ElseIf data.Fields("fldcalc").Value = JalveRix.clGlobal.calcType.percentage Then
+                        ElseIf data.Fields("fldcalc").Value = JalveRix.clGlobal.calcType.enTO Then
                             .Rows(icount).Style = .Styles("to")
                         Else
                             .Rows(icount).Style = .Styles("automatic")
@@ -156,7 +156,7 @@ Partial Public Class Calculation
                         ' or added by AddComment.
                         .Item(icount, 1) = "0"
                         .Item(icount, 3) = data.Fields("flddescription").Value
-                        .Rows(icount).UserData = JalveRix.clGlobal.calcType.comment
+                        .Rows(icount).UserData = JalveRix.clGlobal.calcType.enComment
                     End If
                     icount = icount + 1
 
@@ -209,7 +209,7 @@ Partial Public Class Calculation
             ' It stops at 1 to leave the header.
             For index As Integer = vs.Rows.Count - 1 To 1 Step -1
                 ' Comment rows are skipped, since they have no line total to compare.
-                If vs.Rows(index).UserData <> JalveRix.clGlobal.calcType.comment Then
+                If vs.Rows(index).UserData <> JalveRix.clGlobal.calcType.enComment Then
                     If vs.GetData(index, 7) = 0 Then
                         vs.Rows.Remove(index)
                     End If
@@ -222,7 +222,7 @@ Partial Public Class Calculation
     Private Sub AlleCommentaarVerwijderenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlleCommentaarVerwijderenToolStripMenuItem.Click
         Try
             For index As Integer = vs.Rows.Count - 1 To 0 Step -1
-                If vs.Rows(index).UserData = JalveRix.clGlobal.calcType.comment Then
+                If vs.Rows(index).UserData = JalveRix.clGlobal.calcType.enComment Then
 
                     vs.Rows.Remove(index)
                 End If
@@ -262,7 +262,7 @@ Partial Public Class Calculation
     ''' Appends one product row. A price of 0 means the product's default price is used, so an
     ''' explicit zero price cannot be passed.
     ''' </summary>
-    Public Sub Addproduct(ByVal dbconn As ADODB.Connection, ByVal lProductid As Long, Optional ByVal ltype As JalveRix.clGlobal.calcType = JalveRix.clGlobal.calcType.manual, Optional ByVal lNights As Integer = 1, Optional ByVal lQTY As Double = 1, Optional ByVal lPrice As Double = 0, Optional ByVal lExtraDescription As String = "", Optional ByVal lDefault As Integer = 0)
+    Public Sub Addproduct(ByVal dbconn As ADODB.Connection, ByVal lProductid As Long, Optional ByVal ltype As JalveRix.clGlobal.calcType = JalveRix.clGlobal.calcType.enManual, Optional ByVal lNights As Integer = 1, Optional ByVal lQTY As Double = 1, Optional ByVal lPrice As Double = 0, Optional ByVal lExtraDescription As String = "", Optional ByVal lDefault As Integer = 0)
         Try
             With vs
                 .Redraw = False
@@ -276,14 +276,14 @@ Partial Public Class Calculation
                 If Not (data.EOF) Then
                     .SetData(row, 1, data.Fields("fldproductid").Value)
                     Select Case Language
-                        Case JalveRix.clGlobal.Languages.Nederlands
+                        Case JalveRix.clGlobal.Languages.Dutch
                             .SetData(row, 3, Trim(data.Fields("flddescnl").Value & " " & lExtraDescription))
-                        Case JalveRix.clGlobal.Languages.Frans
+                        Case JalveRix.clGlobal.Languages.French
                             .SetData(row, 3, Trim(data.Fields("flddescfr").Value & " " & lExtraDescription))
                         ' English and German both use flddescen, and Vlaams uses flddescdu.
-                        Case JalveRix.clGlobal.Languages.Engels, JalveRix.clGlobal.Languages.Duits
+                        Case JalveRix.clGlobal.Languages.English, JalveRix.clGlobal.Languages.German
                             .SetData(row, 3, Trim(data.Fields("flddescen").Value & " " & lExtraDescription))
-                        Case JalveRix.clGlobal.Languages.Vlaams
+                        Case JalveRix.clGlobal.Languages.Dutch
                             .SetData(row, 3, Trim(data.Fields("flddescdu").Value & " " & lExtraDescription))
                         Case Else
                             ' Trim drops the trailing space left when no extra description is
@@ -302,9 +302,9 @@ Partial Public Class Calculation
                     End If
                     .SetData(row, "default", lDefault)
                     .Rows(row).UserData = ltype
-                    If ltype = JalveRix.clGlobal.calcType.manual Then
+                    If ltype = JalveRix.clGlobal.calcType.enManual Then
                         .Rows(row).Style = .Styles("manual")
-                    ElseIf ltype = JalveRix.clGlobal.calcType.percentage Then
+                    ElseIf ltype = JalveRix.clGlobal.calcType.enTO Then
                         .Rows(row).Style = .Styles("to")
                     Else
                         .Rows(row).Style = .Styles("automatic")
@@ -344,7 +344,7 @@ Partial Public Class Calculation
                     .SetData(row, 1, "0")
                     .SetData(row, 3, comment)
                     ' No calcTotal is needed here because comment rows carry no amount.
-                    .Rows(row).UserData = JalveRix.clGlobal.calcType.comment
+                    .Rows(row).UserData = JalveRix.clGlobal.calcType.enComment
                     .AllowAddNew = True
                     .Redraw = True
                 End With

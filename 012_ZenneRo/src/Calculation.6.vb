@@ -28,7 +28,7 @@ Partial Public Class Calculation
         ' Row 0 and the last grid row are never read. Text rows carry no product and are
         ' skipped.
         For i As Integer = 1 To .Rows.Count - 2
-          If .Rows(i).UserData <> calcType.Text Then
+          If .Rows(i).UserData <> calcType.enComment Then
             Dim ProductID As Long = .GetData(i, 1)
             Dim rs As New ADODB.Recordset
             rs.Open(" SELECT flddiscount from tblproducts where fldproductid = " & ProductID & ";", dbconn)
@@ -57,11 +57,11 @@ Partial Public Class Calculation
         ' At most one discount line per kind is added, labelled with the percentage, e.g. "
         ' (15%)".
         If lDiscountedProduct <> 0 Then
-          Addproduct(dbconn, ST2(83), calcType.Product, 1, -1, lDiscountedProduct, "  (" & lpercent & "%)", 0)
+          Addproduct(dbconn, ST2(83), calcType.enAutomatic, 1, -1, lDiscountedProduct, "  (" & lpercent & "%)", 0)
         End If
 
         If ldiscountedSubProduct <> 0 Then
-          Addproduct(dbconn, ST2(83), calcType.subProduct, 1, -1, ldiscountedSubProduct, "  (" & lpercent & "%)", 0)
+          Addproduct(dbconn, ST2(83), calcType.enAutomatic, 1, -1, ldiscountedSubProduct, "  (" & lpercent & "%)", 0)
         End If
 
         ' The in-place branch edits cells directly and adds no lines, so totals are recalculated
@@ -94,7 +94,7 @@ Partial Public Class Calculation
 
         With vs
           For i As Integer = 1 To .Rows.Count - 2
-            If .Rows(i).UserData <> calcType.Text Then
+            If .Rows(i).UserData <> calcType.enComment Then
               Dim rs As New ADODB.Recordset
               sSQL = " SELECT flddiscount FROM tblproducts WHERE fldproductid = " & CLng(.GetData(i, "productid")) & ";"
               rs.Open(sSQL, dbconn)
@@ -140,9 +140,9 @@ Partial Public Class Calculation
               discountfix = discount * ll
 
               If a = 0 Then
-                Addproduct(dbconn, ST2(83), calcType.Product, 1, -1, discountfix, sOutput, 0)
+                Addproduct(dbconn, ST2(83), calcType.enAutomatic, 1, -1, discountfix, sOutput, 0)
               Else
-                Addproduct(dbconn, ST2(83), calcType.subProduct, 1, -1, discountfix, sOutput, 0)
+                Addproduct(dbconn, ST2(83), calcType.enAutomatic, 1, -1, discountfix, sOutput, 0)
               End If
             End If
           Next
@@ -300,7 +300,7 @@ Partial Public Class Calculation
 
       ' With a linked reservation the lines go there directly. Otherwise the user picks one.
       If llinkedReservation = 0 Then
-        llinkedReservation = PR.SelectReservation(0, 0, ResStatus.nothing, True)
+        llinkedReservation = PR.SelectReservation(0, 0, ResStatus.Onbepaald, True)
       Else
         lwaarschuwing = True
       End If

@@ -15,7 +15,7 @@ Partial Public Class Calculation
                 RaiseEvent SaveReservation(0, EventArgs.Empty)
             End If
             Dim nCustomer As New clCommon
-            Dim lCustomer As Long = nCustomer.GetCustomerID(enCustomerType.All, "")
+            Dim lCustomer As Long = nCustomer.GetCustomerID(enCustomerType.Common, "")
             ' 0 means no customer was chosen. The same customer means there is nothing to move.
             If ((lCustomer <> 0) And (lCustomer <> CustomerID)) Then
                 Dim dbconn As ADODB.Connection
@@ -239,7 +239,7 @@ Partial Public Class Calculation
                             step1 = 1207
                             .SetData(li, 3, "")
                             step1 = 1208
-                            .Rows(li).UserData = calcType.Header
+                            .Rows(li).UserData = calcType.enComment
                             step1 = 1209
                             li = .Rows.Count - 1
                             step1 = 1210
@@ -255,7 +255,7 @@ Partial Public Class Calculation
                             step1 = 1215
                             .SetData(li, 7, amnt * -1)
                             step1 = 1216
-                            .Rows(li).UserData = calcType.Normal
+                            .Rows(li).UserData = calcType.enAutomatic
                             step1 = 1217
                             .AllowAddNew = True
                             step1 = 1218
@@ -365,7 +365,7 @@ Partial Public Class Calculation
             With vs
                 Dim i As Integer
                 For i = .Rows.Count - 1 To 1 Step -1
-                    If .Rows(i).UserData <> calcType.CompuBonus Then
+                    If .Rows(i).UserData <> calcType.enTO Then
                         .Rows.Remove(i)
                     End If
                 Next
@@ -383,7 +383,7 @@ Partial Public Class Calculation
             With vs
                 Dim i As Integer
                 For i = .Rows.Count - 1 To 1 Step -1
-                    If .Rows(i).UserData = calcType.CompuBonus Then
+                    If .Rows(i).UserData = calcType.enTO Then
                         .Rows.Remove(i)
                     End If
                 Next

@@ -183,11 +183,11 @@ Partial Public Class Calculation
                 If lTO = False Then
                     ' Outside TO mode, category rows are never written. With selected set, only
                     ' selected rows are written.
-                    If vs.Rows(i).UserData <> JalveRix.clGlobal.calcType.category Then
+                    If vs.Rows(i).UserData <> JalveRix.clGlobal.calcType.enTO Then
                         If selected = False Or (selected = True And vs.Rows(i).Selected = True) Then
                             'Omschrijving toevoegen
                             Dim voldproductid As Long = vs.GetData(i, 1)
-                            If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.service Then
+                            If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.enComment Then
                                 If insertSQL.Length > 0 Then insertSQL = insertSQL & ","
                                 ' Service rows become comment lines with every amount at zero.
                                 insertSQL = insertSQL & "(" & linvoiceid & "," & (i + voldindex) & ",1,'',700000,'" & vs.GetDataDisplay(i, 3).Replace("\", "\\").Replace("'", "\'") & "',0,0,0,0,0)"
@@ -234,9 +234,9 @@ Partial Public Class Calculation
                     End If
                 Else
                     ' In TO mode only category rows are written.
-                    If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.category Then
+                    If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.enTO Then
                         Dim voldproductid As Long = vs.GetData(i, 1)
-                        If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.service Then
+                        If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.enComment Then
                             If insertSQL.Length > 0 Then insertSQL = insertSQL & ","
                             insertSQL = insertSQL & "(" & linvoiceid & "," & (i + voldindex) & ",1,'',700000,'" & Str(vs.GetData(i, 3)).Replace("\", "\\").Replace("'", "\'") & "',0,0,0,0,0)"
                         Else

@@ -16,7 +16,7 @@ Partial Public Class Calculation
 
     Dim blnLoading As Boolean = True
     Public ReservationID As Long = 0, CustomerID As Long = 0
-    Public Language As clGlobal.Languages = clGlobal.Languages.Nederlands
+    Public Language As clGlobal.Languages = clGlobal.Languages.Dutch
     Public Days As Integer = 0
 
     Private blnChanged As Boolean = False
@@ -38,8 +38,8 @@ Partial Public Class Calculation
             With vs
                 ' Row 0 is the header. The last grid row is not read for the ticket.
                 For i = 1 To .Rows.Count - 2
-                    If .Rows(i).UserData = clGlobal.calcType.NormalProduct _
-                    Or .Rows(i).UserData = clGlobal.calcType.TouristTax Then
+                    If .Rows(i).UserData = clGlobal.calcType.enAutomatic _
+                    Or .Rows(i).UserData = clGlobal.calcType.enManual Then
                         lProductID = .GetData(i, 1)
                         strDescr = .GetDataDisplay(i, 3)
                         intQty = .GetData(i, 4)
@@ -261,16 +261,16 @@ Partial Public Class Calculation
                 If documentID = 0 Then
                     Select Case lang
 
-                        Case clGlobal.Languages.Unknown, clGlobal.Languages.Nederlands
+                        Case clGlobal.Languages.Undefined, clGlobal.Languages.Dutch
                             documentID = clGlobal.ST2(50)
 
-                        Case clGlobal.Languages.Francais
+                        Case clGlobal.Languages.French
                             documentID = clGlobal.ST2(51)
 
-                        Case clGlobal.Languages.Deutsch, clGlobal.Languages.Duits
+                        Case clGlobal.Languages.German
                             documentID = clGlobal.ST2(52)
 
-                        Case clGlobal.Languages.Englisch
+                        Case clGlobal.Languages.English
                             documentID = clGlobal.ST2(53)
 
                     End Select
@@ -413,7 +413,7 @@ Partial Public Class Calculation
             intRows = vs.Rows.Count - 1
             ' Walking backwards keeps removals from shifting rows that have not been visited yet.
             For i As Integer = intRows To 1 Step -1
-                If vs.Rows(i).UserData <> clGlobal.calcType.Text Then
+                If vs.Rows(i).UserData <> clGlobal.calcType.enComment Then
                     Dim prid As Long = vs(i, "productid")
                     ' An existing insurance line is removed, so clicking again replaces it instead
                     ' of adding a second one, and it never counts toward its own base.
@@ -436,7 +436,7 @@ Partial Public Class Calculation
             If AnnulationSub <> 0 Then
                 ' The premium is a percentage of the base. For example, a base of 800 and ST2(91)
                 ' = 5 give 40. Being typed TouristTax, this line is also copied onto tickets.
-                Addproduct(dbconn, clGlobal.ST2(90), clGlobal.calcType.TouristTax, 1, 1.0R, (AnnulationSub * clGlobal.ST2(91)) / 100, "", 0)
+                Addproduct(dbconn, clGlobal.ST2(90), clGlobal.calcType.enManual, 1, 1.0R, (AnnulationSub * clGlobal.ST2(91)) / 100, "", 0)
             End If
             mysql.Close(dbconn)
         Catch ex As Exception

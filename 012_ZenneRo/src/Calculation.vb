@@ -41,6 +41,5 @@ Partial Public Class Calculation
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents btCATAddBarcode As System.Windows.Forms.ToolStripButton
 
-    Public CustomerID As Long
 
 End Class

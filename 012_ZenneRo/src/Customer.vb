@@ -94,7 +94,7 @@ Public Class Customer
             cbLanguage.Items.Add(New clsLibrary.lstItem(clGlobal.Languages.Dutch, IIf(clGlobal._ML = True, _TL(3115), "Nederlands"), "", 0))
             cbLanguage.Items.Add(New clsLibrary.lstItem(clGlobal.Languages.French, IIf(clGlobal._ML = True, _TL(3116), "Frans"), "", 0))
             cbLanguage.Items.Add(New clsLibrary.lstItem(clGlobal.Languages.English, IIf(clGlobal._ML = True, _TL(3117), "Engels"), "", 0))
-            cbLanguage.Items.Add(New clsLibrary.lstItem(clGlobal.Languages.Duits, IIf(clGlobal._ML = True, _TL(3118), "Duits"), "", 0))
+            cbLanguage.Items.Add(New clsLibrary.lstItem(clGlobal.Languages.German, IIf(clGlobal._ML = True, _TL(3118), "Duits"), "", 0))
             cbLanguage.Items.Add(New clsLibrary.lstItem(4, "Deens", "", 0))
             cbLanguage.SelectedIndex = 0
             For Each Country In clGlobal.Country
@@ -241,7 +241,7 @@ Public Class Customer
             Try
                 LoadSociety(dbconn)
 
-                cbSociety.SelectedIndex = proc.GetIndex(cbSociety.vComboBox, cus.Society)
+                cbSociety.SelectedIndex = proc.GetIndex(cbSociety.vComboBox, cus.get_Society)
             Catch ex As Exception
 
             End Try
@@ -354,7 +354,7 @@ Public Class Customer
                 lCount = 5
                 cbType.SelectedIndex = proc.GetIndex(cbType.vComboBox, lRecordset.Fields("fldtypecustomer").Value)
 
-                If lRecordset.Fields("fldtypecustomer").Value = clGlobal.enCustomerType.Society Then
+                If lRecordset.Fields("fldtypecustomer").Value = clGlobal.enCustomerType.company Then
                     LoadSociety(dbconn)
                     cbSociety.SelectedIndex = proc.GetIndex(cbSociety.vComboBox, lRecordset.Fields("fldsociety").Value)
                 End If

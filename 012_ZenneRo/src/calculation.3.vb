@@ -34,15 +34,15 @@ Partial Public Class Calculation
                     Dim dblTotalPeriodDiscount As Double = 0
                     Dim lLastNights As Integer = 0
                     dtBenhalveerr = True
-                    If rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm10_14 Then
+                    If rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1014 Then
                         lLastNights = 14
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm24_14 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1114 Then
                         lLastNights = 14
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm6_7 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._67 Then
                         lLastNights = 7
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm4_5 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._45 Then
                         lLastNights = 5
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm3_4 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._34 Then
                         ' DayOfWeek 1 is Monday, so this rule applies only to a stay of exactly 4
                         ' nights starting on a Monday. Any other stay gets no discount from it.
                         If Begindate.DayOfWeek = 1 And DateDiff(DateInterval.Day, Begindate, Enddate) = 4 Then
@@ -50,17 +50,17 @@ Partial Public Class Calculation
                         Else
                             dtBenhalveerr = False
                         End If
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm30_34 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._78 Then
                         lLastNights = 8
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm44_34 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1416 Then
                         lLastNights = 16
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm50_34 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1214 Then
                         lLastNights = 14
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm10percent Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm15percent Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm20percent Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm25percent Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p10 Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p15 Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p20 Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p25 Then
                         ' For percentage rules one block spans the whole clipped range, so the
                         ' loop below runs once over all nights.
                         lLastNights = DateDiff(DateInterval.Day, dtFrom, dtTill)
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm40_44 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._68 Then
                         lLastNights = 8
                     End If
                     If dtBenhalveerr = True Then
@@ -108,43 +108,43 @@ Partial Public Class Calculation
                             dblTotalPeriodDiscount = dblTotalPeriodDiscount + dblPeriodDiscount
                         Loop
                     End If
-                    If rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm10_14 Then
+                    If rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1014 Then
                         ' Charging 10 of every 14 nights leaves a discount of 4/14 of the block
                         ' total. For example, 14 nights at 50 for qty 2 totals 1400 and gives 400.
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 14) * 10)
                         DiscountDescription = "   (10/14)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm6_7 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._67 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 7) * 6)
                         DiscountDescription = "   (6/7)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm4_5 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._45 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 5) * 4)
                         DiscountDescription = "  (4/5)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm3_4 And dtBenhalveerr = True Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._34 And dtBenhalveerr = True Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 4) * 3)
                         DiscountDescription = "   (3/4)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm10percent Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p10 Then
                         dblDiscount = dblTotalPeriodDiscount * 0.1
                         DiscountDescription = "    (10%)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm15percent Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p15 Then
                         dblDiscount = dblTotalPeriodDiscount * 0.15
                         DiscountDescription = "    (15%)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm20percent Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p20 Then
                         dblDiscount = dblTotalPeriodDiscount * 0.2
                         DiscountDescription = "    (20%)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm25percent Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p25 Then
                         dblDiscount = dblTotalPeriodDiscount * 0.25
                         DiscountDescription = "    (25%)"
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm24_14 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1114 Then
                         ' The remaining rules charge 11/14, 7/8, 6/8, 14/16 and 12/14 of the block
                         ' total, so the discount is the other share.
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 14) * 11)
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm30_34 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._78 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 8) * 7)
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm40_44 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._68 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 8) * 6)
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm44_34 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1416 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 16) * 14)
-                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods.dm50_34 Then
+                    ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1214 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 14) * 12)
                     End If
                     ' Only one rule is applied. The largest discount wins, and on a tie the rule
@@ -174,7 +174,7 @@ Partial Public Class Calculation
                 ' Old discount lines are already gone, so repeated calls leave at most one
                 ' discount line, and none when no rule gives a discount.
                 If dblTotalDiscount <> 0 Then
-                    Addproduct(vs_, clGlobal.ST2(83), clGlobal.calcType.manual, 1, -1, dblTotalDiscount, Descriptions, 0)
+                    Addproduct(vs_, clGlobal.ST2(83), clGlobal.calcType.enManual, 1, -1, dblTotalDiscount, Descriptions, 0)
                 End If
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString(), True, sSQL, 0, False, False)
@@ -294,9 +294,9 @@ Partial Public Class Calculation
                     .SetData(lRow, "tva", fldProduct.getTVA)
                     .SetData(lRow, "default", fldProduct.getDefault)
                     .Rows(lRow).UserData = ltype
-                    If ltype = clGlobal.calcType.manual Then
+                    If ltype = clGlobal.calcType.enManual Then
                         .Rows(lRow).Style = .Styles("manual")
-                    ElseIf ltype = clGlobal.calcType.touroperator Then
+                    ElseIf ltype = clGlobal.calcType.enTO Then
                         .Rows(lRow).Style = .Styles("to")
                     Else
                         .Rows(lRow).Style = .Styles("automatic")

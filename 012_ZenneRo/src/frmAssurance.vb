@@ -98,25 +98,25 @@ Public Class frmAssurance
   ''' Min or max over no rows still returns one row holding NULL, and that clears the form. Errors
   ''' are not caught here and reach the caller's handler.
   ''' </summary>
-  Private Sub SearchAssurance(dbconn As ADODB.Connection, Optional lSearch As clGlobal.Search = clGlobal.Search.Last)
+  Private Sub SearchAssurance(dbconn As ADODB.Connection, Optional lSearch As clGlobal.Search = clGlobal.Search._Last)
     Dim rsSearch As ADODB.Recordset
     Dim sSQL As String = ""
     Select Case lSearch
-      Case Is = clGlobal.Search.First
+      Case Is = clGlobal.Search._First
         sSQL = " select min(fldpolisid) from tblassurance where fldcustomerid = " & CurrentCustomer & ";"
-      Case Is = clGlobal.Search.Previous
+      Case Is = clGlobal.Search._Previous
         If cID = 0 Then
           sSQL = " select min(fldpolisid) from tblassurance where fldcustomerid = " & CurrentCustomer & ";"
         Else
           sSQL = " select max(fldpolisid) from tblassurance where fldcustomerid = " & CurrentCustomer & " AND fldpolisid < " & cID & ";"
         End If
-      Case Is = clGlobal.Search.[Next]
+      Case Is = clGlobal.Search._Next
         If cID = 0 Then
           sSQL = " select max(fldpolisid) from tblassurance where fldcustomerid = " & CurrentCustomer & ";"
         Else
           sSQL = " select min(fldpolisid) from tblassurance where fldcustomerid = " & CurrentCustomer & " AND fldpolisid > " & cID & ";"
         End If
-      Case Is = clGlobal.Search.Last
+      Case Is = clGlobal.Search._Last
         sSQL = " select max(fldpolisid) from tblassurance where fldcustomerid = " & CurrentCustomer & ";"
     End Select
     rsSearch = New ADODB.Recordset
@@ -198,7 +198,7 @@ Public Class frmAssurance
     Try
       Dim dbconn As ADODB.Connection
       dbconn = mysql.open("", "", "", "", True)
-      SearchAssurance(dbconn, clGlobal.Search.[Next])
+      SearchAssurance(dbconn, clGlobal.Search._Next)
       mysql.Close(dbconn)
     Catch ex As Exception
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -209,7 +209,7 @@ Public Class frmAssurance
     Try
       Dim dbconn As ADODB.Connection
       dbconn = mysql.open("", "", "", "", True)
-      SearchAssurance(dbconn, clGlobal.Search.Previous)
+      SearchAssurance(dbconn, clGlobal.Search._Previous)
       mysql.Close(dbconn)
     Catch ex As Exception
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -220,7 +220,7 @@ Public Class frmAssurance
     Try
       Dim dbconn As ADODB.Connection
       dbconn = mysql.open("", "", "", "", True)
-      SearchAssurance(dbconn, clGlobal.Search.First)
+      SearchAssurance(dbconn, clGlobal.Search._First)
       mysql.Close(dbconn)
     Catch ex As Exception
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)

@@ -99,7 +99,7 @@ Partial Public Class frmCustomer
             End If
 
         Catch ex As Exception
-            JalveRix.clsMain.mysql.Errorhandler(ex.Message, ex.ToString)
+            mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
     End Sub
 
@@ -121,7 +121,7 @@ Partial Public Class frmCustomer
             ' Skips files flagged as deleted. fldid breaks ties between files with the same
             ' timestamp, so their order stays stable.
             strSQL = "select * from tblfilestorage where fldcustomerid = " & CurrentCustomer & " and fldextention = '.pdf' and flddeleted = 0 order by flddatetime,fldid;"
-            MyConnection = open()
+            MyConnection = mysql.open()
             rs = New ADODB.Recordset
             rs.Open(strSQL, MyConnection, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             vsPDF.Rows.Count = rs.RecordCount + 1
@@ -136,9 +136,9 @@ Partial Public Class frmCustomer
                 rs.MoveNext()
             Loop
             rs.Close()
-            Call JalveRix.clsMain.mysql.Close(MyConnection)
+            Call mysql.Close(MyConnection)
         Catch ex As Exception
-            Call JalveRix.clsMain.mysql.Errorhandler(ex.Message, ex.ToString, True, strSQL)
+            Call mysql.Errorhandler(ex.Message, ex.ToString, True, strSQL)
         Finally
             ' Runs whether or not the query succeeded, so the columns always fit whatever is in
             ' the grid.

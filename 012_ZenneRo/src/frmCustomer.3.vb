@@ -107,7 +107,7 @@ Partial Public Class frmCustomer
 
     Private Sub mnBtFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnBtFind.Click
         Dim idCustomer As Int64
-        idCustomer = CM.GetCustomerID(enCustomerType.All, "")
+        idCustomer = CM.GetCustomerID(enCustomerType.Common, "")
         If idCustomer <> 0 Then
             Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "", True)

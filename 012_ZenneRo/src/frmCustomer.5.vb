@@ -129,7 +129,7 @@ Partial Public Class frmCustomer
     Private Sub btAddContact_Click(sender As Object, e As EventArgs) Handles btAddContact.Click
         Try
             If Customer1.CurrentCustomer > 0 Then
-                Dim contact As Int64 = CM.GetCustomerID(clGlobal.enCustomerType.dummy, "")
+                Dim contact As Int64 = CM.GetCustomerID(clGlobal.enCustomerType.Common, "")
                 ' Only a positive ID counts as a chosen contact.
                 If contact > 0 Then
                     Dim dbconn As ADODB.Connection = mysql.open
@@ -183,7 +183,7 @@ Partial Public Class frmCustomer
     Private Sub mnBTDelete_Click(sender As Object, e As EventArgs) Handles mnBTDelete.Click
         Try
             ' Only Admin and Supervisor may delete; every other role gets the warning below.
-            If CurrentUserFunction = UserFunction.Admin Or CurrentUserFunction = UserFunction.Supervisor Then
+            If CurrentUserFunction = UserFunction.uf_Administrator Or CurrentUserFunction = UserFunction.uf_Manager Then
                 If Customer1.CurrentCustomer > 0 Then
                     ' The default button is No, so pressing Enter does not delete.
                     If MessageBox.Show(IIf(_ML, _TL(1009), "Klant verwijderen?"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then

@@ -47,7 +47,7 @@ Public Class frmCustomerPayStatus
     Public Sub LoadOverviewCustomerList(Optional ByVal selectdates As Boolean = True)
         ' Remembers which loader filled the grid so an invoice-group change reruns the same one.
         type = 1
-        Dim thisCustomer() As Long = cm.getCustomerIDs(clGlobal.enCustomerType.REALCUSTOMERS)
+        Dim thisCustomer() As Long = cm.getCustomerIDs(clGlobal.enCustomerType.Common)
         Dim CONNECTION As Connection = mysql.open("", "", "", "", True)
         Dim SQL As String = ""
 

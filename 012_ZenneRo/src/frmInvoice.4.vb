@@ -152,14 +152,14 @@ Partial Public Class frmInvoice
         Dim dbconn As Connection
         Try
             dbconn = mysql.open()
-            GetInvoice(dbconn, Search.LAST)
+            GetInvoice(dbconn, Search._Last)
             mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
     End Sub
 
-    Private Sub GetInvoice(dbconn As ADODB.Connection, Optional lsearch As Search = Search.FIRST)
+    Private Sub GetInvoice(dbconn As ADODB.Connection, Optional lsearch As Search = Search._First)
         Dim str As String
         Try
             ' Pending edits are saved before moving away, so navigating does not drop them.
@@ -170,15 +170,15 @@ Partial Public Class frmInvoice
             Dim oCommon As New clCommon
             Dim youhavetopayyear = oCommon.GetInvoiceYear()
             Select Case lsearch
-                Case Search.FIRST
+                Case Search._First
                     ' First and Last are limited to the year from GetInvoiceYear, while Previous
                     ' and Next step by id across all years.
                     str = "SELECT MIN(fldinvoiceid) as invoiceid from tblinvoice where fldinvoiceyear = " & youhavetopayyear & ";"
-                Case Search.PREVIOUS
+                Case Search._Previous
                     str = "select max(fldinvoiceid) as invoiceid from tblinvoice where fldinvoiceid < " & cInvoiceID & ";"
-                Case Search.NEXT
+                Case Search._Next
                     str = "select min(fldinvoiceid) as invoiceid from tblinvoice where fldinvoiceid > " & cInvoiceID & ";"
-                Case Search.LAST
+                Case Search._Last
                     str = " select max(fldinvoiceid) as invoiceid from tblinvoice where fldinvoiceyear = " & youhavetopayyear & ";"
             End Select
             Dim rs As New Recordset
@@ -220,7 +220,7 @@ Partial Public Class frmInvoice
         Dim dbconn As Connection
         Try
             dbconn = mysql.open()
-            GetInvoice(dbconn, Search.PREVIOUS)
+            GetInvoice(dbconn, Search._Previous)
             mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
@@ -231,7 +231,7 @@ Partial Public Class frmInvoice
         Dim dbconn As Connection
         Try
             dbconn = mysql.open()
-            GetInvoice(dbconn, Search.NEXT)
+            GetInvoice(dbconn, Search._Next)
             mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)

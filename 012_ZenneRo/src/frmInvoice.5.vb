@@ -143,11 +143,11 @@ Partial Public Class frmInvoice
                     res = clGlobal.ST2(75)
                     subject = "Facture " & Me.lblInvoiceID.Text & "    (" & txtInvoiceDate.Text & ")"
 
-                Case clGlobal.Languages.English, clGlobal.Languages.UK
+                Case clGlobal.Languages.English
                     res = clGlobal.ST2(76)
                     subject = "Invoice  " & Me.lblInvoiceID.Text & "   (" & txtInvoiceDate.Text & ")"
 
-                Case clGlobal.Languages.Deutsch
+                Case clGlobal.Languages.German
                     res = clGlobal.ST2(77)
                     subject = "Rechnung " & Me.lblInvoiceID.Text & "    (" & txtInvoiceDate.Text & ")"
 
@@ -207,10 +207,10 @@ Partial Public Class frmInvoice
                 Case clGlobal.Languages.French
                     If clGlobal.ST2(79) > 0 Then ed.Opendocument(dbconn, clGlobal.ST2(79), cCustomerID, cReservationID, cInvoiceID)
 
-                Case clGlobal.Languages.English, clGlobal.Languages.UK
+                Case clGlobal.Languages.English
                     If clGlobal.ST2(80) > 0 Then ed.Opendocument(dbconn, clGlobal.ST2(80), cCustomerID, cReservationID, cInvoiceID)
 
-                Case clGlobal.Languages.Deutsch
+                Case clGlobal.Languages.German
                     If clGlobal.ST2(81) > 0 Then ed.Opendocument(dbconn, clGlobal.ST2(81), cCustomerID, cReservationID, cInvoiceID)
 
             End Select
@@ -233,7 +233,7 @@ Partial Public Class frmInvoice
             Dim column As Long
             Dim c As clCommon = New clCommon
 
-            column = c.GetCustomerID(clGlobal.enCustomerType.none, "")
+            column = c.GetCustomerID(clGlobal.enCustomerType.Common, "")
 
 
             If column > 0 Then
@@ -317,7 +317,7 @@ Partial Public Class frmInvoice
 
         dbconn = mysql.open("", "", "", "", True)
 
-        pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, True, clGlobal.InvoiceDestination.PreviewAndPDF, False)
+        pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, True, clGlobal.InvoiceDestination.pfd, False)
 
         mysql.Close(dbconn)
 
@@ -348,10 +348,10 @@ Partial Public Class frmInvoice
             If mail.Length = 0 Then
                 'No mail present use normal print function
 
-                pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, False, clGlobal.InvoiceDestination.PreviewAndPrint, False)
+                pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, False, clGlobal.InvoiceDestination.print, False)
             Else
                 ' The value PrintTemplate returns is passed on to Maildocument as origine.
-                Dim origine As String = pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, True, clGlobal.InvoiceDestination.Mail, False)
+                Dim origine As String = pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, True, clGlobal.InvoiceDestination.mailinvoice, False)
                 Dim ed As New editor
                 ' Must run before Maildocument, because it fills subject for the mail.
                 Dim doc As Long = getInvoiceLetter(dbconn)
@@ -389,7 +389,7 @@ Partial Public Class frmInvoice
             SaveInvoice(dbconn)
             ' The last argument is True only here, so this print is made as a copy. The same lock
             ' rule as mailing then applies.
-            pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, False, clGlobal.InvoiceDestination.PreviewAndPrint, True)
+            pp.PrintTemplate(dbconn, clGlobal.TemplateType.Invoice, cInvoiceID, False, clGlobal.InvoiceDestination.print, True)
 
 
             If clGlobal.ST2(84) = 1 Then

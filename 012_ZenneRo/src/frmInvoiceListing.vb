@@ -106,7 +106,7 @@ Public Class frmInvoiceListing
         ' that are visible at that moment, so hidden reservation columns get no menu entry.
         setMenu()
         ToolStripSeparator1.Visible = False
-        If CurrentUserFunction = UserFunction.Super_adminstrator Then
+        If CurrentUserFunction = UserFunction.uf_Administrator Then
             ' Only a super administrator can tick paycontrol by hand. vs_AfterEdit writes such
             ' edits straight to tblinvoice.
             vs.Cols("paycontrol").AllowEditing = True
@@ -413,7 +413,7 @@ Public Class frmInvoiceListing
                             Dim invoicemail As String = ""
                             'get language of customer
                             Dim lrs As New ADODB.Recordset
-                            Dim lang As Languages = Languages.None
+                            Dim lang As Languages = Languages.Undefined
                             Dim lcustomerid As Long = 0
                             ' The customer is found through the invoice. If no row matches, the
                             ' mail address stays empty and the language None, so the invoice is
@@ -432,14 +432,14 @@ Public Class frmInvoiceListing
                                 'mail
                                 Dim mFileAttach As String = lprint.PrintTemplate(lcon, _
                                  TemplateType.Invoice, linvoiceid, _
-                                 True, InvoiceDestination.Office)
+                                 True, InvoiceDestination.mailinvoice)
                                 Dim mcls As New editor
                                 Dim msubject As String = ""
                                 Dim mdockey As Long = 0
                                 ' None is handled like Dutch, and English and Spanish share one
                                 ' document. ST2(74) to ST2(77) hold the document key per language.
                                 Select Case CInt(lang)
-                                    Case Languages.Dutch, Languages.None
+                                    Case Languages.Dutch, Languages.Undefined
                                         mdockey = ST2(74)
                                         msubject = "Factuur " & _
                                                 (CType(vs.Item(linvoiceindex, "invoice"), clsLibrary.lstItem)).GetDescription & _
@@ -449,7 +449,7 @@ Public Class frmInvoiceListing
                                         msubject = "Facture " & _
                                                 (CType(vs.Item(linvoiceindex, "invoice"), clsLibrary.lstItem)).GetDescription & _
                                                 "    (" & (CType(vs.Item(linvoiceindex, "invoice"), clsLibrary.lstItem)).GetInfo & ")"
-                                    Case Languages.Englis, Languages.Spanis
+                                    Case Languages.English
                                         mdockey = ST2(76)
                                         msubject = "Invoice  " & _
                                                 (CType(vs.Item(linvoiceindex, "invoice"), clsLibrary.lstItem)).GetDescription & _
@@ -473,7 +473,7 @@ Public Class frmInvoiceListing
                                 'print
                                 lprint.PrintTemplate(lcon, _
                                 TemplateType.Invoice, linvoiceid, _
-                                False, InvoiceDestination.Printer)
+                                False, InvoiceDestination.print)
 
                                 ' After printing, ST1(218) also prints the language document,
                                 ' using the same keys as the cover letter button.
@@ -481,7 +481,7 @@ Public Class frmInvoiceListing
                                     'factuur autoprinten?
                                     Dim fdoc As New editor
                                     Select Case CInt(lang)
-                                        Case Languages.Dutch, Languages.None
+                                        Case Languages.Dutch, Languages.Undefined
                                             If ST2(74) > 0 Then
                                                 ' The path returned by one PrintDocument call is
                                                 ' passed into the next. A non-empty path at the end
@@ -495,7 +495,7 @@ Public Class frmInvoiceListing
                                                 lpath = fdoc.PrintDocument(lcon, ST2(75), lcustomerid, DirectCast(vs.Item(linvoiceindex, "invoice"), clsLibrary.lstItem).getInfoLong, linvoiceid, lpath, 0, False)
                                             End If
 
-                                        Case Languages.Englis, Languages.Spanis
+                                        Case Languages.English
                                             If ST2(76) > 0 Then
                                                 lpath = fdoc.PrintDocument(lcon, ST2(76), lcustomerid, DirectCast(vs.Item(linvoiceindex, "invoice"), clsLibrary.lstItem).getInfoLong, linvoiceid, lpath, 0, False)
                                             End If
@@ -609,7 +609,7 @@ Public Class frmInvoiceListing
                     Dim mLanguage As Languages = cm.CustomerLanguage(lcon, lcustomernr)
                     Dim lprint As New editor
                     Select Case mLanguage
-                        Case Languages.Dutch, Languages.None
+                        Case Languages.Dutch, Languages.Undefined
                             If ST2(74) > 0 Then
                                 lpath = lprint.PrintDocument(lcon, ST2(74), lcustomernr, lreservationnr, linvoiceid, lpath, 0, False)
                             End If
@@ -617,7 +617,7 @@ Public Class frmInvoiceListing
                             If ST2(75) > 0 Then
                                 lpath = lprint.PrintDocument(lcon, ST2(75), lcustomernr, lreservationnr, linvoiceid, lpath, 0, False)
                             End If
-                        Case Languages.Englis, Languages.Spanis
+                        Case Languages.English
                             If ST2(76) > 0 Then
                                 lpath = lprint.PrintDocument(lcon, ST2(76), lcustomernr, lreservationnr, linvoiceid, lpath, 0, False)
                             End If
@@ -662,7 +662,7 @@ Public Class frmInvoiceListing
                     Dim mLanguage As Languages = cm.CustomerLanguage(lcon, lcustomernr)
                     Dim lprint As New editor
                     Select Case mLanguage
-                        Case Languages.Dutch, Languages.None
+                        Case Languages.Dutch, Languages.Undefined
                             If ST2(78) > 0 Then
                                 ' The last argument is True for reminders and False for cover
                                 ' letters. Reminder documents use keys ST2(78) to ST2(81) per
@@ -673,7 +673,7 @@ Public Class frmInvoiceListing
                             If ST2(79) > 0 Then
                                 lpath = lprint.PrintDocument(lcon, ST2(79), lcustomernr, lreservationnr, linvoiceid, lpath, 0, True)
                             End If
-                        Case Languages.Englis, Languages.Spanis
+                        Case Languages.English
                             If ST2(80) > 0 Then
                                 lpath = lprint.PrintDocument(lcon, ST2(80), lcustomernr, lreservationnr, linvoiceid, lpath, 0, True)
                             End If

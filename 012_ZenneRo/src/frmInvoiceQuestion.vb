@@ -6,7 +6,7 @@ Public Class frmInvoiceQuestion
     ''' Callers must read this, not DialogResult, since rollback also returns Cancel. Closing by the
     ''' title bar leaves it unchanged, and it is never reset between showings.
     ''' </summary>
-    Public result As clGlobal.InvoiceResult = clGlobal.InvoiceResult.NotDefined
+    Public result As clGlobal.InvoiceResult = clGlobal.InvoiceResult.cancel
     Private Sub btShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btShow.Click
         result = clGlobal.InvoiceResult.Show
         ' Hide ends ShowDialog without disposing the form, so the caller can still read result.
@@ -15,7 +15,7 @@ Public Class frmInvoiceQuestion
 
     Private Sub btcancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btcancel.Click
         ' Escape also lands here, as this is the CancelButton.
-        result = clGlobal.InvoiceResult.NotDefined
+        result = clGlobal.InvoiceResult.cancel
         Me.Hide()
     End Sub
 
@@ -40,11 +40,11 @@ Public Class frmInvoiceQuestion
     Private Sub Translate()
         Try
             If clGlobal._ML Then
-                Me.Text = clGlobal._TL.Item(1066)
-                Me.btShow.Text = clGlobal._TL.Item(1067)
-                Me.btPrint.Text = clGlobal._TL.Item(1068)
-                Me.btPay.Text = clGlobal._TL.Item(1069)
-                Me.Button1.Text = clGlobal._TL.Item(1070)
+                Me.Text = clGlobal._TL(1066)
+                Me.btShow.Text = clGlobal._TL(1067)
+                Me.btPrint.Text = clGlobal._TL(1068)
+                Me.btPay.Text = clGlobal._TL(1069)
+                Me.Button1.Text = clGlobal._TL(1070)
             End If
         Catch ex As Exception
             ' Errors are only logged, so the dialog still opens with its designer captions.

@@ -119,11 +119,11 @@ Public Class frmListWeather
     End Function
     Private Function GetWeatherEvaluarion() As [String]
         Dim lstr As String
-        lstr = arWeatherEvaluation(clGlobal.WeatherEvaluation.Slecht) & "|" & _
-            arWeatherEvaluation(clGlobal.WeatherEvaluation.Redelijk) & "|" & _
-            arWeatherEvaluation(clGlobal.WeatherEvaluation.Neutraal) & "|" & _
-            arWeatherEvaluation(clGlobal.WeatherEvaluation.Goed) & "|" & _
-            arWeatherEvaluation(clGlobal.WeatherEvaluation.Uitstekend)
+        lstr = arWeatherEvaluation(clGlobal.WeatherEvaluation.Verybad) & "|" & _
+            arWeatherEvaluation(clGlobal.WeatherEvaluation.bad) & "|" & _
+            arWeatherEvaluation(clGlobal.WeatherEvaluation.normal) & "|" & _
+            arWeatherEvaluation(clGlobal.WeatherEvaluation.good) & "|" & _
+            arWeatherEvaluation(clGlobal.WeatherEvaluation.verygood)
         Return lstr
     End Function
     Private Sub btSelect_Click(sender As Object, e As EventArgs) Handles btSelect.Click
@@ -137,7 +137,7 @@ Public Class frmListWeather
 
     Private Function getcondition(lStr As [String]) As clGlobal.Weatherconditions
         Dim i As Integer = 0
-        Dim lCondition As clGlobal.Weatherconditions = clGlobal.Weatherconditions.Geen_info
+        Dim lCondition As clGlobal.Weatherconditions = clGlobal.Weatherconditions.sunny
         For i = 0 To arWeatherconditions.Length - 1
             If lStr = arWeatherconditions(i) Then
                 ' The array index is used as the enum value, so the array order must match the
@@ -150,7 +150,7 @@ Public Class frmListWeather
     End Function
 
     Private Function getevaluation(lstr As [String]) As clGlobal.WeatherEvaluation
-        Dim lEvaluation As clGlobal.WeatherEvaluation = clGlobal.WeatherEvaluation.Neutraal
+        Dim lEvaluation As clGlobal.WeatherEvaluation = clGlobal.WeatherEvaluation.normal
         Dim i As Integer = 0
         For i = 0 To arWeatherEvaluation.Length - 1
             If lstr = arWeatherEvaluation(i) Then

@@ -81,7 +81,7 @@ Public Class frmListingCustomer
             vs.Cols("partnercity").Visible = PartnerToolStripMenuItem.Checked
 
             Dim common As New clCommon
-            Dim customerids As Long() = common.getCustomerIDs(enCustomerType.All)
+            Dim customerids As Long() = common.getCustomerIDs(enCustomerType.Common)
 
             Me.Cursor = Cursors.WaitCursor
             Dim keys As String = ""
@@ -180,15 +180,15 @@ Public Class frmListingCustomer
 
                 ' Unknown language values show "?".
                 Select Case rs.Fields("fldlanguage").Value
-                    Case Languages.NL
+                    Case Languages.Dutch
                         vs.Item(row, "language") = "NL"
-                    Case Languages.FR
+                    Case Languages.French
                         vs.Item(row, "language") = "FR"
-                    Case Languages.EN
+                    Case Languages.English
                         vs.Item(row, "language") = "EN"
-                    Case Languages.DEUTSCH
+                    Case Languages.German
                         vs.Item(row, "language") = "DE"
-                    Case Languages.DANSK
+                    Case Languages.Danish
                         vs.Item(row, "Language") = "DK"
                     Case Else
                         vs.Item(row, "language") = "?"

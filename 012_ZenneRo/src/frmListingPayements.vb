@@ -521,7 +521,7 @@ Public Class frmListingPayements
                         If IsNothing(resCustomer) Then
 
                             Dim cCustomer As New clCommon
-                            Dim lCustomerid = cCustomer.GetCustomerID(clGlobal.enCustomerType.Undefined, "")
+                            Dim lCustomerid = cCustomer.GetCustomerID(clGlobal.enCustomerType.Common, "")
                             If lCustomerid <> 0 Then
                                 Dim cnn As ADODB.Connection = MySQL.open("", "", "", "", True)
                                 Me.vs.Item(e.Row, e.Col) = New clsLibrary.lstItem(lCustomerid, cCustomer.GetCustomerName(cnn, lCustomerid), "", 0)
@@ -566,7 +566,7 @@ Public Class frmListingPayements
                     If Not IsNothing(Customer) Then
                         Dim invoice As clsLibrary.lstItem = Me.vs.Item(e.Row, "invoiceid")
                         Dim proc As New Procedures
-                        Dim reservationid = proc.SelectReservation(Customer.GetID, 0, clGlobal.ResStatus.Undefined, True)
+                        Dim reservationid = proc.SelectReservation(Customer.GetID, 0, clGlobal.ResStatus.Onbepaald, True)
                         ' An ID of 0 or less from the reservation picker leaves the current link
                         ' unchanged.
                         If reservationid > 0 Then

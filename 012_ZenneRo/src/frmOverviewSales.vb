@@ -207,7 +207,7 @@ Public Class frmOverviewSales
                 oldtva = recordset.Fields("fldtva").Value
             End If
             '================= topren altijd zichtbaar =================================
-            If recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.Toren Or recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.Bar_Toren Or recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.Bar Or recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.VELSARIX Then
+            If recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.Normal Or recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.Guarantee Or recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.SmallSales Or recordset.Fields("fldtype").Value = clGlobal.enTypeProduct.Rent Then
                 Me.vs.Rows.Count += 1
                 i = Me.vs.Rows.Count - 1
                 vs(i, "TVA%") = CStr(clGlobal.TVA(recordset.Fields("fldtva").Value)) & "%"

@@ -14,8 +14,9 @@ Public Class frmpdfinput
 
         Dim ddd As New clCommon
         ' When SelectDate returns False, pcDate keeps its current value.
-        If ddd.SelectDate(pcDate.Value) = True Then
-            pcDate.Value = ddd.GetSelectedDate
+        Dim d As Date = pcDate.Value
+        If ddd.SelectDate(d) = True Then
+            pcDate.Value = d
         End If
     End Sub
 
@@ -35,17 +36,17 @@ Public Class frmpdfinput
         dtDate = pcDate.Value
         ' If no option is checked, ltype keeps its previous value.
         If optDefault.Checked = True Then
-            ltype = PDFtype.Standaard
+            ltype = PDFtype.normal
         ElseIf optinvoice.Checked = True Then
-            ltype = PDFtype.Factuur
+            ltype = PDFtype.Invoice
         ElseIf optreport.Checked = True Then
-            ltype = PDFtype.Werkbon
+            ltype = PDFtype.Work
         ElseIf optBestelling.Checked = True Then
-            ltype = PDFtype.Bestelling
+            ltype = PDFtype.Order
         ElseIf optFax.Checked = True Then
             ltype = PDFtype.Fax
         ElseIf optOther.Checked = True Then
-            ltype = PDFtype.Overig
+            ltype = PDFtype.Other
         End If
 
         Description1 = txtDescription1.Text

@@ -235,7 +235,7 @@ Public Class frmPayRegistration
 
             ' Only administrators may book a payment for another user; the current user is
             ' preselected when listed.
-            If CurrentUserFunction = clGlobal.UserFunction.Administrator Then
+            If CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Then
                 Label14.Visible = True
                 cbuser.Visible = True
 
@@ -344,7 +344,7 @@ Public Class frmPayRegistration
 
         ' The payment date may be changed only by administrators, managers, or when ST1(282) is
         ' set.
-        If CurrentUserFunction = clGlobal.UserFunction.Administrator Or CurrentUserFunction = clGlobal.UserFunction.Manager Or ST1(282) Then
+        If CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Or CurrentUserFunction = clGlobal.UserFunction.uf_Manager Or ST1(282) Then
             DateTimePicker1.Enabled = True
         Else
             DateTimePicker1.Enabled = False
@@ -355,7 +355,7 @@ Public Class frmPayRegistration
         Try
             Dim oCom As New clCommon
             ' A value of 0 or less means no customer was picked; nothing changes.
-            Dim lTmp As Long = oCom.GetCustomerID(clGlobal.enCustomerType.All, "")
+            Dim lTmp As Long = oCom.GetCustomerID(clGlobal.enCustomerType.Common, "")
             If lTmp > 0 Then
                 cCustomerid = lTmp
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
@@ -415,7 +415,7 @@ Public Class frmPayRegistration
 
                         Dim oMethode As lstItem = cbMethod.SelectedItem
                         Dim lUserid As Long = CurrentUser
-                        If CurrentUserFunction = clGlobal.UserFunction.Administrator Then
+                        If CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Then
                             Dim oUser As lstItem = cbuser.SelectedItem
                             lUserid = oUser.GetID
                         End If

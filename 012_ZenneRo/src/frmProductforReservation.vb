@@ -31,7 +31,7 @@ Public Class frmProductForReservation
             If cProductID <> 0 Then
 
                 Dim cm As New clCommon
-                txtDescription.Text = cm.GetProductDescription(cn, cProductID, clGlobal.Languages.Default)
+                txtDescription.Text = cm.GetProductDescription(cn, cProductID, clGlobal.Languages.Undefined)
                 nmPrice.Value = cm.GetProductPrice(cn, cProductID)
 
             End If

@@ -10,7 +10,7 @@ Public Class frmRenewreservations
     ''' Read once when the form is created. Later changes to this setting are not seen by the
     ''' renewal.
     ''' </summary>
-    Dim lngExtraProduct As Long = CLng(ST2(clGlobal.SettingsID2.enumextraproduct))
+    Dim lngExtraProduct As Long = CLng(ST2(clGlobal.S2.enExtraRenewallProduct))
 
     ''' <summary>
     ''' Holds one calculation line from the tariff until it is written to tblreservationproducts.
@@ -95,9 +95,9 @@ Public Class frmRenewreservations
     ''' </summary>
     Private Sub frmRenewreservations_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If IsNumeric(txtIndex.Text) Then
-            ST2(clGlobal.SettingsID2.enumextraproductindex) = CDbl(txtIndex.Text)
+            ST2(clGlobal.S2.enExtraProductIndex) = CDbl(txtIndex.Text)
             Dim dbconn As ADODB.Connection = mysql.open()
-            Dim lQuery As String = "replace into tblsettings2 (fldterminal,fldid,fldvalue)values(0," & clGlobal.SettingsID2.enumextraproductindex & "," & Trim(Str(ST2(clGlobal.SettingsID2.enumextraproductindex))) & ");"
+            Dim lQuery As String = "replace into tblsettings2 (fldterminal,fldid,fldvalue)values(0," & clGlobal.S2.enExtraProductIndex & "," & Trim(Str(ST2(clGlobal.S2.enExtraProductIndex))) & ");"
             dbconn.Execute(lQuery)
             mysql.Close(dbconn)
         End If
@@ -131,7 +131,7 @@ Public Class frmRenewreservations
 
         Dim dbconn As ADODB.Connection = mysql.open()
         txtProduct.Text = cm.GetProductDescription(dbconn, lngExtraProduct)
-        txtIndex.Text = ST2(clGlobal.SettingsID2.enumextraproductindex)
+        txtIndex.Text = ST2(clGlobal.S2.enExtraProductIndex)
         mysql.Close(dbconn)
     End Sub
 
@@ -141,7 +141,7 @@ Public Class frmRenewreservations
     ''' Row 0 is the header, so the row count is the record count plus one. Cursor and redraw are
     ''' restored in Finally, even after an error.
     ''' </summary>
-    Private Sub LoadReservations(lYear As Integer, Optional ltype As clGlobal.ReservationType = clGlobal.ReservationType.normal)
+    Private Sub LoadReservations(lYear As Integer, Optional ltype As clGlobal.ReservationType = clGlobal.ReservationType.Type_Year)
         Dim lQuery As String = ""
         Dim lreservation As Long = 0
         Try
@@ -208,9 +208,9 @@ Public Class frmRenewreservations
     Private Sub cbYear_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbYear.SelectedIndexChanged
         If blnLoading = False Then
             If cbType.SelectedIndex = 0 Then
-                LoadReservations(cbYear.Text, clGlobal.ReservationType.normal)
+                LoadReservations(cbYear.Text, clGlobal.ReservationType.Type_Year)
             Else
-                LoadReservations(cbYear.Text, clGlobal.ReservationType.seizoen)
+                LoadReservations(cbYear.Text, clGlobal.ReservationType.Type_SeaSon)
             End If
         End If
     End Sub
@@ -222,9 +222,9 @@ Public Class frmRenewreservations
     Private Sub cbType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbType.SelectedIndexChanged
         If blnLoading = False Then
             If cbType.SelectedIndex = 0 Then
-                LoadReservations(cbYear.Text, clGlobal.ReservationType.normal)
+                LoadReservations(cbYear.Text, clGlobal.ReservationType.Type_Year)
             Else
-                LoadReservations(cbYear.Text, clGlobal.ReservationType.seizoen)
+                LoadReservations(cbYear.Text, clGlobal.ReservationType.Type_SeaSon)
             End If
         End If
     End Sub
@@ -368,7 +368,7 @@ Public Class frmRenewreservations
                     Dim rstp As New ADODB.Recordset
                     rstp.Open(lquery, dbconn)
                     While rstp.EOF = False
-                        Dim lAddType As clGlobal.calcType = clGlobal.calcType.normal
+                        Dim lAddType As clGlobal.calcType = clGlobal.calcType.enAutomatic
                         Dim lQty As Integer = 0
                         Dim lNights As Integer = 1
                         Dim lstrPrice As String = ""
@@ -381,36 +381,36 @@ Public Class frmRenewreservations
                         ' whatever their price.
                         If IsDBNull(rstp.Fields("flddefault").Value) = False Then
                             Select Case rstp.Fields("flddefault").Value
-                                Case clGlobal.enDefaultValue.enumone
+                                Case clGlobal.enDefaultValue.Default_1
                                     lQty = 1
-                                Case clGlobal.enDefaultValue.enumtwo
+                                Case clGlobal.enDefaultValue.Default_2
                                     lQty = 2
-                                Case clGlobal.enDefaultValue.enumthree
+                                Case clGlobal.enDefaultValue.Default_3
                                     lQty = 3
-                                Case clGlobal.enDefaultValue.enumfour
+                                Case clGlobal.enDefaultValue.Default_4
                                     lQty = 4
-                                Case clGlobal.enDefaultValue.enumfive
+                                Case clGlobal.enDefaultValue.Default_5
                                     lQty = 5
-                                Case clGlobal.enDefaultValue.enumsix
+                                Case clGlobal.enDefaultValue.Default_6
                                     lQty = 6
-                                Case clGlobal.enDefaultValue.enumseven
+                                Case clGlobal.enDefaultValue.Default_7
                                     lQty = 7
-                                Case clGlobal.enDefaultValue.enumeight
+                                Case clGlobal.enDefaultValue.Default_8
                                     lQty = 8
-                                Case clGlobal.enDefaultValue.enumnine
+                                Case clGlobal.enDefaultValue.Default_9
                                     lQty = 9
-                                Case clGlobal.enDefaultValue.enumnights
+                                Case clGlobal.enDefaultValue.Default_10
                                     lQty = 10
-                                Case clGlobal.enDefaultValue.enumobject
+                                Case clGlobal.enDefaultValue.DefaultObjectSize
                                     'check if products are present execpt campingsites
                                     lquery = "select sum(tblobjects.fldobjectsize)as totalsize,count(tblreservationobjects.fldreservationid)as qty from tblreservationobjects left join tblobjects on tblreservationobjects.fldobjectid = tblobjects.fldobjectid where tblreservationobjects.fldreservationid = " & newreservationid & ";"
                                     Dim rssize As New ADODB.Recordset
                                     rssize.Open(lquery, dbconn)
                                     If rssize.Fields("qty").Value > 0 Then
                                         If ST1(322) = True Then
-                                            lQty = rssize.Fields("totalsize").Value - ST2(clGlobal.SettingsID2.enumobjectsizecampingsite) 'not the size of a boat
+                                            lQty = rssize.Fields("totalsize").Value - ST2(clGlobal.S2.enDefaultObjectsize) 'not the size of a boat
                                         Else
-                                            lQty = rssize.Fields("totalsize").Value - (rssize.Fields("qty").Value * ST2(clGlobal.SettingsID2.enumobjectsizecampingsite)) 'not the size of a boat
+                                            lQty = rssize.Fields("totalsize").Value - (rssize.Fields("qty").Value * ST2(clGlobal.S2.enDefaultObjectsize)) 'not the size of a boat
                                         End If
 
                                     End If
@@ -419,7 +419,7 @@ Public Class frmRenewreservations
                                 ' customer-id index. When there is no tblcustomerids row, it is
                                 ' the tariff price times that index. Any error here is swallowed
                                 ' and keeps whatever price was reached.
-                                Case clGlobal.enDefaultValue.enumordernumber
+                                Case clGlobal.enDefaultValue.DammageInsurance
                                     Try
                                         'get the ordernumber and fill it in
                                         Dim rsordno As New ADODB.Recordset
@@ -429,15 +429,15 @@ Public Class frmRenewreservations
                                             lprice = rsordno.Fields("fldavalue").Value
                                         End If
                                         rsordno.Close()
-                                        lprice = CDbl(lprice) * clGlobal.ST2(clGlobal.SettingsID2.enumcustomeridindex)
+                                        lprice = CDbl(lprice) * clGlobal.ST2(clGlobal.S2.enDammagedCoefficent)
 
                                         ' A five-character setting such as "01/04" is read as
                                         ' day/month. With a begin year of 2025 it gives the text
                                         ' "(01/04/2025 - 01/04/2026)". Any other form gives just
                                         ' the begin year.
-                                        If ST3(clGlobal.SettingsID3.enumInvoiceYear).Length = 5 Then
+                                        If ST3(clGlobal.S3.enDammagePolisStart).Length = 5 Then
                                             Dim values() As String
-                                            values = Split(ST3(clGlobal.SettingsID3.enumInvoiceYear), "/")
+                                            values = Split(ST3(clGlobal.S3.enDammagePolisStart), "/")
                                             If IsNumeric(values(0)) And IsNumeric(values(1)) Then
                                                 Dim Day As String = CInt(values(0))
                                                 Dim Month As Short = CInt(values(1))
@@ -455,29 +455,29 @@ Public Class frmRenewreservations
                                     Catch ex As Exception
 
                                     End Try
-                                Case clGlobal.enDefaultValue.enumdefaultvalue0
+                                Case clGlobal.enDefaultValue.enKeyQTY
                                     ' These cases derive a quantity from cm.get_qty_keys for the
                                     ' customer. For 6 keys: defaultvalue0 and 1 give 6, 2 to 5
                                     ' give 1 (the count is at least 1, 2, 3 or 4), and 6 gives 2
                                     ' (the keys above 4). Only defaultvalue1 stops a negative
                                     ' count from going through.
                                     lQty = cm.get_qty_keys(dbconn, lCustomer)
-                                Case clGlobal.enDefaultValue.enumdefaultvalue1
+                                Case clGlobal.enDefaultValue.enKeyQTYMinus1
                                     lQty = cm.get_qty_keys(dbconn, lCustomer)
                                     If lQty < 0 Then lQty = 0
-                                Case clGlobal.enDefaultValue.enumdefaultvalue2
+                                Case clGlobal.enDefaultValue.enKey1
                                     lQty = cm.get_qty_keys(dbconn, lCustomer)
                                     lQty = IIf(lQty >= 1, 1, 0)
-                                Case clGlobal.enDefaultValue.enumdefaultvalue3
+                                Case clGlobal.enDefaultValue.enKey2
                                     lQty = cm.get_qty_keys(dbconn, lCustomer)
                                     lQty = IIf(lQty >= 2, 1, 0)
-                                Case clGlobal.enDefaultValue.enumdefaultvalue4
+                                Case clGlobal.enDefaultValue.enKey3
                                     lQty = cm.get_qty_keys(dbconn, lCustomer)
                                     lQty = IIf(lQty >= 3, 1, 0)
-                                Case clGlobal.enDefaultValue.enumdefaultvalue5
+                                Case clGlobal.enDefaultValue.enKey4
                                     lQty = cm.get_qty_keys(dbconn, lCustomer)
                                     lQty = IIf(lQty >= 4, 1, 0)
-                                Case clGlobal.enDefaultValue.enumdefaultvalue6
+                                Case clGlobal.enDefaultValue.enKey5
                                     lQty = cm.get_qty_keys(dbconn, lCustomer)
                                     lQty = IIf(lQty >= 5, lQty - 4, 0)
                             End Select
@@ -487,11 +487,11 @@ Public Class frmRenewreservations
                             ' to nine and nights, is replaced here by last year's invoiced
                             ' quantity of the same product on the old reservation. Ordernumber is
                             ' always forced to 1.
-                            If rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumobject And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumdefaultvalue0 _
-                                And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumdefaultvalue1 And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumdefaultvalue2 _
-                                And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumdefaultvalue3 And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumdefaultvalue4 _
-                                And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumdefaultvalue5 And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enumdefaultvalue6 Then
-                                If (rstp.Fields("flddefault").Value = clGlobal.enDefaultValue.enumordernumber) Then
+                            If rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.DefaultObjectSize And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enKeyQTY _
+                                And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enKeyQTYMinus1 And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enKey1 _
+                                And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enKey2 And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enKey3 _
+                                And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enKey4 And rstp.Fields("flddefault").Value <> clGlobal.enDefaultValue.enKey5 Then
+                                If (rstp.Fields("flddefault").Value = clGlobal.enDefaultValue.DammageInsurance) Then
                                     lQty = 1
                                 Else
                                     lQty = fctDetectQTY(dbconn, old_reservation.GetID(), rstp.Fields("fldproductid").Value)
@@ -565,7 +565,7 @@ Public Class frmRenewreservations
                             ' The index is a percentage on last year's price. A price of 200 with
                             ' an index of 3 becomes 206. The description comes from the product in
                             ' the customer's language, not from last year's invoice text.
-                            lPrice = lPrice + ((lPrice / 100) * ST2(clGlobal.SettingsID2.enumextraproductindex))
+                            lPrice = lPrice + ((lPrice / 100) * ST2(clGlobal.S2.enExtraProductIndex))
                             Dim lDescription As String = cm.GetProductDescription(dbconn, lngExtraProduct, lLanguage)
                             Dim lNights As Double = rsextrainvoice.Fields("fldnights").Value
                             Dim lQTY As Double = rsextrainvoice.Fields("fldqty").Value
@@ -713,11 +713,11 @@ Public Class frmRenewreservations
                         ' the total as its sum, and fldcalc 1. A total of 80 gives a sum of 40.
                         If clGlobal.Database = "bonanza2" Then
                             If lValueEnergy <> 0 Then
-                                If Not ST2(clGlobal.SettingsID2.enumenergyproduct) = 0 Then
+                                If Not ST2(clGlobal.S2.enEnergyPrePay) = 0 Then
                                     'there must be a productnumber defined on this system
                                     Dim lastsequence As Long = cm.getLastCalcSequence(dbconn, newreservationid)
                                     lquery = " insert into tblreservationproducts (fldreservationid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldsum,fldcalc,fldto,fldextra)values"
-                                    lquery += "(" & newreservationid & "," & lastsequence + 1 & "," & ST2(clGlobal.SettingsID2.enumenergyproduct) & ",'" & cm.GetProductDescription(dbconn, ST2(clGlobal.SettingsID2.enumenergyproduct), cm.CustomerLanguage(dbconn, lCustomer)) & "',1,1," & Trim(Str(lValueEnergy / 2)) & ",1,0,0);"
+                                    lquery += "(" & newreservationid & "," & lastsequence + 1 & "," & ST2(clGlobal.S2.enEnergyPrePay) & ",'" & cm.GetProductDescription(dbconn, ST2(clGlobal.S2.enEnergyPrePay), cm.CustomerLanguage(dbconn, lCustomer)) & "',1,1," & Trim(Str(lValueEnergy / 2)) & ",1,0,0);"
                                     dbconn.Execute(lquery)
                                 End If
                             End If
@@ -742,22 +742,22 @@ Public Class frmRenewreservations
                             ' Any other language prints nothing, and neither does a document
                             ' setting of 0. The printer returned is kept for the next row.
                             Select Case lLanguage
-                                Case JalveRix.clGlobal.Languages.FR, clGlobal.Languages.all
+                                Case JalveRix.clGlobal.Languages.French, clGlobal.Languages.Undefined
                                     'This reservation is an offer
-                                    If ST2(clGlobal.SettingsID2.enumyouroffer) > 0 Then
-                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.SettingsID2.enumyouroffer), lCustomer, newreservationid, 0, UsedDocumentPrinter)
+                                    If ST2(clGlobal.S2.OfferLetterDutch) > 0 Then
+                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.S2.OfferLetterDutch), lCustomer, newreservationid, 0, UsedDocumentPrinter)
                                     End If
-                                Case JalveRix.clGlobal.Languages.EN
-                                    If ST2(clGlobal.SettingsID2.enumyouroffer1) > 0 Then
-                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.SettingsID2.enumyouroffer1), lCustomer, newreservationid, 0, UsedDocumentPrinter)
+                                Case JalveRix.clGlobal.Languages.English
+                                    If ST2(clGlobal.S2.OfferLetterFrench) > 0 Then
+                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.S2.OfferLetterFrench), lCustomer, newreservationid, 0, UsedDocumentPrinter)
                                     End If
-                                Case JalveRix.clGlobal.Languages.DU, JalveRix.clGlobal.Languages.NL
-                                    If ST2(clGlobal.SettingsID2.enumyouroffer2) > 0 Then
-                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.SettingsID2.enumyouroffer2), lCustomer, newreservationid, 0, UsedDocumentPrinter)
+                                Case JalveRix.clGlobal.Languages.Dutch
+                                    If ST2(clGlobal.S2.OfferLetterEnglish) > 0 Then
+                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.S2.OfferLetterEnglish), lCustomer, newreservationid, 0, UsedDocumentPrinter)
                                     End If
-                                Case JalveRix.clGlobal.Languages.DE
-                                    If ST2(clGlobal.SettingsID2.enumyouroffer3) > 0 Then
-                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.SettingsID2.enumyouroffer3), lCustomer, newreservationid, 0, UsedDocumentPrinter)
+                                Case JalveRix.clGlobal.Languages.German
+                                    If ST2(clGlobal.S2.OfferLetterGerman) > 0 Then
+                                        UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.S2.OfferLetterGerman), lCustomer, newreservationid, 0, UsedDocumentPrinter)
                                     End If
                                 Case Else
                             End Select
@@ -789,7 +789,7 @@ Public Class frmRenewreservations
                             ' 0 prints nothing.
                             If linvoicenr > 0 Then
                                 Dim lPreview As New clPrintPreview
-                                lPreview.PrintTemplate(dbconn, clGlobal.TemplateType.invoice, linvoicenr, False, clGlobal.InvoiceDestination.printer)
+                                lPreview.PrintTemplate(dbconn, clGlobal.TemplateType.invoice, linvoicenr, False, clGlobal.InvoiceDestination.print)
                             End If
                         End If
 
@@ -926,8 +926,8 @@ Public Class frmRenewreservations
     Private Sub btSelectProduct_Click(sender As Object, e As EventArgs) Handles btSelectProduct.Click
         Dim dbconn As ADODB.Connection = mysql.open()
         Try
-            ST2(clGlobal.SettingsID2.enumextraproduct) = cm.SelectProduct(dbconn, txtProduct.Text)
-            Dim lquery As String = "replace into tblsettings2 (fldterminal,fldid,fldvalue)values(0," & clGlobal.SettingsID2.enumextraproduct & "," & clGlobal.ST2(clGlobal.SettingsID2.enumextraproduct) & ");"
+            ST2(clGlobal.S2.enExtraRenewallProduct) = cm.SelectProduct(dbconn, txtProduct.Text)
+            Dim lquery As String = "replace into tblsettings2 (fldterminal,fldid,fldvalue)values(0," & clGlobal.S2.enExtraRenewallProduct & "," & clGlobal.ST2(clGlobal.S2.enExtraRenewallProduct) & ");"
             dbconn.Execute(lquery)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
@@ -943,7 +943,7 @@ Public Class frmRenewreservations
     ''' </summary>
     Private Sub txtIndex_TextChanged(sender As Object, e As EventArgs) Handles txtIndex.TextChanged
         If IsNumeric(txtIndex.Text) Then
-            ST2(clGlobal.SettingsID2.enumextraproductindex) = CDbl(txtIndex.Text)
+            ST2(clGlobal.S2.enExtraProductIndex) = CDbl(txtIndex.Text)
         End If
     End Sub
 

@@ -65,7 +65,7 @@ Partial Public Class frmReservation
             ' If the total is not numeric, the calculated value stays 0, so any non-zero pay term
             ' counts as changed.
             If IsNumeric(Calculation1.txtTotal.Text) Then
-                calculatevalue = Convert.ToDouble(Me.CalcPayterm(Calculation1.txtTotal.Text))
+                calculatevalue = Convert.ToDouble(Me.CalcPayterm1(Calculation1.txtTotal.Text))
             End If
 
 

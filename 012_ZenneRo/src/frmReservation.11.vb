@@ -409,6 +409,19 @@ Partial Public Class frmReservation
 #End Region
 
 #Region "Check Devices"
+    ''' <summary>Refreshes the status buttons for the current customer only.</summary>
+    Private Sub CheckCustomer()
+        Check.cReservationid = 0
+        Check.cCustomerid = Customer1.CurrentCustomer
+        Check.Check()
+    End Sub
+
+    ''' <summary>Refreshes the status buttons for the current reservation and its customer.</summary>
+    Private Sub CheckReservation()
+        Check.cReservationid = cReservationid
+        Check.cCustomerid = Customer1.CurrentCustomer
+        Check.Check()
+    End Sub
 
 
     Private Sub bckCheck_DataUpdate(strData As String, lType As Byte) Handles Check.DataUpdate

@@ -31,6 +31,7 @@ Partial Public Class frmReservation
         Preload = 0
         blnwarningshowed = False
         rs = New Resizer
+        Check = New bckCheck
         dtCreateDate = Now
         InitializeComponent()
 

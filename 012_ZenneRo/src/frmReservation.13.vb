@@ -43,14 +43,14 @@ Partial Public Class frmReservation
                         ' blnLoadingReservation is False.
                         blnLoadingReservation = True
                         Select Case tmpstatus
-                            Case ResStatus.Option, ResStatus.InOptie, ResStatus.onderhoud, ResStatus.Geannuleerd, ResStatus.geanuleerdMetVervangst
+                            Case ResStatus.Prospect, ResStatus.onderhoud
                                 iPos = 0
                                 For i = 0 To (cbReservationStatus_1.Items.Count - 1)
                                     If CType(cbReservationStatus_1.Items.Item(iPos), JalveRix.clsLibrary.lstItem).GetID = 3 Then Exit For 'iPos blijft Status optie
                                     iPos = iPos + 1
                                 Next
                                 cbReservationStatus_1.SelectedIndex = iPos
-                            Case ResStatus.IN
+                            Case ResStatus.Aangekomen
                                 k = 0
                                 For i = 0 To (cbReservationStatus_1.Items.Count - 1)
                                     If CType(cbReservationStatus_1.Items.Item(k), JalveRix.clsLibrary.lstItem).GetID = 5 Then Exit For
@@ -341,7 +341,7 @@ Partial Public Class frmReservation
     Private Sub btOpen_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOpen.ButtonClick
         Try
             ' A result of 0 means no reservation was chosen, so the current one stays loaded.
-            Dim tmp As Long = pr.SelectReservation(0, 0, ResStatus.allstatus, True)
+            Dim tmp As Long = pr.SelectReservation(0, 0, ResStatus.Onbepaald, True)
             If tmp <> 0 Then
                 Dim oRsw As ADODB.Connection
                 oRsw = Me.mysql.open("", "", "", "", True)
@@ -357,7 +357,7 @@ Partial Public Class frmReservation
         Try
             ' Searching without a customer would list everything, so a customer is required first.
             If Customer1.CurrentCustomer > 0 Then
-                Dim rRes As Long = pr.SelectReservation(Customer1.CurrentCustomer, 0, ResStatus.allstatus, False)
+                Dim rRes As Long = pr.SelectReservation(Customer1.CurrentCustomer, 0, ResStatus.Onbepaald, False)
                 If rRes <> 0 Then
                     Mainform.ShowReservation(rRes)
                 End If
@@ -384,7 +384,7 @@ Partial Public Class frmReservation
                             Select Case CType(cbReservationStatus_1.selectedItem, JalveRix.clsLibrary.lstItem).GetID
                                 ' On check-out, the meter values for this reservation are loaded
                                 ' and read through the energy form.
-                                Case ResStatus.Uit
+                                Case ResStatus.Afgewerkt
                                     Dim fEnergy As New ZallaLio.frmEnergyForReservation
                                     Me.Cursor = Cursors.WaitCursor
                                     Dim oRsw As ADODB.Connection
@@ -397,7 +397,7 @@ Partial Public Class frmReservation
                                     Me.Cursor = Cursors.Default
                                     Me.mysql.Close(oRsw)
                                 ' These statuses deliberately do nothing here.
-                                Case ResStatus.Option, ResStatus.onderhoud
+                                Case ResStatus.Prospect, ResStatus.onderhoud
                             End Select
                         End If
                     End If

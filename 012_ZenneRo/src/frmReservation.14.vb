@@ -125,7 +125,7 @@ Partial Public Class frmReservation
             End If
             Layoutform.targetfrom = dtFrom.Value
             Layoutform.targettill = dtTill.Value
-            Layoutform.mode = clGlobal.Layoutmode.Rentability
+            Layoutform.mode = clGlobal.Layoutmode.selection
             Layoutform.targetreservationid = cReservationid
             ' Centres the layout form over the main form, with 39 taken off the main form's height
             ' before centring.

@@ -154,7 +154,7 @@ Partial Public Class frmReservation
                 lStatus = CType(CType(cbReservationStatus_1.selectedItem, lstItem).GetID(), ResStatus)
                 ' ResStatus.DeleteID is not saved as such. It is replaced by the status ST2(277),
                 ' and the combo is moved to that entry so the form shows what is written.
-                If lStatus = ResStatus.DeleteID Then
+                If lStatus = ResStatus.NotSet Then
                     lStatus = CType(CInt(ST2(277)), ResStatus)
                     Dim liteller As Integer = 0
                     For liteller = 0 To cbReservationStatus_1.Items.Count - 1

@@ -93,7 +93,7 @@ Partial Public Class frmReservation
         End Try
     End Sub
 
-    Private Sub SearchReservation(ByVal dbconn As ADODB.Connection, Optional ByVal lSearch As JalveRix.clGlobal.Search = clGlobal.Search.LastReservation)
+    Private Sub SearchReservation(ByVal dbconn As ADODB.Connection, Optional ByVal lSearch As JalveRix.clGlobal.Search = clGlobal.Search._Last)
         Dim sql As String = ""
         Dim Data As ADODB.Recordset
         Dim intresnr As Long
@@ -112,9 +112,9 @@ Partial Public Class frmReservation
             End If
             ' Every lookup skips deleted reservations and reservations with customer 0. Only
             ' "last" looks across all years.
-            If lSearch = clGlobal.Search.LastReservation Then
+            If lSearch = clGlobal.Search._Last Then
                 sql = "select max(fldreservationid) as id from tblreservation WHERE tblreservation.flddeleted = 0 AND fldcustomer <> 0;"
-            ElseIf lSearch = clGlobal.Search.Nextreservation Then
+            ElseIf lSearch = clGlobal.Search._Next Then
                 ' With no number to move from, "next" jumps to the newest reservation in the year
                 ' and "previous" jumps to the oldest.
                 If intresnr = 0 Then
@@ -122,13 +122,13 @@ Partial Public Class frmReservation
                 Else
                     sql = " select min(fldreservationid) as id from tblreservation where fldyear = " & intyear & " and fldresnr > " & intresnr & " AND tblreservation.flddeleted = 0 AND fldcustomer <> 0;"
                 End If
-            ElseIf lSearch = clGlobal.Search.PreviousReservation Then
+            ElseIf lSearch = clGlobal.Search._Previous Then
                 If intresnr = 0 Then
                     sql = " select min(fldreservationid) as id from tblreservation where fldyear = " & intyear & " AND tblreservation.flddeleted = 0 AND fldcustomer <> 0;"
                 Else
                     sql = " select max(fldreservationid) as id from tblreservation where fldyear = " & intyear & " and fldresnr < " & intresnr & " AND tblreservation.flddeleted = 0 AND fldcustomer <> 0;"
                 End If
-            ElseIf lSearch = clGlobal.Search.FirstReservation Then
+            ElseIf lSearch = clGlobal.Search._First Then
                 If intresnr = 0 Then
                     sql = " select min(fldreservationid) as id from tblreservation where fldyear = " & intyear & " AND tblreservation.flddeleted = 0 AND fldcustomer <> 0;"
                 Else
@@ -157,7 +157,7 @@ Partial Public Class frmReservation
         Try
             Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "")
-            SearchReservation(dbconn, clGlobal.Search.LastReservation)
+            SearchReservation(dbconn, clGlobal.Search._Last)
             mysql.Close(dbconn)
 
         Catch ex As Exception
@@ -169,7 +169,7 @@ Partial Public Class frmReservation
         Try
             Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "")
-            SearchReservation(dbconn, clGlobal.Search.Nextreservation)
+            SearchReservation(dbconn, clGlobal.Search._Next)
             mysql.Close(dbconn)
 
         Catch ex As Exception
@@ -181,7 +181,7 @@ Partial Public Class frmReservation
         Try
             Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "")
-            SearchReservation(dbconn, clGlobal.Search.PreviousReservation)
+            SearchReservation(dbconn, clGlobal.Search._Previous)
             mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)
@@ -192,7 +192,7 @@ Partial Public Class frmReservation
         Try
             Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "")
-            SearchReservation(dbconn, clGlobal.Search.FirstReservation)
+            SearchReservation(dbconn, clGlobal.Search._First)
             mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)
@@ -207,7 +207,7 @@ Partial Public Class frmReservation
         Dim intCount As Integer
         Try
             ' Only Admin and sysadmin users may delete a reservation.
-            If CurrentUserFunction = clGlobal.UserFunction.Admin Or CurrentUserFunction = clGlobal.UserFunction.sysadmin Then
+            If CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Or CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Then
                 If cReservationid > 0 Then
                     ' DefaultButton2 makes No the default answer, so pressing Enter does not
                     ' delete.

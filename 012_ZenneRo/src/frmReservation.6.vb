@@ -217,9 +217,9 @@ FOUND:
         ' Marks the matching preload slot as closed; any other value of Preload leaves both
         ' untouched.
         If Preload = 1 Then
-            Mainform.res1ready = PreLoadState.Closed
+            Mainform.res1ready = PreLoadState.NotReady
         ElseIf Preload = 2 Then
-            Mainform.res2ready = PreLoadState.Closed
+            Mainform.res2ready = PreLoadState.NotReady
         End If
     End Sub
 
@@ -443,7 +443,7 @@ FOUND:
         Dim rs As New ADODB.Recordset
         rs.Open(" SELECT tblcustomerids.fldcustomerid,trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1))" &
                 "as name from tblcustomerids LEFT JOIN tblcustomercontacts ON tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = 0" &
-                " where tblcustomerids.fldtypecustomer = " & JalveRix.clGlobal.enuCustomerType.ActiveTO &
+                " where tblcustomerids.fldtypecustomer = " & JalveRix.clGlobal.enCustomerType.Touroperator &
                 " AND tblcustomerids.flddeleted = 0 ORDER BY tblcustomercontacts.fldname,tblcustomercontacts.fldfirstname1;", dbconn, 0, 1)
         While rs.EOF = False
             cbTO.Items.Add(New JalveRix.clsLibrary.lstItem(rs("fldcustomerid").value, rs("name").value, "", 0))

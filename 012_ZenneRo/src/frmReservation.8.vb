@@ -74,7 +74,7 @@ Partial Public Class frmReservation
                     rs1 = New Recordset
                     rs1.Open(Sql, mysqlCon)
                     If Not rs1.EOF Then
-                        If rs1.Fields("fldtarifftype").Value = ReservationType.SPECIALE_TARIEF Then
+                        If rs1.Fields("fldtarifftype").Value = ReservationType.Extra3 Then
                             ' For special tariffs the rows are also sorted by fldtill descending,
                             ' so the longest period with a given start comes first and the
                             ' containment check further down keeps it.
@@ -123,15 +123,15 @@ Partial Public Class frmReservation
                         If ST1(27) = True AndAlso Period <> rs.Fields("fldperiodid").Value Then
                             Dim tmpText As String = ""
                             Select Case Calculation1.Language
-                                Case Languages.Nederlands
+                                Case Languages.Dutch
                                     tmpText = "Periode : "
-                                Case Languages.Engels, Languages.Spaans
+                                Case Languages.English
                                     tmpText = "Period : "
-                                Case Languages.Frans
+                                Case Languages.French
                                     tmpText = "Période : "
-                                Case Languages.Duits
+                                Case Languages.German
                                     tmpText = "Zeitabschnitt : "
-                                Case Languages.Andere
+                                Case Languages.Undefined
                                     tmpText = "Periode : "
 
 
@@ -139,12 +139,12 @@ Partial Public Class frmReservation
                             Calculation1.AddComment(tmpText & tarifFrom & " <-> " & tarifTill)
                             Period = rs.Fields("fldperiodid").Value
                         End If
-                        Dim ProductType As calcType = calcType.CountPerUnit
+                        Dim ProductType As calcType = calcType.enAutomatic
                         ' A null fldto means the LEFT JOIN found no price row for the period. The
                         ' loop stops there, but lines added so far and products already collected
                         ' are still priced below.
                         If Not IsDBNull(rs.Fields("fldto").Value) Then
-                            If rs.Fields("fldto").Value = 1 Then ProductType = calcType.PricePerPersonPerNight
+                            If rs.Fields("fldto").Value = 1 Then ProductType = calcType.enTO
                         Else
                             MsgBox(IIf(_ML, _TL(1204), "Geen producten gekend voor dit tarief!"), MsgBoxStyle.Information, IIf(_ML, _TL(17), "Waarschuwing"))
                             Exit Do
@@ -154,21 +154,21 @@ Partial Public Class frmReservation
 
                         ' Fixed-arrival and special tariffs charge each line once (Days 1) instead
                         ' of per night.
-                        If rs.Fields("fldtarifftype").Value = ReservationType.SCHOOL_SKIWEEK_GEPLANDE_AANKOMST Or rs.Fields("fldtarifftype").Value = ReservationType.SCHOOL_SKIWEEK_GEFIXEERDE_AANKOMST Or rs.Fields("fldtarifftype").Value = ReservationType.SPECIALE_TARIEF Then
+                        If rs.Fields("fldtarifftype").Value = ReservationType.Extra4 Or rs.Fields("fldtarifftype").Value = ReservationType.Extra5 Or rs.Fields("fldtarifftype").Value = ReservationType.Extra3 Then
                             Days = 1
-                        ElseIf rs.Fields("fldtarifftype").Value = ReservationType.REGULIER Or rs.Fields("fldtarifftype").Value = ReservationType.ACTIVITEITEN_TARIEF Or rs.Fields("fldtarifftype").Value = ReservationType.SCHOOL_DAGTARIEF Or rs.Fields("fldtarifftype").Value = ReservationType.GROEPEN_TARIEF Then
-                            If rs.Fields("fld1n").Value = 1 And rs.Fields("flddefault").Value <> enDefaultValue.Skipricesadditional And rs.Fields("flddefault").Value <> enDefaultValue.SkiPricesAddionalCountToEuromps And rs.Fields("flddefault").Value <> enDefaultValue.SkipricesadditionalListPremium And rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalhalf Then
+                        ElseIf rs.Fields("fldtarifftype").Value = ReservationType.Type_Period Or rs.Fields("fldtarifftype").Value = ReservationType.Type_Day Or rs.Fields("fldtarifftype").Value = ReservationType.Type_MidWeekEnd Or rs.Fields("fldtarifftype").Value = ReservationType.Other Then
+                            If rs.Fields("fld1n").Value = 1 And rs.Fields("flddefault").Value <> enDefaultValue.RestDagen And rs.Fields("flddefault").Value <> enDefaultValue.Week And rs.Fields("flddefault").Value <> enDefaultValue.Weekend And rs.Fields("flddefault").Value = enDefaultValue.Midweek Then
                                 Days = 1
                             Else
 
 
-                                If rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditional Then
+                                If rs.Fields("flddefault").Value = enDefaultValue.RestDagen Then
                                     Days = CountSingleDays(tarifFrom, tarifTill)
-                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkiPricesAddionalCountToEuromps Then
+                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Week Then
                                     Days = 1
-                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkipricesadditionalListPremium Then
+                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Weekend Then
                                     Days = 1
-                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalhalf Then
+                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Midweek Then
                                     Days = 1
                                 ElseIf dtFrom.Value >= rs.Fields("fldfrom").Value And dtTill.Value <= DateAdd(DateInterval.Day, 1, rs.Fields("fldtill").Value) Then
                                     Days = DateDiff(DateInterval.Day, dtFrom.Value.Date, dtTill.Value.Date)
@@ -181,15 +181,15 @@ Partial Public Class frmReservation
                                 End If
                             End If
                         Else
-                            If rs.Fields("fldtarifftype").Value = ReservationType.GROEPEN_TARIEF Then
+                            If rs.Fields("fldtarifftype").Value = ReservationType.Other Then
 
-                                If rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditional Then
+                                If rs.Fields("flddefault").Value = enDefaultValue.RestDagen Then
                                     Days = CountSingleDays(tarifFrom, tarifTill)
-                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkiPricesAddionalCountToEuromps Then
+                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Week Then
                                     Days = 1
-                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkipricesadditionalListPremium Then
+                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Weekend Then
                                     Days = 1
-                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalhalf Then
+                                ElseIf rs.Fields("flddefault").Value = enDefaultValue.Midweek Then
                                     Days = 1
                                 ElseIf dtFrom.Value >= rs.Fields("fldfrom").Value And dtTill.Value <= DateAdd(DateInterval.Day, 1, rs.Fields("fldtill").Value) Then
                                     Days = DateDiff(DateInterval.Day, dtFrom.Value.Date, dtTill.Value.Date)
@@ -216,7 +216,7 @@ Partial Public Class frmReservation
                         If selvalue = 1 Then
 
                             If Not ST2(249) Then
-                                If rs.Fields("flddefault").Value <> enDefaultValue.Skipricesadditionalcustomerfrom And rs.Fields("flddefault").Value <> enDefaultValue.Skipricesadditionalcustomerto Then
+                                If rs.Fields("flddefault").Value <> enDefaultValue.earlybooking And rs.Fields("flddefault").Value <> enDefaultValue.earlybookingfixed Then
                                     QTY = Calculation1.getStoredQTY(rs.Fields("fldproductid").Value)
                                 End If
                             End If
@@ -224,10 +224,10 @@ Partial Public Class frmReservation
                         ' A quantity of zero means none was kept, so the flddefault rule for the
                         ' row decides it. NoCalculation rows leave it at zero.
                         If QTY = 0 Then
-                            If rs.Fields("flddefault").Value = enDefaultValue.None Then
+                            If rs.Fields("flddefault").Value = enDefaultValue.Default_0 Then
                                 ' With the default rule, the quantity is one per selected object.
                                 QTY = lstObjects.Items.Count
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.CountedObjects Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enObjectMinusExclude Then
                                 PSQL = ""
                                 For Each ResObject As clsLibrary.clReservationObjects In lstObjects.Items
                                     Dim rsObjects As Recordset = New Recordset
@@ -237,67 +237,67 @@ Partial Public Class frmReservation
                                     If Not rsObjects.EOF Then QTY = QTY + rsObjects.Fields("qty").Value
                                     rsObjects.Close()
                                 Next
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminotherteachers Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Personen Then
                                 QTY = nupAdult.Value + nupChild1.Value + nupChild2.Value
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminminbeginner Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.PersonsMinus2 Then
                                 ' Guests beyond the first two, never below zero. For example, 3
                                 ' adults, 2 Child1 and 1 Child2 gives 6 − 2 = 4.
                                 QTY = nupAdult.Value + nupChild1.Value + nupChild2.Value - 2
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminminminbeginner Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.PersonsMinus4 Then
                                 QTY = nupAdult.Value + nupChild1.Value + nupChild2.Value - 4
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionaladult Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Adults Then
                                 QTY = nupAdult.Value
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminadult Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.AdultsMinus2 Then
                                 QTY = nupAdult.Value - 2
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminminadult Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.AdultsMinus4 Then
                                 QTY = nupAdult.Value - 4
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkipricesadditionalChild1 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Child_1 Then
                                 QTY = nupChild1.Value
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkipricesadditionalChild2 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Child_2 Then
                                 QTY = nupChild2.Value
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionaladultandchildren Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.AdultsChild1 Then
                                 QTY = nupAdult.Value + nupChild1.Value
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminminadultandchildren Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.AdultsChild1minus2 Then
                                 QTY = nupAdult.Value + nupChild1.Value - 2
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminminadultandchildren Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.AdultsChild1minus4 Then
                                 QTY = nupAdult.Value + nupChild1.Value - 4
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalchildren Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Child Then
                                 QTY = nupChild1.Value + nupChild2.Value
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminchildren Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ChildrenMinus2 Then
                                 QTY = nupChild1.Value + nupChild2.Value - 2
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalminminchildren Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ChildrenMinus4 Then
                                 QTY = nupChild1.Value + nupChild2.Value - 4
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalkeydeposit Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_1 Then
                                 ' From here to FixedQTY10, each flag stands for a fixed quantity
                                 ' of 1 to 10.
                                 QTY = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalboardcheckkeydeposit Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_2 Then
                                 QTY = 2
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalboardcheckkeycleandeposit Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_3 Then
                                 QTY = 3
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionaltermpayment Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_4 Then
                                 QTY = 4
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.TimePeriodSkiPricesAdditional Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_5 Then
                                 QTY = 5
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.FixedQTY6 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_6 Then
                                 QTY = 6
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.FixedQTY7 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_7 Then
                                 QTY = 7
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.FixedQTY8 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_8 Then
                                 QTY = 8
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.FixedQTY9 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_9 Then
                                 QTY = 9
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.FixedQTY10 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Default_10 Then
                                 QTY = 10
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.NightsInPeriod Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.nights Then
                                 If dtFrom.Value >= rs.Fields("fldfrom").Value And dtTill.Value <= DateAdd(DateInterval.Day, 1, rs.Fields("fldtill").Value) Then
                                     QTY = DateDiff(DateInterval.Day, dtFrom.Value.Date, dtTill.Value.Date)
                                 ElseIf dtFrom.Value >= rs.Fields("fldfrom").Value And dtTill.Value > DateAdd(DateInterval.Day, 1, rs.Fields("fldtill").Value) Then
@@ -307,39 +307,39 @@ Partial Public Class frmReservation
                                 ElseIf dtFrom.Value < rs.Fields("fldfrom").Value And dtTill.Value > DateAdd(DateInterval.Day, 1, rs.Fields("fldtill").Value) Then
                                     QTY = DateDiff(DateInterval.Day, rs.Fields("fldfrom").Value, DateAdd(DateInterval.Day, 1, rs.Fields("fldtill").Value))
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.NoCalculation OrElse rs.Fields("flddefault").Value = enDefaultValue.NoCalculationExtra Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.VoorkeursObject OrElse rs.Fields("flddefault").Value = enDefaultValue.Insurance Then
 
                             ElseIf rs.Fields("flddefault").Value = enDefaultValue.Animals Then
                                 QTY = nupAnimal.Value
 
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.AnimalsMinOne Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.AnimalsMinus1 Then
                                 ' One animal fewer than entered, but never below zero.
                                 QTY = nupAnimal.Value
                                 If QTY > 0 Then
                                     QTY -= 1
                                 End If
 
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Baggingdays Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ExtraNights3 Then
                                 ' Nights beyond a threshold, clamped at zero. With 10 nights, the
                                 ' -7 variant gives 3 and the -14 variant gives 0.
                                 QTY = intLoop - 3
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Baggingdaystwo Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ExtraNights4 Then
                                 QTY = intLoop - 4
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Baggingdaysthree Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ExtraNights5 Then
                                 QTY = intLoop - 5
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Baggingdaysfour Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ExtraNights7 Then
                                 QTY = intLoop - 7
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Baggingdaysfive Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ExtraNights10 Then
                                 QTY = intLoop - 10
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Baggingdayssix Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ExtraNights14 Then
                                 QTY = intLoop - 14
                                 If QTY < 0 Then QTY = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ObjectSize Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.DefaultObjectSize Then
                                 PSQL = ""
                                 For Each ResObject As clsLibrary.clReservationObjects In lstObjects.Items
                                     If PSQL.Length > 0 Then PSQL &= " or"
@@ -358,30 +358,30 @@ Partial Public Class frmReservation
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkiPricesAddionalCountToEuromps Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Week Then
                                 ' When the count is zero, Days is set to zero as well, so the line
                                 ' adds nothing.
                                 QTY = countweeks(tarifFrom, tarifTill)
                                 If QTY = 0 Then Days = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalhalf Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Midweek Then
                                 QTY = countmidweek(tarifFrom, tarifTill)
                                 If QTY = 0 Then Days = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.SkipricesadditionalListPremium Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Weekend Then
                                 QTY = countweekend(tarifFrom, tarifTill)
                                 If QTY = 0 Then Days = 0
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditional Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.RestDagen Then
                                 If Days > 0 Then QTY = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.WeekOrMore Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.kortingfixed7 Then
                                 ' Stays of seven nights or more get the line with quantity -1.
                                 ' Shorter stays keep quantity zero.
                                 If DateDiff(DateInterval.Day, dtFrom.Value, dtTill.Value) >= 7 Then QTY = -1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.MoreThanFiveDays Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Reservationcost5 Then
                                 If DateDiff(DateInterval.Day, dtFrom.Value, dtTill.Value) > 5 Then
                                     QTY = 1
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.CreatedBeforeArrival Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Reservationcost Then
                                 ' Gives 1 only when the reservation was created before the arrival
                                 ' date.
                                 If dtCreateDate >= dtFrom.Value Then
@@ -389,31 +389,31 @@ Partial Public Class frmReservation
                                 Else
                                     QTY = 1
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.MoreThanOneDay Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ReservationCost1 Then
                                 If DateDiff(DateInterval.Day, dtFrom.Value, dtTill.Value) > 1 Then
                                     QTY = 1
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.MoreThanTwoDays Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ReservationCost2 Then
                                 If DateDiff(DateInterval.Day, dtFrom.Value, dtTill.Value) > 2 Then
                                     QTY = 1
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.MoreThanThreeDays Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ReservationCost3 Then
                                 If DateDiff(DateInterval.Day, dtFrom.Value, dtTill.Value) > 3 Then
                                     QTY = 1
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.MoreThanFourDays Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ReservationCost4 Then
                                 If DateDiff(DateInterval.Day, dtFrom.Value, dtTill.Value) > 4 Then
                                     QTY = 1
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.CustomerValue Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.DammageInsurance Then
                                 ' The price is taken from the customer's record when one exists.
                                 ' Otherwise the tariff price is kept. Either way it is scaled by
                                 ' ST2(252), and the arrival year is shown on the line.
@@ -429,16 +429,16 @@ Partial Public Class frmReservation
                                 End If
                                 Price = Price * ST2(252)
                                 Extratext = " (" & dtFrom.Value.Year & ")"
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ObjectsPerWeek Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Object_7 Then
                                 ' mDays replaces Days just before the line is added. With 10
                                 ' nights this gives 1 whole week, and ObjectsPerRemainingDay gives
                                 ' the 3 left over.
                                 mDays = Days \ 7
                                 QTY = lstObjects.Items.Count
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.ObjectsPerRemainingDay Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Object_7x Then
                                 mDays = Days Mod 7
                                 QTY = lstObjects.Items.Count
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalcustomerfrom Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.earlybooking Then
                                 ' The base is this product's total plus the subtotals of the fld1n
                                 ' products collected so far in this loop. Products collected later
                                 ' are not included, so fldsort decides what is counted. fldprice
@@ -460,7 +460,7 @@ Partial Public Class frmReservation
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalcustomerto Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.earlybookingfixed Then
                                 Days = 1
                                 Dim EarlyBooking As Date = rs.Fields("fldearlybooking").Value
                                 If EarlyBooking.Year = dtCreateDate.Year And dtCreateDate <= EarlyBooking Then
@@ -468,47 +468,47 @@ Partial Public Class frmReservation
                                 Else
                                     QTY = 0
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.Keys Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enKeyQTY Then
                                 QTY = CM.get_qty_keys(mysqlCon, Customer1.CurrentCustomer)
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.KeysPositive Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enKeyQTYMinus1 Then
                                 QTY = CM.get_qty_keys(mysqlCon, Customer1.CurrentCustomer)
                                 If QTY < 0 Then QTY = 0
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.KeysFrom1 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enKey1 Then
                                 QTY = CM.get_qty_keys(mysqlCon, Customer1.CurrentCustomer)
                                 ' KeysFrom1 to KeysFrom4 give 1 when the customer holds at least
                                 ' that many keys, otherwise 0.
                                 QTY = IIf(QTY >= 1, 1, 0)
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.KeysFrom2 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enKey2 Then
                                 QTY = CM.get_qty_keys(mysqlCon, Customer1.CurrentCustomer)
                                 QTY = IIf(QTY >= 2, 1, 0)
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.KeysFrom3 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enKey3 Then
                                 QTY = CM.get_qty_keys(mysqlCon, Customer1.CurrentCustomer)
                                 QTY = IIf(QTY >= 3, 1, 0)
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.KeysFrom4 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enKey4 Then
                                 QTY = CM.get_qty_keys(mysqlCon, Customer1.CurrentCustomer)
                                 QTY = IIf(QTY >= 4, 1, 0)
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.KeysFrom5 Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enKey5 Then
                                 QTY = CM.get_qty_keys(mysqlCon, Customer1.CurrentCustomer)
                                 ' Counts only the keys above four: 7 keys give 3, and 4 keys give
                                 ' 0.
                                 QTY = IIf(QTY >= 5, QTY - 4, 0)
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.SingleDay Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.OneIncluded Then
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.StartedWeeks Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.enStartAt7 Then
                                 Dim TotalDays As Object = DateDiff(DateInterval.Day, dtFrom.Value, dtTill.Value)
                                 ' Counts started weeks, rounding up: 10 nights give 2, and 14
                                 ' nights give 2.
                                 QTY = TotalDays \ 7
                                 If TotalDays Mod 7 > 0 Then QTY += 1
                                 Days = 1
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.HostelChildrenRange Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.en60plus Then
                                 Dim rsChilderen As Recordset
                                 Dim Sqlscrt As String
 
@@ -537,7 +537,7 @@ Partial Public Class frmReservation
                                 Catch ex As Exception
                                     mysql.Errorhandler(ex.Message, ex.ToString, False, Sqlscrt, 0, False, False)
                                 End Try
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.CustomerLastYear Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.encusRecur1 Then
 
                                 Dim dtJaartal As Date = dtFrom.Value
 
@@ -569,7 +569,7 @@ Partial Public Class frmReservation
                                         mysql.Errorhandler(ex.Message, ex.ToString, False, sqlHistory, 0, False, False)
                                     End Try
                                 End If
-                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.CustomerLastTwoYears Then
+                            ElseIf rs.Fields("flddefault").Value = enDefaultValue.encusRecur2 Then
                                 Dim dtJaartal As Date = dtFrom.Value
 
                                 If Customer1.CurrentCustomer > 0 Then
@@ -633,7 +633,7 @@ Partial Public Class frmReservation
                             For Each lproduct As cProduct In Products
                                 If lproduct.getProductid = rs.Fields("fldproductid").Value Then
                                     Found = True
-                                    If rs.Fields("flddefault").Value = enDefaultValue.Skipricesadditionalcustomerfrom Then lproduct.Changeprice(Price)
+                                    If rs.Fields("flddefault").Value = enDefaultValue.earlybooking Then lproduct.Changeprice(Price)
                                     Exit For
                                 End If
                             Next

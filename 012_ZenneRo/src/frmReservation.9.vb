@@ -409,16 +409,16 @@ Partial Public Class frmReservation
                     ' When ST1(259) is set, printing moves Confirmed, Obsolete or Created to
                     ' Published, and Occupied to CheckedOut. Other statuses are left unchanged.
                     Select Case CType(CType(Me.cbReservationStatus_1.selectedItem, clsLibrary.lstItem).GetID, clGlobal.ResStatus)
-                        Case clGlobal.ResStatus.Confirmed, clGlobal.ResStatus.Obsolete, clGlobal.ResStatus.Created
+                        Case clGlobal.ResStatus.Definitief, clGlobal.ResStatus.voorbehoud, clGlobal.ResStatus.Voorlopig
                             Dim i As Integer = 0
                             For i = 0 To Me.cbReservationStatus_1.Items.Count - 1
-                                If DirectCast(Me.cbReservationStatus_1.Items(i), clsLibrary.lstItem).GetID = clGlobal.ResStatus.Published Then Exit For
+                                If DirectCast(Me.cbReservationStatus_1.Items(i), clsLibrary.lstItem).GetID = clGlobal.ResStatus.Definitief Then Exit For
                             Next
                             cbReservationStatus_1.SelectedIndex = i
-                        Case clGlobal.ResStatus.Occupied
+                        Case clGlobal.ResStatus.Aangekomen
                             Dim i As Integer = 0
                             For i = 0 To Me.cbReservationStatus_1.Items.Count - 1
-                                If DirectCast(Me.cbReservationStatus_1.Items(i), clsLibrary.lstItem).GetID = clGlobal.ResStatus.CheckedOut Then Exit For
+                                If DirectCast(Me.cbReservationStatus_1.Items(i), clsLibrary.lstItem).GetID = clGlobal.ResStatus.Afgewerkt Then Exit For
                             Next
                             cbReservationStatus_1.SelectedIndex = i
                     End Select

@@ -150,7 +150,7 @@ Partial Public Class frmReservation
             strSearchCode = strSearchCode.Substring(0, 20)
 
             'load badges from server
-            Dim myprocess As Process = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "r" & strSearchCode)
+            Dim myprocess As Process = Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "rallalor.exe"), "r" & strSearchCode)
             ' WaitForExit waits at most 5 seconds and the code carries on even if the process is
             ' still running, so one key can take up to 15 seconds.
             myprocess.WaitForExit(5000)
@@ -164,7 +164,7 @@ Partial Public Class frmReservation
             bp.ToFile()
 
             'send file to server
-            myprocess = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "w" & strSearchCode)
+            myprocess = Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "rallalor.exe"), "w" & strSearchCode)
             myprocess.WaitForExit(5000)
 
             strsql = "delete from tblkeys where fldcustomerid = " & rs.Fields("fldcustomerid").Value & " and fldcustomerindex = " & rs.Fields("fldcustomerindex").Value & " and fldkey = '" & lCardSql & "';"
@@ -172,7 +172,7 @@ Partial Public Class frmReservation
             mysql.addErrTransaction(dbconn, "DELETE KEY => frmreleasecards.txtcard.savekeys", strsql)
 
             'Delete file from harddisk
-            myprocess = Process.Start(My.Application.Info.DirectoryPath & "\rallalor.exe", "d" & strSearchCode)
+            myprocess = Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "rallalor.exe"), "d" & strSearchCode)
             myprocess.WaitForExit(5000)
             rs.MoveNext()
             Application.DoEvents()

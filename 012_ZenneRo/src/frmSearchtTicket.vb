@@ -172,7 +172,7 @@ Public Class frmSearchtTicket
             Dim dbconn As ADODB.Connection
 
             ' A value of 0 or less drops the customer filter and clears its text.
-            cCustomerid = clcommon.GetCustomerID(enCustomerType.All, "")
+            cCustomerid = clcommon.GetCustomerID(enCustomerType.Common, "")
             If cCustomerid > 0 Then
                 dbconn = mysql.open("", "", "", "", True)
                 txtcustomer.Text = clcommon.GetCustomerName(dbconn, cCustomerid)
@@ -197,7 +197,7 @@ Public Class frmSearchtTicket
         Try
             dbconn = mysql.open("", "", "", "", True)
             ' The current customer filter is passed on, and it is 0 when none is set.
-            cReservationid = procedures.SelectReservation(cCustomerid, 0, ResStatus.AllButCancelled, True)
+            cReservationid = procedures.SelectReservation(cCustomerid, 0, ResStatus.Onbepaald, True)
             ' The search reruns even when no reservation was chosen, so the cleared filter takes
             ' effect at once.
             If cReservationid <> 0 Then

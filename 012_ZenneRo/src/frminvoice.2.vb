@@ -59,7 +59,7 @@ Partial Public Class frmInvoice
                 chkContractant.Text = clGlobal._TL(3211)
             End If
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
         End Try
     End Sub
 #End Region
@@ -78,7 +78,7 @@ Partial Public Class frmInvoice
                 Else
                     If e.Col = 2 Then
                         'enter product article detail product lookup
-                        Dim dbconn As ADODB.Connection = open("", "", "", "", True)
+                        Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
                         ' ExistProduct catches its own exceptions, so the connection is still
                         ' closed when the lookup fails.
                         ExistProduct(dbconn, DirectCast(sender, C1.Win.C1FlexGrid.C1FlexGrid).GetData(e.Row, e.Col), e.Row)
@@ -117,8 +117,8 @@ Partial Public Class frmInvoice
                                     ' equals the unit price in column 6.
                                     vsdetail.SetData(e.Row, 4, "1")
                                     vsdetail.SetData(e.Row, 5, "1")
-                                    vsdetail.SetData(e.Row, 6, ViewPrice(prod.GetDefaultPrice, prod.getTVA))
-                                    vsdetail.SetData(e.Row, 7, ViewPrice(prod.GetDefaultPrice, prod.getTVA))
+                                    vsdetail.SetData(e.Row, 6, CM.ViewPrice(prod.GetDefaultPrice, prod.getTVA))
+                                    vsdetail.SetData(e.Row, 7, CM.ViewPrice(prod.GetDefaultPrice, prod.getTVA))
                                     If chkContractant.Checked = False Then
 
                                         vsdetail.SetData(e.Row, 8, TVA(CInt(prod.getTVA)))
@@ -140,7 +140,7 @@ Partial Public Class frmInvoice
                 blnchanged = True
             End If
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
@@ -157,7 +157,7 @@ Partial Public Class frmInvoice
             If blnloading Then Exit Sub
             resizeDetail()
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class frmInvoice
             vsdetail.Cols(7).Width = total * 10 / 100
             vsdetail.Cols(8).Width = total * 5 / 100
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
@@ -219,7 +219,7 @@ Partial Public Class frmInvoice
                 End With
             End If
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
@@ -241,24 +241,24 @@ Partial Public Class frmInvoice
                 ' VAT. The other total is derived from the summed bucket of each rate, not from
                 ' each line separately.
                 If ST1(4) Then
-                    tvaexcl(getTVAID(tvanr)) += price
+                    tvaexcl(CM.getTVAID(tvanr)) += price
                 Else
-                    tvaincl(getTVAID(tvanr)) += price
+                    tvaincl(CM.getTVAID(tvanr)) += price
                 End If
             Next
             For tvaIndex As Integer = 1 To 5
                 If ST1(4) Then
-                    tvaincl(tvaIndex) = CalcInclTVA(tvaexcl(tvaIndex), TVA(tvaIndex))
+                    tvaincl(tvaIndex) = CM.CalcInclTVA(tvaexcl(tvaIndex), TVA(tvaIndex))
                 Else
-                    tvaexcl(tvaIndex) = CalcExclTVA(tvaincl(tvaIndex), TVA(tvaIndex))
+                    tvaexcl(tvaIndex) = CM.CalcExclTVA(tvaincl(tvaIndex), TVA(tvaIndex))
                 End If
             Next
 
 
-            lbltotalincl.Text = GetCurformat(tvaincl(1) + tvaincl(2) + tvaincl(3) + tvaincl(4) + tvaincl(5), "", "")
-            lbltotalexcl.Text = GetCurformat(tvaexcl(1) + tvaexcl(2) + tvaexcl(3) + tvaexcl(4) + tvaexcl(5), "", "")
+            lbltotalincl.Text = CM.GetCurformat(tvaincl(1) + tvaincl(2) + tvaincl(3) + tvaincl(4) + tvaincl(5), "", "")
+            lbltotalexcl.Text = CM.GetCurformat(tvaexcl(1) + tvaexcl(2) + tvaexcl(3) + tvaexcl(4) + tvaexcl(5), "", "")
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
@@ -267,7 +267,7 @@ Partial Public Class frmInvoice
     Private Sub frmInvoice_ClientSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ClientSizeChanged
         ' The form's toolbar is merged according to the current window state each time the client
         ' size changes.
-        MergeToolbar(Me.WindowState, Me.ToolStrip1)
+        CM.MergeToolbar(Me.WindowState, Me.ToolStrip1)
     End Sub
 
     Private Sub frmInvoice_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -296,14 +296,14 @@ Partial Public Class frmInvoice
                 .Cols(8).ComboList = ST2(45) & "|" & ST2(46) & "|" & ST2(47) & "|" & ST2(48) & "|" & ST2(49)
                 ' The nights column and ToolStripButton1 are shown or hidden by the same setting.
                 .Cols("nights").Visible = ST1(2)
-                Dim dbconn As ADODB.Connection = open("", "", "", "", True)
+                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
                 LoadProducts(dbconn)
                 mysql.Close(dbconn)
             End With
             resizeDetail()
             ToolStripButton1.Visible = ST1(2)
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
         ' This is outside the Try, so resizing is enabled even if loading failed.
         blnloading = False
@@ -321,11 +321,11 @@ Partial Public Class frmInvoice
                         DirectCast(sender, C1.Win.C1FlexGrid.C1FlexGrid).AllowEditing = False
                     End If
                 Catch ex As Exception
-                    Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+                    mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
                 End Try
             End If
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
@@ -341,7 +341,7 @@ Partial Public Class frmInvoice
                 End If
             End If
         Catch ex As Exception
-            Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 End Class

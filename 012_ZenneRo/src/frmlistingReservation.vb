@@ -263,25 +263,25 @@ Public Class frmlistingReservation
                 ' A type not listed here writes nothing to the cell. The same applies to unlisted
                 ' statuses and languages below.
                 Select Case rs.Fields.Item("fldtype").Value
-                    Case ReservationType.Year : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1507), "Jaarcontract")
-                    Case ReservationType.Season : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1508), "Seizoenscontract")
-                    Case ReservationType.Period : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1509), "Periode contract")
-                    Case ReservationType.day : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1510), "Dag berekening")
-                    Case ReservationType.MidWeekend : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1511), "MidWeekend")
-                    Case ReservationType.tourop : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1512), "Touroperator")
-                    Case ReservationType.Visitors : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1513), "Bezoeker")
+                    Case ReservationType.Type_Year : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1507), "Jaarcontract")
+                    Case ReservationType.Type_SeaSon : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1508), "Seizoenscontract")
+                    Case ReservationType.Type_Period : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1509), "Periode contract")
+                    Case ReservationType.Type_Day : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1510), "Dag berekening")
+                    Case ReservationType.Type_MidWeekEnd : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1511), "MidWeekend")
+                    Case ReservationType.Touroperator : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1512), "Touroperator")
+                    Case ReservationType.Visitor : vs.Item(i, "reservationtype") = IIf(_ML, _TL(1513), "Bezoeker")
                 End Select
 
                 Select Case rs.Fields.Item("fldstatus").Value
-                    Case ResStatus.NewfromWebsite : vs.Item(i, "status") = ("Nieuw van website")
+                    Case ResStatus.webpending : vs.Item(i, "status") = ("Nieuw van website")
                     Case ResStatus.Voorbehoud : vs.Item(i, "status") = ("Voorbehoud")
-                    Case ResStatus.option : vs.Item(i, "status") = IIf(_ML, _TL(1514), "Optie")
-                    Case ResStatus.Preliminary : vs.Item(i, "status") = IIf(_ML, _TL(1515), "Voorlopig")
-                    Case ResStatus.definitive : vs.Item(i, "status") = IIf(_ML, _TL(1516), "Definitief")
-                    Case ResStatus.Arrived : vs.Item(i, "status") = IIf(_ML, _TL(1517), "Aangekomen")
-                    Case ResStatus.Paid : vs.Item(i, "status") = IIf(_ML, _TL(1518), "Betaald")
-                    Case ResStatus.arranddpayed : vs.Item(i, "status") = IIf(_ML, _TL(1519), "Aangekomen en betaald")
-                    Case ResStatus.Done : vs.Item(i, "status") = IIf(_ML, _TL(1520), "Afgewerkt")
+                    Case ResStatus.Prospect : vs.Item(i, "status") = IIf(_ML, _TL(1514), "Optie")
+                    Case ResStatus.Voorlopig : vs.Item(i, "status") = IIf(_ML, _TL(1515), "Voorlopig")
+                    Case ResStatus.Definitief : vs.Item(i, "status") = IIf(_ML, _TL(1516), "Definitief")
+                    Case ResStatus.Aangekomen : vs.Item(i, "status") = IIf(_ML, _TL(1517), "Aangekomen")
+                    Case ResStatus.Betaald : vs.Item(i, "status") = IIf(_ML, _TL(1518), "Betaald")
+                    Case ResStatus.Aangekomenbetaald : vs.Item(i, "status") = IIf(_ML, _TL(1519), "Aangekomen en betaald")
+                    Case ResStatus.Afgewerkt : vs.Item(i, "status") = IIf(_ML, _TL(1520), "Afgewerkt")
                 End Select
                 vs.Item(i, "tariff") = rs.Fields.Item("fldtariff").Value
                 vs.Item(i, "adults") = rs.Fields.Item("fldadults").Value
@@ -359,7 +359,7 @@ Public Class frmlistingReservation
                 End Try
                 Select Case rs.Fields.Item("fldlanguage").Value
                     ' An unknown language is shown as Dutch.
-                    Case Languages.Dutch, Languages.UNKNOWN : vs.Item(i, "language") = "Nederlands"
+                    Case Languages.Dutch, Languages.Undefined : vs.Item(i, "language") = "Nederlands"
                     Case Languages.French : vs.Item(i, "language") = "Frans"
                     Case Languages.English : vs.Item(i, "language") = "Engels"
                     Case Languages.German : vs.Item(i, "language") = "Duits"
@@ -434,7 +434,7 @@ Public Class frmlistingReservation
         Dim fSel As New frmSearchReservation
         fSel.vsRes.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox
         Dim dbconn As Connection = mysql.open("", "", "", "", True)
-        fSel.Init(dbconn, 0, 0, ResStatus.all)
+        fSel.Init(dbconn, 0, 0, ResStatus.Onbepaald)
         If fSel.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Reservations being Nothing means the dialog returned OK without a selection.
             If Not IsNothing(fSel.Reservations) Then

@@ -21,7 +21,7 @@ Public Class frmvoorschotten
         Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
         Try
 
-            productid = cm.SelectProduct(cn, txtProduct.Text, clGlobal.enTypeProduct.ALL_PRODUCTS, False)
+            productid = cm.SelectProduct(cn, txtProduct.Text, clGlobal.enTypeProduct.ALL, False)
 
         Catch ex As Exception
         Finally
@@ -49,14 +49,14 @@ Public Class frmvoorschotten
             Dim year As Integer = CInt(cbYear.Text)
             ' Only reservations with a customer are processed; the customer is needed to find last
             ' year's contract.
-            strSQL = "SELECT fldreservationid,fldcustomer from tblreservation where flddeleted = 0 and fldcustomer <> 0 and fldtype = " & clGlobal.ReservationType.RESERVATION & " and fldyear = " & year & ";"
+            strSQL = "SELECT fldreservationid,fldcustomer from tblreservation where flddeleted = 0 and fldcustomer <> 0 and fldtype = " & clGlobal.ReservationType.Type_Year & " and fldyear = " & year & ";"
             Dim rs As New ADODB.Recordset
             rs.Open(strSQL, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
             Do Until rs.EOF
                 Dim reservationid As Long = rs.Fields("fldreservationid").Value
                 ' Only the previous-year contract with the highest fldresnr is used, even if a
                 ' customer has several.
-                strSQL = "select fldreservationid from tblreservation where flddeleted = 0 and fldcustomer = " & rs.Fields("fldcustomer").Value & " and fldyear = " & year - 1 & " and fldtype = " & clGlobal.ReservationType.RESERVATION & " order by fldresnr desc limit 1;"
+                strSQL = "select fldreservationid from tblreservation where flddeleted = 0 and fldcustomer = " & rs.Fields("fldcustomer").Value & " and fldyear = " & year - 1 & " and fldtype = " & clGlobal.ReservationType.Type_Year & " order by fldresnr desc limit 1;"
                 Dim rs1 As New ADODB.Recordset
                 rs1.Open(strSQL, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
                 If Not rs1.EOF Then

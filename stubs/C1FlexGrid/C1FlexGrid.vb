@@ -416,6 +416,10 @@ Namespace C1.Win.C1FlexGrid
             Clear(flags, 0, 0, _rows.Count - 1, _cols.Count - 1)
         End Sub
 
+        Public Sub Clear(flags As ClearFlags, row As Integer, col As Integer)
+            Clear(flags, row, col, row, col)
+        End Sub
+
         Public Sub Clear(flags As ClearFlags, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer)
             For r = Math.Max(row1, 0) To Math.Min(row2, _rows.Count - 1)
                 Dim rw = _rows(r)

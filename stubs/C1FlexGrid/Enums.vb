@@ -177,6 +177,7 @@ Namespace C1.Win.C1FlexGrid
     Namespace Util.BaseControls
         Public Enum BorderStyleEnum
             None = 0
+            FixedSingle = 1
             Fixed3D = 2
         End Enum
     End Namespace

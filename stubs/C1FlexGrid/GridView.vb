@@ -540,6 +540,26 @@ Namespace C1.Win.C1FlexGrid
             Return bmp
         End Function
 
+        ''' <summary>A picture of the cells from (row1, col1) to (row2, col2), with the fixed rows above
+        ''' row1; the metafile type is not used.</summary>
+        Public Function CreateImage(row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer, emfType As Drawing.Imaging.EmfType) As Image
+            Dim x = 0, w = 0, h = 0
+            For c = 0 To Math.Min(col2, _cols.Count - 1)
+                If Not _cols(c).Visible Then Continue For
+                If c < col1 Then x += _cols(c).WidthDisplay Else w += _cols(c).WidthDisplay
+            Next
+            For r = 0 To Math.Min(row2, _rows.Count - 1)
+                If _rows(r).Visible AndAlso (r >= row1 OrElse r < _rows.Fixed) Then h += RowHeight(r)
+            Next
+            Dim bmp As New Bitmap(Math.Max(w, 1), Math.Max(h, 1))
+            Using g = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                g.TranslateTransform(-x, 0)
+                RenderAll(g, row1, Math.Min(row2, _rows.Count - 1), Nothing)
+            End Using
+            Return bmp
+        End Function
+
         ''' <summary>Draws rows r1 to r2 (after the fixed rows) from the top-left of g, each column
         ''' at its own width (or the widths given); returns the height used.</summary>
         Friend Function RenderAll(g As Graphics, r1 As Integer, r2 As Integer, widths As Dictionary(Of Integer, Integer)) As Integer
