@@ -26,4 +26,9 @@ dotnet build "$ROOT/stubs/AxisCamera/AxisCamera.vbproj" -v q -nologo >/dev/null
 start axiscamera 27040 dotnet "$ROOT/stubs/AxisCamera/bin/Debug/AxisCamera.dll" axis axispass 27040,27041
 dotnet build "$ROOT/stubs/CompuBonus/CompuBonus.vbproj" -v q -nologo >/dev/null
 start compubonus 27020 dotnet "$ROOT/stubs/CompuBonus/bin/Debug/CompuBonus.dll" 27020 velsarix velsarix
+mkdir -p /var/lib/phonesystem/cdr /var/lib/webmodule
+dotnet build "$ROOT/stubs/PhoneSystem/PhoneSystem.vbproj" -v q -nologo >/dev/null
+start phonesystem 27060 dotnet "$ROOT/stubs/PhoneSystem/bin/Debug/PhoneSystem.dll" 27060
+dotnet build "$ROOT/stubs/WebModule/WebModule.vbproj" -v q -nologo >/dev/null
+start webmodule 27061 dotnet "$ROOT/stubs/WebModule/bin/Debug/WebModule.dll" 27061 /var/lib/webmodule
 echo "stand-ins ready"

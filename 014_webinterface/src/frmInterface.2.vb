@@ -21,7 +21,7 @@ Partial Public Class frmInterface
         Try
             ' An optional command-line argument names a setup file to use instead of
             ' webinterface.pdn. It is read relative to the program folder.
-            Dim cmd As String = Command()
+            Dim cmd As String = Interaction.Command()
 
             ProgressBarRequest.Maximum = ReqCheck
             lblVersion.Text = "Version : " & ProgramVersion
@@ -31,9 +31,9 @@ Partial Public Class frmInterface
             Dim File As String = My.Application.Info.DirectoryPath
             If cmd.Length = 0 Then
 
-                File = File + "\webinterface.pdn"
+                File = IO.Path.Combine(File, "webinterface.pdn")
             Else
-                File = File + "\" + cmd
+                File = IO.Path.Combine(File, cmd)
             End If
             Me.Text = Me.Text + File
             If My.Computer.FileSystem.FileExists(File) Then
@@ -88,11 +88,11 @@ Partial Public Class frmInterface
                 ' The timer starts only after the settings are loaded and the startup row is
                 ' written. If startup fails before this point, no work is ever scheduled.
                 tmrClock.Enabled = True
-                ModuleDir = GlobalDir + "\webmodule"
+                ModuleDir = IO.Path.Combine(GlobalDir, "webmodule")
                 Dim blnCheckdir As Boolean = True
 
                 ' Only the presence of virtual.txt matters here; its contents are never read.
-                If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath + "\virtual.txt") Then
+                If My.Computer.FileSystem.FileExists(IO.Path.Combine(My.Application.Info.DirectoryPath, "virtual.txt")) Then
                     VIRTUAL = True
                     lblconnection.Text = lblconnection.Text + ";VIRTUAL"
                 End If

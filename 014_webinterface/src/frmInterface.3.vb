@@ -14,9 +14,9 @@ Partial Public Class frmInterface
         Try
         Dim url As String = ""
         If clGlobal.ST2(228) = 0 Then '* IXBOX
-            url = "http://www.vendor.example/presys/getrequests.php?id=" & clGlobal.ST3(108)
+            url = My.Settings.webmodule & "/presys/getrequests.php?id=" & clGlobal.ST3(108)
         ElseIf clGlobal.ST2(228) = 1 Then '* Weboffice
-            url = "http://www.vendor.example/module/getrequestsv2.php?id=" & clGlobal.ST3(108)
+            url = My.Settings.webmodule & "/module/getrequestsv2.php?id=" & clGlobal.ST3(108)
         End If
         Dim weblib As New JalveRix.clWeb
 
@@ -128,9 +128,9 @@ Partial Public Class frmInterface
                         Case "LANGUAGE"
                             Select Case keyline(1)
                                 Case "NL"
-                                    lang = clGlobal.Languages.Nederlands
+                                    lang = clGlobal.Languages.Dutch
                                 Case "FR"
-                                    lang = clGlobal.Languages.Frans
+                                    lang = clGlobal.Languages.French
                                 Case "EN", "DE", "DA"
                                     '* not used yet
                             End Select
@@ -227,23 +227,23 @@ Partial Public Class frmInterface
                                     Case "NL", "nl"
                                         customer(0) = "0"
                                         h &= "LANGUAGE = NL<br>"
-                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.Nederlands)
+                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.Dutch)
                                     Case "FR", "fr"
                                         customer(0) = "1"
                                         h &= "LANGUAGE = FR<br>"
-                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.Frans)
+                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.French)
                                     Case "EN", "en"
                                         customer(0) = "2"
                                         h &= "LANGUAGE = EN<br>"
-                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.Engels)
+                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.English)
                                     Case "DE", "de"
                                         customer(0) = "3"
                                         h &= "LANGUAGE = DE<br>"
-                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.Duits)
+                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.German)
                                     Case "DK", "DA", "dk", "da"
                                         customer(0) = "4"
                                         h &= "LANGUAGE = DK<br>"
-                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.Engels)
+                                        If clGlobal.ST1(227) Then customer(16) = cm.getDefaultTitle(clGlobal.Languages.English)
                                     Case Else
                                         customer(0) = "0"
 

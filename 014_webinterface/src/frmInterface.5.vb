@@ -358,15 +358,15 @@ Partial Public Class frmInterface
                             ' Each product yields five language rows in one statement.
                             outputstring &= " replace into tblproducts (fldclientid,fldproductid,fldlg,flddescription)values"
                             Dim info As String = rs8("flddescnl").Value
-                            outputstring &= "(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.nl & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
+                            outputstring &= "(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.Dutch & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
                             info = rs8("flddescfr").Value
-                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.fr & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
+                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.French & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
                             info = rs8("flddescen").Value
-                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.en & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
+                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.English & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
                             info = rs8("flddescen").Value
-                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.ud & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
+                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.Undefined & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "')"
                             info = rs8("flddescdu").Value
-                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.du & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "');"
+                            outputstring &= ",(" & WebClientID & "," & rs8.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.German & ",'" & info.Replace("\", "\\").Replace("'", "\'") & "');"
 
                             rs8.MoveNext()
                         End While

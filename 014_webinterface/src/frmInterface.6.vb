@@ -83,6 +83,19 @@ Partial Public Class frmInterface
                     If (success <> True) Then
                         Exit Function
                     End If
+                    SendQueuedMail(mailman, foundFile)
+                Next
+            End If
+        Catch ex As Exception
+            ' Any exception ends the loop. Files not reached yet remain queued for a later call.
+            mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
+        End Try
+    End Function
+
+    ' One queued file sent by an unlocked mailman: the part of SendMessages behind its unlock.
+    Sub SendQueuedMail(ByVal mailman As Chilkat.MailMan, ByVal foundFile As String)
+                    Dim success As Boolean
+                    Dim email As Chilkat.Email
 
                     ' Set the SMTP server.
                     mailman.SmtpHost = ST3(104)
@@ -189,13 +202,7 @@ Partial Public Class frmInterface
                     ' attempted once per call.
                     My.Computer.FileSystem.DeleteFile(foundFile)
                     mailman.Dispose()
-                Next
-            End If
-        Catch ex As Exception
-            ' Any exception ends the loop. Files not reached yet remain queued for a later call.
-            mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
-        End Try
-    End Function
+    End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim FromAddress As System.Net.Mail.MailAddress
         Dim ToAddress As System.Net.Mail.MailAddress

@@ -2,7 +2,6 @@
 Partial Public Class frmInterface
     Inherits System.Windows.Forms.Form
 
-    Private Const ReqCheck As Int32 = 120
 
 
     Private mysql As New JalveRix.clMySQL

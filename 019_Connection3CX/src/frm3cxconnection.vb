@@ -128,9 +128,9 @@ Public Class frm3cxconnection
             UID = "<db-user>"
             Dim filen As String = My.Application.Info.DirectoryPath
             If lpar.Length = 0 Then
-                filen += "\3cx.pdn"
+                filen = IO.Path.Combine(filen, "3cx.pdn")
             Else
-                filen += "\" & lpar
+                filen = IO.Path.Combine(filen, lpar)
             End If
             If My.Computer.FileSystem.FileExists(filen) Then
                 Dim content As String = My.Computer.FileSystem.ReadAllText(filen)
