@@ -20,6 +20,8 @@ start() { # name port command...
 }
 dotnet build "$ROOT/stubs/SmtpSink/SmtpSink.vbproj" -v q -nologo >/dev/null
 start smtpsink 2525 dotnet "$ROOT/stubs/SmtpSink/bin/Debug/SmtpSink.dll" 2525 /var/lib/smtpsink refused.example
+# 011 sends on the standard port.
+start smtpsink25 25 dotnet "$ROOT/stubs/SmtpSink/bin/Debug/SmtpSink.dll" 25 /var/lib/smtpsink refused.example
 dotnet build "$ROOT/stubs/EmployeeService/EmployeeService.vbproj" -v q -nologo >/dev/null
 start employeeservice 27030 dotnet "$ROOT/stubs/EmployeeService/bin/Debug/EmployeeService.dll" 27030
 dotnet build "$ROOT/stubs/AxisCamera/AxisCamera.vbproj" -v q -nologo >/dev/null

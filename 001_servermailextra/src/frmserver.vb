@@ -9,17 +9,17 @@ Public Class frmserver
     ''' mailbox and maildirectory must name the same folder: checkbookdirectdb writes there and
     ''' SendMessages reads from it. Top-level-only search keeps the log subfolder out of the scan.
     ''' </summary>
-    Dim mailbox As String = "C:\presysfolder\outbox"
+    Dim mailbox As String = IO.Path.Combine(JalveRix.clGlobal.PRESYSFOLDER, "outbox")
     Dim SMTP As String = "uit.telenet.be"
     Dim SMTPUID As String = ""
     Dim SMTPPWD As String = ""
-    Dim logdir As String = "c:\presysfolder\outbox\log"
+    Dim logdir As String = IO.Path.Combine(mailbox, "log")
     Dim SMTPPort As String = "21"
     Dim SMTPSSL As String = "0"
     Dim SMTPTLS As String = "0"
     Dim dbbookdirect As List(Of JalveRix.clsLibrary.cldb) = New List(Of JalveRix.clsLibrary.cldb)
     Dim mysql As JalveRix.clMySQL = New JalveRix.clMySQL
-    Dim maildirectory As String = "c:\presysfolder\outbox"
+    Dim maildirectory As String = mailbox
     Dim CM As JalveRix.clCommon = New JalveRix.clCommon
     Private Sub frmserver_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         WriteLog(Now & " : shutdown")
@@ -92,7 +92,7 @@ Public Class frmserver
     Private Sub WriteLog(log As String)
         ' One log file per calendar day, named yyyyMMdd.log, opened in append mode and closed
         ' after every line.
-        Dim strfilename As String = logdir & "\" & Format(Now, "yyyyMMdd") & ".log"
+        Dim strfilename As String = IO.Path.Combine(logdir, Format(Now, "yyyyMMdd") & ".log")
         Dim mySW As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strfilename, True)
         mySW.WriteLine(log)
         mySW.Close()
@@ -137,7 +137,7 @@ Public Class frmserver
                 intPosition = 107
                 Dim path As String = System.IO.Path.GetDirectoryName(strmailfile)
                 intPosition = 108
-                Dim strdocument As String = path & "\" & mailfile & ".txt"
+                Dim strdocument As String = System.IO.Path.Combine(path, mailfile & ".txt")
 
                 intPosition = 109
                 Dim extra As String = System.IO.File.ReadAllText(strdocument)
@@ -418,7 +418,7 @@ Public Class frmserver
 
         addmessage("opladen van de bookdirect accounts.")
         'openen tabel accounts
-        Dim dbconn As ADODB.Connection = mysql.open("bookdirect.example", "accounts", "accountsuser", "ENCRYPTED_PASSWORD_PLACEHOLDER", False)
+        Dim dbconn As ADODB.Connection = mysql.open(My.Settings.accountshost, "accounts", My.Settings.accountsuser, My.Settings.accountspassword, False)
         Dim rs As New ADODB.Recordset
         rs.Open("select fldhost,flddatabase,fldusername,fldpassword from tblaccounts where fldbookdirect= 1;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         Do Until rs.EOF
@@ -536,7 +536,7 @@ Public Class frmserver
                         addmessage("Maildocument : " & tmpname)
                         If editor.Maildocument(dbconn, doc, Me.maildirectory, rs.Fields("fldcustomerid").Value, 0, 0, "", "", rs.Fields("email").Value, True, tmpname, myeditor.textControl1, False, "") Then
                             addmessage("Aanmaken mailcommando.")
-                            Dim strdocument As String = maildirectory & "\" & System.IO.Path.GetFileNameWithoutExtension(tmpname) & ".txt"
+                            Dim strdocument As String = System.IO.Path.Combine(maildirectory, System.IO.Path.GetFileNameWithoutExtension(tmpname) & ".txt")
                             System.IO.File.WriteAllText(strdocument, db.getHost & ";" & db.getDatabase & ";" & db.getUsername & ";" & db.getPassword)
                             myeditor.blnDirty = False
                             myeditor.Close()
@@ -677,7 +677,7 @@ GOTOBOOKED:
                         If tmpdoc <> "" Then
                             Dim tmpname As String = Format(Now(), "yyyyMMddhhmmssffff") & ".eml"
                             If editor.Maildocument(dbconn, document, Me.maildirectory, rs.Fields("customerid").Value, rs.Fields("fldreservationid").Value, rs.Fields("invoiceid").Value, "", "", rs.Fields("email").Value, True, tmpname, myeditor.textControl1, False, "") Then
-                                Dim strdocument As String = maildirectory & "\" & System.IO.Path.GetFileNameWithoutExtension(tmpname) & ".txt"
+                                Dim strdocument As String = System.IO.Path.Combine(maildirectory, System.IO.Path.GetFileNameWithoutExtension(tmpname) & ".txt")
                                 System.IO.File.WriteAllText(strdocument, db.getHost & ";" & db.getDatabase & ";" & db.getUsername & ";" & db.getPassword)
                                 ' A status below 10 here means the document went out without a
                                 ' completed online payment, so a warning is written as well.
@@ -740,8 +740,8 @@ GOTOBOOKED:
         addmessage("opladen document : " & document)
         Dim doc As String = ""
         Try
-            If My.Computer.FileSystem.DirectoryExists(JalveRix.clGlobal.GlobalDir & "\defaultdocuments") = False Then
-                My.Computer.FileSystem.CreateDirectory(JalveRix.clGlobal.GlobalDir & "\defaultdocuments")
+            If My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "defaultdocuments")) = False Then
+                My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "defaultdocuments"))
             End If
             doc = local.DefaultDocument(document, 10000)
             If My.Computer.FileSystem.FileExists(doc) = False Then

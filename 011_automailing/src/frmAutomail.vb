@@ -18,13 +18,13 @@ Public Class frmAutomail
             UID = "dbuser"
             Dim settingdir As String = My.Application.Info.DirectoryPath
             If cm.Length = 0 Then
-                settingdir &= "\automail.pdn"
+                settingdir = IO.Path.Combine(settingdir, "automail.pdn")
             Else
                 ' The command line takes the form "file;flag". The file name is relative to the
                 ' application folder. A flag of "1" sets IsServer; if the flag is missing, the
                 ' index error is swallowed and IsServer stays False.
                 Dim temp() As String = Split(cm, ";")
-                settingdir &= "\" & temp(0)
+                settingdir = IO.Path.Combine(settingdir, temp(0))
                 Try
                     If temp(1) = "1" Then
                         IsServer = True
@@ -63,7 +63,7 @@ Public Class frmAutomail
                 Me.Text = "AUTOMAIL" & ST3(3)
                 ' tblerrors also serves as the progress log, so this row marks a normal startup.
                 Dbconn.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','Startup','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
-                moduledir = GlobalDir & "\automail"
+                moduledir = IO.Path.Combine(GlobalDir, "automail")
                 If My.Computer.FileSystem.DirectoryExists(moduledir) = False Then My.Computer.FileSystem.CreateDirectory(moduledir)
                 Mainform = Me
                 txtStatus.AppendText("Module start ok " & vbCrLf)
@@ -106,7 +106,7 @@ Public Class frmAutomail
                             docid = ST2(211)
                         Case Languages.French
                             docid = ST2(212)
-                        Case Languages.English, Languages.Unknown, Languages.Other
+                        Case Languages.English, Languages.Undefined
                             docid = ST2(213)
                         Case Languages.German
                             docid = ST2(214)
@@ -114,7 +114,7 @@ Public Class frmAutomail
                     If docid > 0 Then
                         ' The final argument is the outbox folder when IsServer is set, and an
                         ' empty string otherwise.
-                        If Not editor.Maildocument(dbconn, docid, moduledir, Rs.Fields("fldcustomer").Value, Rs.Fields("fldreservationid").Value, 0, "", "", "", False, "", Nothing, True, IIf(IsServer, "c:\presysfolder\outbox", "")) Then
+                        If Not editor.Maildocument(dbconn, docid, moduledir, Rs.Fields("fldcustomer").Value, Rs.Fields("fldreservationid").Value, 0, "", "", "", False, "", Nothing, True, IIf(IsServer, IO.Path.Combine(PRESYSFOLDER, "outbox"), "")) Then
                             dbconn.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','error creating mail : customer(" & Rs.Fields("fldcustomer").Value & ")/reservation(" & Rs.Fields("fldreservationid").Value & ")','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
                             qrystring = "update tblreservation set flddocbefore = 2 where fldreservationid = " & Rs.Fields("fldreservationid").Value & ";"
                             dbconn.Execute(qrystring)
@@ -167,7 +167,7 @@ Public Class frmAutomail
                             docid = ST2(216)
                         Case Languages.French
                             docid = ST2(217)
-                        Case Languages.English, Languages.Unknown, Languages.Other
+                        Case Languages.English, Languages.Undefined
                             docid = ST2(218)
                         Case Languages.German
                             docid = ST2(219)
@@ -175,7 +175,7 @@ Public Class frmAutomail
                     txtStatus.AppendText("docment to open " & docid & vbCrLf)
                     If docid > 0 Then
                         txtStatus.AppendText("Start mailing document" & vbCrLf)
-                        If Not editor.Maildocument(dbconn, docid, moduledir, Rs.Fields("fldcustomer").Value, Rs.Fields("fldreservationid").Value, 0, "", "", "", False, "", Nothing, True, IIf(IsServer, "c:\presysfolder\outbox", "")) Then
+                        If Not editor.Maildocument(dbconn, docid, moduledir, Rs.Fields("fldcustomer").Value, Rs.Fields("fldreservationid").Value, 0, "", "", "", False, "", Nothing, True, IIf(IsServer, IO.Path.Combine(PRESYSFOLDER, "outbox"), "")) Then
                             dbconn.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','error creating mail : customer(" & Rs.Fields("fldcustomer").Value & ")/reservation(" & Rs.Fields("fldreservationid").Value & ")','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
                             qrystring = "update tblreservation set flddocafter = 2 where fldreservationid = " & Rs.Fields("fldreservationid").Value & ";"
                             dbconn.Execute(qrystring)

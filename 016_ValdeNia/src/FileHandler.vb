@@ -2,7 +2,7 @@ Imports TXTextControl
 
 ''' <summary>
 ''' Opening, saving and exporting the editor's document as a file (Normal and Simple editor).
-''' DocumentDirty turns True on every change of the text.
+''' DocumentDirty turns True on every change the user makes in the text (a merge by code leaves it clean).
 ''' </summary>
 Public Class FileHandler
     Private WithEvents tx As TextControl
@@ -20,7 +20,7 @@ Public Class FileHandler
     End Property
 
     Private Sub tx_Changed(sender As Object, e As EventArgs) Handles tx.Changed
-        DocumentDirty = True
+        If tx.Focused Then DocumentDirty = True
     End Sub
 
     ''' <summary>Loads DocumentFileName, or a file picked in a dialog when it is empty; False when none was picked.</summary>
