@@ -33,4 +33,9 @@ dotnet build "$ROOT/stubs/PhoneSystem/PhoneSystem.vbproj" -v q -nologo >/dev/nul
 start phonesystem 27060 dotnet "$ROOT/stubs/PhoneSystem/bin/Debug/PhoneSystem.dll" 27060
 dotnet build "$ROOT/stubs/WebModule/WebModule.vbproj" -v q -nologo >/dev/null
 start webmodule 27061 dotnet "$ROOT/stubs/WebModule/bin/Debug/WebModule.dll" 27061 /var/lib/webmodule
+mkdir -p /var/lib/catserver
+dotnet build "$ROOT/stubs/CatServer/CatServer.vbproj" -v q -nologo >/dev/null
+start catserver 27010 dotnet "$ROOT/stubs/CatServer/bin/Debug/CatServer.dll" 27010 /var/lib/catserver/prints.log
+dotnet build "$ROOT/stubs/IcyPosts/IcyPosts.vbproj" -v q -nologo >/dev/null
+start icyposts 27011 dotnet "$ROOT/stubs/IcyPosts/bin/Debug/IcyPosts.dll" 27011 icy icy
 echo "stand-ins ready"

@@ -259,7 +259,6 @@ Partial Public Class clCommon
                        "'" & lREF2.Replace("\", "\\").Replace("'", "\'") & "', " & _
                        "'unknown'," & _
                        lCustomerID & "," & lReservationID & "," &
-                       "  0," & _
                        lPayed & "," & _
                        "  0," & _
                        CurrentUser & "," & _

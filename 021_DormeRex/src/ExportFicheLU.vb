@@ -27,7 +27,7 @@ Public Class ExportFicheLU
             If checkincnt > 0 Then
                 Dim transmissionid As Long = 1
                 Dim tr As Recordset = New Recordset
-                tr.Open("select fldvalue from tblsettings2 where fldterminal = 0 and fldid = " & enumSettings2.EXPORTTRANSMISSIONNR & ";", dbconn)
+                tr.Open("select fldvalue from tblsettings2 where fldterminal = 0 and fldid = " & S2.enLUTranmissionID & ";", dbconn)
                 If tr.EOF <> True Then
                     transmissionid = tr.Fields("fldvalue").Value
                     transmissionid += 1
@@ -37,13 +37,13 @@ Public Class ExportFicheLU
                 tr.Close()
                 ' The new number is stored before any card is written, so every run that gets this
                 ' far uses up one number, even if no file results.
-                dbconn.Execute("update tblsettings2 set fldvalue = " & transmissionid & " where fldterminal = 0 and fldid = " & enumSettings2.EXPORTTRANSMISSIONNR & ";")
+                dbconn.Execute("update tblsettings2 set fldvalue = " & transmissionid & " where fldterminal = 0 and fldid = " & S2.enLUTranmissionID & ";")
 
 
                 ' Left-pads the establishment code with zeros and keeps the last seven characters.
                 ' For example, 123 becomes 0000123, and a code longer than seven keeps only its
                 ' rightmost seven.
-                Dim establishmentcode As String = "0000000" & ST2(enumSettings2.ESTABLISHMENTCODE)
+                Dim establishmentcode As String = "0000000" & ST2(S2.enLUEstablishment)
                 establishmentcode = establishmentcode.Substring(establishmentcode.Length - 7)
                 ' Write XML Declaration
                 Dim xmlstr As String = "<?xml version=""1.0"" encoding=""UTF-8"" standalone=""yes"" ?>"
@@ -79,11 +79,11 @@ Public Class ExportFicheLU
                 ' make the file invalid, so every one becomes a space.
                 xmlstr = xmlstr.Replace("&", " ")
                 Dim targetfile As String = Format(Now, "yyyyMMddhhmmss") & ".xml"
-                Dim exportfile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & targetfile
+                Dim exportfile As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, targetfile)
                 If VIRTUAL = True Then
                     ' In web mode the file goes to the download folder, and targetfile is the name
                     ' handed to the browser.
-                    exportfile = cm.GetDownloadDir() & "\" & Format(Now, "yyyyMMddhhmmss") & ".xml"
+                    exportfile = IO.Path.Combine(cm.GetDownloadDir(), Format(Now, "yyyyMMddhhmmss") & ".xml")
                 End If
                 Dim fs As FileStream = New FileStream(exportfile, FileMode.OpenOrCreate, FileAccess.ReadWrite)
                 ' Encoding.UTF8.GetBytes adds no byte order mark, which matches the UTF-8

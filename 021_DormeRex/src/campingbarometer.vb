@@ -30,7 +30,7 @@ Public Class campingbarometer
             If (lFile.Length = 0) Then
                 ' The file name comes from the current time, so a path is generated fresh on every
                 ' call.
-                lFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Format(Now(), "yyyyMMddhhmmss") & ".xml"
+                lFile = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, Format(Now(), "yyyyMMddhhmmss") & ".xml")
             End If
 
             lBegin = DateSerial(lYear, lMonth, 1)

@@ -288,7 +288,7 @@ Public Class exInvoice
                     Dim row As Integer
                     row = products.Rows.Count - 2
                     While row >= 1
-                        If products.Rows(row).UserData <> calcType.TVA Then
+                        If products.Rows(row).UserData <> calcType.enAll Then
                             products.Rows.Remove(row)
                         End If
                         row -= 1
@@ -320,13 +320,13 @@ Public Class exInvoice
                         ' EN and EN_US share the English description; any other language uses
                         ' flddescription.
                         Select Case Language
-                            Case Languages.NL
+                            Case Languages.Dutch
                                 lDescription = lRes("flddescnl").Value & " " & getReservationDescription(Cnn, cReservationid)
-                            Case Languages.FR
+                            Case Languages.French
                                 lDescription = lRes("flddescfr").Value & " " & getReservationDescription(Cnn, cReservationid)
-                            Case Languages.EN, Languages.EN_US
+                            Case Languages.English
                                 lDescription = lRes("flddescen").Value & " " & getReservationDescription(Cnn, cReservationid)
-                            Case Languages.DU
+                            Case Languages.German
                                 lDescription = lRes("flddescdu").Value & " " & getReservationDescription(Cnn, cReservationid)
                             Case Else
                                 lDescription = lRes("flddescription").Value & " " & getReservationDescription(Cnn, cReservationid)
@@ -369,7 +369,7 @@ Public Class exInvoice
 
                         .SetData(nSeq, 1, "0")
                         .SetData(nSeq, 3, "")
-                        .Rows(nSeq).UserData = calcType.ART
+                        .Rows(nSeq).UserData = calcType.enComment
                         nSeq = .Rows.Count - 1
                         .SetData(nSeq, 1, ST2(133))
                         ' The description points to the exported invoice by its description from
@@ -379,7 +379,7 @@ Public Class exInvoice
                         .SetData(nSeq, 5, "-1")
                         .SetData(nSeq, 6, lPayed)
                         .SetData(nSeq, 7, lPayed * -1)
-                        .Rows(nSeq).UserData = calcType.PRODUCT
+                        .Rows(nSeq).UserData = calcType.enManual
 
                         .AllowAddNew = True
                         .Redraw = True
@@ -518,11 +518,11 @@ Public Class exInvoice
                 Dim row As Integer
                 For row = 1 To (.Rows.Count - 2)
                     ' TVA rows are never written.
-                    If .Rows(row).UserData <> calcType.TVA Then
+                    If .Rows(row).UserData <> calcType.enAll Then
 
                         Dim lproductid As Long = .GetData(row, 1)
 
-                        If .Rows(row).UserData = calcType.ART Then
+                        If .Rows(row).UserData = calcType.enComment Then
 
                             If sqlDetail.Length > 0 Then
                                 sqlDetail += ","
@@ -644,17 +644,17 @@ Public Class exInvoice
 
 
             'path aanmaken
-            Dim path As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\presys"
+            Dim path As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "presys")
             ' Cached files live under Temp\presys\host\database, so two export targets never share
             ' a logo.
             If Not My.Computer.FileSystem.DirectoryExists(path) Then
                 My.Computer.FileSystem.CreateDirectory(path)
             End If
-            path &= "\" & exHost
+            path = IO.Path.Combine(path, exHost)
             If Not My.Computer.FileSystem.DirectoryExists(path) Then
                 My.Computer.FileSystem.CreateDirectory(path)
             End If
-            path &= "\" & exDatabase
+            path = IO.Path.Combine(path, exDatabase)
             If Not My.Computer.FileSystem.DirectoryExists(path) Then
                 My.Computer.FileSystem.CreateDirectory(path)
             End If
@@ -662,7 +662,7 @@ Public Class exInvoice
             'logo
             Dim lversion As Integer = 0
             Dim lop As New ADODB.Recordset
-            sql = "SELECT fldversion from tblpictures where fldpictureid = " & PICTURES.LOGO_CLIENT & ";"
+            sql = "SELECT fldversion from tblpictures where fldpictureid = " & DBPictures.CustomerLogo & ";"
             lop.Open(sql, dbconn, 0, 1)
             If Not lop.EOF Then
                 lversion = lop.Fields("fldversion").Value
@@ -672,18 +672,18 @@ Public Class exInvoice
             ' version stored in the registry. The registry default is -1, so the first print
             ' always downloads it. The version is saved only after the file was written.
             If lversion > cm.GetRegister(exHost & exDatabase & "versions", "customerlogo", -1) Then
-                If My.Computer.FileSystem.FileExists(path & "\customerlogo.bmp") Then
-                    My.Computer.FileSystem.DeleteFile(path & "\customerlogo.bmp")
+                If My.Computer.FileSystem.FileExists(IO.Path.Combine(path, "customerlogo.bmp")) Then
+                    My.Computer.FileSystem.DeleteFile(IO.Path.Combine(path, "customerlogo.bmp"))
                 End If
                 Dim lop1 As New ADODB.Recordset
-                sql = "select fldpicture from tblpictures where fldpictureid = " & PICTURES.LOGO_CLIENT & ";"
+                sql = "select fldpicture from tblpictures where fldpictureid = " & DBPictures.CustomerLogo & ";"
                 lop1.Open(sql, dbconn, 0, 1)
                 If Not lop1.EOF Then
                     Dim lstream As New ADODB.Stream()
                     lstream.Type = ADODB.StreamTypeEnum.adTypeBinary
                     lstream.Open()
                     lstream.Write(lop1.Fields("fldpicture").Value)
-                    lstream.SaveToFile(path & "\customerlogo.bmp", ADODB.SaveOptionsEnum.adSaveCreateOverWrite)
+                    lstream.SaveToFile(IO.Path.Combine(path, "customerlogo.bmp"), ADODB.SaveOptionsEnum.adSaveCreateOverWrite)
                     lstream.Close()
                     lstream = Nothing
                     cm.SaveRegister(exHost & exDatabase & "versions", "customerlogo", lversion)
@@ -692,16 +692,16 @@ Public Class exInvoice
             End If
 
             lop = New ADODB.Recordset
-            sql = " SELECT fldversion from tblpictures where fldpictureid = " & PICTURES.CONDITIONS & ";"
+            sql = " SELECT fldversion from tblpictures where fldpictureid = " & DBPictures.Conditions & ";"
             lop.Open(sql, dbconn, 0, 1)
             If Not lop.EOF Then
-                Dim lPath As String = GlobalDir & "\conditions.rtf"
+                Dim lPath As String = IO.Path.Combine(GlobalDir, "conditions.rtf")
                 Dim lVersionDB As Integer = lop.Fields("fldversion").Value
                 ' The terms are fetched again when the version differs either way or the file is
                 ' missing. The version is saved even when the stored picture is null.
-                If lVersionDB <> cm.GetRegister(exHost & exDatabase & "versions", CStr(PICTURES.CONDITIONS), 0) Or Not My.Computer.FileSystem.FileExists(lPath) Then
+                If lVersionDB <> cm.GetRegister(exHost & exDatabase & "versions", CStr(DBPictures.Conditions), 0) Or Not My.Computer.FileSystem.FileExists(lPath) Then
                     Dim lopr As New ADODB.Recordset
-                    lopr.Open(" select fldpicture from tblpictures where fldpictureid = " & PICTURES.CONDITIONS & ";", dbconn, 0, 1)
+                    lopr.Open(" select fldpicture from tblpictures where fldpictureid = " & DBPictures.Conditions & ";", dbconn, 0, 1)
                     If Not lopr.EOF Then
                         If Not IsDBNull(lopr.Fields("fldpicture").Value) Then
                             If My.Computer.FileSystem.FileExists(lPath) Then
@@ -717,7 +717,7 @@ Public Class exInvoice
                         End If
                     End If
                     lopr.Close()
-                    cm.SaveRegister(exHost & exDatabase & "versions", PICTURES.CONDITIONS, lop.Fields("fldversion").Value)
+                    cm.SaveRegister(exHost & exDatabase & "versions", DBPictures.Conditions, lop.Fields("fldversion").Value)
                 End If
             End If
             lop.Close()
@@ -795,7 +795,7 @@ Public Class exInvoice
                                 ' loop.
                                 If fieldDef(77) Then
                                     .doc.NewPage()
-                                    Dim lPath As String = path & "\conditions.rtf"
+                                    Dim lPath As String = IO.Path.Combine(path, "conditions.rtf")
                                     Dim lConditions As String = "Voorwaarden zijn niet gekend voor dit systeem!"
                                     If My.Computer.FileSystem.FileExists(lPath) Then
                                         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(lPath)
@@ -816,12 +816,12 @@ Public Class exInvoice
 
                             ' The logo is redrawn on every page.
                             If fieldDef(3) Then
-                                If My.Computer.FileSystem.FileExists(path & "\customerlogo.bmp") Then
+                                If My.Computer.FileSystem.FileExists(IO.Path.Combine(path, "customerlogo.bmp")) Then
                                     Dim aligne As New C1.C1Preview.ImageAlign
                                     aligne.KeepAspectRatio = True
                                     aligne.StretchHorz = True
                                     aligne.StretchVert = True
-                                    Dim aImg = New Drawing.Bitmap(path & "\customerlogo.bmp")
+                                    Dim aImg = New Drawing.Bitmap(IO.Path.Combine(path, "customerlogo.bmp"))
                                     .doc.RenderDirectImage(prview.Calcmm(prview.PX(fieldDef(74))), prview.Calcmm(prview.PX(fieldDef(75))), aImg, prview.Calcmm(prview.PX(fieldDef(4))), "", aligne)
                                 End If
                             End If
@@ -1146,7 +1146,7 @@ Public Class exInvoice
 
                         If fieldDef(77) Then
                             .doc.NewPage()
-                            Dim lPath As String = path & "\conditions.rtf"
+                            Dim lPath As String = IO.Path.Combine(path, "conditions.rtf")
                             Dim lConditions As String = IIf(_ML, _TL(650), "Voorwaarden zijn niet gekend voor dit systeem!")
                             If My.Computer.FileSystem.FileExists(lPath) Then
                                 Dim sr As System.IO.StreamReader = New System.IO.StreamReader(lPath)

@@ -61,13 +61,13 @@ Partial Public Class frmCATkeys
                 mysql.Close(con)
 
                 Select Case l
-                    Case Globalization_languages.Dutch, Globalization_languages.NotDefined
+                    Case Languages.Dutch, Languages.Undefined
                         strMessage &= "<language>NL</language>"
-                    Case Globalization_languages.English_UK, Globalization_languages.English_USA
+                    Case Languages.English
                         strMessage &= "<language>EN</language>"
-                    Case Globalization_languages.French_standard
+                    Case Languages.French
                         strMessage &= "<language>FR</language>"
-                    Case Globalization_languages.German_standard
+                    Case Languages.German
                         strMessage &= "<language>DE</language>"
                 End Select
 
@@ -179,13 +179,13 @@ Partial Public Class frmCATkeys
 
             ' Languages not listed here send no language element. NotDefined is sent as NL.
             Select Case l
-                Case Globalization_languages.Dutch, Globalization_languages.NotDefined
+                Case Languages.Dutch, Languages.Undefined
                     strMessage &= "<language>NL</language>"
-                Case Globalization_languages.English_UK, Globalization_languages.English_USA
+                Case Languages.English
                     strMessage &= "<language>EN</language>"
-                Case Globalization_languages.French_standard
+                Case Languages.French
                     strMessage &= "<language>FR</language>"
-                Case Globalization_languages.German_standard
+                Case Languages.German
                     strMessage &= "<language>DE</language>"
             End Select
 

@@ -67,13 +67,13 @@ Partial Public Class frmCATkeys
                         ' Unknown maps to NL and neutral to EN. Any other language adds no
                         ' language element.
                         Select Case lang
-                            Case Languages.langDutch, Languages.langUnknown
+                            Case Languages.Dutch, Languages.Undefined
                                 s += "<language>NL</language>"
-                            Case Languages.langEnglish, Languages.langNeutral
+                            Case Languages.English
                                 s += "<language>EN</language>"
-                            Case Languages.langFrench
+                            Case Languages.French
                                 s += "<language>FR</language>"
-                            Case Languages.langGerman
+                            Case Languages.German
                                 s += "<language>DE</language>"
                         End Select
 

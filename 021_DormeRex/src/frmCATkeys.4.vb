@@ -17,7 +17,7 @@ Partial Class frmCATkeys
                 Dim Regel As JalveRix.clsLibrary.lstItem = Nothing
                 Regel = lstKeys.SelectedItem
                 Dim cc As New JalveRix.clCommon
-                Dim xcnn As ADODB.Connection = open("", "", "", "", True)
+                Dim xcnn As ADODB.Connection = mysql.open("", "", "", "", True)
                 Dim cust As Long = cc.GetCustomerFromKey(xcnn, Regel.GetDescription)
                 lblcustomer.Text = cc.GetCustomerName(xcnn, cust)
                 getPersons(xcnn, cust, Regel.GetID)
@@ -108,16 +108,16 @@ Partial Class frmCATkeys
                         ' shows as unchanged.
                         Button1.ForeColor = Color.Black
                     Else
-                        errorhandler("CAT communication error", "QUESTION : " & Sql & vbCrLf & "ANSWER : " & qq, False, "ApdateAmount", 0, False, False)
+                        mysql.Errorhandler("CAT communication error", "QUESTION : " & Sql & vbCrLf & "ANSWER : " & qq, False, "ApdateAmount", 0, False, False)
                     End If
                 End If
 
             Else
                 MsgBox("connection error with CAT server", MsgBoxStyle.Critical, "Waarschuwing")
-                errorhandler("CAT communication error", "QUESTION : " & Sql & vbCrLf & "ANSWER : unknown", False, "ApdateAmount", 0, False, False)
+                mysql.Errorhandler("CAT communication error", "QUESTION : " & Sql & vbCrLf & "ANSWER : unknown", False, "ApdateAmount", 0, False, False)
             End If
         Catch ex As Exception
-            errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         Finally
             lstKeys.Enabled = True
@@ -191,7 +191,7 @@ Partial Class frmCATkeys
     End Sub
 
     Private Sub frmCATkeys_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim xcnnx As ADODB.Connection = open("", "", "", "", True)
+        Dim xcnnx As ADODB.Connection = mysql.open("", "", "", "", True)
         Try
             ' Copies every key linked to a customer into the backup table. Keys with customer 0
             ' are skipped. REPLACE DELAYED lets MySQL queue the write.
@@ -244,7 +244,7 @@ Partial Class frmCATkeys
 
 
         Catch ex As Exception
-            errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
     End Sub
@@ -280,7 +280,7 @@ Partial Class frmCATkeys
 
 
         Catch ex As Exception
-            errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
     End Sub
@@ -296,7 +296,7 @@ Partial Class frmCATkeys
                 Button1.ForeColor = Color.Red
             End If
         Catch ex As Exception
-            errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
     Private Sub cbCardType_DropDown(sender As Object, e As EventArgs) Handles cbCardType.DropDown

@@ -137,7 +137,7 @@ Public Class frmPayment
                 ' A ticket is printed only when setting 207 is on and the method id is 1. The
                 ' insert id is read from the connection that ran the insert, so this must stay
                 ' before mysql.Close.
-                If JalveRix.clGlobal.ST1.Item(207) And lst.GetID = 1 Then
+                If JalveRix.clGlobal.ST1(207) And lst.GetID = 1 Then
                     Dim print As New JalveRix.clPrintPreview
                     Dim id As Long = mysql.GetInsertID(mycon)
                     print.TicketPayment(id)
@@ -160,15 +160,15 @@ Public Class frmPayment
         Try
             ' Labels are looked up by fixed index; otherwise the designer's Dutch texts stay.
             If JalveRix.clGlobal._ML = True Then
-                Me.Text = JalveRix.clGlobal._TL.Item(651)
-                Label1.Text = JalveRix.clGlobal._TL.Item(652)
-                Label2.Text = JalveRix.clGlobal._TL.Item(653)
-                Label18.Text = JalveRix.clGlobal._TL.Item(654)
-                Label16.Text = JalveRix.clGlobal._TL.Item(655)
-                Label15.Text = JalveRix.clGlobal._TL.Item(656)
-                Label14.Text = JalveRix.clGlobal._TL.Item(657)
-                btok.Text = JalveRix.clGlobal._TL.Item(658)
-                btcancel.Text = JalveRix.clGlobal._TL.Item(659)
+                Me.Text = JalveRix.clGlobal._TL(651)
+                Label1.Text = JalveRix.clGlobal._TL(652)
+                Label2.Text = JalveRix.clGlobal._TL(653)
+                Label18.Text = JalveRix.clGlobal._TL(654)
+                Label16.Text = JalveRix.clGlobal._TL(655)
+                Label15.Text = JalveRix.clGlobal._TL(656)
+                Label14.Text = JalveRix.clGlobal._TL(657)
+                btok.Text = JalveRix.clGlobal._TL(658)
+                btcancel.Text = JalveRix.clGlobal._TL(659)
 
             End If
         Catch ex As Exception

@@ -3,7 +3,6 @@ Imports System.Net.Mail
 Imports System.Net
 Imports Chilkat
 Imports System.IO
-Imports System.Web
 Imports System.Data.OleDb
 Imports JalveRix
 
@@ -327,13 +326,13 @@ Public Class icy
 
             Dim lLog As String
             lLog = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-            lLog = lLog & "\icy"
+            lLog = IO.Path.Combine(lLog, "icy")
             If Not My.Computer.FileSystem.DirectoryExists(lLog) Then
                 My.Computer.FileSystem.CreateDirectory(lLog)
             End If
 
             ' One log file per calendar day, appended to.
-            lLog = lLog & "\log" & Format(Now, "yyyyMMdd") & ".txt"
+            lLog = IO.Path.Combine(lLog, "log" & Format(Now, "yyyyMMdd") & ".txt")
 
             Dim lLogValue As String = ""
             If Send = 1 Then

@@ -1,0 +1,116 @@
+Imports System.IO
+Imports Xunit
+Imports DormeRex
+Imports JalveRix.clGlobal
+
+' The ICY power posts (stubs/IcyPosts on ST3(165):ST2(290)) and the exports.
+Public Class IcyAndExportTests
+    Public Sub New()
+        Env.Ready()
+    End Sub
+
+    <Fact>
+    Public Sub SwitchesAPowerPostAndReadsItsState()
+        Dim icy As New icy
+        Assert.True(icy.setdevice(2101, True, 10))
+        Dim post = icy.GetDevice(2101)
+        Assert.True(post.GetOnOff())
+        Assert.Equal(10D, post.getPower())
+        Assert.True(icy.setdevice(2101, False, 25))
+        post = icy.GetDevice(2101)
+        Assert.False(post.GetOnOff())
+        Assert.Equal(16D, post.getPower())
+        Assert.Equal("{""devicetype"":""campere"",""deviceid"":5,""campereparameters"":{""enabled"":true,""power"":4}}", icy.ChangeDevice(5, True, 2))
+    End Sub
+
+    <Fact>
+    Public Sub LuxembourgPoliceExportWritesTheRegistrationCardsAndMarksThem()
+        Guest(2101040, "Lux", 2101040)
+        Exec("velsarix", "update tblreservation set fldlufichestate = 1 where fldreservationid = 2101040",
+             "update tblcustomercontacts set fldidcard = 'ID921040', fldbirthplace = 'Ettelbruck' where fldcustomerid = 2101040")
+        Dim before = CLng(Scalar("velsarix", "select fldvalue from tblsettings2 where fldterminal = 0 and fldid = 206"))
+        Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        Dim start = Now.AddSeconds(-1)
+        Using answers As New Dialogs("OK")
+            Call New ExportFicheLU().ExportXML()
+        End Using
+        Dim xml = Directory.GetFiles(docs, "*.xml").Where(Function(p) File.GetLastWriteTime(p) >= start).Select(Function(p) File.ReadAllText(p)).First(Function(x) x.Contains("CheckInId=""2101040"""))
+        Assert.Contains("PassportNumber=""ID921040""", xml)
+        Assert.Contains("TransmissionId=""" & (before + 1) & """", xml)
+        Assert.Equal(2, CInt(Scalar("velsarix", "select fldlufichestate from tblreservation where fldreservationid = 2101040")))
+    End Sub
+
+    <Fact>
+    Public Sub CampingBarometerSendsTheMonthsArrivalsAndFlagsThem()
+        Guest(2101050, "Barometer", 2101050)
+        Exec("velsarix", "update tblreservation set fldbegindate = '2033-03-05', fldenddate = '2033-03-12', fldcbexported = 0 where fldreservationid = 2101050")
+        ' The barometer site is reached through a proxy on this machine that answers as the site does.
+        Dim site As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        site.Start()
+        Dim received As String = ""
+        Dim server = Task.Run(Sub()
+                                                  Using c = site.AcceptTcpClient(), s = c.GetStream()
+                                                      Dim buf(65535) As Byte, n = 0
+                                                      Do
+                                                          n += s.Read(buf, n, buf.Length - n)
+                                                          received = Text.Encoding.UTF8.GetString(buf, 0, n)
+                                                      Loop Until received.Contains("</boekingen>")
+                                                      Dim reply = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 4" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & "DONE")
+                                                      s.Write(reply, 0, reply.Length)
+                                                  End Using
+                                              End Sub)
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(site.LocalEndpoint, Net.IPEndPoint).Port)
+        Dim file = Path.Combine(Path.GetTempPath(), "barometer921050.xml")
+        Try
+            Using answers As New Dialogs()
+                Call New campingbarometer().CreateXML(2033, 3, file)
+            End Using
+            server.Wait(5000)
+        Finally
+            Net.WebRequest.DefaultWebProxy = Nothing
+            site.Stop()
+        End Try
+        Assert.Contains("<boeknr>2101050</boeknr>", IO.File.ReadAllText(file))
+        Assert.Contains("<nachten>7</nachten>", IO.File.ReadAllText(file))
+        Assert.Contains("2101050", Uri.UnescapeDataString(received))
+        Assert.Equal(1, CInt(Scalar("velsarix", "select fldcbexported from tblreservation where fldreservationid = 2101050")))
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceIsCopiedIntoTheSecondCompanyDatabase()
+        Dim tables = New List(Of String)
+        Dim c = Open()
+        Dim rs = c.Execute("select table_name from information_schema.tables where table_schema = 'velsarix'")
+        While Not rs.EOF
+            tables.Add(rs.Fields(0).Value)
+            rs.MoveNext()
+        End While
+        c.Close()
+        Exec("velsarix", "create database if not exists velsarix_export")
+        Exec("velsarix", tables.Select(Function(t) "create table if not exists velsarix_export." & t & " like velsarix." & t).ToArray())
+        Exec("velsarix", {"tblsettings1", "tblsettings2", "tblsettings3", "tblinvoicegroup", "tblpaymethods"}.Select(Function(t) "insert ignore into velsarix_export." & t & " select * from velsarix." & t).ToArray())
+        Exec("velsarix_export", "insert ignore into tblinvoicegroup (fldid,fldgroup,fldstart) values (1,'export',0)")
+        Guest(2101060, "Export", 2101060)
+        Exec("velsarix", "replace into tblproducts (fldproductid,flddescription,flddefaultprice,flddeleted) values (2101,'Zwembad 921',3.5,0)",
+             "delete from tblinvoicepayment where fldcustomerid = 2101060",
+             "insert into tblinvoicepayment (fldinvoiceid,fldsum,fldinfo,fldmethod,flddatetime,fldcustomerid,fldreservationid) values (0,50,'voorschot',1,now(),2101060,2101060)")
+        ST3(115) = "|export;127.0.0.1;velsarix_export;velsarix;velsarix"
+        Dim grid As New C1.Win.C1FlexGrid.C1FlexGrid
+        grid.Cols.Count = 8 : grid.Rows.Count = 3
+        For Each v In New Object() {"2101", "", "Zwembad 921", "21", "2", 3.5, "7"}.Select(Function(x, i) New With {x, i})
+            grid.SetData(1, v.i + 1, v.x)
+        Next
+        grid.Rows(1).UserData = calcType.enManual
+        Dim invoice As Long
+        Using answers As New Dialogs("btcancel", "No")
+            invoice = New exInvoice(2101060, 2101060, Languages.Dutch, grid).ExportInvoice()
+            Assert.Equal(2, answers.Seen.Count)
+        End Using
+        Assert.True(invoice > 0)
+        Assert.Equal(2101060, CInt(Scalar("velsarix_export", "select fldcustomerid from tblinvoice where fldinvoiceid = " & invoice)))
+        Assert.Equal("Export", Scalar("velsarix_export", "select fldname from tblcustomercontacts where fldcustomerid = 2101060"))
+        Assert.Equal(7D, CDec(Scalar("velsarix_export", "select fldqty * fldprice from tblinvoicedetail where fldproductid = 2101 and fldinvoiceid = " & invoice)))
+        Assert.Equal(50D, CDec(Scalar("velsarix_export", "select sum(fldsum) from tblinvoicepayment where fldinvoiceid = " & invoice)))
+        Assert.Equal(0D, CDec(Scalar("velsarix", "select sum(fldsum) from tblinvoicepayment where fldcustomerid = 2101060")))
+    End Sub
+End Class
