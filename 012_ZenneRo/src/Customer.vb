@@ -354,7 +354,7 @@ Public Class Customer
                 lCount = 5
                 cbType.SelectedIndex = proc.GetIndex(cbType.vComboBox, lRecordset.Fields("fldtypecustomer").Value)
 
-                If lRecordset.Fields("fldtypecustomer").Value = clGlobal.enCustomerType.company Then
+                If lRecordset.Fields("fldtypecustomer").Value = clGlobal.enCustomerType.contact Then
                     LoadSociety(dbconn)
                     cbSociety.SelectedIndex = proc.GetIndex(cbSociety.vComboBox, lRecordset.Fields("fldsociety").Value)
                 End If

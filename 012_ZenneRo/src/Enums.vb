@@ -35,13 +35,13 @@ End Enum
 
 ''' <summary>
 ''' Kinds of bckCheck.StatusUpdate; the values are the cases frmReservation's handler colours
-''' (0 e-warranty, 1 CompuBonus, 2 keys, 3 notes, 4 extra persons).
+''' (0 e-warranty, 1 CompuBonus, 2 keys, 4 extra persons, 5 reservation notes).
 ''' </summary>
 Public Enum enumBackupStatusTypes As Byte
     GuaranteeRegistered = 0
     PayByCard = 1
     CardsRegistered = 2
-    NotesRegistered = 3
+    NotesRegistered = 5
     EaterRegistered = 4
 End Enum
 

@@ -349,7 +349,7 @@ Partial Public Class frmCustomer
     End Sub
 
     Private Sub btSendMail_Click(sender As System.Object, e As System.EventArgs) Handles btSendMail.Click
-        If My.Computer.FileSystem.FileExists(clGlobal.GlobalDir & "\maildocuments\document.pdf") Then My.Computer.FileSystem.DeleteFile(clGlobal.GlobalDir & "\maildocuments\document.pdf")
+        If My.Computer.FileSystem.FileExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf")) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf"))
         Dim frm As New ValdeNia.frmMail
         frm.txtTo.Text = Me.Customer1.txtemail1.Text
         frm.MdiParent = clGlobal.Mainform

@@ -330,7 +330,7 @@ Partial Public Class frmCustomer
                     tb.SizeMode = PictureBoxSizeMode.AutoSize
                     ' The thumbnail and the full picture share the file name ID.jpg and differ
                     ' only by folder (thumps or pictures).
-                    Dim fn As String = GlobalDir & "\cpictures\thumps\" & value & ".jpg"
+                    Dim fn As String = IO.Path.Combine(GlobalDir, "cpictures", "thumps", value & ".jpg")
                     tb.Load(fn)
                     tb.BorderStyle = BorderStyle.Fixed3D
                     tb.Tag = value
@@ -357,7 +357,7 @@ Partial Public Class frmCustomer
     ''' </summary>
     Private Sub PictureClicked(sender As Object, e As EventArgs) Handles cPicture.MouseEnter
         CurrentPictureID = sender.tag
-        Dim fn As String = GlobalDir & "\cpictures\pictures\" & CurrentPictureID & ".jpg"
+        Dim fn As String = IO.Path.Combine(GlobalDir, "cpictures", "pictures", CurrentPictureID & ".jpg")
         CurrentPicture.LoadAsync(fn)
     End Sub
 

@@ -99,7 +99,7 @@ Partial Public Class frmCustomer
             mysql.Close(cn)
             ' The row is inserted first so its id can name the file: id 57 with ".jpg" gives
             ' ST3(128)\pic57.jpg.
-            Dim fTo As String = ST3(128) & "\pic" & iid & ext
+            Dim fTo As String = IO.Path.Combine(ST3(128), "pic" & iid & ext)
             ' CopyFile without the overwrite flag throws if the target exists, so any leftover
             ' file with this name is removed first.
             If My.Computer.FileSystem.FileExists(fTo) Then My.Computer.FileSystem.DeleteFile(fTo)
@@ -207,7 +207,7 @@ Partial Public Class frmCustomer
                                 ' The file is named after the new row id, e.g. id 312 gives
                                 ' 312.pdf in ST3(128). OpenPDF builds the same path, so both must
                                 ' keep this naming.
-                                Dim fnaam As String = ST3(128) & "\" & insertid & ".pdf"
+                                Dim fnaam As String = IO.Path.Combine(ST3(128), insertid & ".pdf")
                                 My.Computer.FileSystem.MoveFile(sNewFilename, fnaam, True)
                                 ' if it fails. try it again
                                 vsPDF.Rows.Count += 1
@@ -228,7 +228,7 @@ Partial Public Class frmCustomer
                                     MsgBox("Bestand kon niet verplaatst worden!")
                                 Else
                                     Try
-                                        Dim fnaam As String = ST3(128) & "\" & insertid & ".pdf"
+                                        Dim fnaam As String = IO.Path.Combine(ST3(128), insertid & ".pdf")
                                         My.Computer.FileSystem.MoveFile(sNewFilename, fnaam, True)
                                         ' if it fails. try it again
                                         vsPDF.Rows.Count += 1
@@ -341,7 +341,7 @@ Partial Public Class frmCustomer
                 If Not VIRTUAL Then
                     ' The path must match the naming used when the document was added:
                     ' ST3(128)\<id>.pdf locally, pdfdocs\<id>.pdf for uploads.
-                    Dim toOpen = ST3(128) & "\" & vsPDF.Item(vsPDF.Row, "id") & ".pdf"
+                    Dim toOpen = IO.Path.Combine(ST3(128), vsPDF.Item(vsPDF.Row, "id") & ".pdf")
                     Process.Start(toOpen)
                 Else
                     Dim toPreview As String = PRESYSFOLDER & Database & "\pdfdocs\" & vsPDF.Item(vsPDF.Row, "id") & ".pdf"

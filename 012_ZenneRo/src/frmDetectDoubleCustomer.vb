@@ -7,9 +7,9 @@
 Public Class frmDetectDoubleCustomer
     Inherits Form
 
-    Friend WithEvents vs As New C1.Win.C1FlexGrid.C1FlexGrid With {.Dock = DockStyle.Fill, .AllowEditing = False, .SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox}
-    Friend WithEvents btSearch As New Button With {.Text = "Zoeken", .Width = 120}
-    Friend WithEvents btMerge As New Button With {.Text = "Samenvoegen", .Width = 120}
+    Friend WithEvents vs As New C1.Win.C1FlexGrid.C1FlexGrid With {.Name = "vs", .Dock = DockStyle.Fill, .AllowEditing = False, .SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox}
+    Friend WithEvents btSearch As New Button With {.Name = "btSearch", .Text = "Zoeken", .Width = 120}
+    Friend WithEvents btMerge As New Button With {.Name = "btMerge", .Text = "Samenvoegen", .Width = 120}
     Private mysql As New clMySQL
     Private CM As New clCommon
 
@@ -34,7 +34,8 @@ Public Class frmDetectDoubleCustomer
         Try
             Dim rs = RunSql(cn, "select i.fldcustomerid, i.fldemail1, c.fldname, c.fldfirstname1, c.fldzipcode, c.fldcity, c.fldadress, c.fldbirthdate" &
                 " from tblcustomerids i join tblcustomercontacts c on c.fldcustomerid = i.fldcustomerid and c.fldindex = 0" &
-                " where i.flddeleted = 0 order by i.fldcustomerid desc;")
+                " where i.flddeleted = 0 and c.fldname <> '' and c.fldfirstname1 <> '' and (c.fldzipcode <> '' or c.fldcity <> '' or c.fldadress <> '' or c.fldbirthdate is not null)" &
+                " order by i.fldcustomerid desc;")
             vs.Rows.Count = 1
             Do While Not rs.EOF
                 Dim id As Long = CLng(rs.Fields("fldcustomerid").Value)

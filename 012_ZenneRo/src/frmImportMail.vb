@@ -144,7 +144,7 @@ Public Class frmImportMail
         antwordmail.txtTo.Text = CurrentMail.GetFrom
         antwordmail.txtSubject.Text = "RE: " & CurrentMail.GetSubject
         ' The quote comes from the rendered browser document, so a mail must already be displayed.
-        antwordmail.txMail.Text = vbCrLf & vbCrLf & "-------------------------------------------------------------------" & vbLf & body.Document.Body.InnerText
+        antwordmail.txMail.Text = vbCrLf & vbCrLf & "-------------------------------------------------------------------" & vbLf & If(body.Document Is Nothing, CurrentMail.GetPlain, body.Document.Body.InnerText)
         ' The mail is only marked handled on OK. It stays in MailList, so navigation can still
         ' reach it.
         If antwordmail.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -249,8 +249,9 @@ Public Class frmImportMail
         Try
 
             ' ST1(198) switches to the plain-text part instead of the rendered body text.
-            Dim body As String = Me.body.Document.Body.InnerText
-            If clGlobal.ST1(198) = True Then
+            ' Without a browser engine (Mono) the body has no document; the plain text is read then.
+            Dim body As String = If(Me.body.Document Is Nothing, "", Me.body.Document.Body.InnerText)
+            If clGlobal.ST1(198) = True Or Me.body.Document Is Nothing Then
                 body = CurrentMail.GetPlain
             End If
             Dim recMailData As New ADODB.Recordset

@@ -676,4 +676,7 @@ Public Class frmInOut
         txtDate.Text = dtDate
         getInOut()
     End Sub
+    Private Sub btExit_Click(sender As Object, e As EventArgs) Handles btExit.Click
+        Close()
+    End Sub
 End Class

@@ -310,7 +310,7 @@ Partial Public Class frmInvoice
 
         ' The previous PDF is removed first, so the file in maildocuments always comes from this
         ' invoice.
-        If My.Computer.FileSystem.FileExists(clGlobal.GlobalDir & "\maildocuments\document.pdf") = True Then My.Computer.FileSystem.DeleteFile(clGlobal.GlobalDir & "\maildocuments\document.pdf")
+        If My.Computer.FileSystem.FileExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf")) = True Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf"))
 
         Dim pp As New clPrintPreview
         Dim dbconn As Connection
@@ -356,7 +356,7 @@ Partial Public Class frmInvoice
                 ' Must run before Maildocument, because it fills subject for the mail.
                 Dim doc As Long = getInvoiceLetter(dbconn)
                 If doc > 0 Then
-                    ed.Maildocument(dbconn, doc, clGlobal.GlobalDir & "\mail\output", cCustomerID, cReservationID, cInvoiceID, origine, subject, mail, False, "", Nothing, True, "")
+                    ed.Maildocument(dbconn, doc, IO.Path.Combine(clGlobal.GlobalDir, "mail", "output"), cCustomerID, cReservationID, cInvoiceID, origine, subject, mail, False, "", Nothing, True, "")
                     MsgBox("Mail werd klaargemaakt voor versturing!", MsgBoxStyle.Information, "MELDING")
                 Else
                     MsgBox("Geen begeleiding voor facturen", MsgBoxStyle.Exclamation, "WAARSCHUWING")

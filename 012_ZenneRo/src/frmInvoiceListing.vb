@@ -464,7 +464,7 @@ Public Class frmInvoiceListing
                                 ' A language without a configured document (key 0) sends nothing,
                                 ' and in mail mode that invoice is not printed either.
                                 If mdockey > 0 Then
-                                    mcls.Maildocument(lcon, mdockey, GlobalDir & "\mail\output", _
+                                    mcls.Maildocument(lcon, mdockey, IO.Path.Combine(GlobalDir, "mail", "output"), _
                                                   lcustomerid, DirectCast(vs.Item(linvoiceindex, "invoice"), clsLibrary.lstItem).getInfoLong, _
                                                   linvoiceid, mFileAttach, msubject, invoicemail, False, "", Nothing, True, "")
                                 End If

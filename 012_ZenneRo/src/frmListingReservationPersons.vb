@@ -72,7 +72,7 @@ Public Class frmListingReservationPersons
                 Section.CheckOnClick = True
                 ' Each section's checked state is saved under its description, so sections with
                 ' the same description share one setting.
-                Dim value As Boolean = CBool(cm.GetRegister(Me.Name, subitem.GetDescription))
+                Dim value As Boolean = CBool(cm.GetRegister(Me.Name, subitem.GetDescription, 1))
                 Section.Checked = value
                 Section.Tag = subitem.GetID
                 btSections.DropDownItems.Add(Section)
@@ -86,7 +86,7 @@ Public Class frmListingReservationPersons
                 column.CheckOnClick = True
                 ' The settings key is the column caption, so a new caption or language reads a
                 ' different key.
-                Dim value As Object = CBool(cm.GetRegister(Me.Name, vs.Cols(i).Caption))
+                Dim value As Object = CBool(cm.GetRegister(Me.Name, vs.Cols(i).Caption, 1))
                 column.Checked = value
                 vs.Cols(i).Visible = value
                 ' Holds the grid column index that ColumnChanged uses to find the column.

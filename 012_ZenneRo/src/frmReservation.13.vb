@@ -43,14 +43,14 @@ Partial Public Class frmReservation
                         ' blnLoadingReservation is False.
                         blnLoadingReservation = True
                         Select Case tmpstatus
-                            Case ResStatus.Prospect, ResStatus.onderhoud
+                            Case ResStatus.Prospect, ResStatus.Voorlopig, ResStatus.onderhoud
                                 iPos = 0
                                 For i = 0 To (cbReservationStatus_1.Items.Count - 1)
                                     If CType(cbReservationStatus_1.Items.Item(iPos), JalveRix.clsLibrary.lstItem).GetID = 3 Then Exit For 'iPos blijft Status optie
                                     iPos = iPos + 1
                                 Next
                                 cbReservationStatus_1.SelectedIndex = iPos
-                            Case ResStatus.Aangekomen
+                            Case ResStatus.Betaald
                                 k = 0
                                 For i = 0 To (cbReservationStatus_1.Items.Count - 1)
                                     If CType(cbReservationStatus_1.Items.Item(k), JalveRix.clsLibrary.lstItem).GetID = 5 Then Exit For

@@ -244,7 +244,7 @@ Partial Public Class frmReservation
                 t = 120
                 ' A converted reservation shows the objects of its linked reservation, and the
                 ' energy button is hidden.
-                If recordset.Fields("fldtype").Value = JalveRix.clGlobal.ReservationType.Other Then
+                If recordset.Fields("fldtype").Value = JalveRix.clGlobal.ReservationType.Visitor Then
 
                     Try
                         rstemp = New Recordset

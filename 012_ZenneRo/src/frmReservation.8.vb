@@ -224,7 +224,7 @@ Partial Public Class frmReservation
                         ' A quantity of zero means none was kept, so the flddefault rule for the
                         ' row decides it. NoCalculation rows leave it at zero.
                         If QTY = 0 Then
-                            If rs.Fields("flddefault").Value = enDefaultValue.Default_0 Then
+                            If rs.Fields("flddefault").Value = enDefaultValue.Objecten Then
                                 ' With the default rule, the quantity is one per selected object.
                                 QTY = lstObjects.Items.Count
                             ElseIf rs.Fields("flddefault").Value = enDefaultValue.enObjectMinusExclude Then

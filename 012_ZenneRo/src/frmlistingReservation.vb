@@ -120,7 +120,7 @@ Public Class frmlistingReservation
             Next
             ' Deleted reservations and reservations with fldcustomer 0 are always left out of the
             ' changed list, whatever the dates or sections.
-            Dim sql As String = Makesql() & " WHERE tblreservation.flddeleted = 0 and tblreservation.fldcustomer <> 0 and fldchangedate >='" & Format(dtFrom, "yyyy-MM-dd") & "' AND fldchangedate <='" & Format(dtTill, "yyyy-M-dd") & "'"
+            Dim sql As String = Makesql() & " WHERE tblreservation.flddeleted = 0 and tblreservation.fldcustomer <> 0 and fldchangedate >='" & Format(dtFrom, "yyyy-MM-dd") & "' AND fldchangedate <='" & Format(dtTill, "yyyy-MM-dd 23:59:59") & "'"
             ' The OR-chain is wrapped in parentheses so the date and deleted conditions apply to
             ' every section alternative. With no sections selected, no section filter is added.
             If strsections.Length > 0 Then sql &= " AND (" & strsections & ")"
@@ -678,4 +678,7 @@ Public Class frmlistingReservation
 
 #End Region
 
+    Private Sub btExit_Click(sender As Object, e As EventArgs) Handles btExit.Click
+        Close()
+    End Sub
 End Class

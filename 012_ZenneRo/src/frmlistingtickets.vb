@@ -87,4 +87,8 @@ Public Class frmlistingtickets
         Dim cx As New clCommon
         cx.SaveExcel(vs, Me.Text, "Sheet1")
     End Sub
+    Private Sub btPreview_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btPreview.ButtonClick
+        Dim cx As New clPrintPreview
+        cx.PrintFlex(vs, clGlobal.Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, True, Me.Text, False)
+    End Sub
 End Class

@@ -358,4 +358,7 @@ Public Class frmOverviewAnalytical
             getOverview(False)
         End If
     End Sub
+    Private Sub btExit_Click(sender As Object, e As EventArgs) Handles btExit.Click
+        Close()
+    End Sub
 End Class

@@ -98,10 +98,10 @@ Module Procedures
                         If Not Rs.EOF Then
 
                             Select Case lang
-                                Case Languages.Nederlands : descr = "" & Rs.Fields("flddescnl").Value
-                                Case Languages.Français : descr = "" & Rs.Fields("flddescfr").Value
-                                Case Languages.Engels, Languages.Internationaal : descr = "" & Rs.Fields("flddescen").Value
-                                Case Languages.Duits : descr = "" & Rs.Fields("flddescdu").Value
+                                Case Languages.Dutch : descr = "" & Rs.Fields("flddescnl").Value
+                                Case Languages.French : descr = "" & Rs.Fields("flddescfr").Value
+                                Case Languages.English, Languages.Danish : descr = "" & Rs.Fields("flddescen").Value
+                                Case Languages.German : descr = "" & Rs.Fields("flddescdu").Value
                                 Case Else
                                     descr = "" & Rs.Fields("flddescription").Value
                             End Select
@@ -186,10 +186,10 @@ Module Procedures
                 If Not ST1(245) Then
 
                     Select Case lang
-                        Case Languages.Nederlands : ltl = "Beginstand : "
-                        Case Languages.Français : ltl = "La valeur début : "
-                        Case Languages.Engels, Languages.Internationaal : ltl = "Begin value : "
-                        Case Languages.Duits : ltl = "der Angang Wert : "
+                        Case Languages.Dutch : ltl = "Beginstand : "
+                        Case Languages.French : ltl = "La valeur début : "
+                        Case Languages.English, Languages.Danish : ltl = "Begin value : "
+                        Case Languages.German : ltl = "der Angang Wert : "
                         Case Else
                             ltl = "Beginstand : "
                     End Select
@@ -205,10 +205,10 @@ Module Procedures
                 If Not ST1(245) Then
 
                     Select Case lang
-                        Case Languages.Nederlands : ltl = "Eindstand : "
-                        Case Languages.Français : ltl = "La valeur fin : "
-                        Case Languages.Engels, Languages.Internationaal : ltl = "End value : "
-                        Case Languages.Duits : ltl = "der Ende Wert : "
+                        Case Languages.Dutch : ltl = "Eindstand : "
+                        Case Languages.French : ltl = "La valeur fin : "
+                        Case Languages.English, Languages.Danish : ltl = "End value : "
+                        Case Languages.German : ltl = "der Ende Wert : "
                         Case Else
                             ltl = "Eindstand : "
                     End Select
@@ -225,9 +225,9 @@ Module Procedures
                 ' product and advance product.
                 Select Case lType
                     Case enEnergy.Electricity : cFree = ST2(169)
-                    Case enEnergy.Gaz : cFree = ST2(174)
+                    Case enEnergy.ElectricityNight : cFree = ST2(174)
                     Case enEnergy.Water : cFree = ST2(179)
-                    Case enEnergy.Heatingoil : cFree = ST2(184)
+                    Case enEnergy.Gas : cFree = ST2(184)
                 End Select
                 If cFree > 0 Then
 
@@ -236,10 +236,10 @@ Module Procedures
                     If Not ST1(245) Then
 
                         Select Case lang
-                            Case Languages.Nederlands : ltl = "Vrijgestelde eenheden : "
-                            Case Languages.Français : ltl = "Unités exonérées : "
-                            Case Languages.Engels, Languages.Internationaal : ltl = "Free units : "
-                            Case Languages.Duits : ltl = "Freigestellte einheiten : "
+                            Case Languages.Dutch : ltl = "Vrijgestelde eenheden : "
+                            Case Languages.French : ltl = "Unités exonérées : "
+                            Case Languages.English, Languages.Danish : ltl = "Free units : "
+                            Case Languages.German : ltl = "Freigestellte einheiten : "
                             Case Else
                                 ltl = "Vrijgestelde eenheden : "
                         End Select
@@ -253,9 +253,9 @@ Module Procedures
                 pr1 = 0
                 Select Case lType
                     Case enEnergy.Electricity : pr1 = ST2(167)
-                    Case enEnergy.Gaz : pr1 = ST2(172)
+                    Case enEnergy.ElectricityNight : pr1 = ST2(172)
                     Case enEnergy.Water : pr1 = ST2(177)
-                    Case enEnergy.Heatingoil : pr1 = ST2(182)
+                    Case enEnergy.Gas : pr1 = ST2(182)
                 End Select
                 If pr1 > 0 Then
                     Rs = New ADODB.Recordset
@@ -264,10 +264,10 @@ Module Procedures
 
                         If Not ST1(245) Then
                             Select Case lang
-                                Case Languages.Nederlands : descr = "" & Rs.Fields("flddescnl").Value
-                                Case Languages.Français : descr = "" & Rs.Fields("flddescfr").Value
-                                Case Languages.Engels, Languages.Internationaal : descr = "" & Rs.Fields("flddescen").Value
-                                Case Languages.Duits : descr = "" & Rs.Fields("flddescdu").Value
+                                Case Languages.Dutch : descr = "" & Rs.Fields("flddescnl").Value
+                                Case Languages.French : descr = "" & Rs.Fields("flddescfr").Value
+                                Case Languages.English, Languages.Danish : descr = "" & Rs.Fields("flddescen").Value
+                                Case Languages.German : descr = "" & Rs.Fields("flddescdu").Value
                                 Case Else
                                     descr = "" & Rs.Fields("flddescription").Value
                             End Select
@@ -286,9 +286,9 @@ Module Procedures
                 pr2 = 0
                 Select Case lType
                     Case enEnergy.Electricity : pr2 = ST2(168)
-                    Case enEnergy.Gaz : pr2 = ST2(173)
+                    Case enEnergy.ElectricityNight : pr2 = ST2(173)
                     Case enEnergy.Water : pr2 = ST2(178)
-                    Case enEnergy.Heatingoil : pr2 = ST2(183)
+                    Case enEnergy.Gas : pr2 = ST2(183)
                 End Select
                 If pr2 > 0 Then
 
@@ -298,10 +298,10 @@ Module Procedures
 
                         If Not ST1(245) Then
                             Select Case lang
-                                Case Languages.Nederlands : descr = "" & Rs.Fields("flddescnl").Value
-                                Case Languages.Français : descr = "" & Rs.Fields("flddescfr").Value
-                                Case Languages.Engels, Languages.Internationaal : descr = "" & Rs.Fields("flddescen").Value
-                                Case Languages.Duits : descr = "" & Rs.Fields("flddescdu").Value
+                                Case Languages.Dutch : descr = "" & Rs.Fields("flddescnl").Value
+                                Case Languages.French : descr = "" & Rs.Fields("flddescfr").Value
+                                Case Languages.English, Languages.Danish : descr = "" & Rs.Fields("flddescen").Value
+                                Case Languages.German : descr = "" & Rs.Fields("flddescdu").Value
                                 Case Else
                                     descr = "" & Rs.Fields("flddescription").Value
                             End Select
@@ -321,9 +321,9 @@ Module Procedures
                     pr3 = 0
                     Select Case lType
                         Case enEnergy.Electricity : pr3 = ST2(245)
-                        Case enEnergy.Gaz : pr3 = ST2(246)
+                        Case enEnergy.ElectricityNight : pr3 = ST2(246)
                         Case enEnergy.Water : pr3 = ST2(247)
-                        Case enEnergy.Heatingoil : pr3 = ST2(248)
+                        Case enEnergy.Gas : pr3 = ST2(248)
                     End Select
                     If pr3 > 0 Then
 
@@ -362,11 +362,11 @@ Module Procedures
 
                         ' Customers in any other language get the description with no prefix.
                         Select Case lang
-                            Case Languages.Nederlands : tl = "Teruggave : " & tl
-                            Case Languages.Engels : tl = "Return : " & tl
-                            Case Languages.Français : tl = "Retour : " & tl
-                            Case Languages.Duits : tl = "Rückkehr : " & tl
-                            Case Languages.Internationaal : tl = "Afkast :" & tl
+                            Case Languages.Dutch : tl = "Teruggave : " & tl
+                            Case Languages.English : tl = "Return : " & tl
+                            Case Languages.French : tl = "Retour : " & tl
+                            Case Languages.German : tl = "Rückkehr : " & tl
+                            Case Languages.Danish : tl = "Afkast :" & tl
                         End Select
                         ' Each existing line is repeated with the opposite quantity, so the two
                         ' cancel out on the bill.

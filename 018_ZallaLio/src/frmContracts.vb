@@ -25,7 +25,7 @@ Public Class frmContracts
 
             ' The customer ID is overwritten even when the picker returns nothing. A result of 0
             ' or less clears the name and disables the reservation button.
-            Customer1 = clc.GetCustomerID(enCustomerType.All, "")
+            Customer1 = clc.GetCustomerID(enCustomerType.Common, "")
             If Customer1 > 0 Then
                 Dim connect As ADODB.Connection = mysql.open("", "", "", "", True)
 
@@ -68,7 +68,7 @@ Public Class frmContracts
         Try
             Dim clc As New clCommon
 
-            Customer2 = clc.GetCustomerID(enCustomerType.All, "")
+            Customer2 = clc.GetCustomerID(enCustomerType.Common, "")
             If Customer2 > 0 Then
                 Dim connect As ADODB.Connection = mysql.open("", "", "", "", True)
 

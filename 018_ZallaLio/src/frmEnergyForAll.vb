@@ -92,7 +92,7 @@ Public Class frmEnergyForAll
             ' For contracts, the per-column subqueries take the object's latest-starting
             ' non-deleted reservation with no date limit. The other branch limits them to
             ' reservations begun before today. In both branches the type column has no date limit.
-            If lType = clGlobal.ReservationType.Jaarcontract Or lType = clGlobal.ReservationType.Seizoencontracten Then
+            If lType = clGlobal.ReservationType.Type_Year Or lType = clGlobal.ReservationType.Type_SeaSon Then
                 strsql = "Select (select fldsort from tblobjects where tblobjects.fldobjectid = tblenergysettings.fldobjectid)as sort,(select fldobjectname from tblobjects where tblobjects.fldobjectid = tblenergysettings.fldobjectid) as objectname,(select fldbeflex01 from tblobjects where tblobjects.fldobjectid = tblenergysettings.fldobjectid) as fldbeflex01,(select fldbeflex02 from tblobjects where tblobjects.fldobjectid = tblenergysettings.fldobjectid) as fldbeflex02,tblenergysettings.fldobjectid, tblenergysettings.fldtype, (SELECT fldvalue from tblenergydata WHERE tblenergydata.fldobjectid = tblenergysettings.fldobjectid  AND tblenergysettings.fldtype = tblenergydata.fldtype ORDER BY fldid DESC LIMIT 1) as value,(SELECT flddate from tblenergydata WHERE tblenergydata.fldobjectid = tblenergysettings.fldobjectid  AND tblenergysettings.fldtype = tblenergydata.fldtype ORDER BY fldid DESC LIMIT 1) as valuedatetime,(SELECT fldid from tblenergydata WHERE tblenergydata.fldobjectid = tblenergysettings.fldobjectid  AND tblenergysettings.fldtype = tblenergydata.fldtype ORDER BY fldid DESC LIMIT 1) as valueid,(SELECT tblreservation.fldreservationid FROM tblreservation LEFT JOIN tblreservationobjects ON tblreservation.fldreservationid = tblreservationobjects.fldreservationid WHERE tblreservation.flddeleted = 0  AND tblreservationobjects.fldobjectid = tblenergysettings.fldobjectid ORDER BY tblreservation.fldbegindate DESC limit 1) as reservationid,(SELECT tblreservation.fldnobulkenergy FROM tblreservation LEFT JOIN tblreservationobjects ON tblreservation.fldreservationid = tblreservationobjects.fldreservationid WHERE tblreservation.flddeleted = 0  AND tblreservationobjects.fldobjectid = tblenergysettings.fldobjectid ORDER BY tblreservation.fldbegindate DESC limit 1) as nobulkenergy," &
                 "(SELECT tblreservation.fldcustomer FROM tblreservation LEFT JOIN tblreservationobjects ON tblreservation.fldreservationid = tblreservationobjects.fldreservationid WHERE tblreservation.flddeleted = 0  AND tblreservationobjects.fldobjectid = tblenergysettings.fldobjectid ORDER BY tblreservation.fldbegindate DESC limit 1) as customerid," &
                 "(SELECT tblreservation.fldbegindate FROM tblreservation LEFT JOIN tblreservationobjects ON tblreservation.fldreservationid = tblreservationobjects.fldreservationid WHERE tblreservation.flddeleted = 0  AND tblreservationobjects.fldobjectid = tblenergysettings.fldobjectid ORDER BY tblreservation.fldbegindate DESC limit 1) as begindate," &
@@ -131,24 +131,24 @@ Public Class frmEnergyForAll
                         s = 4
                         currenttype = "AND fldtype <> 1 AND fldtype <> 2 "
                         s = 5
-                        If rs.Fields("type").Value = clGlobal.ReservationType.Jaarcontract Then
+                        If rs.Fields("type").Value = clGlobal.ReservationType.Type_Year Then
                             s = 6
                             ok = False
                         End If
                         s = 7
-                        If rs.Fields("type").Value = clGlobal.ReservationType.Seizoencontracten Then
+                        If rs.Fields("type").Value = clGlobal.ReservationType.Type_SeaSon Then
                             s = 8
                             ok = False
                         End If
-                    Case clGlobal.ReservationType.Jaarcontract
+                    Case clGlobal.ReservationType.Type_Year
                         s = 10
-                        If rs.Fields("type").Value <> clGlobal.ReservationType.Jaarcontract Then
+                        If rs.Fields("type").Value <> clGlobal.ReservationType.Type_Year Then
                             s = 11
                             ok = False
                         End If
-                    Case clGlobal.ReservationType.Seizoencontracten
+                    Case clGlobal.ReservationType.Type_SeaSon
                         s = 12
-                        If rs.Fields("type").Value <> clGlobal.ReservationType.Seizoencontracten Then ok = False
+                        If rs.Fields("type").Value <> clGlobal.ReservationType.Type_SeaSon Then ok = False
                 End Select
                 s = 20
                 If ok = True Then
@@ -221,14 +221,14 @@ Public Class frmEnergyForAll
                     ' fldbeflex02). Night electricity and gas rows leave the valvadex cell unset, so
                     ' btReadValvaDex_Click reads 0 and skips them.
                     Select Case rs.Fields("fldtype").Value
-                        Case clGlobal.enEnergy.Electriciteit
+                        Case clGlobal.enEnergy.Electricity
                             s = 107
                             vs.SetCellImage(i, 5, My.Resources.Electriciteit)
                             s = 108
                             vs(i, 5) = "E"
                             s = 109
                             vs(i, "valvadex") = rs.Fields("fldbeflex01").Value
-                        Case clGlobal.enEnergy.Electriciteit_nacht
+                        Case clGlobal.enEnergy.ElectricityNight
                             s = 130
                             vs.SetCellImage(i, 5, My.Resources.Electriciteit_nacht)
                             s = 131
@@ -440,11 +440,11 @@ Public Class frmEnergyForAll
                                 t = "La valeur début : "
                                 txtto = "La valeur fin : "
                                 freename = "Unités exonérées : "
-                            Case Languages.english, Languages.luxemburg
+                            Case Languages.english, Languages.Danish
                                 t = "Begin value : "
                                 txtto = "End value : "
                                 freename = "Free units : "
-                            Case Languages.deutch
+                            Case Languages.German
                                 t = "der Angang Wert : "
                                 txtto = "der Ende Wert : "
                                 freename = "Freigestellte einheiten : "
@@ -472,12 +472,12 @@ Public Class frmEnergyForAll
                         ' and a second product. The names IDelectricity and IDwater are used for
                         ' every type. A setting of 0 skips its line.
                         Select Case vs(a, 4)
-                            Case clGlobal.enEnergy.Electriciteit
+                            Case clGlobal.enEnergy.Electricity
                                 freeenergy = CInt(ST2(169))
                                 IDelectricity = CLng(ST2(167))
                                 IDwater = CLng(ST2(168))
 
-                            Case clGlobal.enEnergy.Electriciteit_nacht
+                            Case clGlobal.enEnergy.ElectricityNight
                                 freeenergy = CInt(ST2(174))
                                 IDelectricity = CLng(ST2(172))
                                 IDwater = CLng(ST2(173))
@@ -509,9 +509,9 @@ Public Class frmEnergyForAll
                                             description = "" & rs("flddescnl").Value
                                         Case Languages.french
                                             description = "" & rs("flddescfr").Value
-                                        Case Languages.english, Languages.luxemburg
+                                        Case Languages.english, Languages.Danish
                                             description = "" & rs("flddescen").Value
-                                        Case Languages.deutch
+                                        Case Languages.German
                                             description = "" & rs("flddescdu").Value
 
                                         Case Else
@@ -542,9 +542,9 @@ Public Class frmEnergyForAll
                                             description = "" & rs("flddescnl").Value
                                         Case Languages.french
                                             description = "" & rs("flddescfr").Value
-                                        Case Languages.english, Languages.luxemburg
+                                        Case Languages.english, Languages.Danish
                                             description = "" & rs("flddescen").Value
-                                        Case Languages.deutch
+                                        Case Languages.German
                                             description = "" & rs("flddescdu").Value
 
                                         Case Else
@@ -649,15 +649,15 @@ Public Class frmEnergyForAll
 
                 Select Case cbTypes.SelectedIndex
                     Case 0
-                        cm.SaveRegister("energy", "forreservation", clGlobal.ReservationType.Jaarcontract)
-                        LoadForAll(dbconn, clGlobal.ReservationType.Jaarcontract)
+                        cm.SaveRegister("energy", "forreservation", clGlobal.ReservationType.Type_Year)
+                        LoadForAll(dbconn, clGlobal.ReservationType.Type_Year)
 
 
                     Case 1
 
 
-                        cm.SaveRegister("energy", "forreservation", clGlobal.ReservationType.Seizoencontracten)
-                        LoadForAll(dbconn, clGlobal.ReservationType.Seizoencontracten)
+                        cm.SaveRegister("energy", "forreservation", clGlobal.ReservationType.Type_SeaSon)
+                        LoadForAll(dbconn, clGlobal.ReservationType.Type_SeaSon)
                     Case 2
 
                         cm.SaveRegister("energy", "forreservation", clGlobal.ReservationType.Other)
@@ -667,8 +667,8 @@ Public Class frmEnergyForAll
                     Case 3
 
 
-                        cm.SaveRegister("energy", "forreservation", clGlobal.ReservationType.Alles)
-                        LoadForAll(dbconn, clGlobal.ReservationType.Alles)
+                        cm.SaveRegister("energy", "forreservation", clGlobal.ReservationType.All)
+                        LoadForAll(dbconn, clGlobal.ReservationType.All)
 
                 End Select
 

@@ -35,10 +35,10 @@ Public Class frmEnergyForReservation
             End If
             rs.Close()
             Dim CC As Integer = 0
-            If clGlobal.ST2(clGlobal.enSys2Settings.Electricity) > 0 Then CC += 1
-            If clGlobal.ST2(clGlobal.enSys2Settings.invVitaPass) > 0 Then CC += 1
-            If clGlobal.ST2(clGlobal.enSys2Settings.Water) > 0 Then CC += 1
-            If clGlobal.ST2(clGlobal.enSys2Settings.GAS) > 0 Then CC += 1
+            If clGlobal.ST2(clGlobal.S2.enEnergyElectricityUsed) > 0 Then CC += 1
+            If clGlobal.ST2(clGlobal.S2.enEnergyElectricityNightUsed) > 0 Then CC += 1
+            If clGlobal.ST2(clGlobal.S2.enEnergyWaterUsed) > 0 Then CC += 1
+            If clGlobal.ST2(clGlobal.S2.enEnergyGasUsed) > 0 Then CC += 1
             ' Rows are added one at a time, so painting is held until all are in.
             vs.Redraw = False
             sql = "select tblreservationobjects.fldobjectid, tblobjects.fldobjectname, tblobjects.fldbeflex01, tblobjects.fldbeflex02 from tblreservationobjects left join tblobjects on tblreservationobjects.fldobjectid = tblobjects.fldobjectid where tblreservationobjects.fldreservationid = " & currentReservation & ";"
@@ -51,7 +51,7 @@ Public Class frmEnergyForReservation
                 ' The same lstItem instance is shared by all rows of this unit. GetID gives back
                 ' the object id when saving.
                 Dim lstobj As clsLibrary.lstItem = New clsLibrary.lstItem(CStr(rs.Fields("fldobjectid").Value), CStr(rs.Fields("fldobjectname").Value), "", 0)
-                If clGlobal.ST2(clGlobal.enSys2Settings.Electricity) > 0 Then
+                If clGlobal.ST2(clGlobal.S2.enEnergyElectricityUsed) > 0 Then
                     Dim rsset As New Recordset
                     ' Both subqueries take the tblenergydata row with the highest fldid, so "last
                     ' reading" means the last one inserted, not the one with the latest date.
@@ -100,15 +100,15 @@ Public Class frmEnergyForReservation
                     rsset.Close()
                 End If
                 ' The invVitaPass setting is what enables the night electricity rows.
-                If clGlobal.ST2(clGlobal.enSys2Settings.invVitaPass) > 0 Then
+                If clGlobal.ST2(clGlobal.S2.enEnergyElectricityNightUsed) > 0 Then
                     Dim rsset As New Recordset
-                    rsset.Open("select fldused,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate,fldicyid,fldicycurstatus,fldicycurpower from tblenergysettings where fldobjectid = " & rs.Fields("fldobjectid").Value & " and fldtype = " & clGlobal.enEnergy.Electricity_Night & ";", dbconn)
+                    rsset.Open("select fldused,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate,fldicyid,fldicycurstatus,fldicycurpower from tblenergysettings where fldobjectid = " & rs.Fields("fldobjectid").Value & " and fldtype = " & clGlobal.enEnergy.ElectricityNight & ";", dbconn)
                     If Not rsset.EOF Then
                         If CType(rsset.Fields("fldused").Value, Boolean) = True Then
                             vs.Rows.Count += 1
                             Dim Rc As Integer = vs.Rows.Count - 1
                             vs(Rc, 0) = lstobj
-                            vs(Rc, 1) = clGlobal.enEnergy.Electricity_Night
+                            vs(Rc, 1) = clGlobal.enEnergy.ElectricityNight
                             vs.SetCellImage(Rc, 2, My.Resources.Electriciteit_nacht)
                             If Not IsDBNull(rsset.Fields("fldvalue").Value) Then
                                 vs(Rc, "od1") = rsset.Fields("fldvalue").Value
@@ -135,7 +135,7 @@ Public Class frmEnergyForReservation
                     End If
                     rsset.Close()
                 End If
-                If clGlobal.ST2(clGlobal.enSys2Settings.Water) > 0 Then
+                If clGlobal.ST2(clGlobal.S2.enEnergyWaterUsed) > 0 Then
                     Dim rsset As New Recordset
                     rsset.Open("select fldused,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate,fldicyid,fldicycurstatus,fldicycurpower from tblenergysettings where fldobjectid = " & rs.Fields("fldobjectid").Value & " and fldtype = " & clGlobal.enEnergy.Water & ";", dbconn)
                     If Not rsset.EOF Then
@@ -171,7 +171,7 @@ Public Class frmEnergyForReservation
                     End If
                     rsset.Close()
                 End If
-                If clGlobal.ST2(clGlobal.enSys2Settings.GAS) > 0 Then
+                If clGlobal.ST2(clGlobal.S2.enEnergyGasUsed) > 0 Then
                     Dim rsset As New Recordset
                     rsset.Open("select fldused,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate,fldicyid,fldicycurstatus,fldicycurpower from tblenergysettings where fldobjectid = " & rs.Fields("fldobjectid").Value & " and fldtype = " & clGlobal.enEnergy.GAS & ";", dbconn)
                     If Not rsset.EOF Then
@@ -302,7 +302,7 @@ Public Class frmEnergyForReservation
                 ' new value, new date), so reordering the grid's column layout changes what is
                 ' posted.
                 If IsNumeric(vs(Rc, 5)) Then
-                    Procedures.PutEnergyOnCalc(dbconn, currentReservation, CType(vs(Rc, 1), clGlobal.enEnergy), CType(vs(Rc, 0), clsLibrary.lstItem).GetID, CSng(vs(Rc, 3)), CDate(vs(Rc, 4)), CSng(vs(Rc, 5)), CDate(vs(Rc, 6)), datum, False, CLng(clGlobal.ST2(clGlobal.enSys2Settings.Tijdvak)), True)
+                    Procedures.PutEnergyOnCalc(dbconn, currentReservation, CType(vs(Rc, 1), clGlobal.enEnergy), CType(vs(Rc, 0), clsLibrary.lstItem).GetID, CSng(vs(Rc, 3)), CDate(vs(Rc, 4)), CSng(vs(Rc, 5)), CDate(vs(Rc, 6)), datum, False, CLng(clGlobal.ST2(clGlobal.S2.enEnergyRefundProduct)), True)
                 End If
             Next
             Procedures.AddExtraEnergyProduct(dbconn, currentReservation)
@@ -322,7 +322,7 @@ Public Class frmEnergyForReservation
     ''' </summary>
     Private Sub Accept(Optional ByVal blnset As Boolean = False, Optional ByVal lCalculation As Boolean = False)
         If blnset = True Then
-            If clGlobal.ST1(clGlobal.enSysSettings.Energy) Then SetICY()
+            If clGlobal.ST1(clGlobal.S1.enICY) Then SetICY()
         End If
         Try
             Dim dbconn As Connection = mysql.open("", "", "", "", True)
@@ -365,12 +365,12 @@ Public Class frmEnergyForReservation
         translate()
         ' VIRTUAL hides print preview.
         If clGlobal.VIRTUAL = True Then btPreview.Visible = False
-        vs.Cols("onoff").Visible = clGlobal.ST1(clGlobal.enSysSettings.Energy)
-        vs.Cols("power").Visible = clGlobal.ST1(clGlobal.enSysSettings.Energy)
+        vs.Cols("onoff").Visible = clGlobal.ST1(clGlobal.S1.enICY)
+        vs.Cols("power").Visible = clGlobal.ST1(clGlobal.S1.enICY)
         ' Header cells with the same caption merge. translate gives od1/od2 one caption and
         ' nd1/nd2 another, so each value/date pair sits under a single header.
         vs.Rows(0).AllowMerging = True
-        btReadICY.Visible = clGlobal.ST1(clGlobal.enSysSettings.Energy)
+        btReadICY.Visible = clGlobal.ST1(clGlobal.S1.enICY)
     End Sub
     Private Sub translate()
         Try
@@ -411,7 +411,7 @@ Public Class frmEnergyForReservation
     ''' other devices are still read.
     ''' </summary>
     Private Sub ReadICY(Optional ByVal IncludeValue As Boolean = True, Optional ByVal DoALLOFF As Boolean = False, Optional ByVal ChangeGridValue As Boolean = True)
-        If clGlobal.ST1(clGlobal.enSysSettings.Energy) = False Then
+        If clGlobal.ST1(clGlobal.S1.enICY) = False Then
             MessageBox.Show("Geen I.C.Y. server gedetecteerd!", "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -447,7 +447,7 @@ Public Class frmEnergyForReservation
     ''' and the loop continues.
     ''' </summary>
     Public Sub SetICY()
-        If clGlobal.ST1(clGlobal.enSysSettings.Energy) = False Then
+        If clGlobal.ST1(clGlobal.S1.enICY) = False Then
             MessageBox.Show("Geen I.C.Y. server gedetecteerd!", "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -516,15 +516,15 @@ Public Class frmEnergyForReservation
             If beflexid Then
                 ' The credentials check runs per row, so the warning appears once for each row
                 ' with an id.
-                If clGlobal.ST3(clGlobal.enSys3Settings.ValvaDexAccount).Length > 0 And clGlobal.ST3(clGlobal.enSys3Settings.ValvaDexPaswoord).Length > 0 Then
+                If clGlobal.ST3(clGlobal.S3.enValvaDexAccount).Length > 0 And clGlobal.ST3(clGlobal.S3.enValvaDexPwd).Length > 0 Then
                     Dim http As Chilkat.Http
                     http = New Chilkat.Http()
                     Dim success As Boolean = False
                     success = http.UnlockComponent("YOUR_CHILKAT_UNLOCK_CODE")
                     If success Then
                         Dim req As New Chilkat.HttpRequest()
-                        req.AddParam("account", clGlobal.ST3(clGlobal.enSys3Settings.ValvaDexAccount))
-                        req.AddParam("pwd", clGlobal.ST3(clGlobal.enSys3Settings.ValvaDexPaswoord))
+                        req.AddParam("account", clGlobal.ST3(clGlobal.S3.enValvaDexAccount))
+                        req.AddParam("pwd", clGlobal.ST3(clGlobal.S3.enValvaDexPwd))
                         req.AddParam("cmd", "device")
                         req.AddParam("value", CType(beflexid, String))
                         Dim resp As Chilkat.HttpResponse = http.PostUrlEncoded("https://valvadex.net/velsarix.php", req)

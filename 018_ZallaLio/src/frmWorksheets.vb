@@ -162,7 +162,7 @@ Public Class frmWorksheets
             SheetCustomer = CurrentCustomer
             If block = False Then
                 If CurrentCustomer = 0 Then
-                    SheetCustomer = CM.GetCustomerID(clGlobal.enCustomerType.Undefined, "")
+                    SheetCustomer = CM.GetCustomerID(clGlobal.enCustomerType.Common, "")
                 End If
                 If SheetCustomer <> 0 Then
                     BlockSheet(Not block)
@@ -318,7 +318,7 @@ Public Class frmWorksheets
                             If CurrentCustomer > 0 Then
                                 SheetCustomer = CurrentCustomer
                             Else
-                                SheetCustomer = CM.GetCustomerID(clGlobal.enCustomerType.Undefined, "")
+                                SheetCustomer = CM.GetCustomerID(clGlobal.enCustomerType.Common, "")
                             End If
                         End If
 
@@ -437,7 +437,7 @@ Public Class frmWorksheets
         Try
             Dim lprodid As Long
             Dim lproduct As String = ""
-            lprodid = CM.SelectProduct(dbconn, lproduct, clGlobal.enTypeProduct.undefined, False)
+            lprodid = CM.SelectProduct(dbconn, lproduct, clGlobal.enTypeProduct.ALL, False)
             If lprodid <> 0 Then
                 With vsProducts
                     .Redraw = False
@@ -939,7 +939,7 @@ Public Class frmWorksheets
         Try
             If CurrentSheet <> 0 Then
                 If MessageBox.Show(IIf(_ML, _TL(881), "Klant voor dit rapport wijzigen?"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    Dim lcustomerID = CM.GetCustomerID(clGlobal.enCustomerType.Undefined, "")
+                    Dim lcustomerID = CM.GetCustomerID(clGlobal.enCustomerType.Common, "")
                     If lcustomerID > 0 Then
                         ' The change is held in memory only. The next save writes it through the
                         ' update statement.
@@ -1044,7 +1044,7 @@ Public Class frmWorksheets
             Dim xCM As New clCommon
             ' This sets the picked customer only for the call below, then restores 0 so the list
             ' filter is unchanged.
-            CurrentCustomer = xCM.GetCustomerID(clGlobal.enCustomerType.Undefined, "")
+            CurrentCustomer = xCM.GetCustomerID(clGlobal.enCustomerType.Common, "")
             Createinvoices(RapportenOpLaatsteFactuurToevoegenToolStripMenuItem.Checked)
             CurrentCustomer = 0
         Else
