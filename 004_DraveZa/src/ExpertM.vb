@@ -20,7 +20,7 @@ Public Class ExpertM
                 If fdlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim strExportfolder As String = fdlg.SelectedPath
                     Call CM.SaveRegister("ExpertM", "ExportFolder", strExportfolder)
-                    strExportFile = strExportfolder & "\klanten.txt"
+                    strExportFile = IO.Path.Combine(strExportfolder, "klanten.txt")
                     ' Only the dialog path deletes an existing klanten.txt; a caller-supplied
                     ' tmpfile is passed to SaveTextToFile as it is. Cancelling the dialog leaves
                     ' strExportFile empty, and nothing is exported.
@@ -139,11 +139,11 @@ Public Class ExpertM
                                 strExpertMString &= Microsoft.VisualBasic.Left(fctFilterChar("" & rscustomers.Fields("fldCity").Value) & schar, 50)
                                 'Taal
                                 Select Case rscustomers.Fields("fldLanguage").Value
-                                    Case Languages.Nederlands
+                                    Case Languages.Dutch
                                         strExpertMString &= "1"
-                                    Case Languages.Frans
+                                    Case Languages.French
                                         strExpertMString &= "2"
-                                    Case Languages.Duits, Languages.English
+                                    Case Languages.Danish, Languages.English
                                         strExpertMString &= "3"
                                     Case Languages.German
                                         strExpertMString &= "4"
@@ -251,7 +251,7 @@ Public Class ExpertM
                         ' The timestamp becomes a file name prefix, not a subfolder. The files are
                         ' written as Facturen(yyyyMMddHHmmss)V1.txt, V2.txt and V5.txt directly in
                         ' the chosen folder.
-                        strExportFolder = strSelectedFolder & "\Facturen(" & Format(Now, "yyyyMMddHHmmss") & ")"
+                        strExportFolder = IO.Path.Combine(strSelectedFolder, "Facturen(" & Format(Now, "yyyyMMddHHmmss") & ")")
                     End If
                 Else
                     strExportFolder = tmpfile
@@ -676,7 +676,7 @@ Public Class ExpertM
                     Call CM.SaveRegister("ExpertM", "ExportFolder", strExportfolder)
                     ' As with invoices, this is a file name prefix in the chosen folder, giving
                     ' Betalingen(yyyyMMddHHmmss)B1.txt and B2.txt.
-                    tmpExportFolder = strExportfolder & "\Betalingen(" & Format(Now, "yyyyMMddHHmmss") & ")"
+                    tmpExportFolder = IO.Path.Combine(strExportfolder, "Betalingen(" & Format(Now, "yyyyMMddHHmmss") & ")")
                 End If
             Else
                 tmpExportFolder = tmpfile

@@ -18,6 +18,26 @@ Public Class Wings
         Return x + lcustomerid
 
     End Function
+    ''' <summary>
+    ''' Writes the [YCustomer] and [YBooking] sections for the year and month (0 = all months)
+    ''' chosen in frmExportWings into one file in the Wings export location of the settings
+    ''' (ST3(130)), named after the year and month, and returns its path.
+    ''' </summary>
+    Public Function WingsExportALL(ByVal lyear As Integer, ByVal lMonth As Integer, Optional ByVal lAll As Boolean = False) As String
+        Dim lFile As String = ""
+        Try
+            ' The folder is made first: ExportInvoices marks the invoices as exported.
+            IO.Directory.CreateDirectory(ST3(130))
+            Dim dbconn As Connection = mysql.open("", "", "", "", True)
+            Dim lText As String = ExportCustomers(dbconn, lyear, lAll) & ExportInvoices(dbconn, lyear, lMonth)
+            mysql.Close(dbconn)
+            lFile = IO.Path.Combine(ST3(130), "Wings" & lyear & Format(lMonth, "00") & ".txt")
+            IO.File.WriteAllText(lFile, lText, System.Text.Encoding.Default)
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message(), ex.ToString)
+        End Try
+        Return lFile
+    End Function
     Private Function ExportCustomers(ByVal dbconn As Connection, ByVal lyear As Integer, Optional ByVal lAll As Boolean = False) As String
         Dim retstr As String
         Dim sqlstr As String

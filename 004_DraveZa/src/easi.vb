@@ -52,7 +52,7 @@ Public Class easi
         Dim rootfile As String = ""
 
         If lFolder.Length = 0 Then
-            rootfile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\EASI"
+            rootfile = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "EASI")
         Else
             rootfile = lFolder
         End If
@@ -64,22 +64,22 @@ Public Class easi
         If dossier.Length = 0 Then dossier = ST3(108)
         If dossier.Length = 0 Then dossier = "unknown"
 
-        rootfile &= "\" & dossier
+        rootfile = IO.Path.Combine(rootfile, dossier)
         tmp &= vbCrLf & "    " & rootfile
         If My.Computer.FileSystem.DirectoryExists(rootfile) = False Then My.Computer.FileSystem.CreateDirectory(rootfile)
         ' Invoices and payments are exported only when the customer export wrote a file. Customers
         ' are picked from invoices with fldaccounting = 0, so a run with no unexported invoices
         ' also skips pending payments.
-        If Easi_ExportCustomers(rootfile & "\" & tmpdate & "-customers.txt", False) = True Then
+        If Easi_ExportCustomers(IO.Path.Combine(rootfile, tmpdate & "-customers.txt"), False) = True Then
             tmp &= vbCrLf & "    export customers ==> ok"
-            Facturen = Easi_ExportInvoices(rootfile & "\" & tmpdate & "-invoices", False, True)
+            Facturen = Easi_ExportInvoices(IO.Path.Combine(rootfile, tmpdate & "-invoices"), False, True)
             If IsNothing(status) = False Then
                 status.text += Facturen
             End If
             tmp &= vbCrLf & "    export invoices ==> ok"
             ' Facturen is reused here, so status gets the payment result appended after the
             ' invoice result.
-            Facturen = Easi_ExportPayment(rootfile & "\" & tmpdate & "-payments", False)
+            Facturen = Easi_ExportPayment(IO.Path.Combine(rootfile, tmpdate & "-payments"), False)
             If IsNothing(status) = False Then
                 status.text += Facturen
             End If

@@ -121,7 +121,7 @@ Public Class frmCreatePayment
                 Dim Error_ As String = ""
                 ' Message 2 counts as an account number only if, once trimmed, it is exactly 14
                 ' characters with dashes at index 3 and 11, e.g. "123-4567890-12".
-                If lMessage.Length = 14 And lMessage.Substring(3, 1) = "-" And lMessage.Substring(11, 1) = "-" Then
+                If lMessage.Length = 14 AndAlso lMessage.Substring(3, 1) = "-" AndAlso lMessage.Substring(11, 1) = "-" Then
                     Dim cmdAccount As String = " SELECT fldcustomerid from tblcustomeraccountnumbers where fldaccountnumber = '" & lMessage.Replace("\", "\\").Replace("'", "\'") & "';"
                     Dim Rs As New ADODB.Recordset
                     Rs.Open(cmdAccount, mcon, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
@@ -258,7 +258,7 @@ Public Class frmCreatePayment
 
             Dim clcom As New JalveRix.clCommon
             Me.TopMost = False
-            cCustomerID = clcom.GetCustomerID(JalveRix.clGlobal.enCustomerType.UNKNOWN, "")
+            cCustomerID = clcom.GetCustomerID(JalveRix.clGlobal.enCustomerType.Common, "")
             Me.TopMost = False
             If cCustomerID = 0 Then
                 txtCustomer.Clear()

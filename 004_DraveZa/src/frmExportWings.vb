@@ -5,6 +5,7 @@ Public Class frmExportWings
     End Sub
 
     Private Sub frmExportWings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If Not cbYear.Items.Contains(CStr(Now.Year)) Then cbYear.Items.Add(CStr(Now.Year))
         Me.cbYear.Text = Now.Year
         Me.cbMonth.SelectedIndex = 0
     End Sub

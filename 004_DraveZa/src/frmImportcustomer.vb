@@ -1,7 +1,7 @@
 Public Class frmImportcustomer
 
     Private Sub btImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btImport.Click
-        Dim frmLogin As String = "d:\adressen.csv"
+        Dim frmLogin As String = IO.Path.Combine(JalveRix.clGlobal.PRESYSFOLDER, "adressen.csv")
         Dim s As String
         Dim c As String()
         Dim db As New JalveRix.clMySQL

@@ -213,7 +213,7 @@ Public Class frmImportedPayements
                                             ' Str always writes a period as the decimal separator,
                                             ' which SQL needs; Trim removes the leading space Str
                                             ' adds to positive numbers.
-                                            strSql = strSql & "(0,?,?,'" & Format(dDatePayment, "yyyy-MM-dd") & "'," & Trim(Str(lSum)) & ",'',?,?,'EUR',0,0," & lType & ")"
+                                            strSql = strSql & "(0,?,?,'" & Format(dDatePayment, "yyyy-MM-dd") & "'," & Trim(Conversion.Str(lSum)) & ",'',?,?,'EUR',0,0," & lType & ")"
                                             CreateTextCommand(cn2, strSql, lAccount, lIDExtract, lMessage1, lCurrency).Execute()
                                             ' The new row id ties the following type 3 records to
                                             ' this payment.
@@ -328,7 +328,7 @@ Public Class frmImportedPayements
                                         rs2.Open(CreateTextCommand(cn2, strselect, ltransactionid))
                                         If rs2.RecordCount = 0 Then
                                             Dim strSql As String = " insert into tblimportpayment (fldid,fldaccount,fldtransactionid,fldtransactiondate,fldsum,fldmessage1,fldmessage2,fldpaperid,fldcurrency,fldchecked,fldpayid,fldtype)values"
-                                            strSql = strSql & "(0,?,?,'" & Format(dDatePayment, "yyyy-MM-dd") & "'," & Str(lsum) & ",?,?,?,?,0,0," & lType & ");"
+                                            strSql = strSql & "(0,?,?,'" & Format(dDatePayment, "yyyy-MM-dd") & "'," & Conversion.Str(lsum) & ",?,?,?,?,0,0," & lType & ");"
                                             CreateTextCommand(cn2, strSql, lAccount, ltransactionid, lMessage1, lMessage2, lIDpayment, lCurrency).Execute()
                                         End If
                                         rs2.Close()
@@ -388,7 +388,7 @@ Public Class frmImportedPayements
 
 
                                     Dim strSql As String = " insert into tblimportpayment (fldid,fldaccount,fldtransactionid,fldtransactiondate,fldsum,fldmessage1,fldmessage2,fldpaperid,fldcurrency,fldchecked,fldpayid,fldtype)values"
-                                    strSql = strSql & "(0,?,?,'" & Format(dDatePayment, "yyyy-MM-dd") & "'," & Trim(Str(lSum)) & ",?,?,'','EUR',0,0," & lType & ")"
+                                    strSql = strSql & "(0,?,?,'" & Format(dDatePayment, "yyyy-MM-dd") & "'," & Trim(Conversion.Str(lSum)) & ",?,?,'','EUR',0,0," & lType & ")"
                                     CreateTextCommand(cn2, strSql, lAccount, lIDTransaction, lMessage1, lMessage2).Execute()
                                 End If
                             Next item

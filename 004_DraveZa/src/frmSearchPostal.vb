@@ -4,7 +4,7 @@ Public Class frmSearchPostal
 
     Private Sub frmSearchPostal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        For Each Country In clGlobal.Country
+        For Each Country As lstCountry In clGlobal.Country
             cbCountry.Items.Add(Country)
             ' Preselects the country whose ID matches the setting. If several match, the last
             ' wins; if none does, nothing is selected and the search does nothing.
@@ -14,11 +14,11 @@ Public Class frmSearchPostal
 
     End Sub
 
-    Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExit.Click
         Me.Close()
     End Sub
 
-    Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
         Try
             ' Cleared first so earlier results never remain when the search is skipped or throws.
             txtCity.Clear()

@@ -4,7 +4,7 @@ Public Class frmExport
     Dim cm As New JalveRix.clCommon
     Dim export As New DraveZa.easi
     Dim mysql As New JalveRix.clMySQL
-    Dim folder As String = My.Application.Info.DirectoryPath
+    Dim folder As String = PRESYSFOLDER
     Dim exportlocation As String = ""
     Private Sub frmExport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
@@ -27,7 +27,7 @@ Public Class frmExport
         Application.DoEvents()
         ' The folder field is extended in place, which works only because pr_export runs once per
         ' program start.
-        folder &= "\easi"
+        folder = IO.Path.Combine(folder, "easi")
         If My.Computer.FileSystem.DirectoryExists(folder) = False Then
             My.Computer.FileSystem.CreateDirectory(folder)
             txtStatus.Text &= vbCrLf & "Create " & folder
@@ -69,7 +69,7 @@ Public Class frmExport
             Next
             ' The exportlocation field is not cleared between files, so a file without a location
             ' entry keeps the previous file's location.
-            If exportlocation.Length = 0 Then exportlocation = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\EASI"
+            If exportlocation.Length = 0 Then exportlocation = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "EASI")
             If My.Computer.FileSystem.DirectoryExists(exportlocation) = False Then
                 My.Computer.FileSystem.CreateDirectory(exportlocation)
                 txtStatus.Text &= vbCrLf & "Create export folder : " & exportlocation
@@ -99,7 +99,7 @@ Public Class frmExport
         Application.DoEvents()
 
         ' we write the log
-        Using writer As StreamWriter = New StreamWriter(exportlocation & "\log.txt", True)
+        Using writer As StreamWriter = New StreamWriter(IO.Path.Combine(exportlocation, "log.txt"), True)
             writer.WriteLine(txtStatus.Text)
         End Using
 
