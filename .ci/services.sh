@@ -3,7 +3,7 @@
 # (.ci/mariadb.sh) and the server stand-ins from stubs/ (built by the solution).
 set -e
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
-bash "$ROOT/.ci/mariadb.sh"
+[ -n "$KEEP_DB" ] || bash "$ROOT/.ci/mariadb.sh"   # KEEP_DB=1: start the stand-ins only
 mkdir -p /var/lib/presysfolder/log /var/lib/presysfolder/zenvanex/bookdirect.example/zenvanex/defaultdocuments /var/lib/smtpsink
 # A printer queue: Mono prints and previews only when one is installed. cups-pdf writes the
 # pages as PDF files (~/PDF), the plainest printer this machine has.

@@ -18,6 +18,9 @@ Public Class ServiceTests
     <Fact>
     Public Sub LicenceCounterBlocksNewReservationsWithoutALicence()
         Db.Start()
+        ' No licensed connections, as the schema ships (other tests may have set their own).
+        Call New clMySQL().open().Execute("update tblsettings2 set fldvalue = 0 where fldid = 141 and fldterminal = 0")
+        Db.Start()
         Assert.True(clGlobal.BlockNewReservation)
         Assert.Equal(1, CInt(Db.Scalar("select fldvalue from tblsettings1 where fldid = 191 and fldterminal = 0")))
     End Sub
