@@ -38,4 +38,6 @@ dotnet build "$ROOT/stubs/CatServer/CatServer.vbproj" -v q -nologo >/dev/null
 start catserver 27010 dotnet "$ROOT/stubs/CatServer/bin/Debug/CatServer.dll" 27010 /var/lib/catserver/prints.log
 dotnet build "$ROOT/stubs/IcyPosts/IcyPosts.vbproj" -v q -nologo >/dev/null
 start icyposts 27011 dotnet "$ROOT/stubs/IcyPosts/bin/Debug/IcyPosts.dll" 27011 icy icy
+dotnet build "$ROOT/stubs/LicenceServer/LicenceServer.vbproj" -v q -nologo >/dev/null
+start licenceserver 27070 dotnet "$ROOT/stubs/LicenceServer/bin/Debug/LicenceServer.dll" 27070
 echo "stand-ins ready"

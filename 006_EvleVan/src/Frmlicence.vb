@@ -33,7 +33,7 @@ Public Class frmLicence
             lstDB.Items.Clear()
             ' A forward-only, read-only cursor is enough for this single pass over the
             ' installations.
-            Dim cn As Connection = mysql.open("db-host.example", "presys_connections", "licence_admin", "<db-password>", True)
+            Dim cn As Connection = mysql.open("", "presys_connections", "", "", True)
 
             Dim rs As New Recordset
             rs.Open(" SELECT fldid,flddatabase from presys order by fldid;", cn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
@@ -101,7 +101,7 @@ Public Class frmLicence
             ' keeping the values of the previously selected licence.
             Clear()
             Dim lID As Long = lLicence.GetID
-            Dim cn As Connection = mysql.open("db-host.example", "presys_connections", "licence_admin", "<db-password>", True)
+            Dim cn As Connection = mysql.open("", "presys_connections", "", "", True)
 
             Dim rs As New Recordset
             ' lID is a Long, so only digits go into the query text.
@@ -225,7 +225,7 @@ Public Class frmLicence
     Private Sub Save()
         ' Without a selected licence nothing is written, locally or on the web server.
         If lstDB.SelectedIndex > -1 Then
-            Dim cn As Connection = mysql.open("db-host.example", "presys_connections", "licence_admin", "<db-password>", True)
+            Dim cn As Connection = mysql.open("", "presys_connections", "", "", True)
 
             ' Collects every statement run locally so the web server receives exactly the same
             ' rows in one call after the local writes.
@@ -571,7 +571,7 @@ Public Class frmLicence
                 ' a'b\c becomes a''b\\c. The unescaped dbname is kept for display and for the
                 ' message.
                 Dim sqlName As String = dbname.Replace("\", "\\").Replace("'", "''")
-                Dim cn As Connection = mysql.open("db-host.example", "presys_connections", "licence_admin", "<db-password>", True)
+                Dim cn As Connection = mysql.open("", "presys_connections", "", "", True)
                 Dim sQuery As String = " select * from presys where flddatabase = '" & sqlName & "';"
                 Dim rs As New Recordset
                 rs = New Recordset
@@ -666,7 +666,7 @@ Public Class frmLicence
                 Dim lLicence As clsLibrary.lstItem = DirectCast(lstDB.SelectedItem, clsLibrary.lstItem)
                 ' DefaultButton2 makes No the default, so Enter does not delete.
                 If MsgBox("Weet U zeker dat U de licentie voor '" & lLicence.GetDescription & "' wilt verwijderen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, IIf(_ML, _TL(17), "Waarschuwing")) = MsgBoxResult.Yes Then
-                    Dim cn As Connection = mysql.open("db-host.example", "presys_connections", "root", "<db-password>", True)
+                    Dim cn As Connection = mysql.open("", "presys_connections", "", "", True)
                     ' Removes the installation and all its licence items locally first, then sends
                     ' the same two deletes to the web server.
                     cn.Execute("delete from presys where fldid = " & lLicence.GetID & ";")

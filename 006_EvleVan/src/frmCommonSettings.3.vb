@@ -60,15 +60,15 @@ Partial Public Class frmCommonSettings
             CM.InsertReservationStatus(cbReservationstatus, False, False, ST2(196))
 
             btProspect.BackColor = ReservationStatus(ResStatus.Prospect)
-            btVoorlopig.BackColor = ReservationStatus(ResStatus.PrelimBooking)
-            btDefinitief.BackColor = ReservationStatus(ResStatus.Form_Booking)
-            btAangekomen.BackColor = ReservationStatus(ResStatus.Arrived)
-            btBetaald.BackColor = ReservationStatus(ResStatus.Paid)
-            btAangekomenBetaald.BackColor = ReservationStatus(ResStatus.Arrived_Paid)
-            btAfgewerkt.BackColor = ReservationStatus(ResStatus.PostCalculation)
+            btVoorlopig.BackColor = ReservationStatus(ResStatus.Voorlopig)
+            btDefinitief.BackColor = ReservationStatus(ResStatus.Definitief)
+            btAangekomen.BackColor = ReservationStatus(ResStatus.Aangekomen)
+            btBetaald.BackColor = ReservationStatus(ResStatus.Betaald)
+            btAangekomenBetaald.BackColor = ReservationStatus(ResStatus.Aangekomenbetaald)
+            btAfgewerkt.BackColor = ReservationStatus(ResStatus.Afgewerkt)
             btDeparture.BackColor = ReservationStatus(ResStatus.departure)
             btArrival.BackColor = ReservationStatus(ResStatus.arrival)
-            btVoorbehoud.BackColor = ReservationStatus(ResStatus.Reservation)
+            btVoorbehoud.BackColor = ReservationStatus(ResStatus.voorbehoud)
             btwebpending.BackColor = ReservationStatus(ResStatus.webPending)
 
 
@@ -79,21 +79,21 @@ Partial Public Class frmCommonSettings
             chkEnergy2.Checked = ST2(171) <> 0
             chkEnergy3.Checked = ST2(176) <> 0
             chkEnergy4.Checked = ST2(181) <> 0
-            txtEnergy1_1.Text = CM.GetProductDescription(db, ST2(167), JalveRix.clGlobal.Languages.None)
-            txtEnergy1_2.Text = CM.GetProductDescription(db, ST2(168), JalveRix.clGlobal.Languages.None)
-            txtEnergy2_1.Text = CM.GetProductDescription(db, ST2(172), JalveRix.clGlobal.Languages.None)
-            txtEnergy2_2.Text = CM.GetProductDescription(db, ST2(173), JalveRix.clGlobal.Languages.None)
-            txtEnergy3_1.Text = CM.GetProductDescription(db, ST2(177), JalveRix.clGlobal.Languages.None)
-            txtEnergy3_2.Text = CM.GetProductDescription(db, ST2(178), JalveRix.clGlobal.Languages.None)
-            txtEnergy4_1.Text = CM.GetProductDescription(db, ST2(182), JalveRix.clGlobal.Languages.None)
-            txtEnergy4_2.Text = CM.GetProductDescription(db, ST2(183), JalveRix.clGlobal.Languages.None)
+            txtEnergy1_1.Text = CM.GetProductDescription(db, ST2(167), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy1_2.Text = CM.GetProductDescription(db, ST2(168), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy2_1.Text = CM.GetProductDescription(db, ST2(172), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy2_2.Text = CM.GetProductDescription(db, ST2(173), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy3_1.Text = CM.GetProductDescription(db, ST2(177), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy3_2.Text = CM.GetProductDescription(db, ST2(178), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy4_1.Text = CM.GetProductDescription(db, ST2(182), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy4_2.Text = CM.GetProductDescription(db, ST2(183), JalveRix.clGlobal.Languages.Undefined)
 
             ' The third product of each energy slot lies outside the blocks of five, at 245 to
             ' 248.
-            txtenergy1_3.Text = CM.GetProductDescription(db, ST2(245), JalveRix.clGlobal.Languages.None)
-            txtenergy2_3.Text = CM.GetProductDescription(db, ST2(246), JalveRix.clGlobal.Languages.None)
-            txtenergy3_3.Text = CM.GetProductDescription(db, ST2(247), JalveRix.clGlobal.Languages.None)
-            txtEnergy4_3.Text = CM.GetProductDescription(db, ST2(248), JalveRix.clGlobal.Languages.None)
+            txtenergy1_3.Text = CM.GetProductDescription(db, ST2(245), JalveRix.clGlobal.Languages.Undefined)
+            txtenergy2_3.Text = CM.GetProductDescription(db, ST2(246), JalveRix.clGlobal.Languages.Undefined)
+            txtenergy3_3.Text = CM.GetProductDescription(db, ST2(247), JalveRix.clGlobal.Languages.Undefined)
+            txtEnergy4_3.Text = CM.GetProductDescription(db, ST2(248), JalveRix.clGlobal.Languages.Undefined)
 
             ' Assigning a Value outside a NumericUpDown's Minimum to Maximum throws
             ' ArgumentOutOfRangeException. That ends the load, so stored numbers must fit the
@@ -123,7 +123,7 @@ Partial Public Class frmCommonSettings
 
             chkArticlesOnProductSelection.Checked = ST1(114)
 
-            txtInsurrance.Text = CM.GetProductDescription(db, ST2(90), JalveRix.clGlobal.Languages.None)
+            txtInsurrance.Text = CM.GetProductDescription(db, ST2(90), JalveRix.clGlobal.Languages.Undefined)
             txtInsurrancePercentage.Text = ST2(91)
             chkCaptitalCity.Checked = ST1(76)
             chkCapitalIDCARD.Checked = ST1(61)
@@ -156,7 +156,7 @@ Partial Public Class frmCommonSettings
             chkUseDiscount.Checked = ST1(44)
             chkDiscountInProduct.Checked = ST1(128)
 
-            txtDiscountProduct.Text = CM.GetProductDescription(db, ST2(83), JalveRix.clGlobal.Languages.None)
+            txtDiscountProduct.Text = CM.GetProductDescription(db, ST2(83), JalveRix.clGlobal.Languages.Undefined)
             chkCheckOtherReservations.Checked = ST1(160)
             chkCheckPersons.Checked = ST1(109)
             chkCreateInvoiceAfterCheckOut.Checked = ST1(108)
@@ -167,24 +167,24 @@ Partial Public Class frmCommonSettings
             nupPayPercent.Value = ST2(116)
 
             '//////////////////////DOCUMENTS////////////////////////////////////////////////////////////////////////
-            txtDocument1.Text = getDocumentName(db, ST2(187))
-            txtDocument2.Text = getDocumentName(db, ST2(189))
-            txtDocument5.Text = getDocumentName(db, ST2(50))
-            txtDocument6.Text = getDocumentName(db, ST2(51))
-            txtDocument7.Text = getDocumentName(db, ST2(52))
-            txtDocument8.Text = getDocumentName(db, ST2(53))
-            txtDocument9.Text = getDocumentName(db, ST2(74))
-            txtDocument10.Text = getDocumentName(db, ST2(75))
-            txtDocument11.Text = getDocumentName(db, ST2(75))
-            txtDocument12.Text = getDocumentName(db, ST2(77))
-            txtDocument13.Text = getDocumentName(db, ST2(78))
-            txtDocument14.Text = getDocumentName(db, ST2(79))
-            txtDocument15.Text = getDocumentName(db, ST2(80))
-            txtDocument16.Text = getDocumentName(db, ST2(81))
-            txtMailDocNL.Text = getDocumentName(db, ST2(220))
-            txtMailDocFR.Text = getDocumentName(db, ST2(221))
-            txtMailDocEN.Text = getDocumentName(db, ST2(222))
-            txtMailDocDE.Text = getDocumentName(db, ST2(223))
+            txtDocument1.Text = CM.GetDocumentName(db, ST2(187))
+            txtDocument2.Text = CM.GetDocumentName(db, ST2(189))
+            txtDocument5.Text = CM.GetDocumentName(db, ST2(50))
+            txtDocument6.Text = CM.GetDocumentName(db, ST2(51))
+            txtDocument7.Text = CM.GetDocumentName(db, ST2(52))
+            txtDocument8.Text = CM.GetDocumentName(db, ST2(53))
+            txtDocument9.Text = CM.GetDocumentName(db, ST2(74))
+            txtDocument10.Text = CM.GetDocumentName(db, ST2(75))
+            txtDocument11.Text = CM.GetDocumentName(db, ST2(76))
+            txtDocument12.Text = CM.GetDocumentName(db, ST2(77))
+            txtDocument13.Text = CM.GetDocumentName(db, ST2(78))
+            txtDocument14.Text = CM.GetDocumentName(db, ST2(79))
+            txtDocument15.Text = CM.GetDocumentName(db, ST2(80))
+            txtDocument16.Text = CM.GetDocumentName(db, ST2(81))
+            txtMailDocNL.Text = CM.GetDocumentName(db, ST2(220))
+            txtMailDocFR.Text = CM.GetDocumentName(db, ST2(221))
+            txtMailDocEN.Text = CM.GetDocumentName(db, ST2(222))
+            txtMailDocDE.Text = CM.GetDocumentName(db, ST2(223))
 
             chkOBJtxt1.Checked = ST1(162)
             chkOBJtxt2.Checked = ST1(163)
@@ -207,10 +207,10 @@ Partial Public Class frmCommonSettings
             Else
                 nupInvoiceYear.Value = Now.Year
             End If
-            txtInvoiceAdvance.Text = CM.GetProductDescription(db, ST2(133), JalveRix.clGlobal.Languages.None)
-            txtInvoiceEnergy.Text = CM.GetProductDescription(db, ST2(162), JalveRix.clGlobal.Languages.None)
+            txtInvoiceAdvance.Text = CM.GetProductDescription(db, ST2(133), JalveRix.clGlobal.Languages.Undefined)
+            txtInvoiceEnergy.Text = CM.GetProductDescription(db, ST2(162), JalveRix.clGlobal.Languages.Undefined)
             txtinvoiceCommonCustomer.Text = CM.GetCustomerName(db, ST2(136))
-            txtWarrantyProduct.Text = CM.GetProductDescription(db, ST2(152), JalveRix.clGlobal.Languages.None)
+            txtWarrantyProduct.Text = CM.GetProductDescription(db, ST2(152), JalveRix.clGlobal.Languages.Undefined)
             chkWarrantyOnInvoice.Checked = ST1(58)
             chkWarrantyOnCheckout.Checked = ST1(138)
 
@@ -222,7 +222,7 @@ Partial Public Class frmCommonSettings
 
             '//////////////////////////////////////////////////////////////////////////////////////////////////////
             chkTVAexclude.Checked = ST1(4)
-            txthourPrice.Text = CM.GetProductDescription(db, ST2(188), JalveRix.clGlobal.Languages.None)
+            txthourPrice.Text = CM.GetProductDescription(db, ST2(188), JalveRix.clGlobal.Languages.Undefined)
             '//////////////////////////////////////////////////////////////////////////////////////////////////////
             '////////////////////////////////////////////////////////////////////////////////////////////////////////////
             chkKTP.Checked = ST1(5)
@@ -285,7 +285,7 @@ Partial Public Class frmCommonSettings
             chkHandlePOP3Plain.Checked = ST1(198)
             txtExportInvoice.Text = ST3(115)
             txtdatabasename.Text = ST3(116)
-            chkExportToPresys.Checked = ST1(199)
+            chkExportToVelsarix.Checked = ST1(199)
             ' The export labels and field are shown or hidden according to the stored flag as it
             ' was at load time.
             Label70.Visible = ST1(199)
@@ -355,7 +355,7 @@ Partial Public Class frmCommonSettings
             chkPrintLogementOnTicket.Checked = ST1(221)
             chkAutodiscount.Checked = ST1(222)
             chkPrintLogementAsdocument.Checked = ST1(223)
-            txtLogementdoc.Text = getDocumentName(db, ST2(199))
+            txtLogementdoc.Text = CM.GetDocumentName(db, ST2(199))
             chkdeleteTicket.Checked = ST1(224)
             txtSubjectWebModule.Text = ST3(127)
             chkNoPreload.Checked = ST1(225)
@@ -455,14 +455,14 @@ Partial Public Class frmCommonSettings
             Dim pr As New ZenneRo.Procedures
             pr.LoadPrinters(cbPrinters, ST3(126))
 
-            txtDocBeforeNL.Text = getDocumentName(db, ST2(211))
-            txtDocBeforeFR.Text = getDocumentName(db, ST2(212))
-            txtDocBeforeEN.Text = getDocumentName(db, ST2(213))
-            txtDocBeforeDE.Text = getDocumentName(db, ST2(214))
-            txtDocAfterNL.Text = getDocumentName(db, ST2(216))
-            txtDocAfterFR.Text = getDocumentName(db, ST2(217))
-            txtDocAfterEN.Text = getDocumentName(db, ST2(218))
-            txtDocAfterDE.Text = getDocumentName(db, ST2(219))
+            txtDocBeforeNL.Text = CM.GetDocumentName(db, ST2(211))
+            txtDocBeforeFR.Text = CM.GetDocumentName(db, ST2(212))
+            txtDocBeforeEN.Text = CM.GetDocumentName(db, ST2(213))
+            txtDocBeforeDE.Text = CM.GetDocumentName(db, ST2(214))
+            txtDocAfterNL.Text = CM.GetDocumentName(db, ST2(216))
+            txtDocAfterFR.Text = CM.GetDocumentName(db, ST2(217))
+            txtDocAfterEN.Text = CM.GetDocumentName(db, ST2(218))
+            txtDocAfterDE.Text = CM.GetDocumentName(db, ST2(219))
             nupDocBefore.Value = ST2(210)
             nupDocAfter.Value = ST2(215)
 
@@ -539,7 +539,7 @@ Partial Public Class frmCommonSettings
 
             ' Any nonzero value checks the box.
             chkResetProductQTY.Checked = Not (ST2(249) = 0)
-            txtrestoproduct.Text = CM.GetProductDescription(db, ST2(250), JalveRix.clGlobal.Languages.None)
+            txtrestoproduct.Text = CM.GetProductDescription(db, ST2(250), JalveRix.clGlobal.Languages.Undefined)
 
             chkNoPDFAttachements.Checked = ST1(267)
             chkExportTicket.Checked = ST1(268)
@@ -589,11 +589,11 @@ Partial Public Class frmCommonSettings
             chkForceUTF8.Checked = ST1(319)
             chkOpenWarrantyOnInRegistration.Checked = ST1(318)
 
-            txtbookdirectresetpasswordnl.Text = getDocumentName(db, ST2(267))
-            txtbookdirectresetpasswordfr.Text = getDocumentName(db, ST2(268))
-            txtbookdirectresetpassworden.Text = getDocumentName(db, ST2(269))
-            txtbookdirectresetpasswordde.Text = getDocumentName(db, ST2(270))
-            txtbookdirectresetpassworddk.Text = getDocumentName(db, ST2(271))
+            txtbookdirectresetpasswordnl.Text = CM.GetDocumentName(db, ST2(267))
+            txtbookdirectresetpasswordfr.Text = CM.GetDocumentName(db, ST2(268))
+            txtbookdirectresetpassworden.Text = CM.GetDocumentName(db, ST2(269))
+            txtbookdirectresetpasswordde.Text = CM.GetDocumentName(db, ST2(270))
+            txtbookdirectresetpassworddk.Text = CM.GetDocumentName(db, ST2(271))
 
             chkbookdirectremovenonpayedreservations.Checked = ST1(296)
 
@@ -619,7 +619,7 @@ Partial Public Class frmCommonSettings
             If ST2(263) <> 0 Then
                 nmSSLPortnum.Value = ST2(263)
             End If
-            txtenergyrefundproduct.Text = CM.GetProductDescription(db, ST2(253), JalveRix.clGlobal.Languages.None)
+            txtenergyrefundproduct.Text = CM.GetProductDescription(db, ST2(253), JalveRix.clGlobal.Languages.Undefined)
 
             ' Both 0 and 1 mean off. Any other value, for example 2, checks the box.
             If ST2(251) = 0 Or ST2(251) = 1 Then
@@ -763,18 +763,18 @@ Partial Public Class frmCommonSettings
 
             'PICTURES
 
-            rsSMS.Open("select fldpictureid ,fldfilename from tblpictures where fldpictureid = " & CStr(DBPictures.MaildocATT1) & " OR fldpictureid = " & CStr(DBPictures.MaildocATT2) & " OR fldpictureid = " & CStr(DBPictures.MaildocATT3) & " OR fldpictureid = " & CStr(DBPictures.MaildocATT4) & " OR fldpictureid = " & CStr(DBPictures.MaildocATT5) & ";", db, 0, 1)
+            rsSMS.Open("select fldpictureid ,fldfilename from tblpictures where fldpictureid = " & CStr(DBPictures.Attachement1) & " OR fldpictureid = " & CStr(DBPictures.Attachement2) & " OR fldpictureid = " & CStr(DBPictures.Attachement3) & " OR fldpictureid = " & CStr(DBPictures.Attachement4) & " OR fldpictureid = " & CStr(DBPictures.Attachement5) & ";", db, 0, 1)
             Do Until rsSMS.EOF
                 Select Case rsSMS.Fields("fldpictureid").Value
-                    Case DBPictures.MaildocATT1
+                    Case DBPictures.Attachement1
                         txtAtt1.Text = rsSMS.Fields("fldfilename").Value
-                    Case DBPictures.MaildocATT2
+                    Case DBPictures.Attachement2
                         txtAtt2.Text = rsSMS.Fields("fldfilename").Value
-                    Case DBPictures.MaildocATT3
+                    Case DBPictures.Attachement3
                         txtAtt3.Text = rsSMS.Fields("fldfilename").Value
-                    Case DBPictures.MaildocATT4
+                    Case DBPictures.Attachement4
                         txtAtt4.Text = rsSMS.Fields("fldfilename").Value
-                    Case DBPictures.MaildocATT5
+                    Case DBPictures.Attachement5
                         txtAtt5.Text = rsSMS.Fields("fldfilename").Value
                 End Select
                 rsSMS.MoveNext()
@@ -794,13 +794,13 @@ Partial Public Class frmCommonSettings
             rsSMS.Close()
             vsbookdirectsource.Redraw = True
 
-            Dim logofile As String = GlobalDir & "\customerlogo.bmp"
+            Dim logofile As String = IO.Path.Combine(GlobalDir, "customerlogo.bmp")
             ' The logo and conditions are loaded only if their files exist, so a missing file
             ' leaves the control empty without an error.
             If My.Computer.FileSystem.FileExists(logofile) Then picLogo.Load(logofile)
 
-            If My.Computer.FileSystem.FileExists(GlobalDir & "\conditions.rtf") Then
-                rtfConditions.LoadFile(GlobalDir & "\conditions.rtf")
+            If My.Computer.FileSystem.FileExists(IO.Path.Combine(GlobalDir, "conditions.rtf")) Then
+                rtfConditions.LoadFile(IO.Path.Combine(GlobalDir, "conditions.rtf"))
             End If
 
 
@@ -840,7 +840,7 @@ Partial Public Class frmCommonSettings
 
             For Each productid As String In ar
                 If IsNumeric(productid) Then
-                    Dim lci As New lstItem(CLng(productid), CM.GetProductDescription(db, productid, JalveRix.clGlobal.Languages.None), "", 0)
+                    Dim lci As New lstItem(CLng(productid), CM.GetProductDescription(db, productid, JalveRix.clGlobal.Languages.Undefined), "", 0)
                     lstDefaultProducts.Items.Add(lci)
                 End If
             Next

@@ -28,10 +28,10 @@ Partial Public Class frmCommonSettings
             '------------------------------------------------------------
             'Check for energy, not for erg, but to dime up the form Energy for Erg services
             '------------------------------------------------------------
-            ST2(166) = Int(chkEnergy1.Checked)
-            ST2(171) = Int(chkEnergy2.Checked)
-            ST2(176) = Int(chkEnergy3.Checked)
-            ST2(181) = Int(chkEnergy4.Checked)
+            ST2(166) = IIf(chkEnergy1.Checked, 1, 0)
+            ST2(171) = IIf(chkEnergy2.Checked, 1, 0)
+            ST2(176) = IIf(chkEnergy3.Checked, 1, 0)
+            ST2(181) = IIf(chkEnergy4.Checked, 1, 0)
 
             'Energy 1
             ST2(169) = NUP1_1.Value
@@ -429,7 +429,7 @@ Partial Public Class frmCommonSettings
             ST3(228) = txtccEndPoint.Text
             ST3(228) = txt_cc_endpoint.Text
             ST3(227) = txt_cc_private.Text
-            ST3(247) = txtVelsarixWebAccountUUID.Text
+            ST3(247) = txtPresysWebAccountUUID.Text
             ST1(329) = chkDetectLateDeparture.Checked
             ST3(248) = txtReplyto.Text
             If chkStrucMedInvoice.Checked Then ST2(251) = 2 Else ST2(251) = 0

@@ -692,7 +692,7 @@ Partial Class frmCommonSettings
         Me.tbOptional.Controls.Add(Me.chkModuleEid)
         Me.tbOptional.Controls.Add(Me.chkCassys)
         Me.tbOptional.Controls.Add(Me.chkModuleInternet)
-        Me.tbOptional.Controls.Add(Me.chkExportToPresys)
+        Me.tbOptional.Controls.Add(Me.chkExportToVelsarix)
         Me.tbOptional.Controls.Add(Me.chkModuleIsabel)
         Me.tbOptional.Controls.Add(Me.chkWebcam)
         Me.tbOptional.Controls.Add(Me.chkModuleFortis)

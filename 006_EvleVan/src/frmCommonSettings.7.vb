@@ -119,7 +119,7 @@ Partial Public Class frmCommonSettings
             If Not IsNothing(lst) Then
                 sender(e.Row, e.Col) = lst
             End If
-        ElseIf sender.Cols(e.Col).Name = "flddocument" Then
+        ElseIf sender.Cols(e.Col).Name = "flddoc" Then
             Dim lstDoc As lstItem = sender(e.Row, e.Col)
             Dim docid As Long = lstDoc.GetID
             Dim letter As String = lstDoc.GetDescription

@@ -358,7 +358,7 @@ Partial Class frmCommonSettings
         '
         nupInvoiceYear.Location = New System.Drawing.Point(214, 42)
         nupInvoiceYear.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
-        nupInvoiceYear.Maximum = New Decimal(New Integer() {2020, 0, 0, 0})
+        nupInvoiceYear.Maximum = New Decimal(New Integer() {2099, 0, 0, 0})
         nupInvoiceYear.Minimum = New Decimal(New Integer() {2008, 0, 0, 0})
         nupInvoiceYear.Name = "nupInvoiceYear"
         nupInvoiceYear.Size = New System.Drawing.Size(90, 26)

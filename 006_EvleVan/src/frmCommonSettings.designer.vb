@@ -330,7 +330,7 @@ Partial Class frmCommonSettings
         Me.chkInvoice = New System.Windows.Forms.CheckBox()
         Me.chkticket = New System.Windows.Forms.CheckBox()
         Me.tbOptional = New C1.Win.C1Command.C1DockingTabPage()
-        Me.txtVelsarixWebAccountUUID = New System.Windows.Forms.TextBox()
+        Me.txtPresysWebAccountUUID = New System.Windows.Forms.TextBox()
         Me.Label268 = New System.Windows.Forms.Label()
         Me.txt_cc_private = New System.Windows.Forms.TextBox()
         Me.txt_cc_endpoint = New System.Windows.Forms.TextBox()

@@ -142,10 +142,10 @@ Public Class frmEnergy
             Dim energytypes As Integer = 0
             ' This count must match the four If blocks inside the loop below, or the row index
             ' runs past the rows sized here.
-            If clGlobal.ST2(enST2.energy_e) > 0 Then energytypes += 1
-            If clGlobal.ST2(enST2.energy_e_night) > 0 Then energytypes += 1
-            If clGlobal.ST2(enST2.energy_water) > 0 Then energytypes += 1
-            If clGlobal.ST2(enST2.energy_gas) > 0 Then energytypes += 1
+            If clGlobal.ST2(S2.enEnergyElectricityUsed) > 0 Then energytypes += 1
+            If clGlobal.ST2(S2.enEnergyElectricityNightUsed) > 0 Then energytypes += 1
+            If clGlobal.ST2(S2.enEnergyWaterUsed) > 0 Then energytypes += 1
+            If clGlobal.ST2(S2.enEnergyGasUsed) > 0 Then energytypes += 1
             vs.Redraw = False
             Dim sql As String = " select fldobjectid,fldobjectname from tblobjects where flddeleted = 0 order by fldsort,fldobjectid;"
             Dim rs As New ADODB.Recordset
@@ -159,33 +159,33 @@ Public Class frmEnergy
                 ' object id back from it.
                 Dim lstitem As New JalveRix.clsLibrary.lstItem(rs!fldobjectid, rs!fldobjectname, "", 0)
                 Dim csql As String = ""
-                If clGlobal.ST2(enST2.energy_e) > 0 Then
+                If clGlobal.ST2(S2.enEnergyElectricityUsed) > 0 Then
                     vs(i, "object") = lstitem
-                    vs(i, "fldtype") = enEnergy.elektriciteit
+                    vs(i, "fldtype") = enEnergy.Electricity
                     ' Column 2 holds the picture, addressed by position.
                     vs.SetCellImage(i, 2, My.Resources.Electriciteit)
 
                     Dim rs1 As New ADODB.Recordset
                     ' Both subqueries order by fldid desc, so the latest reading is the last one
                     ' inserted, not the one with the latest date.
-                    rs1.Open("select fldtype,fldnumber,flddigit,fldused,fldicyid,fldicycurstatus,fldicycurpower,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate from tblenergysettings where fldobjectid = " & rs!fldobjectid & " and fldtype = " & enEnergy.elektriciteit & ";", dbconn)
+                    rs1.Open("select fldtype,fldnumber,flddigit,fldused,fldicyid,fldicycurstatus,fldicycurpower,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate from tblenergysettings where fldobjectid = " & rs!fldobjectid & " and fldtype = " & enEnergy.Electricity & ";", dbconn)
 
                     ' Without a settings row, only the object and type are filled in. On save the
                     ' digits default to 5 and used defaults to False.
                     If Not rs1.EOF Then
-                        vs(i, "fldnumber") = rs1!fldnumber
-                        vs(i, "flddigits") = rs1!flddigit
+                        vs(i, "fldnumber") = rs1!fldnumber.Value
+                        vs(i, "flddigits") = rs1!flddigit.Value
                         vs(i, "fldused") = CBool(rs1!fldused)
-                        vs(i, "fldicyid") = rs1!fldicyid
+                        vs(i, "fldicyid") = rs1!fldicyid.Value
                         vs(i, "fldicystatus") = CBool(rs1!fldicycurstatus)
-                        vs(i, "fldicypower") = rs1!fldicycurpower
+                        vs(i, "fldicypower") = rs1!fldicycurpower.Value
 
-                        If Not IsDBNull(rs1!fldvalue) Then
-                            vs(i, "fldvalue") = rs1!fldvalue
+                        If Not IsDBNull(rs1!fldvalue.Value) Then
+                            vs(i, "fldvalue") = rs1!fldvalue.Value
                         Else
                             vs(i, "fldvalue") = 0
                         End If
-                        If Not IsDBNull(rs1!flddate) Then
+                        If Not IsDBNull(rs1!flddate.Value) Then
                             Try
                                 ' The time part is dropped, so only the day is shown and saved.
                                 vs(i, "flddate") = CDate(rs1!flddate).Date
@@ -208,27 +208,27 @@ Public Class frmEnergy
                 End If
 
 
-                If clGlobal.ST2(enST2.energy_e_night) > 0 Then
+                If clGlobal.ST2(S2.enEnergyElectricityNightUsed) > 0 Then
                     vs(i, "object") = lstitem
-                    vs(i, "fldtype") = enEnergy.elektriciteit_nacht
+                    vs(i, "fldtype") = enEnergy.ElectricityNight
                     vs.SetCellImage(i, 2, My.Resources.Electriciteitnacht)
                     Dim rs1 As New ADODB.Recordset
-                    rs1.Open("select fldtype,fldnumber,flddigit,fldused,fldicyid,fldicycurstatus,fldicycurpower,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate from tblenergysettings where fldobjectid = " & rs!fldobjectid & " and fldtype = " & enEnergy.elektriciteit_nacht & ";", dbconn)
+                    rs1.Open("select fldtype,fldnumber,flddigit,fldused,fldicyid,fldicycurstatus,fldicycurpower,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate from tblenergysettings where fldobjectid = " & rs!fldobjectid & " and fldtype = " & enEnergy.ElectricityNight & ";", dbconn)
 
                     If Not rs1.EOF Then
-                        vs(i, "fldnumber") = rs1!fldnumber
-                        vs(i, "flddigits") = rs1!flddigit
+                        vs(i, "fldnumber") = rs1!fldnumber.Value
+                        vs(i, "flddigits") = rs1!flddigit.Value
                         vs(i, "fldused") = CBool(rs1!fldused)
-                        vs(i, "fldicyid") = rs1!fldicyid
+                        vs(i, "fldicyid") = rs1!fldicyid.Value
                         vs(i, "fldicystatus") = CBool(rs1!fldicycurstatus)
-                        vs(i, "fldicypower") = rs1!fldicycurpower
+                        vs(i, "fldicypower") = rs1!fldicycurpower.Value
 
-                        If Not IsDBNull(rs1!fldvalue) Then
-                            vs(i, "fldvalue") = rs1!fldvalue
+                        If Not IsDBNull(rs1!fldvalue.Value) Then
+                            vs(i, "fldvalue") = rs1!fldvalue.Value
                         Else
                             vs(i, "fldvalue") = 0
                         End If
-                        If Not IsDBNull(rs1!flddate) Then
+                        If Not IsDBNull(rs1!flddate.Value) Then
                             Try
                                 vs(i, "flddate") = CDate(rs1!flddate).Date
                             Catch
@@ -245,7 +245,7 @@ Public Class frmEnergy
                     i += 1
                 End If
 
-                If clGlobal.ST2(enST2.energy_water) > 0 Then
+                If clGlobal.ST2(S2.enEnergyWaterUsed) > 0 Then
                     vs(i, "object") = lstitem
                     vs(i, "fldtype") = enEnergy.water
                     vs.SetCellImage(i, 2, My.Resources.Water)
@@ -255,19 +255,19 @@ Public Class frmEnergy
 
 
                     If Not rs1.EOF Then
-                        vs(i, "fldnumber") = rs1!fldnumber
-                        vs(i, "flddigits") = rs1!flddigit
+                        vs(i, "fldnumber") = rs1!fldnumber.Value
+                        vs(i, "flddigits") = rs1!flddigit.Value
                         vs(i, "fldused") = CBool(rs1!fldused)
-                        vs(i, "fldicyid") = rs1!fldicyid
+                        vs(i, "fldicyid") = rs1!fldicyid.Value
                         vs(i, "fldicystatus") = CBool(rs1!fldicycurstatus)
-                        vs(i, "fldicypower") = rs1!fldicycurpower
+                        vs(i, "fldicypower") = rs1!fldicycurpower.Value
 
-                        If Not IsDBNull(rs1!fldvalue) Then
-                            vs(i, "fldvalue") = rs1!fldvalue
+                        If Not IsDBNull(rs1!fldvalue.Value) Then
+                            vs(i, "fldvalue") = rs1!fldvalue.Value
                         Else
                             vs(i, "fldvalue") = 0
                         End If
-                        If Not IsDBNull(rs1!flddate) Then
+                        If Not IsDBNull(rs1!flddate.Value) Then
                             Try
                                 vs(i, "flddate") = CDate(rs1!flddate).Date
                             Catch
@@ -284,7 +284,7 @@ Public Class frmEnergy
                     i += 1
                 End If
 
-                If clGlobal.ST2(enST2.energy_gas) > 0 Then
+                If clGlobal.ST2(S2.enEnergyGasUsed) > 0 Then
                     vs(i, "object") = lstitem
                     vs(i, "fldtype") = enEnergy.gas
                     vs.SetCellImage(i, 2, My.Resources.GAS)
@@ -292,18 +292,18 @@ Public Class frmEnergy
                     rs1.Open("select fldtype,fldnumber,flddigit,fldused,fldicyid,fldicycurstatus,fldicycurpower,(select fldvalue from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as fldvalue,(select flddate from tblenergydata where tblenergysettings.fldobjectid = tblenergydata.fldobjectid and tblenergysettings.fldtype = tblenergydata.fldtype order by fldid desc limit 1) as flddate from tblenergysettings where fldobjectid = " & rs!fldobjectid & " and fldtype = " & enEnergy.gas & ";", dbconn)
 
                     If Not rs1.EOF Then
-                        vs(i, "fldnumber") = rs1!fldnumber
-                        vs(i, "flddigits") = rs1!flddigit
+                        vs(i, "fldnumber") = rs1!fldnumber.Value
+                        vs(i, "flddigits") = rs1!flddigit.Value
                         vs(i, "fldused") = CBool(rs1!fldused)
-                        vs(i, "fldicyid") = rs1!fldicyid
+                        vs(i, "fldicyid") = rs1!fldicyid.Value
                         vs(i, "fldicystatus") = CBool(rs1!fldicycurstatus)
-                        vs(i, "fldicypower") = rs1!fldicycurpower
-                        If Not IsDBNull(rs1!fldvalue) Then
-                            vs(i, "fldvalue") = rs1!fldvalue
+                        vs(i, "fldicypower") = rs1!fldicycurpower.Value
+                        If Not IsDBNull(rs1!fldvalue.Value) Then
+                            vs(i, "fldvalue") = rs1!fldvalue.Value
                         Else
                             vs(i, "fldvalue") = 0
                         End If
-                        If Not IsDBNull(rs1!flddate) Then
+                        If Not IsDBNull(rs1!flddate.Value) Then
                             Try
                                 vs(i, "flddate") = CDate(rs1!flddate).Date
                             Catch
@@ -342,11 +342,11 @@ Public Class frmEnergy
             btpreview.Visible = False
         End If
         ' This only hides the device columns. saveValues still writes their values.
-        vs.Cols("fldicyid").Visible = clGlobal.ST1(enST.alleicy)
-        vs.Cols("fldicystatus").Visible = clGlobal.ST1(enST.alleicy)
-        vs.Cols("fldicypower").Visible = clGlobal.ST1(enST.alleicy)
-        ToolStripSeparator3.Visible = clGlobal.ST1(enST.alleicy)
-        mnbtreadicy.Visible = clGlobal.ST1(enST.alleicy)
+        vs.Cols("fldicyid").Visible = clGlobal.ST1(S1.enICY)
+        vs.Cols("fldicystatus").Visible = clGlobal.ST1(S1.enICY)
+        vs.Cols("fldicypower").Visible = clGlobal.ST1(S1.enICY)
+        ToolStripSeparator3.Visible = clGlobal.ST1(S1.enICY)
+        mnbtreadicy.Visible = clGlobal.ST1(S1.enICY)
 
         Translate()
         vs.Styles.Alternate.BackColor = Color.LightYellow

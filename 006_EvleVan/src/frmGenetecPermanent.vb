@@ -4,6 +4,48 @@ Public Class frmGenetecPermanent
     Private mysql As New clMySQL
     Private cm As New clCommon
 
+    ' An access group as frmGenetec stores it in tblregister (section genetec_group, value
+    ' "id;description;guid;default").
+    Private Class GenetecGroup
+        Private v() As String
+        Public Sub New(ByVal value As String)
+            v = value.Split(";"c)
+        End Sub
+        Public Function getID() As Long
+            Return CLng(v(0))
+        End Function
+        Public Function getDescription() As String
+            Return v(1)
+        End Function
+        Public Function getGUID() As String
+            Return v(2)
+        End Function
+        Public Function getDefault() As Boolean
+            Return v(3) = "1"
+        End Function
+    End Class
+
+    Private Function GenetecGroups() As List(Of GenetecGroup)
+        Dim l As New List(Of GenetecGroup)
+        Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+        Dim rs As New ADODB.Recordset
+        rs.Open("select fldvalue from tblregister where fldterminal = 0 and fldsection = 'genetec_group' order by fldkey;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Do Until rs.EOF
+            l.Add(New GenetecGroup(rs.Fields("fldvalue").Value))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        mysql.Close(dbconn)
+        Return l
+    End Function
+
+    ' The groups a customer gets when none are stored for him: the default groups' ids together.
+    Private Function GenetecDefaultGroups() As Integer
+        For Each g In GenetecGroups()
+            If g.getDefault Then GenetecDefaultGroups = GenetecDefaultGroups Or g.getID
+        Next
+    End Function
+
     Private Sub btcancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btcancel.Click
         Me.Close()
     End Sub
@@ -32,7 +74,7 @@ Public Class frmGenetecPermanent
         vs.Cols("fldtype").Visible = True
         vs.Cols("fldguid").Visible = True
 
-        For Each g In clGlobal.lstGenetecGroups
+        For Each g In GenetecGroups()
             lstGenetecAccessGroups.Items.Add(New lstItem(g.getID(), g.getDescription(), g.getGUID(), 0), g.getDefault)
         Next
         Call loadPermanentcustomers()
@@ -72,7 +114,7 @@ Public Class frmGenetecPermanent
     Private Sub loadpermanentCustomer(ByVal dbconn As ADODB.Connection, ByVal item As lstItem)
         Try
             Dim iRight As Integer = 0
-            iRight = clGlobal.GenetecDefaultGroups
+            iRight = GenetecDefaultGroups()
             Dim strsql As String
             strsql = "select fldvalue from tblregister where fldterminal = 0 and fldsection = 'genetec_customer_group' and fldkey = '" & item.GetID & ".0';"
             Dim rs As New ADODB.Recordset
@@ -190,19 +232,28 @@ Public Class frmGenetecPermanent
         End Try
     End Sub
 
+    ' Kinds of key in tblkeys.fldtype (0 is an ordinary card, as the CAT programs read it).
+    Private Enum KeyType
+        Algemeen = 0
+        badge = 1
+        pincode = 2
+        nummerplaat = 3
+        Andere = 4
+    End Enum
+
     Private Function GetKeyType(ByVal lString As String) As clGlobal.enDefaultValue
         GetKeyType = 0
         Try
             If lString = "Algemeen" Then
-                GetKeyType = clGlobal.enDefaultValue.Algemeen
+                GetKeyType = KeyType.Algemeen
             ElseIf lString = "Badge" Then
-                GetKeyType = clGlobal.enDefaultValue.badge
+                GetKeyType = KeyType.badge
             ElseIf lString = "Pincode" Then
-                GetKeyType = clGlobal.enDefaultValue.pincode
+                GetKeyType = KeyType.pincode
             ElseIf lString = "Nummerplaat" Then
-                GetKeyType = clGlobal.enDefaultValue.nummerplaat
+                GetKeyType = KeyType.nummerplaat
             ElseIf lString = "Andere" Then
-                GetKeyType = clGlobal.enDefaultValue.Andere
+                GetKeyType = KeyType.Andere
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -213,15 +264,15 @@ Public Class frmGenetecPermanent
         SetKeyType = "Algemeen"
         Try
             Select Case value
-                Case clGlobal.enDefaultValue.Algemeen
+                Case KeyType.Algemeen
                     SetKeyType = "Algemeen"
-                Case clGlobal.enDefaultValue.badge
+                Case KeyType.badge
                     SetKeyType = "Badge"
-                Case clGlobal.enDefaultValue.pincode
+                Case KeyType.pincode
                     SetKeyType = "Pincode"
-                Case clGlobal.enDefaultValue.nummerplaat
+                Case KeyType.nummerplaat
                     SetKeyType = "Nummerplaat"
-                Case clGlobal.enDefaultValue.Andere
+                Case KeyType.Andere
                     SetKeyType = "Andere"
             End Select
         Catch ex As Exception
@@ -240,7 +291,7 @@ Public Class frmGenetecPermanent
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Try
             Dim CustomerID As Long
-            CustomerID = cm.GetCustomerID(clGlobal.enCustomerType.All, "")
+            CustomerID = cm.GetCustomerID(clGlobal.enCustomerType.Common, "")
             Dim found As Boolean = False
             For Each li As lstItem In lstcustomers.Items
                 If li.GetID = CustomerID Then

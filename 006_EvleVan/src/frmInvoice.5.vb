@@ -138,7 +138,7 @@ Partial Public Class frmInvoice
                 ST3(26) = Me.cbPrinters.SelectedItem
                 ' When no printer is selected, an empty string is stored.
                 If (ST3(26) = Nothing) Then ST3(26) = ""
-                PR.Save3(dbconn, S3.IDPrinterInvoice, ST3(26))
+                PR.Save3(dbconn, S3.FactuurPrinter, ST3(26))
 
 
                 '' Save default bin
@@ -148,7 +148,7 @@ Partial Public Class frmInvoice
                 ' When no bin is selected, the stored bin setting is left unchanged.
                 If IsNothing(bin) = False Then
                     ST2(114) = bin.GetID()
-                    PR.Save2(dbconn, S2.IDBinInvoice, ST2(114))
+                    PR.Save2(dbconn, S2.InvoicePrinterFeeder, ST2(114))
                 End If
             End If
 

@@ -60,7 +60,7 @@ Public Class frmLayout
                     ' 0-based start of the name after it. For example, "C:\plans\hall.png" has its
                     ' last "\" at 9, and Substring(9) gives "hall.png". With no backslash it gives
                     ' 0, so the whole path is kept.
-                    filename = path.Substring(InStrRev(path, "\"))
+                    filename = IO.Path.GetFileName(path)
 
                     rs = New ADODB.Recordset
                     ' Backslashes and single quotes in the name are escaped before it goes into
@@ -88,7 +88,7 @@ Public Class frmLayout
                         ' The target name must be built with getVersionFilename from the same
                         ' filename and version that the selection handler uses, or the picture
                         ' will not be found. An existing file is overwritten.
-                        My.Computer.FileSystem.CopyFile(path, GlobalDir & "\layouts\" & clsetup.getVersionFilename(filename, 1), True)
+                        My.Computer.FileSystem.CopyFile(path, IO.Path.Combine(GlobalDir, "layouts", clsetup.getVersionFilename(filename, 1)), True)
                         ' Selecting the new item only after the copy lets the selection handler
                         ' load the file just written.
                         lstlayout.SelectedIndex = lstlayout.Items.Count - 1
@@ -148,7 +148,7 @@ Public Class frmLayout
             ' The selected item is Nothing when the selection is cleared.
             If Not IsNothing(layout) Then
                 Dim clsetup As New clSetup
-                pblayout.Load(GlobalDir & "\layouts\" & clsetup.getVersionFilename(layout.getFilename(), CInt(layout.getversion())))
+                pblayout.Load(IO.Path.Combine(GlobalDir, "layouts", clsetup.getVersionFilename(layout.getFilename(), CInt(layout.getversion()))))
             Else
                 pblayout.Image = Nothing
             End If
@@ -234,7 +234,7 @@ Public Class frmLayout
                 End If
                 If path.Length > 0 Then
                     layout = lstlayout.SelectedItem
-                    filename = path.Substring(InStrRev(path, "\"))
+                    filename = IO.Path.GetFileName(path)
 
                     rs = New ADODB.Recordset
                     rs.Open(" SELECT * from tbllayouts where fldlayoutid = " & layout.GetID & ";", dbconn, 2, 3)
@@ -254,7 +254,7 @@ Public Class frmLayout
                         rs.Fields("fldfilename").Value = filename
                         rs.Update()
                         Dim clsetup As New clSetup
-                        My.Computer.FileSystem.CopyFile(path, GlobalDir & "\layouts\" & clsetup.getVersionFilename(filename, ver), True)
+                        My.Computer.FileSystem.CopyFile(path, IO.Path.Combine(GlobalDir, "layouts", clsetup.getVersionFilename(filename, ver)), True)
                         ' Clearing the selection runs the selection handler, which empties the
                         ' picture box.
                         lstlayout.SelectedIndex = -1

@@ -551,7 +551,7 @@ Public Class frmLogement
                 rs.Open(" SELECT * from tblpictures where fldpictureid = " & 1 & ";", dbconn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 If rs.EOF Then
                     rs.AddNew()
-                    rs.Fields("fldpictureid").Value = DBPictures.Fiche
+                    rs.Fields("fldpictureid").Value = DBPictures.Logementfiche
                     rs.Fields("fldfilename").Value = "fiche.bmp"
                     rs.Fields("fldversion").Value = 10
                 End If

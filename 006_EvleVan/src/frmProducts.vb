@@ -703,15 +703,15 @@ Public Class frmProducts
                 Do Until rs.EOF
                     If Webupdate.Length > 0 Then Webupdate += ","
                     Dim sval As String = rs.Fields("flddescnl").Value
-                    Webupdate += "(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages._LC0 & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
+                    Webupdate += "(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages.Dutch & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
                     sval = rs.Fields("flddescfr").Value
-                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages._LC1 & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
+                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages.French & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
                     sval = rs.Fields("flddescen").Value
-                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages._LC2 & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
+                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages.English & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
                     sval = rs.Fields("flddescen").Value
-                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages._LC4 & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
+                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages.Danish & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
                     sval = rs.Fields("flddescdu").Value
-                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages._LC3 & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
+                    Webupdate += ",(" & webid & "," & rs.Fields("fldproductid").Value & "," & Languages.German & ",'" & sval.Replace("\", "\\").Replace("'", "\'") & "')"
                     rs.MoveNext()
                 Loop
                 rs.Close()

@@ -9,7 +9,7 @@ Public Class frmSSHconnection
 	Private Sub frmSSHconnection_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		chkSSH.Checked = JalveRix.clGlobal.ST1(293)
 		Me.chkPutty.Checked = JalveRix.clGlobal.ST1(294)
-		Me.pnSSHServerPort.Value = IIf(JalveRix.clGlobal.ST2(272) = 0, 22, JalveRix.clGlobal.ST3(272))
+		Me.pnSSHServerPort.Value = IIf(JalveRix.clGlobal.ST2(272) = 0, 22, JalveRix.clGlobal.ST2(272))
 		Me.txtSSHserveradress.Text = IIf(JalveRix.clGlobal.ST3(205).Length = 0, JalveRix.clGlobal.Server, JalveRix.clGlobal.ST3(205))
 		Me.txtSSHUser.Text = IIf(JalveRix.clGlobal.ST3(203).Length = 0, "ssh", JalveRix.clGlobal.ST3(203))
 		Me.txtSSHpwd.Text = IIf(JalveRix.clGlobal.ST3(204).Length = 0, "<ssh-password>", JalveRix.clGlobal.ST3(204))
@@ -28,7 +28,7 @@ Public Class frmSSHconnection
 		Dim success As Boolean = False
 		clGlobal.ST1(293) = Me.chkSSH.Checked
 		clGlobal.ST1(294) = Me.chkPutty.Checked
-		clGlobal.ST3(272) = Me.pnSSHServerPort.Value
+		clGlobal.ST2(272) = Me.pnSSHServerPort.Value
 		clGlobal.ST3(205) = Me.txtSSHserveradress.Text
 		clGlobal.ST3(203) = Me.txtSSHUser.Text
 		clGlobal.ST3(204) = Me.txtSSHpwd.Text
@@ -43,7 +43,7 @@ Public Class frmSSHconnection
 			Dim sSQL As String = "replace into tblsettings1 (fldid,fldterminal,fldvalue)values ("
 
 			sSQL += "" & 293 & "," & clGlobal.intTerminal & "," & IIf(clGlobal.ST1(293) = True, "1", "0") & "), " & _
-					   "(" & clGlobal.S1.SSHUsePutty & "," & clGlobal.intTerminal & "," & IIf(clGlobal.ST1(294) = True, "1", "0") & ");"
+					   "(" & clGlobal.S1.enSSH_Putty & "," & clGlobal.intTerminal & "," & IIf(clGlobal.ST1(294) = True, "1", "0") & ");"
 			cn.Execute(sSQL)
 
 			sSQL = "replace into tblsettings2 (fldid,fldterminal,fldvalue)values(" & 272 & "," & clGlobal.intTerminal & "," & clGlobal.ST2(272) & _

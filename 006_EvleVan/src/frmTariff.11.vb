@@ -1,7 +1,6 @@
 Imports JalveRix.clsControls
 Imports C1.Win.C1FlexGrid
 Imports System.Windows.Forms
-Imports System.String
 Imports ZenneRo
 
 Imports ZenneRo.clGlobal
@@ -211,7 +210,7 @@ Partial Public Class frmTariff
                     ' overwritten.
                     sSQL = " insert into tbltariffarrdep (fldtariffid,flddate,fldmin,fldarr,flddep,fldupdate)values" & sValues & _
                         " on duplicate key update fldmin = " & rs.Fields("fldmin").Value & ",fldarr = " & rs.Fields("fldarr").Value & ",flddep = " & rs.Fields("flddep").Value & ", fldupdate = now();"
-                    If _DebugMode Then CM.WriteLog(sSQL & ControlChars.NewLine, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Format(Now, "yyyyMMdd") & "log_query.txt")
+                    If ST1(S1.enLogQuery) Then CM.WriteLog(sSQL & ControlChars.NewLine, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Format(Now, "yyyyMMdd") & "log_query.txt")
                     dbconn.Execute(sSQL)
                     rs.MoveNext()
 

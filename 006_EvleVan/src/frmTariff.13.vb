@@ -12,7 +12,7 @@ Partial Public Class frmTariff
     ''' One period of a tariff. getID is the tariff id (fldtariffid) and getPeriod is the period id
     ''' (fldperiodid). ToString returns the tariff id, converted to text.
     ''' </summary>
-    Private Class Tariff
+    Friend Class Tariff
         Private ID As Long
         Private dtBegin, dtend As Date
         Private tType As ReservationType
@@ -325,7 +325,7 @@ Partial Public Class frmTariff
                                 vsarrdep.Item(i, "min") = SETARRDEP.minwed.Value
                             Case Is = DayOfWeek.Thursday
                                 vsarrdep.Item(i, "arr") = SETARRDEP.chkArrThu.Checked
-                                vsarrdep.Item(i, "dep") = SETARRDEP.chkDepThu.Checked
+                                vsarrdep.Item(i, "dep") = SETARRDEP.chkSetThu.Checked
                                 vsarrdep.Item(i, "min") = SETARRDEP.minthu.Value
                             Case Is = DayOfWeek.Friday
                                 vsarrdep.Item(i, "arr") = SETARRDEP.chkArrFri.Checked

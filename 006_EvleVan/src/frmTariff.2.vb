@@ -177,7 +177,7 @@ Partial Public Class frmTariff
                     refreshPictures = True
                 End If
                 LoadObjects(dbconn, CurrentTariff, TAB.SelectedIndex)
-                If CType(targ, TNAME).gettType = JalveRix.clGlobal.ReservationType.cPerson Then
+                If CType(targ, TNAME).gettType = JalveRix.clGlobal.ReservationType.Type_Period Then
                     If ST1(260) Then
                         ToolStripSeparator7.Visible = True
                         btAddMidWeekEndDates.Visible = True

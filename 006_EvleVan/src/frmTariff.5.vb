@@ -81,15 +81,15 @@ Partial Public Class frmTariff
                         Do Until rsD.EOF
                             SQL = SQL + " replace into tblproducts (fldclientid,fldproductid,fldlg,flddescription)values"
                             mChT = rsD.Fields("flddescnl").Value
-                            SQL = SQL + "(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.NL & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
+                            SQL = SQL + "(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.Dutch & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
                             mChT = rsD.Fields("flddescfr").Value
-                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.FR & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
+                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.French & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
                             mChT = rsD.Fields("flddescen").Value
-                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.ENS & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
+                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.English & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
                             mChT = rsD.Fields("flddescen").Value
-                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.ENB & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
+                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.Danish & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "')"
                             mChT = rsD.Fields("flddescdu").Value
-                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.DU & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "');"
+                            SQL = SQL + ",(" & ClientID & "," & rsD.Fields("fldproductid").Value & "," & JalveRix.clGlobal.Languages.German & ",'" & mChT.Replace("\", "\\").Replace("'", "\'") & "');"
                             rsD.MoveNext()
                         Loop
                         rsD.Close()

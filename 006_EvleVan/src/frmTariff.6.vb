@@ -33,33 +33,33 @@ Partial Public Class frmTariff
             netps = ""
             If ST1(82) Then
                 .Nodes.Add(key(1), IIf(_ML, _TL(2942), "Jaarcontract"))
-                netps = " fldtarifftype = " & ReservationType.YEAR & " "
+                netps = " fldtarifftype = " & ReservationType.Type_Year & " "
             End If
 
             If ST1(83) Then
                 .Nodes.Add(key(2), IIf(_ML, _TL(2943), "Seizoenscontract"))
                 If netps.Length > 0 Then netps = netps & " OR "
-                netps = netps & " fldtarifftype = " & ReservationType.SEASON
+                netps = netps & " fldtarifftype = " & ReservationType.Type_SeaSon
 
             End If
 
             If ST1(84) Then
                 .Nodes.Add(key(3), IIf(_ML, _TL(2944), "Periodecontract"))
                 If netps.Length > 0 Then netps = netps & " OR "
-                netps = netps & " fldtarifftype = " & ReservationType.PERIOD
+                netps = netps & " fldtarifftype = " & ReservationType.Type_Period
             End If
 
             If ST1(85) Then
                 .Nodes.Add(key(4), IIf(_ML, _TL(2945), "Dag berekening"))
                 If netps.Length > 0 Then netps = netps & " OR "
-                netps = netps & " fldtarifftype = " & ReservationType.DAY
+                netps = netps & " fldtarifftype = " & ReservationType.Type_Day
 
             End If
 
             If ST1(87) Then
                 .Nodes.Add(key(6), IIf(_ML, _TL(2946), "MidWeekEnd"))
                 If netps.Length > 0 Then netps = netps & " OR "
-                netps = netps & " fldtarifftype = " & ReservationType.MIDWEEKEND
+                netps = netps & " fldtarifftype = " & ReservationType.Type_MidWeekEnd
             End If
 
             ' The tour operator root adds no fldtarifftype term. Its tariffs are loaded further

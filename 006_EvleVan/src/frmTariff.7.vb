@@ -14,33 +14,33 @@ Partial Public Class frmTariff
             ' Trim turns Nothing into an empty string, so Nothing, empty and all-blank input all
             ' give discount_none.
             If (Trim(lString).Length = 0) Then
-                GetDiscount = enDiscountMethods.discount_none
+                GetDiscount = enDiscountMethods._nothing
             ElseIf (lString = "10/14") Then
-                GetDiscount = enDiscountMethods.discount_10_14
+                GetDiscount = enDiscountMethods._1014
             ElseIf (lString = "11/14") Then
-                GetDiscount = enDiscountMethods.discount_11_14
+                GetDiscount = enDiscountMethods._1114
             ElseIf (lString = "6/7") Then
-                GetDiscount = enDiscountMethods.discount_6_7
+                GetDiscount = enDiscountMethods._67
             ElseIf (lString = "4/5") Then
-                GetDiscount = enDiscountMethods.discount_4_5
+                GetDiscount = enDiscountMethods._45
             ElseIf (lString = "3/4") Then
-                GetDiscount = enDiscountMethods.discount_3_4
+                GetDiscount = enDiscountMethods._34
             ElseIf (lString = "10%") Then
-                GetDiscount = enDiscountMethods.discount_10_procent
+                GetDiscount = enDiscountMethods._p10
             ElseIf (lString = "15%") Then
-                GetDiscount = enDiscountMethods.discount_15_procent
+                GetDiscount = enDiscountMethods._p15
             ElseIf (lString = "20%") Then
-                GetDiscount = enDiscountMethods.discount_20_procent
+                GetDiscount = enDiscountMethods._p20
             ElseIf (lString = "25%") Then
-                GetDiscount = enDiscountMethods.discount_25_procent
+                GetDiscount = enDiscountMethods._p25
             ElseIf (lString = "7/8") Then
-                GetDiscount = enDiscountMethods.discount_7_8
+                GetDiscount = enDiscountMethods._78
             ElseIf (lString = "14/16") Then
-                GetDiscount = enDiscountMethods.discount_14_16
+                GetDiscount = enDiscountMethods._1416
             ElseIf (lString = "12/14") Then
-                GetDiscount = enDiscountMethods.discount_12_14
+                GetDiscount = enDiscountMethods._1214
             ElseIf (lString = "6/8") Then
-                GetDiscount = enDiscountMethods.discount_6_8
+                GetDiscount = enDiscountMethods._68
             End If
         Catch ex As Exception
             ' The error is reported and the function returns whatever value was set before the
@@ -58,31 +58,31 @@ Partial Public Class frmTariff
         Setdiscount = " "
         Try
             Select Case value
-                Case enDiscountMethods.discount_10_14
+                Case enDiscountMethods._1014
                     Setdiscount = "10/14"
-                Case enDiscountMethods.discount_11_14
+                Case enDiscountMethods._1114
                     Setdiscount = "11/14"
-                Case enDiscountMethods.discount_6_7
+                Case enDiscountMethods._67
                     Setdiscount = "6/7"
-                Case enDiscountMethods.discount_4_5
+                Case enDiscountMethods._45
                     Setdiscount = "4/5"
-                Case enDiscountMethods.discount_3_4
+                Case enDiscountMethods._34
                     Setdiscount = "3/4"
-                Case enDiscountMethods.discount_10_procent
+                Case enDiscountMethods._p10
                     Setdiscount = "10%"
-                Case enDiscountMethods.discount_15_procent
+                Case enDiscountMethods._p15
                     Setdiscount = "15%"
-                Case enDiscountMethods.discount_20_procent
+                Case enDiscountMethods._p20
                     Setdiscount = "20%"
-                Case enDiscountMethods.discount_25_procent
+                Case enDiscountMethods._p25
                     Setdiscount = "25%"
-                Case enDiscountMethods.discount_7_8
+                Case enDiscountMethods._78
                     Setdiscount = "7/8"
-                Case enDiscountMethods.discount_14_16
+                Case enDiscountMethods._1416
                     Setdiscount = "14/16"
-                Case enDiscountMethods.discount_12_14
+                Case enDiscountMethods._1214
                     Setdiscount = "12/14"
-                Case enDiscountMethods.discount_6_8
+                Case enDiscountMethods._68
                     Setdiscount = "6/8"
                 ' discount_none and unknown values give "", which GetDiscount turns back into
                 ' discount_none.
@@ -104,91 +104,91 @@ Partial Public Class frmTariff
         Try
             ' Nothing, empty and all-blank labels mean Notused.
             If (Trim(lString).Length = 0) Then
-                GetDefault = enDefaultValue.Notused
+                GetDefault = enDefaultValue.Default_0
             ElseIf (lString = IIf(_ML, _TL(2953), "Object")) Then
-                GetDefault = enDefaultValue.object_booking
+                GetDefault = enDefaultValue.Objecten
             ElseIf (lString = "Object (enkel telling)") Then
-                GetDefault = enDefaultValue.object_count
+                GetDefault = enDefaultValue.enObjectMinusExclude
             ElseIf (lString = IIf(_ML, _TL(2954), "Personen")) Then
-                GetDefault = enDefaultValue.persons
+                GetDefault = enDefaultValue.Personen
             ElseIf (lString = IIf(_ML, _TL(2955), "Volwassenen")) Then
                 GetDefault = enDefaultValue.adults
             ElseIf (lString = IIf(_ML, _TL(2956), "Kind 1")) Then
-                GetDefault = enDefaultValue.children_1
+                GetDefault = enDefaultValue.Child_1
             ElseIf (lString = IIf(_ML, _TL(2957), "Kind 2")) Then
-                GetDefault = enDefaultValue.children_2
+                GetDefault = enDefaultValue.Child_2
             ElseIf (lString = IIf(_ML, _TL(3221), "Volw. + Kind1")) Then
-                GetDefault = enDefaultValue.adults_childrenone
+                GetDefault = enDefaultValue.AdultsChild1
             ElseIf (lString = "Volw. + Kind1 - 2") Then
-                GetDefault = enDefaultValue.adults_childrenone_min2
+                GetDefault = enDefaultValue.AdultsChild1minus2
             ElseIf (lString = "Volw. + Kind1 - 4") Then
-                GetDefault = enDefaultValue.adults_childrenone_min4
+                GetDefault = enDefaultValue.AdultsChild1minus4
             ElseIf (lString = IIf(_ML, _TL(2958), "1")) Then
-                GetDefault = enDefaultValue.NR_1
+                GetDefault = enDefaultValue.Default_1
             ElseIf (lString = IIf(_ML, _TL(2959), "2")) Then
-                GetDefault = enDefaultValue.NR_2
+                GetDefault = enDefaultValue.Default_2
             ElseIf (lString = IIf(_ML, _TL(2960), "3")) Then
-                GetDefault = enDefaultValue.NR_3
+                GetDefault = enDefaultValue.Default_3
             ElseIf (lString = IIf(_ML, _TL(2961), "4")) Then
-                GetDefault = enDefaultValue.NR_4
+                GetDefault = enDefaultValue.Default_4
             ElseIf (lString = IIf(_ML, _TL(2962), "5")) Then
-                GetDefault = enDefaultValue.NR_5
+                GetDefault = enDefaultValue.Default_5
             ElseIf (lString = "6") Then
-                GetDefault = enDefaultValue.NR_6
+                GetDefault = enDefaultValue.Default_6
             ElseIf (lString = "7") Then
-                GetDefault = enDefaultValue.NR_7
+                GetDefault = enDefaultValue.Default_7
             ElseIf (lString = "8") Then
-                GetDefault = enDefaultValue.NR_8
+                GetDefault = enDefaultValue.Default_8
             ElseIf (lString = "9") Then
-                GetDefault = enDefaultValue.NR_9
+                GetDefault = enDefaultValue.Default_9
             ElseIf (lString = "10") Then
-                GetDefault = enDefaultValue.NR_10
+                GetDefault = enDefaultValue.Default_10
             ElseIf (lString = IIf(_ML, _TL(2963), "Nachten")) Then
                 GetDefault = enDefaultValue.Nights
             ElseIf (lString = IIf(_ML, _TL(2964), "Kinderen")) Then
-                GetDefault = enDefaultValue.children
+                GetDefault = enDefaultValue.Child
             ElseIf (lString = IIf(_ML, _TL(2965), "Personen - 2")) Then
-                GetDefault = enDefaultValue.persons_min_2
+                GetDefault = enDefaultValue.PersonsMinus2
             ElseIf (lString = IIf(_ML, _TL(2966), "Personen - 4")) Then
-                GetDefault = enDefaultValue.persons_min_4
+                GetDefault = enDefaultValue.PersonsMinus4
             ElseIf (lString = IIf(_ML, _TL(2967), "Volwassenen - 2")) Then
-                GetDefault = enDefaultValue.adults_min_2
+                GetDefault = enDefaultValue.AdultsMinus2
             ElseIf (lString = IIf(_ML, _TL(2968), "Volwassenen - 4")) Then
-                GetDefault = enDefaultValue.adults_min_4
+                GetDefault = enDefaultValue.AdultsMinus4
             ElseIf (lString = IIf(_ML, _TL(2969), "Kinderen - 2")) Then
-                GetDefault = enDefaultValue.children_min_2
+                GetDefault = enDefaultValue.ChildrenMinus2
             ElseIf (lString = IIf(_ML, _TL(2970), "Kinderen - 4")) Then
-                GetDefault = enDefaultValue.children_min_4
+                GetDefault = enDefaultValue.ChildrenMinus4
             ElseIf (lString = IIf(_ML, _TL(2971), "Voorkeur")) Then
-                GetDefault = enDefaultValue.favoure
+                GetDefault = enDefaultValue.VoorkeursObject
             ElseIf (lString = IIf(_ML, _TL(2972), "Verzekering")) Then
                 GetDefault = enDefaultValue.Insurance
             ElseIf (lString = IIf(_ML, _TL(3223), "Extra nacht")) Then
                 GetDefault = enDefaultValue.Extranight
             ElseIf (lString = "Nachten - 3") Then
-                GetDefault = enDefaultValue.nights_min_3
+                GetDefault = enDefaultValue.ExtraNights3
             ElseIf (lString = "Nachten - 4") Then
-                GetDefault = enDefaultValue.nights_min_4
+                GetDefault = enDefaultValue.ExtraNights4
             ElseIf (lString = "Nachten - 5") Then
-                GetDefault = enDefaultValue.nights_min_5
+                GetDefault = enDefaultValue.ExtraNights5
             ElseIf (lString = "Nachten - 7") Then
-                GetDefault = enDefaultValue.nights_min_7
+                GetDefault = enDefaultValue.ExtraNights7
             ElseIf (lString = "Nachten - 10") Then
-                GetDefault = enDefaultValue.nights_min_10
+                GetDefault = enDefaultValue.ExtraNights10
             ElseIf (lString = "Nachten - 14") Then
-                GetDefault = enDefaultValue.nights_min_14
+                GetDefault = enDefaultValue.ExtraNights14
             ElseIf (lString = "Huisdieren") Then
-                GetDefault = enDefaultValue.pets
+                GetDefault = enDefaultValue.Animals
             ElseIf (lString = "Huisdieren - 1") Then
-                GetDefault = enDefaultValue.one_pets
+                GetDefault = enDefaultValue.AnimalsMinus1
 
             ElseIf (lString = "Extra m²") Then
-                GetDefault = enDefaultValue.extra_m2
+                GetDefault = enDefaultValue.DefaultObjectSize
             ElseIf (lString = "Korting") Then
                 ' "Korting" here and "korting" further down give different values and differ only
                 ' by case, so the comparison must stay case-sensitive for the lower one to be
                 ' reachable.
-                GetDefault = enDefaultValue.discount
+                GetDefault = enDefaultValue.korting
             ElseIf (lString = "week") Then
                 GetDefault = enDefaultValue.week
             ElseIf (lString = "weekend") Then
@@ -196,59 +196,59 @@ Partial Public Class frmTariff
             ElseIf (lString = "midweek") Then
                 GetDefault = enDefaultValue.midweek
             ElseIf (lString = "restdagen") Then
-                GetDefault = enDefaultValue.restday
+                GetDefault = enDefaultValue.RestDagen
             ElseIf (lString = "vaste korting vanaf 7 dagen") Then
-                GetDefault = enDefaultValue.vaste_korting_per_week
+                GetDefault = enDefaultValue.kortingfixed7
             ElseIf (lString = "Reserveringkost") Then
-                GetDefault = enDefaultValue.reservation_costs
+                GetDefault = enDefaultValue.Reservationcost
             ElseIf (lString = "kost vanaf 1 dag") Then
-                GetDefault = enDefaultValue.kost_vanaf_1dag
+                GetDefault = enDefaultValue.ReservationCost1
             ElseIf (lString = "kost vanaf 2 dagen") Then
-                GetDefault = enDefaultValue.kost_vanaf_2dagen
+                GetDefault = enDefaultValue.ReservationCost2
             ElseIf (lString = "kost vanaf 3 dagen") Then
-                GetDefault = enDefaultValue.kost_vanaf_3dagen
+                GetDefault = enDefaultValue.ReservationCost3
             ElseIf (lString = "kost vanaf 4 dagen") Then
-                GetDefault = enDefaultValue.kost_vanaf_4dagen
+                GetDefault = enDefaultValue.ReservationCost4
             ElseIf (lString = "kost vanaf 5 dagen") Then
-                GetDefault = enDefaultValue.kost_vanaf_1dag_min_5
+                GetDefault = enDefaultValue.Reservationcost5
             ElseIf (lString = "Verzekering (Schade)") Then
-                GetDefault = enDefaultValue.booking_empty
+                GetDefault = enDefaultValue.DammageInsurance
             ElseIf (lString = "Object (7n)") Then
-                GetDefault = enDefaultValue.booking_7days_minimum
+                GetDefault = enDefaultValue.Object_7
             ElseIf (lString = "Object (<>7n)") Then
-                GetDefault = enDefaultValue.object_not7_days_minimum
+                GetDefault = enDefaultValue.Object_7x
             ElseIf (lString = "vroegboek") Then
-                GetDefault = enDefaultValue.vroegboek_percent
+                GetDefault = enDefaultValue.earlybooking
             ElseIf (lString = "vroegboek (vast bedrag)") Then
-                GetDefault = enDefaultValue.vroegboek_vastebedrag
+                GetDefault = enDefaultValue.earlybookingfixed
 
             ElseIf (lString = "Sleutels") Then
-                GetDefault = enDefaultValue.Sleutels
+                GetDefault = enDefaultValue.enKeyQTY
             ElseIf (lString = "Sleutels - 1") Then
-                GetDefault = enDefaultValue.Sleutels_min_1
+                GetDefault = enDefaultValue.enKeyQTYMinus1
             ElseIf (lString = "Sleutel 1") Then
-                GetDefault = enDefaultValue.Sleutel1
+                GetDefault = enDefaultValue.enKey1
             ElseIf (lString = "Sleutel 2") Then
-                GetDefault = enDefaultValue.Sleutel2
+                GetDefault = enDefaultValue.enKey2
             ElseIf (lString = "Sleutel 3") Then
-                GetDefault = enDefaultValue.Sleutel3
+                GetDefault = enDefaultValue.enKey3
             ElseIf (lString = "Sleutel 4") Then
-                GetDefault = enDefaultValue.Sleutel4
+                GetDefault = enDefaultValue.enKey4
             ElseIf (lString = "Sleutel 5") Then
-                GetDefault = enDefaultValue.Sleutel5
+                GetDefault = enDefaultValue.enKey5
             ElseIf (lString = "1 inbegrepen") Then
-                GetDefault = enDefaultValue.one_pers_costs_inbegrepen
+                GetDefault = enDefaultValue.OneIncluded
             ElseIf (lString = "per beginnende 7 dagen") Then
-                GetDefault = enDefaultValue.per_beginnende_7_dagen
+                GetDefault = enDefaultValue.enStartAt7
             ElseIf (lString = "korting 60 +") Then
-                GetDefault = enDefaultValue.discount60plus
+                GetDefault = enDefaultValue.en60plus
             ElseIf (lString = "korting") Then
-                GetDefault = enDefaultValue.discount_and_charge
+                GetDefault = enDefaultValue.encusRecur1
 
             ElseIf (lString = "terugkerend 1 jaar") Then
-                GetDefault = enDefaultValue.discount_and_charge
+                GetDefault = enDefaultValue.encusRecur1
             ElseIf (lString = "terugkerende 2 jaar") Then
-                GetDefault = enDefaultValue.terugkerende_2_jaar
+                GetDefault = enDefaultValue.encusRecur2
             End If
         Catch ex As Exception
             ' The error is reported and the result stays at the last value set before the failure.

@@ -185,7 +185,7 @@ Partial Public Class frmTariff
                         rec.Close()
                     End If
                     Save_Discount(dbconn, TAB.SelectedIndex)
-                    If iType = JalveRix.clGlobal.ReservationType.Package Or iType = JalveRix.clGlobal.ReservationType.Trip Then
+                    If iType = JalveRix.clGlobal.ReservationType.Extra3 Or iType = JalveRix.clGlobal.ReservationType.Extra4 Then
                         sSql = " update tblsettings1 set fldvalue = 1 where fldterminal = 0 and fldid = " & 217 & ";"
                         dbconn.Execute(sSql)
                     End If

@@ -57,8 +57,4 @@ Imports System.ComponentModel
     Friend WithEvents btdocument As System.Windows.Forms.ToolStripButton
 
     Dim cTariff As Tariff
-    ''' <summary>
-    ''' Starts as False, so any load guarded by this flag runs the first time it is checked.
-    ''' </summary>
-    Dim blockloaded As Boolean
 End Class

@@ -185,7 +185,7 @@ Public Class frmTicket
             End If
             logofile = Settingsdir & "\Logo.bmp"
             Dim rs As New ADODB.Recordset
-            rs.Open(" SELECT * from tblpictures WHERE fldpictureid = " & DBPictures.logo & ";", dbconn, _
+            rs.Open(" SELECT * from tblpictures WHERE fldpictureid = " & DBPictures.TicketLogo & ";", dbconn, _
                           ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             ' Without a logo row, the file already in the tickets folder is left as it is and is
             ' still shown.
@@ -285,7 +285,7 @@ Public Class frmTicket
                 ' even when the database has no logo row.
                 picLogo.Image = Nothing
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-                dbconn.Execute("DELETE FROM tblpictures where fldpictureid = " & DBPictures.logo & ";")
+                dbconn.Execute("DELETE FROM tblpictures where fldpictureid = " & DBPictures.TicketLogo & ";")
                 mysql.Close(dbconn)
                 Dim Settingsdir As String = GlobalDir & "\tickets"
                 Dim logofile As String
@@ -319,13 +319,13 @@ Public Class frmTicket
 
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
                 Dim rs As New ADODB.Recordset
-                rs.Open(" SELECT * from tblpictures WHERE fldpictureid = " & DBPictures.logo & ";", dbconn, _
+                rs.Open(" SELECT * from tblpictures WHERE fldpictureid = " & DBPictures.TicketLogo & ";", dbconn, _
                            ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' Id, size and file name are set only for a new row. An existing row keeps them,
                 ' and only its picture is replaced.
                 If rs.EOF Then
                     rs.AddNew()
-                    rs.Fields("fldpictureid").Value = DBPictures.logo
+                    rs.Fields("fldpictureid").Value = DBPictures.TicketLogo
                     rs.Fields("fldheight").Value = 0
                     rs.Fields("fldwidth").Value = 0
                     rs.Fields("fldfilename").Value = "logo.bmp"

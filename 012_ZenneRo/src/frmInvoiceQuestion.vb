@@ -9,29 +9,30 @@ Public Class frmInvoiceQuestion
     Public result As clGlobal.InvoiceResult = clGlobal.InvoiceResult.cancel
     Private Sub btShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btShow.Click
         result = clGlobal.InvoiceResult.Show
-        ' Hide ends ShowDialog without disposing the form, so the caller can still read result.
-        Me.Hide()
+        ' Setting DialogResult ends ShowDialog without disposing the form (Hide alone leaves Mono's main
+        ' window disabled), so the caller can still read result.
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btcancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btcancel.Click
         ' Escape also lands here, as this is the CancelButton.
         result = clGlobal.InvoiceResult.cancel
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrint.Click
         result = clGlobal.InvoiceResult.Print
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btPay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPay.Click
         result = clGlobal.InvoiceResult.Pay
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         result = clGlobal.InvoiceResult.PayPrint
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmInvoiceQuestion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -56,6 +57,6 @@ Public Class frmInvoiceQuestion
 
     Private Sub btRollback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRollback.Click
         result = clGlobal.InvoiceResult.RollBack
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 End Class

@@ -26,7 +26,7 @@ Public Class frmpdfinput
     ''' </summary>
     Private Sub btCancel_Click(sender As Object, e As EventArgs) Handles btCancel.Click
         blncancel = True
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>
@@ -50,6 +50,6 @@ Public Class frmpdfinput
         End If
 
         Description1 = txtDescription1.Text
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -100,12 +100,12 @@ Partial Public Class frmMain
 
                 ' The user logs on again before the database is reopened. The reservation form is
                 ' created last, once the new connection is open.
-                UserLogon(False, UserFunction.all, True)
+                UserLogon(False, Nothing, True)
                 Initdatabase(DatabaseAction.open)
                 frmreservation = New frmReservation
             End If
         Catch ex As Exception
-            Call Errorhandler(ex.Message, ex.ToString, True)
+            Call mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
             ' A Finally block always runs, so this message appears after success, after an error
             ' and after a cancelled dialog alike.
@@ -357,7 +357,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             ' If any assignment throws, the remaining captions are skipped. The ones already set
             ' keep their new text, so the menus can end up in mixed languages.
-            Call Errorhandler(ex.Message, ex.ToString)
+            Call mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
 
     End Sub

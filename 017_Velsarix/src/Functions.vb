@@ -5,7 +5,7 @@ Module Functions
 
 
     Public Sub SetlstItem(lObject As Object, lID As Long)
-        Dim litem As clLibrary.lstItem
+        Dim litem As clsLibrary.lstItem
         Dim ii As Long = 0, y As Long = 0
 
         For ii = y To (lObject.Items.Count - 1)
@@ -32,7 +32,7 @@ Module Functions
                 Dim _content As String
                 Dim _proxy As String
 
-                _http = "http://www.licence-server.example/presys/presyslicence.php?id="
+                _http = My.Settings.licenceurl
                 _content = ""
                 _proxy = ""
 

@@ -76,7 +76,7 @@ Public Class frmIncomingCall
             If lcustomerid > 0 Then
                 Dim cSpe As New ZenneRo.Procedures
 
-                clGlobal.Mainform.ShowReservation(cSpe.SelectReservation(lcustomerid, 0, clGlobal.ResStatus.All, True))
+                clGlobal.Mainform.ShowReservation(cSpe.SelectReservation(lcustomerid, 0, clGlobal.ResStatus.Onbepaald, True))
                 Me.Close()
 
             End If

@@ -38,7 +38,7 @@ Public Class frmLayout
     ''' Callers set Mode, TargetFrom, TargetTill and TargetReservationid before showing the form in
     ''' selection mode.
     ''' </summary>
-    Public Mode As clGlobal.Layoutmode = clGlobal.Layoutmode.show
+    Public Mode As clGlobal.Layoutmode = clGlobal.Layoutmode.normal
     Public qtySel As Integer = 0
     Public Selectedobjects As New List(Of Long)
     Private blnCriteriaCancelled As Boolean = False
@@ -51,7 +51,7 @@ Public Class frmLayout
     ''' </summary>
     Private Sub frmLayout_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Select Case Mode
-            Case clGlobal.Layoutmode.show
+            Case clGlobal.Layoutmode.normal
                 lblselection.Visible = False
                 btSelection.Visible = False
                 btSelectionCancel.Visible = False
@@ -132,7 +132,7 @@ Public Class frmLayout
             End If
             mysql.Close(dbconn)
             txtLayout.Text = cbLayouts.Text
-            If CurrentUserFunction = clGlobal.UserFunction.management Then
+            If CurrentUserFunction = clGlobal.UserFunction.uf_Manager Then
                 GroupBox1.Visible = True
             Else
                 GroupBox1.Visible = False
@@ -161,8 +161,8 @@ Public Class frmLayout
 
                 PictureBox1.Controls.Clear()
                 Dim stp = New clSetup
-                PictureBox1.Load(clGlobal.GlobalDir + "\layouts\" + stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion))
-                PictureBox2.Load(clGlobal.GlobalDir + "\layouts\" + stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion))
+                PictureBox1.Load(IO.Path.Combine(clGlobal.GlobalDir, "layouts", stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion)))
+                PictureBox2.Load(IO.Path.Combine(clGlobal.GlobalDir, "layouts", stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion)))
                 ' The thumbnail keeps the plan's aspect ratio. The finder box covers the share of
                 ' the plan that fits in the right panel. Example: a 2000 x 1000 plan with a 200
                 ' wide thumbnail gives a 100 high thumbnail, and an 800 x 500 panel then gives a
@@ -211,7 +211,7 @@ Public Class frmLayout
                 ' In show mode the map follows the calendar. In the other modes the calendar is
                 ' forced to the target period and locked, so the free and occupied colours match
                 ' the booking being edited.
-                If Mode = clGlobal.Layoutmode.show Then
+                If Mode = clGlobal.Layoutmode.normal Then
                     TargetFrom = MC.SelectionStart
                     TargetTill = MC.SelectionEnd
                 Else
@@ -289,7 +289,7 @@ Public Class frmLayout
         End Try
     End Sub
     Private Sub objecthandler_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles lblObject.MouseEnter
-        If Mode = clGlobal.Layoutmode.show Then
+        If Mode = clGlobal.Layoutmode.normal Then
             If rbNormal.Checked Then
                 ' The colour is kept so MouseLeave can restore it after the red hover highlight.
                 ObjectForeColor = DirectCast(sender, Label).ForeColor
@@ -320,7 +320,7 @@ Public Class frmLayout
 
     End Sub
     Private Sub Objecthandler_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblObject.MouseLeave
-        If Mode = clGlobal.Layoutmode.show Then
+        If Mode = clGlobal.Layoutmode.normal Then
             If rbNormal.Checked Then DirectCast(sender, Label).ForeColor = ObjectForeColor
         End If
     End Sub
@@ -382,7 +382,7 @@ Public Class frmLayout
                 PictureBox1.Controls.Remove(sender)
             End If
 
-        ElseIf Mode = clGlobal.Layoutmode.show Then
+        ElseIf Mode = clGlobal.Layoutmode.normal Then
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 If Not blnMoveReservation Then
                     ' MenuObject holds the object id, not the index. The menu handlers look the
@@ -597,7 +597,7 @@ Public Class frmLayout
                                 "from tblreservationobjects LEFT JOIN tblreservation ON tblreservationobjects.fldreservationid = tblreservation.fldreservationid " & _
                                 "WHERE tblreservationobjects.fldobjectid IN (select fldobjectid from tblobjects where fldlayoutid = " & CurrentLayoutID & " and flddeleted = 0) " & _
                                 "and tblreservation.flddeleted = 0" & _
-                                 " and tblreservation.fldtype <> " & clGlobal.ResType.retourtype
+                                 " and tblreservation.fldtype <> " & clGlobal.ReservationType.Visitor
 
 
                 errornumber = 13000
@@ -607,8 +607,8 @@ Public Class frmLayout
                 ' because the end date must be after the day. Before that hour, arrivals drop out
                 ' because the begin date must be before the day, and departing stays are still
                 ' shown.
-                If Not ST1(clGlobal.userSetting.Reservation_keepdaytillmidnight) Then
-                    If Now().Hour > ST2(clGlobal.usersetting.Reservation_selecttime) Then
+                If Not ST1(userSetting.Reservation_keepdaytillmidnight) Then
+                    If Now().Hour > ST2(userSetting.Reservation_selecttime) Then
                         mystring += " and fldbegindate <='" & Format(lstart, "yyyy-MM-dd") & "' AND fldenddate >'" & Format(lstart, "yyyy-MM-dd") & "' "
                     Else
                         mystring += " and fldbegindate <'" & Format(lstart, "yyyy-MM-dd") & "' AND fldenddate >='" & Format(lstart, "yyyy-MM-dd") & "' "
@@ -653,10 +653,10 @@ Public Class frmLayout
 
                             If rs.Fields("fldcustomer").Value <> 0 Then
                                 errornumber = 16000
-                                If Not ST1(clGlobal.userSetting.Reservation_alternative_color_scheme) Then
+                                If Not ST1(S1.enLayoutColorDepArrr) Then
                                     errornumber = 16500
                                     PictureBox1.Controls(controlindex).BackColor = ReservationStatus(rs.Fields("fldstatus").Value)
-                                    If ST1(clGlobal.userSetting.Reservation_keepdaytillmidnight) Then
+                                    If ST1(userSetting.Reservation_keepdaytillmidnight) Then
 
                                         ' With keepdaytillmidnight on, the text is white on the
                                         ' end day and black on the begin day.
@@ -706,7 +706,7 @@ Public Class frmLayout
                 ' period, or starts on its last day, does not block the object. Example: with a
                 ' period from day 5 to day 7 and a stay from day 3 to day 5, enddate 5 > 5 is
                 ' false, so the object stays free.
-                mystring = " SELECT tblreservationobjects.fldobjectid,tblreservationobjects.fldreservationid from tblreservationobjects left join tblreservation on tblreservationobjects.fldreservationid = tblreservation.fldreservationid where tblreservationobjects.fldobjectid in (select fldobjectid from tblobjects where fldlayoutid = " & CurrentLayoutID & " and flddeleted = 0) and tblreservation.flddeleted = 0 and tblreservation.fldtype <> " & clGlobal.ResType.retourtype & " and tblreservation.fldbegindate < '" & Format(lStop, "yyyy-MM-dd") & "' and tblreservation.fldenddate > '" & Format(lstart, "yyyy-MM-dd") & "' and tblreservationobjects.fldreservationid > 0 "
+                mystring = " SELECT tblreservationobjects.fldobjectid,tblreservationobjects.fldreservationid from tblreservationobjects left join tblreservation on tblreservationobjects.fldreservationid = tblreservation.fldreservationid where tblreservationobjects.fldobjectid in (select fldobjectid from tblobjects where fldlayoutid = " & CurrentLayoutID & " and flddeleted = 0) and tblreservation.flddeleted = 0 and tblreservation.fldtype <> " & clGlobal.ReservationType.Visitor & " and tblreservation.fldbegindate < '" & Format(lStop, "yyyy-MM-dd") & "' and tblreservation.fldenddate > '" & Format(lstart, "yyyy-MM-dd") & "' and tblreservationobjects.fldreservationid > 0 "
                 Dim rs As New ADODB.Recordset
                 rs.Open(mystring, dbconn)
                 While Not rs.EOF
@@ -731,13 +731,13 @@ Public Class frmLayout
                 ' Objects still white at this point are free for the whole period. Each one is
                 ' queued with its object id and its control index. The index goes in the
                 ' description field and is read back from there below.
-                Dim lstRemove As New List(Of clLibrary.lstItem)
+                Dim lstRemove As New List(Of clsLibrary.lstItem)
 
                 objectindex = 0
                 While objectindex <= PictureBox1.Controls.Count - 1
                     If PictureBox1.Controls(objectindex).BackColor = Color.White Then
                         Dim objectitem As clsLibrary.layoutObject = LoadedObjectItems(objectindex)
-                        lstRemove.Add(New clLibrary.lstItem(objectitem.getObjectId(), objectindex))
+                        lstRemove.Add(New clsLibrary.lstItem(objectitem.getObjectId(), objectindex))
                     End If
                     objectindex += 1
                 End While
@@ -761,7 +761,7 @@ Public Class frmLayout
                     While Not rs.EOF
                         Dim removeindex As Integer = 0
                         While removeindex <= lstRemove.Count - 1
-                            Dim itmObject As clLibrary.lstItem = lstRemove(removeindex)
+                            Dim itmObject As clsLibrary.lstItem = lstRemove(removeindex)
                             If itmObject.GetID() = rs.Fields("fldobjectid").Value Then
                                 lstRemove.RemoveAt(removeindex)
                                 Exit While
@@ -773,7 +773,7 @@ Public Class frmLayout
                     rs.Close()
                     ' Free objects that fail the criteria are blacked out. In selection mode,
                     ' black labels ignore clicks, so this also removes them from the choice.
-                    For Each itmObject As clLibrary.lstItem In lstRemove
+                    For Each itmObject As clsLibrary.lstItem In lstRemove
                         Dim objectid As Integer = itmObject.GetDescription
                         PictureBox1.Controls(objectid).BackColor = Color.Black
                         PictureBox1.Controls(objectid).ForeColor = Color.Yellow
@@ -804,7 +804,7 @@ Public Class frmLayout
     Private Sub MC_DateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MC.DateChanged
         ' Only show mode reacts here. blnSetPeriod suppresses the reload while code moves the
         ' selection itself.
-        If Mode = clGlobal.Layoutmode.show Then
+        If Mode = clGlobal.Layoutmode.normal Then
             Try
                 If blnSetPeriod = False Then
                     Dim dbconn As ADODB.Connection
@@ -825,7 +825,7 @@ Public Class frmLayout
             Dim stp = New clSetup
 
             Dim layoutitem As clsLibrary.cllayout = cbLayouts.SelectedItem
-            Dim bmap As Image = Bitmap.FromFile(clGlobal.GlobalDir + "\layouts\" + stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion))
+            Dim bmap As Image = Bitmap.FromFile(IO.Path.Combine(clGlobal.GlobalDir, "layouts", stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion)))
             Dim mstream As New MemoryStream()
             bmap.Save(mstream, imgformat)
             ' Re-encoding the plan through a MemoryStream gives an image that no longer depends on
@@ -846,7 +846,7 @@ Public Class frmLayout
                 ' Label sizes are divided by layout_viewscale / 10 for the printed image, and
                 ' settings below 10 are treated as 15. Example: a 12 pt label prints at 6 pt with
                 ' scale 20, and at 8 pt with scale 5.
-                Dim fuente = New Font(lbl.Font.OriginalFontName, (lbl.Font.Size / (IIf(ST2(clGlobal.usersetting.layout_viewscale) < 10, 15, ST2(clGlobal.usersetting.layout_viewscale)) / 10)))
+                Dim fuente = New Font(lbl.Font.OriginalFontName, (lbl.Font.Size / (IIf(ST2(userSetting.layout_viewscale) < 10, 15, ST2(userSetting.layout_viewscale)) / 10)))
                 Dim brush As New SolidBrush(Color.Black)
                 Dim puntoInicial As Point = lbl.Location
 
@@ -855,7 +855,7 @@ Public Class frmLayout
                 puntoInicial.Y = puntoInicial.Y + 3
                 Dim medidas As SizeF
                 medidas = gr.MeasureString(object_name, fuente)
-                If ST1(clGlobal.userSetting.layout_colorview) Then gr.FillRectangle(System.Drawing.Brushes.White, puntoInicial.X, puntoInicial.Y, medidas.Width, medidas.Height)
+                If ST1(S1.enWhiteSquareOnObjectOnLayoutForClipboard) Then gr.FillRectangle(System.Drawing.Brushes.White, puntoInicial.X, puntoInicial.Y, medidas.Width, medidas.Height)
                 ' Occupied (black) objects print in grey, with a cross through the text box.
                 If lbl.BackColor = Color.Black Then
                     gr.DrawString(object_name, fuente, Brushes.Gray, (puntoInicial))
@@ -868,7 +868,7 @@ Public Class frmLayout
             End While
 
             Select Case Action
-                Case clGlobal.PrintHandling.saveasbitmap
+                Case clGlobal.PrintHandling.save
                     ' In virtual mode the image is written to the download folder and handed to
                     ' mVirtualUI.DownloadFile instead of going through a save dialog.
                     If Not VIRTUAL Then
@@ -883,15 +883,15 @@ Public Class frmLayout
                         img.Save(filepath, System.Drawing.Imaging.ImageFormat.Png)
                         mainform.mVirtualUI.DownloadFile(filepath, "layout.png")
                     End If
-                Case clGlobal.PrintHandling.printout
+                Case clGlobal.PrintHandling.Print
 
                     Dim prev As New clPrintPreview
-                    prev.Printimage(img, Me.ParentForm, False, True, (IIf(_ML, _TL(3119), "Layout")), (Not ST1(clGlobal.usersetting.print_scale_a4)))
+                    prev.Printimage(img, Me.ParentForm, False, True, (IIf(_ML, _TL(3119), "Layout")), (Not ST1(userSetting.print_scale_a4)))
                 Case clGlobal.PrintHandling.preview
 
                     Dim prev As New clPrintPreview
-                    prev.Printimage(img, Me.ParentForm, True, True, (IIf(_ML, _TL(3119), "Layout")), (Not ST1(clGlobal.usersetting.print_scale_a4)))
-                Case clGlobal.PrintHandling.copytoclipboard
+                    prev.Printimage(img, Me.ParentForm, True, True, (IIf(_ML, _TL(3119), "Layout")), (Not ST1(userSetting.print_scale_a4)))
+                Case clGlobal.PrintHandling.clipboard
                     If Not VIRTUAL Then
                         My.Computer.Clipboard.SetImage(img)
                     Else
@@ -899,7 +899,7 @@ Public Class frmLayout
                         img.Save(filepath, System.Drawing.Imaging.ImageFormat.Jpeg)
                         mainform.mVirtualUI.DownloadFile(filepath, "layout.jpg")
                     End If
-                Case clGlobal.PrintHandling.copytoclipboardpartial
+                Case clGlobal.PrintHandling.clipboard_partial
                     ' The crop takes the part of the plan currently scrolled into view, sized like
                     ' the panel.
                     Dim cropRect As New System.Drawing.Rectangle(panel.HorizontalScroll.Value, panel.VerticalScroll.Value, panel.Width, panel.Height)
@@ -925,10 +925,10 @@ Public Class frmLayout
 
     End Sub
     Private Sub mnbtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbtnSave.Click
-        PrintLayout(clGlobal.PrintHandling.saveasbitmap)
+        PrintLayout(clGlobal.PrintHandling.save)
     End Sub
     Private Sub mnbtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbtnPrint.Click
-        PrintLayout(clGlobal.PrintHandling.printout)
+        PrintLayout(clGlobal.PrintHandling.Print)
     End Sub
     Private Sub mnbtnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbtnPreview.Click
         PrintLayout(clGlobal.PrintHandling.preview)
@@ -991,13 +991,13 @@ Public Class frmLayout
         ' With this setting on, a reservation that ends on the selected start day, has a late
         ' departure and is not LCin triggers a warning whose default answer is No. The connection
         ' is closed inside this check and opened again afterwards.
-        If ST1(clGlobal.userSetting.Reservation_LateDeparture_overview) Then
+        If ST1(S1.encheckLongStay) Then
             Dim latedeparture As Boolean = False
             Dim mystr As String = "select fldlatedeparture,fldinout from tblreservation where flddeleted = 0 and fldenddate = '" & Format(MC.SelectionRange.Start, "yyyy-MM-dd") & "' and fldreservationid in (select fldreservationid from tblreservationobjects where fldobjectid = " & objectid & ");"
             Dim rs As New ADODB.Recordset
             rs.Open(mystr, dbconn)
             If Not rs.EOF Then
-                If CBool(rs.Fields("fldlatedeparture").Value) And rs.Fields("fldinout").Value <> clGlobal.InOut.LCin Then latedeparture = True
+                If CBool(rs.Fields("fldlatedeparture").Value) And rs.Fields("fldinout").Value <> 2 Then latedeparture = True
 
             End If
             rs.Close()
@@ -1101,7 +1101,7 @@ Public Class frmLayout
                 Dim mnotes As New frmNotes
                 Dim dbconn As ADODB.Connection
                 dbconn = mysql.open("", "", "", "", True)
-                mnotes.LoadNotes(dbconn, clGlobal.ntype.object, MenuObject)
+                mnotes.LoadNotes(dbconn, 5, MenuObject)
                 mysql.Close(dbconn)
                 mnotes.Show()
             End If
@@ -1166,10 +1166,10 @@ Public Class frmLayout
        
     End Sub
     Private Sub btcopytoclipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btcopytoclipboard.Click
-        PrintLayout(clGlobal.PrintHandling.copytoclipboard)
+        PrintLayout(clGlobal.PrintHandling.clipboard)
     End Sub
     Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btcopytoclipboardPartial.Click
-        PrintLayout(clGlobal.PrintHandling.copytoclipboardpartial)
+        PrintLayout(clGlobal.PrintHandling.clipboard_partial)
     End Sub
 
     Private Sub rcAND_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rcAND.CheckedChanged

@@ -231,7 +231,7 @@ Partial Public Class frmMain
     'MySQL
     Dim mysql As New clMySQL
 
-    Private PR As New Procedures
+    Private PR As New ZenneRo.Procedures
 
     Private POP3Messages As Integer = 0
     Private POP3Import As Boolean = False
@@ -242,8 +242,8 @@ Partial Public Class frmMain
     Private chkWarning As Integer = 0
 
 
-    Private Res1Ready As Integer = 0 'new reservation mails is not looping
-    Private Res2Ready As Integer = 0 'information request mails is not looping
+    Public Res1Ready As Integer = 0 'new reservation mails is not looping
+    Public Res2Ready As Integer = 0 'information request mails is not looping
 
 
     Private blnDBOK As Boolean = False
@@ -254,7 +254,7 @@ Partial Public Class frmMain
 
     Dim username As String = My.User.Name
     Dim computer As String = My.Computer.Name
-    Dim programpath As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.CodeBase)
+    Public programpath As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.CodeBase)
 
     Private statustimer As Integer = 0
 
@@ -269,6 +269,7 @@ Partial Public Class frmMain
     Private counter As Long = 0
     Private alive As Long = 0
     Private DBLOADED As Boolean = False
+    Private LastLicenceCheck As Date
 
     Public Sub New()
 
@@ -279,7 +280,7 @@ Partial Public Class frmMain
         ' for using statup folder !
         AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetFullPath("..\\..\\..\\..\\data"))
         ' onderstaande gebruikt voor full debug
-        Dim strCommandLineParameters As String = Command()
+        Dim strCommandLineParameters As String = Interaction.Command()
 
         ' for better coding
         If strCommandLineParameters.ToUpper.Contains("VIRTUAL") And strCommandLineParameters.ToUpper <> "VIRTUAL" Then

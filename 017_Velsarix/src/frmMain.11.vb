@@ -95,7 +95,7 @@ Partial Public Class frmMain
                     alive = 0
                     If VIRTUAL Then
                         If LoggedOn Then
-                            UserLogon(False, UserFunction.None, False)
+                            UserLogon(False, Nothing, False)
                             CM.WriteLog(UniqueBrowserID & " ==> alive counter > 14400 (no user movenents", "")
                             Shutdown()
                         End If
@@ -204,7 +204,7 @@ Partial Public Class frmMain
                         ' Document name is '?' when the letter id has no row in tbldefaultletters.
                         ' The e-mail address comes through a LEFT JOIN, so it is NULL when the
                         ' customer row is missing.
-                        dodocument.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        dodocument.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
@@ -220,7 +220,7 @@ Partial Public Class frmMain
                         sqltdl = "update tblreservation set flddocsend4weekbefore = '1', fldchangedate = now() where fldreservationid = " & CLng(rsttdl.Fields("fldreservationid").Value) & ";"
                         sqrtdldb.Execute(sqltdl)
                         doubledocument = New editor
-                        doubledocument.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        doubledocument.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
@@ -236,7 +236,7 @@ Partial Public Class frmMain
                         sqltdl = "update tblreservation set flddocsend2weekbefore = '1', fldchangedate = now() where fldreservationid = " & CLng(rsttdl.Fields("fldreservationid").Value) & ";"
                         sqrtdldb.Execute(sqltdl)
                         mindocument = New editor
-                        mindocument.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        mindocument.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
@@ -252,7 +252,7 @@ Partial Public Class frmMain
                         sqltdl = "update tblreservation set flddocsend1weekbefore = '1', fldchangedate = now() where fldreservationid = " & CLng(rsttdl.Fields("fldreservationid").Value) & ";"
                         sqrtdldb.Execute(sqltdl)
                         doconfirmation = New editor
-                        doconfirmation.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        doconfirmation.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
@@ -268,7 +268,7 @@ Partial Public Class frmMain
                         sqltdl = "update tblreservation set flddocsend1daybefore = '1', fldchangedate = now() where fldreservationid = " & CLng(rsttdl.Fields("fldreservationid").Value) & ";"
                         sqrtdldb.Execute(sqltdl)
                         dodaybefore = New editor
-                        dodaybefore.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        dodaybefore.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
@@ -284,7 +284,7 @@ Partial Public Class frmMain
                         sqltdl = "update tblreservation set flddocsendarrival = '1', fldchangedate = now() where fldreservationid = " & CLng(rsttdl.Fields("fldreservationid").Value) & ";"
                         sqrtdldb.Execute(sqltdl)
                         doarrival = New editor
-                        doarrival.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        doarrival.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
@@ -302,7 +302,7 @@ Partial Public Class frmMain
                         sqltdl = "update tblreservation set flddocsenddeparture = '1' , fldchangedate = now() where fldreservationid = " & CLng(rsttdl.Fields("fldreservationid").Value) & ";"
                         sqrtdldb.Execute(sqltdl)
                         dodeparture = New editor
-                        dodeparture.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        dodeparture.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
@@ -319,7 +319,7 @@ Partial Public Class frmMain
                         sqltdl = "update tblreservation set flddocsend2weekafter = '1' , fldchangedate = now() where fldreservationid = " & CLng(rsttdl.Fields("fldreservationid").Value) & ";"
                         sqrtdldb.Execute(sqltdl)
                         dobirthday = New editor
-                        dobirthday.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, GlobalDir & "\mail\output", rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                        dobirthday.Maildocument(sqrtdldb, rsttdl.Fields("flddoc").Value, IO.Path.Combine(GlobalDir, "mail", "output"), rsttdl.Fields("fldcustomerid").Value, rsttdl.Fields("fldreservationid").Value, 0, "", rsttdl.Fields("flddocumentname").Value, rsttdl.Fields("fldemail1").Value, True, "", Nothing, True, "")
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()

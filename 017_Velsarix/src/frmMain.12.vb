@@ -184,7 +184,7 @@ Partial Public Class frmMain
     ''''$K   Roept reservatiescherm op
     Private Sub PRReservation()
         Try
-            ShowReservation()
+            ShowReservation(0)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try

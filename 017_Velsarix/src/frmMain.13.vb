@@ -158,7 +158,7 @@ Partial Public Class frmMain
     Private Sub RekeningToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RekeningToolStripMenuItem.Click
         Try
             If LoggedOn Then
-                Dim frm As New frmTicket
+                Dim frm As New ZenneRo.frmTicket
                 frm.MdiParent = Me
                 frm.Show()
             End If
@@ -173,7 +173,7 @@ Partial Public Class frmMain
                 Dim ticketID As Long = PR.SelectTicket
                 ' A non-zero ticket id counts as True, so 0 means nothing was selected.
                 If ticketID Then
-                    Dim frm As New frmTicket
+                    Dim frm As New ZenneRo.frmTicket
                     Dim conn As Connection = mysql.open("", "", "", "", True)
                     frm.Loadticket(conn, ticketID)
                     ' The connection is only used while the ticket loads, and it is closed before
@@ -215,7 +215,7 @@ Partial Public Class frmMain
     ''' this user and PC is inserted. luserfunction only sets the suffix on the user label, while
     ''' menu rights follow CurrentUserFunction.
     ''' </summary>
-    Private Sub UserLogon(ByVal Logon As Boolean, Optional ByVal luserfunction As UserFunction = Nothing, Optional ByVal closeAll As Boolean = False)
+    Private Sub UserLogon(Optional ByVal Logon As Boolean = False, Optional ByVal luserfunction As UserFunction = Nothing, Optional ByVal closeAll As Boolean = False)
         LoggedOn = Logon
         If LoggedOn Then
 
@@ -254,13 +254,13 @@ Partial Public Class frmMain
                     If rstuser.EOF = False Then
                         lblCurrentuser.Text = rstuser.Fields("fldusername").Value
                         Select Case luserfunction
-                            Case JalveRix.clGlobal.UserFunction.administrator
+                            Case JalveRix.clGlobal.UserFunction.uf_Administrator
                                 lblCurrentuser.Text = rstuser.Fields("fldusername").Value & "  (a)"
-                            Case JalveRix.clGlobal.UserFunction.user
+                            Case JalveRix.clGlobal.UserFunction.uf_User
                                 lblCurrentuser.Text = rstuser.Fields("fldusername").Value & "  (b)"
-                            Case JalveRix.clGlobal.UserFunction.tokenshop
+                            Case JalveRix.clGlobal.UserFunction.uf_Manager
                                 lblCurrentuser.Text = rstuser.Fields("fldusername").Value & "  (g)"
-                            Case JalveRix.clGlobal.UserFunction.washosl
+                            Case JalveRix.clGlobal.UserFunction.uf_LightUser
                                 lblCurrentuser.Text = rstuser.Fields("fldusername").Value & "  (w)"
                         End Select
                         ' With fldmailque equal to "0", the mail queue menu is enabled for this
@@ -326,14 +326,14 @@ Partial Public Class frmMain
 
         '--------------Instellingen menu-----------------------
 
-        If (CurrentUserFunction = clGlobal.UserFunction.administrator Or CurrentUserFunction = clGlobal.UserFunction.user) And LoggedOn Then
+        If (CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Or CurrentUserFunction = clGlobal.UserFunction.uf_User) And LoggedOn Then
             mnuSetup.Enabled = LoggedOn
             KascontroleToolStripMenuItem.Enabled = True
         Else
             mnuSetup.Enabled = False
         End If
         Dim blnAdministrator As Boolean = False
-        If CurrentUserFunction = clGlobal.UserFunction.administrator Then blnAdministrator = True
+        If CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Then blnAdministrator = True
         OnderhoudObjectenToolStripMenuItem.Visible = blnAdministrator And LoggedOn And ST1(2)
         OnderhoudToolStripMenuItem.Visible = blnAdministrator And LoggedOn
         ' The toolstrip itself stays enabled even when logged off. Its individual buttons follow
@@ -368,9 +368,9 @@ Partial Public Class frmMain
             result = FRM.ShowDialog()
 
             If result = System.Windows.Forms.DialogResult.Yes Then
-                UserLogon(True, JalveRix.clGlobal.UserFunction.administrator)
+                UserLogon(True, JalveRix.clGlobal.UserFunction.uf_Administrator)
             ElseIf result = System.Windows.Forms.DialogResult.No Then
-                UserLogon(False, JalveRix.clGlobal.UserFunction.administrator)
+                UserLogon(False, JalveRix.clGlobal.UserFunction.uf_Administrator)
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)

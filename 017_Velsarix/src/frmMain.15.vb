@@ -427,7 +427,7 @@ Partial Public Class frmMain
             Dim frmResList As ZenneRo.frmlistingReservation
             frmResList = New ZenneRo.frmlistingReservation
             ' Typelist is set before Show so the listing opens on updated reservations.
-            frmResList.Typelist = Global.ZenneRo.frmlistingReservation.enTypeList.UpdateReservation
+            frmResList.Typelist = Global.ZenneRo.frmlistingReservation.enTypeList.ChangedReservations
             frmResList.MdiParent = clGlobal.Mainform
             frmResList.Show()
 

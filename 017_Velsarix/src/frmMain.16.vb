@@ -409,7 +409,7 @@ Partial Public Class frmMain
             frmList.Show()
             Dim dbTemp As ADODB.Connection = mysql.open()
             ' The connection lives only for loadsheets and is closed right after it returns.
-            frmList.loadsheets(dbTemp, 0, frmWorksheets.Invoiced.All)
+            frmList.loadsheets(dbTemp, 0, frmWorksheets.Invoiced.unchecked)
             mysql.Close(dbTemp)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
@@ -423,7 +423,7 @@ Partial Public Class frmMain
             frmList.Show()
             ' DoEvents lets the new form paint before Loadinvoices runs.
             Application.DoEvents()
-            frmList.Loadinvoices(frmInvoiceListing.InvoiceTypeList.Open)
+            frmList.Loadinvoices(frmInvoiceListing.InvoiceTypeList.topay)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try

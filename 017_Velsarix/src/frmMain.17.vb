@@ -236,7 +236,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SpecifiekBedrijfToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SpecifiekBedrijfToolStripMenuItem.Click
         Try
-            Dim lsociety As Long = CM.GetCustomerID(enCustomerType.cmpObject, "")
+            Dim lsociety As Long = CM.GetCustomerID(enCustomerType.company, "")
 
             If lsociety > 0 Then
                 Dim dbconn As Connection = mysql.open("", "", "", "", True)
@@ -269,7 +269,7 @@ Partial Public Class frmMain
             Dim rs As New Recordset
             ' This recordset stays open on the same connection while InvoiceForCompany opens and
             ' runs its own statements.
-            rs.Open(" SELECT fldcustomerid from tblcustomerids where flddeleted = 0 and fldtypecustomer = " & enCustomerType.cmpObject & ";", dbconn)
+            rs.Open(" SELECT fldcustomerid from tblcustomerids where flddeleted = 0 and fldtypecustomer = " & enCustomerType.company & ";", dbconn)
             Do While rs.EOF = False
                 ' The result is ignored, so companies with nothing to bill are passed over without
                 ' a message.
@@ -309,7 +309,7 @@ Partial Public Class frmMain
 
     Private Sub ProductenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ProductenToolStripMenuItem1.Click
         Try
-            Dim form As New frmProducts()
+            Dim form As New CytaNo.frmProducts()
             form.MdiParent = Mainform
             form.Show()
         Catch ex As Exception

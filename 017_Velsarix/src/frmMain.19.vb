@@ -166,7 +166,7 @@ Partial Public Class frmMain
         ' The search dialog opens only after logon. Otherwise the click does nothing.
         If LoggedOn Then
             proc = New Zennero.Procedures
-            lReservationID = proc.SelectReservation(0, 0, ResStatus.Search, True)
+            lReservationID = proc.SelectReservation(0, 0, ResStatus.Onbepaald, True)
             ShowReservation(lReservationID)
         End If
     End Sub

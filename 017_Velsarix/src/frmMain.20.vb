@@ -202,11 +202,11 @@ Partial Public Class frmMain
             cn = mysql.open("", "", "", "", True)
             ' Only the terminal 0 row is changed; the stored web sync moment is moved back to
             ' 2000-01-01.
-            sql = " update tblsettings3 set fldvalue = '2000-01-01 00:00:00' where fldterminal = 0 and fldid = " & clGlobal.enSettings3Value.webSync & ";"
+            sql = " update tblsettings3 set fldvalue = '2000-01-01 00:00:00' where fldterminal = 0 and fldid = " & clGlobal.S3.enLastInternetReservationCheck & ";"
             cn.Execute(sql)
             ' DoSync is set to 1 after the timestamp, so the sync flag is raised only once the
             ' date is reset.
-            sql = " update tblsettings1 set fldvalue = 1 where fldterminal = 0 and fldid = " & clGlobal.enSettings1Value.DoSync & ";"
+            sql = " update tblsettings1 set fldvalue = 1 where fldterminal = 0 and fldid = " & clGlobal.S1.enResetInternetModule & ";"
             cn.Execute(sql)
             mysql.Close(cn)
             MessageBox.Show(IIf(_ML, _TL(278), "Internet module werd gereset!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -218,14 +218,14 @@ Partial Public Class frmMain
     Private Sub FotoViaWebcamToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FotoViaWebcamToolStripMenuItem.Click
         Try
             ' Without the webcam licence setting no capture is attempted.
-            If ST1(enSettings1Value.license_webcam_1) Then
+            If ST1(S1.enWebCam) Then
                 Dim v As clVideo
                 Dim b As Bitmap
                 v = New clVideo()
                 b = v.GetPhoto()
                 ' Nothing is captured when GetPhoto returns Nothing.
                 If Not IsNothing(b) Then
-                    Dim CustomerID As Long = CM.GetCustomerID(clGlobal.enCustomerType.nofilter, "")
+                    Dim CustomerID As Long = CM.GetCustomerID(clGlobal.enCustomerType.Common, "")
                     ' A result of 0 or less means no customer was chosen, and the photo is
                     ' dropped.
                     If CustomerID > 0 Then
@@ -287,7 +287,7 @@ Partial Public Class frmMain
                     pp = New JalveRix.clPrintPreview
                     ' Printing opens its own connection for PrintTemplate.
                     cn = mysql.open("", "", "", "", True)
-                    pp.PrintTemplate(cn, JalveRix.clGlobal.TemplateType.Invoice, InvoiceID, , JalveRix.clGlobal.InvoiceDestination.Printer)
+                    pp.PrintTemplate(cn, JalveRix.clGlobal.TemplateType.Invoice, InvoiceID, , JalveRix.clGlobal.InvoiceDestination.print)
                     mysql.Close(cn)
                 End If
             End If
@@ -320,7 +320,7 @@ Partial Public Class frmMain
                 If MessageBox.Show(IIf(_ML, _TL(281), "Factuur printen?"), "Velsarix.net", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     pp = New JalveRix.clPrintPreview
                     cn = mysql.open("", "", "", "", True)
-                    pp.PrintTemplate(cn, JalveRix.clGlobal.TemplateType.Invoice, InvoiceID, , JalveRix.clGlobal.InvoiceDestination.Printer)
+                    pp.PrintTemplate(cn, JalveRix.clGlobal.TemplateType.Invoice, InvoiceID, , JalveRix.clGlobal.InvoiceDestination.print)
                     mysql.Close(cn)
                 End If
             End If
@@ -351,7 +351,7 @@ Partial Public Class frmMain
             ' Visa import.
             import.MdiParent = clGlobal.Mainform
             import.Show()
-            import.OpenImport(DraveZa.frmImportedPayements.PaymentImport.Visa)
+            import.OpenImport(DraveZa.frmImportedPayements.PaymentImport.Cyteren)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString(), True)
         End Try
@@ -406,7 +406,7 @@ Partial Public Class frmMain
             Dim m As DraveZa.frmCassysOverview
             m = New DraveZa.frmCassysOverview
             ' The two product overview menus differ only in the Type they set.
-            m.Type = clGlobal.enTypeProduct.RUBSC2M
+            m.Type = clGlobal.enTypeProduct.Cassys
             m.MdiParent = Me
             m.Show()
         Catch ex As Exception
@@ -418,7 +418,7 @@ Partial Public Class frmMain
         Try
             Dim m As DraveZa.frmCassysOverview
             m = New DraveZa.frmCassysOverview
-            m.Type = clGlobal.enTypeProduct.rubsc2off
+            m.Type = clGlobal.enTypeProduct.Shop
             m.MdiParent = Me
             m.Show()
         Catch ex As Exception

@@ -36,7 +36,7 @@ Partial Public Class frmMain
                     einde = Now.Date
                     If CM.Selectdates(start, einde) Then
                         ' Both ends of the range are inclusive and compared as yyyy-MM-dd text.
-                        sqlv = "select * from tblinvoice where fldinvoicedate >= '" & Format(start, "yyyy-MM-dd") & "' and fldinvoicedate <= '" & Format(einde, "yyyy-MM-dd") & "' "
+                        sqlv = "select * from tblinvoice where fldinvoicedate >= '" & Strings.Format(start, "yyyy-MM-dd") & "' and fldinvoicedate <= '" & Strings.Format(einde, "yyyy-MM-dd") & "' "
                         ' Descending id order is required by the renumbering below. Each deletion
                         ' shifts only ids above the deleted one, and every row still to come has a
                         ' lower id, so the ids already read stay valid. With unpaid ids 12 and 10,

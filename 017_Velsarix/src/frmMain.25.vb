@@ -197,7 +197,7 @@ Partial Public Class frmMain
 
                             CM.producttoinvoice(CurInvoiceID, product, Rs2.Fields("fldqty").Value, Rs2.Fields("fldnights").Value, Rs2.Fields("fldprice").Value)
                             Dim prt As New clPrintPreview
-                            prt.PrintTemplate(msyconn, clGlobal.TemplateType.Reservations, CurInvoiceID)
+                            prt.PrintTemplate(msyconn, clGlobal.TemplateType.Invoice, CurInvoiceID)
 
                         End If
                     End If
@@ -247,7 +247,7 @@ Partial Public Class frmMain
         icy.GetDevice(2)
     End Sub
 
-    Private Sub frmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
         alive = 0
     End Sub
 
@@ -349,7 +349,7 @@ Partial Public Class frmMain
         Try
             Dim msyconn As ADODB.Connection
             msyconn = mysql.open
-            msyconn.Execute("delete from tblreservationproducts where tblreservationproducts.fldproductid IN (select tblreservation.fldreservationid from tblreservation where fldstatus = " & Status.Finished & " and tblreservation.fldcustomer <> 0);")
+            msyconn.Execute("delete from tblreservationproducts where tblreservationproducts.fldproductid IN (select tblreservation.fldreservationid from tblreservation where fldstatus = " & ResStatus.Afgewerkt & " and tblreservation.fldcustomer <> 0);")
             mysql.Close(msyconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
@@ -358,7 +358,7 @@ Partial Public Class frmMain
 
     Private Sub UitsplitsingBetalingenfacturatiereceptiehoreacawinkelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UitsplitsingBetalingenfacturatiereceptiehoreacawinkelToolStripMenuItem.Click
 
-        If (CurrentUserFunction = UserFunction.Administrator Or CurrentUserFunction = UserFunction.Manager Or ST1(282)) Then
+        If (CurrentUserFunction = UserFunction.uf_Administrator Or CurrentUserFunction = UserFunction.uf_Manager Or ST1(282)) Then
             Dim paysourcesplit As New ZenneRo.frmpaysourcesplit
             paysourcesplit.MdiParent = Mainform
             paysourcesplit.Show()
@@ -369,7 +369,7 @@ Partial Public Class frmMain
 
     Private Sub GDPRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GDPRToolStripMenuItem.Click
         Try
-            If CurrentUserFunction = UserFunction.Administrator Then
+            If CurrentUserFunction = UserFunction.uf_Administrator Then
                 Dim gdpr As New ZallaLio.frmgdprmaintenance
                 gdpr.MdiParent = Mainform
                 gdpr.Show()
@@ -421,7 +421,7 @@ Partial Public Class frmMain
             Try
                 Dim msyconn As ADODB.Connection
                 msyconn = mysql.open
-                Dim sql As String = "update tblreservation set flddeleted = 1  where fldstatus = " & Status.predefined & " and fldcheckdate < now();"
+                Dim sql As String = "update tblreservation set flddeleted = 1  where fldstatus = " & ResStatus.voorbehoud & " and fldcheckdate < now();"
                 mysql.addErrTransaction(msyconn, "Reserveringen verwijderen", "Verwijder alle reserveringen met de status 'voorbehoud' en waarbij de controledatum van " & Now.Date & " niet verstreken is")
                 msyconn.Execute(sql)
                 mysql.Close(msyconn)

@@ -19,7 +19,7 @@ Partial Public Class frmMain
 
                 ' This is a soft delete that only sets flddeleted. It hits every reservation with
                 ' status RESTPROV, with no date filter, which is what the warning text says.
-                Dim sqlstring As Object = "update tblreservation set flddeleted = 1  where fldstatus = " & ResStatus.RESTPROV & ";"
+                Dim sqlstring As Object = "update tblreservation set flddeleted = 1  where fldstatus = " & ResStatus.voorbehoud & ";"
                 dbconn.Execute(sqlstring)
 
                 'add logging
@@ -55,7 +55,7 @@ Partial Public Class frmMain
     Private Sub btNewReservationsFromWebsite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btNewReservationsFromWebsite.Click
         Try
             Dim PR As New ZenneRo.Procedures
-            Dim fldid As Object = PR.SelectReservation(0, 0, ResStatus.RESTNW, True)
+            Dim fldid As Object = PR.SelectReservation(0, 0, ResStatus.webpending, True)
             ' A value of 0 or less means no reservation was chosen, so the button stays visible.
             If fldid > 0 Then
                 ShowReservation(fldid)

@@ -74,7 +74,7 @@ Partial Public Class frmMain
                 ' 0 means none is configured.
                 If tempcommanPayement.Fields("flddoccomplete").Value > 0 And startdate > Now.Date And tempcommanPayement.Fields("fldemail1").Value <> "" Then
                     Dim eddy As New ValdeNia.editor
-                    eddy.Maildocument(dbconn, tempcommanPayement.Fields("flddoccomplete").Value, JalveRix.clGlobal.GlobalDir & "mail\output", tempcommanPayement.Fields("fldcustomer").Value, reservationid, invoiceid, "", tempcommanPayement.Fields("flddocumentcompletename").Value, tempcommanPayement.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                    eddy.Maildocument(dbconn, tempcommanPayement.Fields("flddoccomplete").Value, IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "mail", "output"), tempcommanPayement.Fields("fldcustomer").Value, reservationid, invoiceid, "", tempcommanPayement.Fields("flddocumentcompletename").Value, tempcommanPayement.Fields("fldemail1").Value, True, "", Nothing, True, "")
                     crated = False
                 End If
             End If
@@ -83,7 +83,7 @@ Partial Public Class frmMain
             ' complete letter in the guest's language.
             If tempcommanPayement.Fields("flddoc").Value > 0 And startdate > Now.Date And tempcommanPayement.Fields("fldemail1").Value <> "" And crated = True Then
                 Dim eddy As New ValdeNia.editor
-                eddy.Maildocument(dbconn, tempcommanPayement.Fields("flddoc").Value, JalveRix.clGlobal.GlobalDir & "\mail\output", tempcommanPayement.Fields("fldcustomer").Value, reservationid, invoiceid, "", tempcommanPayement.Fields("flddocumentname").Value, tempcommanPayement.Fields("fldemail1").Value, True, "", Nothing, True, "")
+                eddy.Maildocument(dbconn, tempcommanPayement.Fields("flddoc").Value, IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "mail", "output"), tempcommanPayement.Fields("fldcustomer").Value, reservationid, invoiceid, "", tempcommanPayement.Fields("flddocumentname").Value, tempcommanPayement.Fields("fldemail1").Value, True, "", Nothing, True, "")
             End If
 
         End If

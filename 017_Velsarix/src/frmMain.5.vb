@@ -10,6 +10,7 @@ Partial Public Class frmMain
     Private WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
     Private WithEvents ImporterenBetalingenFortisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents ImporterenBetalingenIsabelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ImporterenBetalingenFlorealToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents ExporterenNaarBrilliantBoekhoudingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents ExporterenNaarExpertMBoekhoudingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>

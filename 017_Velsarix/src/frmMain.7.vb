@@ -120,10 +120,10 @@ Partial Public Class frmMain
         AboutBox.Show()
     End Sub
 
-    Private Sub frmmain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmmain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
 
-            Dim mfile As String = GlobalDir & "\mail\output"
+            Dim mfile As String = IO.Path.Combine(GlobalDir, "mail", "output")
             If My.Computer.FileSystem.DirectoryExists(mfile) Then
                 Dim MailExist As Boolean = False
                 ' Any file at all in the output folder counts as unsent mail. The warning never
@@ -183,7 +183,7 @@ Partial Public Class frmMain
             mysql.Errorhandler(ex.Message, ex.ToString, False, "Afsluiten van het scherm", 0, False, False)
         End Try
     End Sub
-    Public Sub LoadLanguage(Optional lng As JalveRix.clGlobal.Languages = JalveRix.clGlobal.Languages.Nederlands)
+    Public Sub LoadLanguage(Optional lng As JalveRix.clGlobal.Languages = JalveRix.clGlobal.Languages.Dutch)
         Dim currentRecord As Long = 1
         Dim Records As Integer = 0
         Dim lastRecord As Integer = 0
@@ -192,29 +192,29 @@ Partial Public Class frmMain
             Dim lng2 As Languages
             lng2 = lng
             Select Case lng
-                Case JalveRix.clGlobal.Languages.Deens
+                Case JalveRix.clGlobal.Languages.Danish
                     lstStatusMessages.Add(Now() & " : gebruikertaal: deens")
-                Case JalveRix.clGlobal.Languages.Nederlands
+                Case JalveRix.clGlobal.Languages.Dutch
                     lstStatusMessages.Add(Now() & " : gebruikertaal: nederlands")
-                Case JalveRix.clGlobal.Languages.Engels
+                Case JalveRix.clGlobal.Languages.English
                     lstStatusMessages.Add(Now() & " : gebruikertaal: engels")
-                Case JalveRix.clGlobal.Languages.Frans
+                Case JalveRix.clGlobal.Languages.French
                     lstStatusMessages.Add(Now() & " : gebruikertaal: frans")
-                Case JalveRix.clGlobal.Languages.Duits
+                Case JalveRix.clGlobal.Languages.German
                     lstStatusMessages.Add(Now() & " : gebruikertaal: duits")
-                Case JalveRix.clGlobal.Languages.Default
+                Case JalveRix.clGlobal.Languages.Undefined
                     lstStatusMessages.Add(Now() & " : gebruikertaal: onbekend")
             End Select
 
             ' German and the default language both fall back to the Dutch column.
-            If lng = JalveRix.clGlobal.Languages.Duits Then
-                lng2 = JalveRix.clGlobal.Languages.Nederlands
+            If lng = JalveRix.clGlobal.Languages.German Then
+                lng2 = JalveRix.clGlobal.Languages.Dutch
             End If
-            If lng = JalveRix.clGlobal.Languages.Default Then
-                lng2 = JalveRix.clGlobal.Languages.Nederlands
+            If lng = JalveRix.clGlobal.Languages.Undefined Then
+                lng2 = JalveRix.clGlobal.Languages.Dutch
             End If
             Dim content As String = ""
-            Dim allLanguages As String = CM.GetFileContents(Application.StartupPath & "\lng.csv", content, True)
+            Dim allLanguages As String = CM.GetFileContents(IO.Path.Combine(Application.StartupPath, "lng.csv"), content, True)
             ' Lines split only on CR LF, so a file with bare LF endings is read as one line.
             Dim Lines As String() = Split(allLanguages, vbNewLine)
             Records = Lines.Length
@@ -231,12 +231,12 @@ Partial Public Class frmMain
                         ' 0.
                         Dim itemNumber As Long = Val(itemSplit(0))
                         Select Case lng2
-                            Case JalveRix.clGlobal.Languages.Nederlands
+                            Case JalveRix.clGlobal.Languages.Dutch
                                 _TL(itemNumber) = itemSplit(3)
                             ' Danish uses the English column.
-                            Case JalveRix.clGlobal.Languages.Engels, JalveRix.clGlobal.Languages.Deens
+                            Case JalveRix.clGlobal.Languages.English, JalveRix.clGlobal.Languages.Danish
                                 _TL(itemNumber) = itemSplit(5)
-                            Case JalveRix.clGlobal.Languages.Frans
+                            Case JalveRix.clGlobal.Languages.French
                                 _TL(itemNumber) = itemSplit(4)
                         End Select
                         lstStatusMessages.Add(Now() & " : record :" & itemNumber & " ==> " & _TL(itemNumber))

@@ -24,7 +24,7 @@ Partial Public Class frmMain
 
 #Region " Form Events"
 
-    Private Sub frmmain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmmain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mylogmessage As String = ""
         Try
             ' A failed unlock only shows a warning; startup continues.
@@ -144,7 +144,7 @@ Partial Public Class frmMain
 
                     ' With autologon the user is looked up by the stored name. An unknown name
                     ' falls back to user 0 with read-only rights and the normal logon.
-                    If Not CM.GetRegister("Common", "Autologon") Then
+                    If Not CM.GetRegister("Common", "Autologon", "0") Then
                         Me.UserLogon()
                     Else
                         Dim mycn As Connection
@@ -173,7 +173,7 @@ Partial Public Class frmMain
                         Else
                             CurrentUser = 0
                             CurrentUsername = ""
-                            CurrentUserFunction = UpdateStatus.Ups_Read
+                            CurrentUserFunction = UserFunction.uf_LightUser
                             UserLogon()
                         End If
                         myrs.Close()

@@ -280,17 +280,17 @@ Partial Public Class frmPlanning
                 ' Each reservation type gets a one-letter prefix in the list. Types not listed
                 ' here are skipped, and they still count as having a tariff.
                 Select Case rs.Fields("fldtarifftype").Value
-                    Case clGlobal.ReservationType.R_Joint
+                    Case clGlobal.ReservationType.Type_Year
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "J : " & rs.Fields("fldtariffname").Value, "", 0))
-                    Case clGlobal.ReservationType.R_Shared
+                    Case clGlobal.ReservationType.Type_SeaSon
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "S : " & rs.Fields("fldtariffname").Value, "", 0))
-                    Case clGlobal.ReservationType.R_Priority
+                    Case clGlobal.ReservationType.Type_Period
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "P : " & rs.Fields("fldtariffname").Value, "", 0))
-                    Case clGlobal.ReservationType.R_Flex
+                    Case clGlobal.ReservationType.Type_Day
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "D : " & rs.Fields("fldtariffname").Value, "", 0))
-                    Case clGlobal.ReservationType.R_Economy
+                    Case clGlobal.ReservationType.Type_MidWeekEnd
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "M : " & rs.Fields("fldtariffname").Value, "", 0))
-                    Case clGlobal.ReservationType.R_Tariff
+                    Case clGlobal.ReservationType.Touroperator
                         ' Tariff-type entries also show the name of the index-0 contact of the
                         ' fldto customer.
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "T : " & rs.Fields("name").Value & " > " & rs.Fields("fldtariffname").Value, "", 0))

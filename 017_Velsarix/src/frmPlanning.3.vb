@@ -210,7 +210,7 @@ Partial Public Class frmPlanning
                                          sql.Fields("fldenddate").Value, _
                                          sql.Fields("fldcustomer").Value, _
                                          IIf(IsDBNull(sql.Fields("name").Value), "", sql.Fields("name").Value), _
-                                         IIf(sql.Fields("fldcustomer").Value <> 0, sql.Fields("fldstatus").Value, ResStatus.maintenance), _
+                                         IIf(sql.Fields("fldcustomer").Value <> 0, sql.Fields("fldstatus").Value, ResStatus.Onderhoud), _
                                          sql.Fields("fldpreventobject").Value, _
                                          sql.Fields("fldtoid").Value, _
                                          Now(), _
@@ -298,45 +298,45 @@ Partial Public Class frmPlanning
                         reservationstatus = lData.getreservationstatus
                         If reservationstatus = ResStatus.prospect Then
                             .Style = vsPlanning.Styles("prospect")
-                        ElseIf reservationstatus = ResStatus.preoption Then
+                        ElseIf reservationstatus = ResStatus.Voorlopig Then
                             .Style = vsPlanning.Styles("voorlopig")
-                        ElseIf reservationstatus = ResStatus.option Then
+                        ElseIf reservationstatus = ResStatus.Definitief Then
                             .Style = vsPlanning.Styles("definitief")
-                        ElseIf reservationstatus = ResStatus.arrived Then
+                        ElseIf reservationstatus = ResStatus.Aangekomen Then
                             .Style = vsPlanning.Styles("aangekomen")
-                        ElseIf reservationstatus = ResStatus.paied Then
+                        ElseIf reservationstatus = ResStatus.Betaald Then
                             .Style = vsPlanning.Styles("betaald")
-                        ElseIf reservationstatus = ResStatus.arrivedandpaied Then
+                        ElseIf reservationstatus = ResStatus.Aangekomenbetaald Then
                             .Style = vsPlanning.Styles("aangekomen_betaald")
-                        ElseIf reservationstatus = ResStatus.processed Then
+                        ElseIf reservationstatus = ResStatus.Afgewerkt Then
                             .Style = vsPlanning.Styles("afgewerkt")
-                        ElseIf reservationstatus = ResStatus.unknown Then
+                        ElseIf reservationstatus = ResStatus.Onbepaald Then
                             .Style = vsPlanning.Styles("onbepaald")
-                        ElseIf reservationstatus = ResStatus.maintenance Then
+                        ElseIf reservationstatus = ResStatus.Onderhoud Then
                             .Style = vsPlanning.Styles("maintenance")
-                        ElseIf reservationstatus = ResStatus.preventionobject Then
+                        ElseIf reservationstatus = ResStatus.voorbehoud Then
                             .Style = vsPlanning.Styles("voorbehoud")
                         ElseIf reservationstatus = ResStatus.webpending Then
                             .Style = vsPlanning.Styles("webpending")
-                        ElseIf reservationstatus = ResStatus.special1_idea_or_demand Then
+                        ElseIf reservationstatus = ResStatus.special01 Then
                             .Style = vsPlanning.Styles("Special01")
-                        ElseIf reservationstatus = ResStatus.special2_proposal Then
+                        ElseIf reservationstatus = ResStatus.special02 Then
                             .Style = vsPlanning.Styles("Special02")
-                        ElseIf reservationstatus = ResStatus.special3_quotation Then
+                        ElseIf reservationstatus = ResStatus.special03 Then
                             .Style = vsPlanning.Styles("Special03")
-                        ElseIf reservationstatus = ResStatus.special4_confirmation Then
+                        ElseIf reservationstatus = ResStatus.special04 Then
                             .Style = vsPlanning.Styles("Special04")
-                        ElseIf reservationstatus = ResStatus.special5_arrival_guide Then
+                        ElseIf reservationstatus = ResStatus.special05 Then
                             .Style = vsPlanning.Styles("Special05")
-                        ElseIf reservationstatus = ResStatus.special6_stay_guest Then
+                        ElseIf reservationstatus = ResStatus.special06 Then
                             .Style = vsPlanning.Styles("Special06")
-                        ElseIf reservationstatus = ResStatus.special7_invoice Then
+                        ElseIf reservationstatus = ResStatus.special07 Then
                             .Style = vsPlanning.Styles("Special07")
-                        ElseIf reservationstatus = ResStatus.special8_reminder Then
+                        ElseIf reservationstatus = ResStatus.special08 Then
                             .Style = vsPlanning.Styles("Special08")
-                        ElseIf reservationstatus = ResStatus.special9_confirmation_agencies Then
+                        ElseIf reservationstatus = ResStatus.special09 Then
                             .Style = vsPlanning.Styles("Special09")
-                        ElseIf reservationstatus = ResStatus.special10_mail_campaigns Then
+                        ElseIf reservationstatus = ResStatus.special10 Then
                             .Style = vsPlanning.Styles("Special10")
 
                         End If

@@ -143,7 +143,7 @@ Public Class testpdf
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Dim cweather As New JalveRix.clsWeather("979127", "c")
+        Dim cweather As New clsWeather("979127", "c")
         MsgBox(cweather.getXML())
         MsgBox("dag : " & cweather.day())
 

@@ -67,7 +67,7 @@ Public Class RentingProducts
                     If CurrentSQL.Length > 0 Then CurrentSQL = CurrentSQL & ","
                     CurrentSQL = CurrentSQL & "(" & reservationid
                     CurrentSQL += "," & dbsql.Fields("fldproductid").Value
-                    CurrentSQL += "," & dbsql.Fields("fldqty").Value
+                    CurrentSQL += "," & Trim(Str(dbsql.Fields("fldqty").Value))
                     CurrentSQL = CurrentSQL & "," & I & ")"
                     I = I + 1
                     dbsql.MoveNext()

@@ -231,4 +231,7 @@ Public Class frmDatabaseMaintenance
             Me.cbCommand.SelectedItem = i
         End If
     End Sub
+    Private Sub btExit_Click(sender As Object, e As EventArgs) Handles btExit.Click
+        Me.Close()
+    End Sub
 End Class

@@ -213,4 +213,13 @@ Public Class frmDatabaseTables
 
     End Sub
 
+    Private Sub btPrint_Click(sender As Object, e As EventArgs) Handles btPrint.Click
+        Call New clPrintPreview().PrintFlex(vs, Me, C1.Win.C1FlexGrid.PrintGridFlags.FitToPageWidth, False, Me.Text, False)
+    End Sub
+    Private Sub btPreview_Click(sender As Object, e As EventArgs) Handles btPreview.ButtonClick
+        Call New clPrintPreview().PrintFlex(vs, Me, C1.Win.C1FlexGrid.PrintGridFlags.FitToPageWidth, True, Me.Text, False)
+    End Sub
+    Private Sub SchermToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SchermToolStripMenuItem.Click
+        Call New clPrintPreview().PrintForm(Me, True)
+    End Sub
 End Class

@@ -137,4 +137,7 @@ Public Class frmListRenting
         Dim p As New clPrintPreview
         p.PrintFlex(vs, Me, PrintGridFlags.FitToPageWidth, True, Me.Text & " ==> " & txtPeriod.Text)
     End Sub
+    Private Sub btExit_Click(sender As Object, e As EventArgs) Handles btExit.Click
+        Me.Close()
+    End Sub
 End Class

@@ -227,4 +227,10 @@ Public Class frmTimeRegistrations
     Private Sub btexit_Click(sender As System.Object, e As System.EventArgs) Handles btexit.Click
         Me.Close()
     End Sub
+    Private Sub btPrint_Click(sender As Object, e As EventArgs) Handles btPrint.Click
+        Call New JalveRix.clPrintPreview().PrintFlex(vs, Me, C1.Win.C1FlexGrid.PrintGridFlags.FitToPageWidth, False, Me.Text, False)
+    End Sub
+    Private Sub btPreview_Click(sender As Object, e As EventArgs) Handles btPreview.Click
+        Call New JalveRix.clPrintPreview().PrintFlex(vs, Me, C1.Win.C1FlexGrid.PrintGridFlags.FitToPageWidth, True, Me.Text, False)
+    End Sub
 End Class

@@ -52,6 +52,18 @@ Namespace My
         End Property
         
         ''' <summary>
+        ''' Address of the licence server that clLicence asks (the stand-in in stubs/LicenceServer here).
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:27070/")>  _
+        Public ReadOnly Property licenceserver() As String
+            Get
+                Return CType(Me("licenceserver"),String)
+            End Get
+        End Property
+        
+        ''' <summary>
         ''' User-scoped, so each user keeps their own value; it reads 0 until one is saved.
         ''' </summary>
         <Global.System.Configuration.UserScopedSettingAttribute(),  _

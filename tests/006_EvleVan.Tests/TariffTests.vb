@@ -1,0 +1,72 @@
+Imports System.Windows.Forms
+Imports JalveRix
+Imports JalveRix.clGlobal
+Imports Xunit
+
+' Stamgegevens -> Tarieven (frmTariff), as 017's menu opens it.
+Public Class TariffTests
+    Public Sub New()
+        Start()
+    End Sub
+
+    Private Shared Sub SelectNode(f As frmTariff, key As String)
+        f.TV1.SelectedNode = Nothing
+        f.TV1.SelectedNode = f.TV1.Nodes.Find(key, True)(0)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub NewTariffWithPeriodPricesArrivalDaysAndACopy()
+        Start()
+        ST1(84) = True
+        Dim tag = "EvleTest" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim product = Exec("insert into tblproducts (fldproductid,flddescription,fldarticlenr,fldtype) values (0,'" & tag & "','T1',0)")
+        Dim other = Exec("insert into tbltariffnames (fldtariffname,fldtarifftype) values ('" & tag & " kopie',3)")
+        Dim f = Open(New frmTariff)
+
+        ' A new tariff on the period-contract branch.
+        SelectNode(f, "period")
+        WhenShown("frmInput", Function(d)
+                                  d.Controls.OfType(Of TextBox)().First().Text = tag
+                                  Ui.Press(d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK")) : Return True
+                              End Function)
+        Press(f.btNew)
+        Dim tariff = CLng(Scalar("select fldtariffid from tbltariffnames where fldtariffname = '" & tag & "'"))
+        Assert.Equal(3, CInt(Scalar("select fldtarifftype from tbltariffnames where fldtariffid = " & tariff)))
+
+        ' A period of three days on it, open for arrival and departure every day.
+        SelectNode(f, CStr(tariff))
+        WhenShown("frmCalendar", Function(d)
+                                     Ctl(Of MonthCalendar)(d, "MC").SelectionRange = New SelectionRange(#7/1/2023#, #7/3/2023#)
+                                     Click(d, "cmdOK") : Return True
+                                 End Function)
+        Press(f.btNew)
+        Dim period = CLng(Scalar("select fldperiodid from tbltariffperiod where fldtariffid = " & tariff))
+        Assert.Equal(3, CInt(Scalar("select count(*) from tbltariffarrdep where fldarr = 1 and flddep = 1 and fldtariffid = " & tariff)))
+
+        ' A price line, and departure closed on the second day.
+        SelectNode(f, tariff & " _ " & period)
+        PickProduct(tag)
+        Press(f.btNew)
+        Edit(f.vsprices, 1, "price", (12.5).ToString())
+        f.TAB.SelectedIndex = 4
+        Assert.Equal(#7/2/2023#, CDate(f.vsarrdep(2, "date")))
+        f.vsarrdep(2, "dep") = False
+        Press(f.btSave)
+        Assert.Equal(12.5D, CDec(Scalar("select fldprice from tbltariffprices where fldperiodid = " & period & " and fldproductid = " & product)))
+        Assert.Equal(0, CInt(Scalar("select flddep from tbltariffarrdep where fldtariffid = " & tariff & " and flddate = '2023-07-02'")))
+
+        ' The period copied to another tariff, with its prices and arrival days.
+        WhenShown("frmSelectTariff", Function(d)
+                                         Dim l = Ctl(Of ListBox)(d, "lstTariff")
+                                         l.SelectedIndex = l.FindStringExact("P : " & tag & " kopie")
+                                         Click(d, "btOK") : Return True
+                                     End Function)
+        Press(f.btCopyToDifferentTariff)
+        Dim copy = CLng(Scalar("select fldperiodid from tbltariffperiod where fldtariffid = " & other))
+        Assert.Equal(#7/1/2023#, CDate(Scalar("select fldfrom from tbltariffperiod where fldperiodid = " & copy)))
+        Assert.Equal(12.5D, CDec(Scalar("select fldprice from tbltariffprices where fldperiodid = " & copy)))
+        Assert.Equal(0, CInt(Scalar("select flddep from tbltariffarrdep where fldtariffid = " & other & " and flddate = '2023-07-02'")))
+        f.Close()
+    End Sub
+End Class

@@ -1,0 +1,86 @@
+Imports System.Windows.Forms
+Imports JalveRix
+Imports JalveRix.clGlobal
+Imports Xunit
+
+''' <summary>The calculation on the reservation card: products, discount, invoice and till ticket.</summary>
+Public Class CalculationTests
+    Private ReadOnly cust, pBike As Long
+    Private ReadOnly f As ZenneRo.frmReservation
+
+    ''' <summary>A priced reservation (pitch 3 × 2 × 20 with discount allowed, persons 3 × 2 × 5)
+    ''' on its card; a bike for rent and a discount product exist.</summary>
+    Public Sub New()
+        Fresh()
+        Dim o = Obj("A"), o2 = Obj("B")
+        Tariff("tarief", ReservationType.Type_Period, {o, o2}, Product("staanplaats", 20, 1), 20.0, enDefaultValue.Objecten, Product("persoon", 5), 5.0, enDefaultValue.Personen)
+        pBike = Product("fiets", 7)
+        ST2(83) = Product("korting", 0)
+        cust = Customer("Claes")
+        Using New Dialogs()
+            f = NewCard(cust, 10, 13, "tarief", "A", "B")
+            Item(f, "mnBTSave").PerformClick()
+        End Using
+    End Sub
+
+    Private Function Calc() As Control
+        Return Ctl(Of ZenneRo.Calculation)(f, "Calculation1")
+    End Function
+
+    <Fact>
+    Public Sub ProductsAndDiscountAreAddedAndSaved()
+        Using New Dialogs(Ans("frmSelectProduct", Sub(d)
+                                                      Dim vs = Ctl(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "vsProduct")
+                                                      For r = 1 To vs.Rows.Count - 1
+                                                          If CStr(vs(r, "description")) = Tag & " fiets" Then vs.Rows(r).Selected = True
+                                                      Next
+                                                      Item(d, "btOK").PerformClick()
+                                                  End Sub))
+            Item(Calc, "btAddProduct").PerformClick()
+            ' 10 % off the products that allow discount: the pitch (120), not the persons or the bike.
+            Item(Calc, "ToolStripMenuItem2").PerformClick()
+            Assert.Equal("145,00", Total(f))
+            Item(f, "mnBTSave").PerformClick()
+        End Using
+        Assert.Equal("1/1/7.0000", CStr(Scalar("select concat_ws('/',fldcalc,fldqty,fldsum) from tblreservationproducts where fldreservationid = " & f.cReservationid & " and fldproductid = " & pBike)))
+        Assert.Equal(-12D, CDec(Scalar("select fldqty*fldsum from tblreservationproducts where fldreservationid = " & f.cReservationid & " and fldproductid = " & ST2(83))))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceIsMadeFromTheCalculation()
+        Using New Dialogs(Ans("frmInvoiceQuestion", Sub(d) Ctl(Of Button)(d, "btShow").PerformClick()))
+            CType(Item(Calc, "FactuurToolStripMenuItem"), ToolStripSplitButton).PerformButtonClick()
+        End Using
+        Dim inv = CLng(Scalar("select fldinvoiceid from tblinvoice where fldreservationid = " & f.cReservationid & " and fldcustomerid = " & cust))
+        Assert.Equal(150D, CDec(Scalar("select sum(fldnights*fldqty*fldprice) from tblinvoicedetail where fldinvoiceid = " & inv)))
+        ' The invoiced lines leave the calculation, and the invoice opens.
+        Assert.Equal(0L, CLng(Scalar("select count(*) from tblreservationproducts where fldreservationid = " & f.cReservationid)))
+        Assert.Contains("invoice " & inv, Main.Opened)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TicketIsMadeFromTheCalculation()
+        ST1(43) = True : ST1(182) = False
+        Using New Dialogs()
+            Item(Calc, "btTicket").PerformClick()
+        End Using
+        Dim ticket = CLng(Scalar("select fldticketid from tblticket where fldreservationid = " & f.cReservationid & " and fldcustomerid = " & cust))
+        Assert.Equal(150D, CDec(Scalar("select sum(fldnights*fldqty*fldprice) from tblticketdetail where fldticketid = " & ticket)))
+        Assert.Equal(0L, CLng(Scalar("select count(*) from tblreservationproducts where fldreservationid = " & f.cReservationid)))
+        Assert.Contains(Main.MdiChildren, Function(c) c.GetType().Name = "frmTicket")
+        For Each c In Main.MdiChildren : c.Close() : Next
+    End Sub
+
+    <Fact>
+    Public Sub EmptyCalculationIsNotInvoiced()
+        Using New Dialogs()
+            Item(Calc, "AlleLijnenVerwijderenToolStripMenuItem").PerformClick()
+            CType(Item(Calc, "FactuurToolStripMenuItem"), ToolStripSplitButton).PerformButtonClick()
+            Assert.Contains(Dialogs.Seen, Function(s) s.Contains("Er is niet om aan te rekenen"))
+        End Using
+        Assert.Equal(0L, CLng(Scalar("select count(*) from tblinvoice where fldreservationid = " & f.cReservationid)))
+        f.Close()
+    End Sub
+End Class

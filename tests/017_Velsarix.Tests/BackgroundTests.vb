@@ -1,0 +1,64 @@
+Imports JalveRix
+Imports JalveRix.clGlobal
+Imports Xunit
+
+Public Class BackgroundTests
+    Public Sub New()
+        Start()
+        Logon()
+    End Sub
+
+    Private Shared Function Mails() As IEnumerable(Of String)
+        Return IO.Directory.GetFiles("/var/lib/smtpsink").Concat(IO.Directory.GetFiles(Outbox)).Select(Function(f) IO.File.ReadAllText(f))
+    End Function
+
+    <Fact>
+    Public Sub TheMailThreadSendsTheOutbox()
+        Assert.False(IO.File.Exists(IO.Path.Combine(Outbox, "v17test.eml")))
+        Assert.Contains(IO.Directory.GetFiles("/var/lib/smtpsink"), Function(f) IO.File.ReadAllText(f).Contains("Subject: v17 outbox test"))
+    End Sub
+
+    <Fact>
+    Public Sub TheWarningTimersCountWhatWaits()
+        Exec("insert into tblwebmodule (fldstatus,flddatetime,fldmessage) values (0,now(),'v17')", "insert into tblmailque (fldsubject) values ('v17')",
+             "insert into tblwarning (fldwarning,flddatetime,flduserid) values ('v17 waarschuwing',now(),0)")
+        Reservation("Prospect", ResStatus.Prospect, 10, 12)
+        Run(Main, "tmrWarning_Tick", Main, EventArgs.Empty)
+        Run(Main, "tmrWarning_Tick", Main, EventArgs.Empty)
+        Dim text = UI(Function() CType(M(Main, "btUnhandledrequest"), ToolStripItem).Text)
+        Assert.Equal("Onbehandelde aanvragen : " & Scalar("select count(*) from tblwebmodule where fldstatus = 0") & " / Mail in wachtrij :" & Scalar("select count(*) from tblmailque"), text)
+        Assert.True(UI(Function() CType(M(Main, "btWarning"), ToolStripItem).Available))
+        For i = 1 To 20
+            Run(Main, "tmrConnection_Tick", Main, EventArgs.Empty)
+        Next
+        Assert.True(UI(Function() Main.btWarningMessage.Available))
+    End Sub
+
+    ' A reservation 8 weeks ahead whose tariff names an 8-week letter gets it on the daily pass.
+    <Fact>
+    Public Sub TheAutomaticMailingSendsTheLettersDue()
+        Dim tx As New TXTextControl.TextControl With {.Text = "Nog acht weken tot uw verblijf"}
+        Dim doc = IO.Path.GetTempFileName()
+        tx.Save(doc, TXTextControl.StreamType.MSWord)
+        Dim c = Open()
+        Dim cmd As New ADODB.Command With {.ActiveConnection = c, .CommandText = "insert into tbldefaultletters (fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter) values ('v17 acht weken',0,0,1,?)"}
+        cmd.Parameters.Append(cmd.CreateParameter("", , , , IO.File.ReadAllBytes(doc)))
+        cmd.Execute()
+        Dim letter = New clMySQL().GetInsertID(c, "")
+        c.Execute("insert into tbltariffnames (fldtariffname,fldtarifftype,flddeleted) values ('v17 tarief',3,0)")
+        Dim tariff = New clMySQL().GetInsertID(c, "")
+        c.Execute("insert into tbltarifflanguage (fldtariffid,fldlanguage,flddoc8weekbefore) values (" & tariff & ",0," & letter & ")")
+        Dim r = Reservation("Achtweken", ResStatus.Definitief, 56, 60)
+        c.Execute("update tblreservation set fldtariffid = " & tariff & " where fldreservationid = " & r)
+        c.Close()
+        Dim mail = "achtweken@example.org"
+        Dim before = Mails().Count(Function(m) m.Contains(mail))
+        ' The pass waits for a minute without reservation changes, then comes once a day.
+        Assert.True(WaitFor(Function() CLng(Scalar("select min(time_to_sec(timediff(now(),fldchangedate))) from tblreservation")) >= 60, 90))
+        Dim pass = Main.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).First(Function(f) f.Name.Contains("intOnce") AndAlso f.FieldType Is GetType(Integer))
+        UI(Sub() pass.SetValue(Main, 86400)) ' the tick counter of the daily pass, at its end
+        Run(Main, "tmrConnection_Tick", Main, EventArgs.Empty)
+        Assert.Equal(1, CInt(Scalar("select flddocsend8weekbefore from tblreservation where fldreservationid = " & r)))
+        Assert.True(Mails().Count(Function(m) m.Contains(mail)) > before)
+    End Sub
+End Class

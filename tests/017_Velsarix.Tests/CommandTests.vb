@@ -1,0 +1,93 @@
+Imports JalveRix
+Imports JalveRix.clGlobal
+Imports Xunit
+
+Public Class CommandTests
+    Public Sub New()
+        Start()
+        Logon()
+        Answers.Clear()
+    End Sub
+
+    ' An invoice of 100 (in year 2049, so its structured communication is unique) to pay.
+    Private Shared Function Invoice(ByRef number As Integer) As Long
+        number = CInt(Scalar("select ifnull(max(fldinvoicenumber),0) + 1 from tblinvoice where fldinvoiceyear = 2049"))
+        Dim c = Open()
+        c.Execute("insert into tblinvoice (fldinvoiceyear,fldinvoicenumber,fldinvoicedate,fldpaydate,fldcustomerid,fldreservationid,fldpayed) values (2049," & number & ",curdate(),curdate(),0,0,0)")
+        Dim id = New clMySQL().GetInsertID(c, "")
+        c.Execute("insert into tblinvoicedetail (fldinvoiceid,fldqty,fldnights,fldprice,fldsequence,flddescription) values (" & id & ",1,1,100,1,'v17')")
+        c.Close()
+        Return id
+    End Function
+
+    Private Shared Sub Import(menu As String, file As String, content As String)
+        IO.File.WriteAllText(file, content)
+        Answers.Reply(file)
+        Click(menu)
+    End Sub
+
+    <Fact>
+    Public Sub FortisCsvPaysTheInvoiceOfItsCommunication()
+        Dim number As Integer, id = Invoice(number)
+        Dim paper = "2049-" & number, c = "2049" & number.ToString("000000") & "97"
+        Import("FortisToolStripMenuItem", IO.Path.Combine(IO.Path.GetTempPath(), "v17fortis.csv"),
+               "Volgnummer;Uitvoeringsdatum;Valutadatum;Bedrag;Valuta;Tegenpartij;Details;Rekening" & vbCrLf &
+               paper & ";14/12/2049;14/12/2049;100,00;EUR;BE68539007547034;MEDEDELING : +++" & c.Substring(0, 3) & "/" & c.Substring(3, 4) & "/" & c.Substring(7) & "+++ BANKREFERENTIE 1;BE71096123456769" & vbCrLf)
+        Assert.Equal(100D, CDec(Scalar("select sum(fldsum) from tblinvoicepayment where fldinvoiceid = " & id)))
+        Assert.Equal(1, CInt(Scalar("select fldpayed from tblinvoice where fldinvoiceid = " & id)))
+        Assert.Equal(1L, CLng(Scalar("select count(*) from tblpayments where fldaccount = 'BE71096123456769' and fldid = '" & paper & "'")))
+    End Sub
+
+    <Fact>
+    Public Sub CodaPaysTheInvoiceOfItsCommunication()
+        Dim number As Integer, id = Invoice(number)
+        Dim reference = ("V17" & number).PadRight(21)
+        Dim line = Function(s As String) s.PadRight(128).Substring(0, 128)
+        Dim communication = "101" & ("2049" & number.ToString("000000") & "97").PadRight(50)
+        Import("INGcodasToolStripMenuItem", IO.Path.Combine(IO.Path.GetTempPath(), "v17.bc2"), String.Join(vbCrLf,
+            line("0000014124930005        "),
+            line("12001BE71096123456769           EUR"),
+            line("2100010000" & reference & "0" & "000000000100000" & "141249" & "00000000" & "0" & communication & "141249" & "001" & "0" & "1" & "00"),
+            line("2200010000" & "v17 betaling".PadRight(53)).Substring(0, 125) & "100",
+            line("2300010000" & "BE68539007547034".PadRight(30)).Substring(0, 125) & "000",
+            line("9")) & vbCrLf)
+        Assert.Equal(100D, CDec(Scalar("select sum(fldsum) from tblinvoicepayment where fldinvoiceid = " & id)))
+        Assert.Equal(1, CInt(Scalar("select fldpayed from tblinvoice where fldinvoiceid = " & id)))
+    End Sub
+
+    <Fact>
+    Public Sub ExpiredReservationsGoToFinished()
+        Dim past = Reservation("Verlopen", ResStatus.Aangekomen, -5, -1), now = Reservation("Lopend", ResStatus.Aangekomen, -1, 2)
+        Answers.Reply("Yes")
+        Click("VerlopenReserveringenNaarStatusAfgewerktToolStripMenuItem1")
+        Assert.Equal(ResStatus.Afgewerkt, CInt(Scalar("select fldstatus from tblreservation where fldreservationid = " & past)))
+        Assert.Equal(ResStatus.Aangekomen, CInt(Scalar("select fldstatus from tblreservation where fldreservationid = " & now)))
+    End Sub
+
+    ' Bewerken -> Klant via eID: the card's holder becomes a customer, whose screen opens.
+    <Fact>
+    Public Sub TheEidCardOpensItsCustomer()
+        Dim card = IO.Path.Combine(IO.Path.GetTempPath(), "v17eid.txt"), number = "v17" & Now.Ticks
+        IO.File.WriteAllLines(card, {"name=Kaarthouder", "firstname1=Eva", "birthdate=01/02/1990", "nationalnumber=" & number})
+        Dim licence = ST1(124), reader = ST3(S3.SmartCardReaderName)
+        ST1(124) = True : ST3(S3.SmartCardReaderName) = card
+        Try
+            CloseChildren()
+            Click("KlantViaElectronischeIdentiteitskaartToolStripMenuItem")
+        Finally
+            ST1(124) = licence : ST3(S3.SmartCardReaderName) = reader
+        End Try
+        Assert.Equal("Kaarthouder", Scalar("select fldname from tblcustomercontacts where fldnationalnumber = '" & number & "'"))
+        Assert.Contains(Children(), Function(c) TypeOf c Is ZenneRo.frmCustomer)
+    End Sub
+
+    ' What closing the window runs (the window itself stays for the other tests).
+    <Fact>
+    Public Sub ClosingTheWindowWritesTheLogOff()
+        Dim rows = Function() CLng(Scalar("select count(*) from tblconnections where fldpc = '" & Environment.MachineName & "' and flduserid = " & CurrentUser))
+        Assert.Equal(1L, rows())
+        Run(Main, "frmmain_FormClosing", Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
+        Assert.Equal(0L, rows())
+        Assert.Equal("*****", UI(Function() Main.lblCurrentuser.Text))
+    End Sub
+End Class
