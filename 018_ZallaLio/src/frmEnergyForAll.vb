@@ -1000,7 +1000,7 @@ Public Class frmEnergyForAll
                         req.AddParam("pwd", ST3(226))
                         req.AddParam("cmd", "device")
                         req.AddParam("value", beflexnr)
-                        Dim resp As Chilkat.HttpResponse = Http1.PostUrlEncoded("https://valvadex.net/velsarix.php", req)
+                        Dim resp As Chilkat.HttpResponse = Http1.PostUrlEncoded(My.Settings.valvadexurl, req)
                         ' With no response, the error is logged, the user is warned and the form
                         ' is closed.
                         If resp Is Nothing Then

@@ -527,7 +527,7 @@ Public Class frmEnergyForReservation
                         req.AddParam("pwd", clGlobal.ST3(clGlobal.S3.enValvaDexPwd))
                         req.AddParam("cmd", "device")
                         req.AddParam("value", CType(beflexid, String))
-                        Dim resp As Chilkat.HttpResponse = http.PostUrlEncoded("https://valvadex.net/velsarix.php", req)
+                        Dim resp As Chilkat.HttpResponse = http.PostUrlEncoded(My.Settings.valvadexurl, req)
                         If resp Is Nothing Then
                             mysql.Errorhandler(http.LastErrorText, "", False, "", 0, False, False)
                             MessageBox.Show("Error connection to ValvaDex System", "Waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -10,13 +10,14 @@ Public Class MainHost
     Public ToolStrip As New ToolStrip
     Public pbMain As New ToolStripProgressBar
     Public pbCaption As New ToolStripLabel
+    Public lblstatus As New ToolStripLabel
     Public tmrToolstrip As New Timer
     Public activetoolstrip As Object
     Public Opened As New List(Of String)
     Public Sub New()
         IsMdiContainer = True
         Size = New Size(1200, 900)
-        ToolStrip.Items.AddRange({pbMain, pbCaption})
+        ToolStrip.Items.AddRange({pbMain, pbCaption, lblstatus})
         Controls.Add(ToolStrip)
     End Sub
     Public Sub showinvoice(cn As Object, id As Long)
@@ -91,6 +92,8 @@ Public Module Host
         Call New clSetup().LoadSettings(cn, True, False)
         cn.Close()
         Cleanup()
+        ' Invoices of the test objects (group 1) and of customers without reservation are numbered in group 1.
+        Exec("insert ignore into tblinvoicegroup (fldid,fldgroup,fldstart,fldtemplate) values (1,'Algemeen',0,0)")
         clGlobal.Mainform = New MainHost
         started = True
     End Sub
@@ -104,7 +107,7 @@ Public Module Host
 
     Public Function Obj(name As String) As Long
         Start()
-        Return Exec("insert into tblobjects (fldobjectname,fldsort) values ('ZallaTest " & name & "',0)")
+        Return Exec("insert into tblobjects (fldobjectname,fldsort,fldgroupid) values ('ZallaTest " & name & "',0,1)")
     End Function
 
     Public Function Res(cust As Long, b As String, e As String, Optional obj As Long = 0, Optional tariff As Long = 0, Optional type As Integer = 3) As Long

@@ -54,6 +54,16 @@ Namespace My
                 Me("energyforreservation") = value
             End Set
         End Property
+        
+        ''' <summary>The ValvaDex metering web API (was a fixed host in frmEnergyForAll and frmEnergyForReservation).</summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:27050/velsarix.php")>  _
+        Public ReadOnly Property valvadexurl() As String
+            Get
+                Return CType(Me("valvadexurl"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
