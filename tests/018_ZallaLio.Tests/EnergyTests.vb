@@ -81,6 +81,27 @@ Public Class EnergyTests
     End Sub
 
     <Fact>
+    Public Sub CheckOutSwitchesThePowerPostOff()
+        ' The ICY posts stand-in (stubs/IcyPosts, started by .ci/services.sh).
+        ST1(S1.enICY) = True : ST1(320) = False
+        ST3(165) = "127.0.0.1" : ST3(166) = "icy" : ST3(167) = "icy" : ST2(290) = 27011
+        Dim post = 1800 + o Mod 100
+        Assert.True(New DormeRex.icy().setdevice(post, True, 10))
+        Exec("update tblenergysettings set fldicyid = " & post & ", fldicycurstatus = 1, fldicycurpower = 10 where fldobjectid = " & o)
+        ' As 012's reservation card does when a stay is finished.
+        Dim f As New ZallaLio.frmEnergyForReservation
+        Dim cn = New clMySQL().open()
+        f.LoadForReservation(cn, r, False)
+        f.ReadICYStatus(True)
+        f.SetICY()
+        cn.Close()
+        Assert.False(New DormeRex.icy().GetDevice(post).GetOnOff())
+        Assert.Equal(0L, CLng(Scalar("select fldicycurstatus from tblenergysettings where fldobjectid = " & o)))
+        f.Dispose()
+        ST1(S1.enICY) = False
+    End Sub
+
+    <Fact>
     Public Sub MeterRollsOverPastItsDigits()
         Dim cn = New clMySQL().open()
         ' A five-digit meter going from 99950 to 30 used 80 units.
