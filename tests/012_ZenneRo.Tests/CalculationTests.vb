@@ -6,10 +6,10 @@ Imports Xunit
 ''' <summary>The calculation on the reservation card: products, discount, invoice and till ticket.</summary>
 Public Class CalculationTests
     Private ReadOnly cust, pBike As Long
-    Private ReadOnly f As ZenneRo.frmReservation
+    Private f As ZenneRo.frmReservation
 
-    ''' <summary>A priced reservation (pitch 3 × 2 × 20 with discount allowed, persons 3 × 2 × 5)
-    ''' on its card; a bike for rent and a discount product exist.</summary>
+    ''' <summary>A tariff pricing a pitch 20 a night (discount allowed) and a person 5 a night; a
+    ''' bike for rent and a discount product.</summary>
     Public Sub New()
         Fresh()
         Dim o = Obj("A"), o2 = Obj("B")
@@ -17,13 +17,16 @@ Public Class CalculationTests
         pBike = Product("fiets", 7)
         ST2(83) = Product("korting", 0)
         cust = Customer("Claes")
-        Using New Dialogs()
-            f = NewCard(cust, 10, 13, "tarief", "A", "B")
-            Item(f, "mnBTSave").PerformClick()
-        End Using
     End Sub
 
+    ''' <summary>The reservation saved from its card; the card's calculation control.</summary>
     Private Function Calc() As Control
+        If f Is Nothing Then
+            Using New Dialogs()
+                f = NewCard(cust, 10, 13, "tarief", "A", "B")
+                Item(f, "mnBTSave").PerformClick()
+            End Using
+        End If
         Return Ctl(Of ZenneRo.Calculation)(f, "Calculation1")
     End Function
 
@@ -32,7 +35,7 @@ Public Class CalculationTests
         Using New Dialogs(Ans("frmSelectProduct", Sub(d)
                                                       Dim vs = Ctl(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "vsProduct")
                                                       For r = 1 To vs.Rows.Count - 1
-                                                          If CStr(vs(r, "description")) = Tag & " fiets" Then vs.Rows(r).Selected = True
+                                                          If CStr(vs(r, "description")) = Tag & " fiets" Then vs.Rows(r).Selected = True : vs.Row = r
                                                       Next
                                                       Item(d, "btOK").PerformClick()
                                                   End Sub))
@@ -42,7 +45,7 @@ Public Class CalculationTests
             Assert.Equal("145,00", Total(f))
             Item(f, "mnBTSave").PerformClick()
         End Using
-        Assert.Equal("1/1/7.0000", CStr(Scalar("select concat_ws('/',fldcalc,fldqty,fldsum) from tblreservationproducts where fldreservationid = " & f.cReservationid & " and fldproductid = " & pBike)))
+        Assert.Equal("1/1.0000/7.0000", CStr(Scalar("select concat_ws('/',fldcalc,fldqty,fldsum) from tblreservationproducts where fldreservationid = " & f.cReservationid & " and fldproductid = " & pBike)))
         Assert.Equal(-12D, CDec(Scalar("select fldqty*fldsum from tblreservationproducts where fldreservationid = " & f.cReservationid & " and fldproductid = " & ST2(83))))
         f.Close()
     End Sub

@@ -68,6 +68,16 @@ Namespace Desk
             Pending.Clear()
         End Sub
 
+        ''' <summary>The settings and main window as a test found them; Restore puts them back, so the
+        ''' part's other tests in this run see what they set.</summary>
+        Public Function Keep() As Object()
+            Return {ST1.Clone(), ST2.Clone(), ST3.Clone(), GlobalDir, Mainform}
+        End Function
+
+        Public Sub Restore(kept As Object())
+            ST1 = kept(0) : ST2 = kept(1) : ST3 = kept(2) : GlobalDir = kept(3) : Mainform = kept(4)
+        End Sub
+
         Public Sub Start()
             If Not started Then
                 Server = "127.0.0.1" : Database = "velsarix" : UID = "velsarix" : PWD = "velsarix"
@@ -79,6 +89,7 @@ Namespace Desk
             End If
             GlobalDir = IO.Path.Combine(IO.Path.GetTempPath(), "zennero-desk")
             IO.Directory.CreateDirectory(IO.Path.Combine(GlobalDir, "defaultdocuments"))
+            IO.Directory.CreateDirectory(IO.Path.Combine(GlobalDir, "files"))
             CurrentUser = 1 : CurrentUsername = "admin" : CurrentUserFunction = UserFunction.uf_Administrator
             If Main Is Nothing OrElse Main.IsDisposed Then
                 Main = New DeskMain
@@ -209,8 +220,12 @@ Namespace Desk
                                         End Sub)
         End Sub
 
-        ''' <summary>Answers the open-file dialog with file, then runs after.</summary>
+        ''' <summary>Answers the open-file dialog with file, then runs after. Mono's dialog opens in the
+        ''' folder it used last, and stops when that is the temp folder with its pipes: it starts in the
+        ''' file's own folder here.</summary>
         Public Sub OpenFile(file As String, Optional after As Action = Nothing)
+            Dim config = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig")
+            If config IsNot Nothing Then config.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", IO.Path.GetDirectoryName(file)})
             OnShown("DialogForm", Sub(d)
                                       d.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = file
                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
@@ -228,8 +243,15 @@ Namespace Desk
     End Module
 
     Public Class CustomerTests
+        Implements IDisposable
+        Private ReadOnly kept As Object() = Keep()
+
         Public Sub New()
             Reset()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Restore(kept)
         End Sub
 
         <Fact>
@@ -326,7 +348,7 @@ Namespace Desk
         Public Sub PictureFromFileIsStoredWithTheCustomer()
             Dim id = NewCustomer(Tag())
             ST3(128) = ""
-            Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Tag() & ".jpg")
+            Dim file = IO.Path.Combine(GlobalDir, "files", Tag() & ".jpg")
             Using b As New Bitmap(40, 30)
                 b.Save(file, Imaging.ImageFormat.Jpeg)
             End Using
@@ -344,7 +366,7 @@ Namespace Desk
             Dim id = NewCustomer(Tag())
             ST3(128) = IO.Path.Combine(GlobalDir, "pdfdocs")
             IO.Directory.CreateDirectory(ST3(128))
-            Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Tag() & ".pdf")
+            Dim file = IO.Path.Combine(GlobalDir, "files", Tag() & ".pdf")
             IO.File.WriteAllText(file, "%PDF-1.4")
             Dim f = LoadedCard(id)
             Ctl(Of C1.Win.C1Command.C1DockingTab)(f, "C1TAB1").SelectedIndex = 5
@@ -380,7 +402,7 @@ Namespace Desk
         <Fact>
         Public Sub ReadFromCardFillsTheCustomer()
             Start()
-            Dim name = Tag(), card = IO.Path.Combine(IO.Path.GetTempPath(), name & ".txt")
+            Dim name = Tag(), card = IO.Path.Combine(GlobalDir, "files", name & ".txt")
             IO.File.WriteAllText(card, "name=" & name & vbLf & "firstname1=Karel" & vbLf & "birthdate=12/05/1970" & vbLf & "nationalnumber=" & (Now.Ticks Mod 100000000000L) & vbLf & "city=Brugge")
             ST3(S3.SmartCardReaderName) = card
             ST1(124) = True

@@ -6,8 +6,15 @@ Imports Xunit
 
 Namespace Desk
     Public Class InvoiceTests
+        Implements IDisposable
+        Private ReadOnly kept As Object() = Keep()
+
         Public Sub New()
             Reset()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Restore(kept)
         End Sub
 
         ''' <summary>An invoice group printing with layout 12 (A4, the customer's name and the invoice
@@ -180,7 +187,8 @@ Namespace Desk
             Assert.Single(IO.Directory.GetFiles(output, "*.eml"))
             Assert.Equal(1, New MailHandling().SendMessages())
             Dim number = CStr(Scalar("select concat(fldinvoiceyear,'/ ',fldinvoicenumber) from tblinvoice where fldinvoiceid = " & id))
-            Dim sent = IO.Directory.GetFiles("/var/lib/smtpsink", "*.eml").Select(Function(m) MimeKit.MimeMessage.Load(m)).Last(Function(m) m.Subject.StartsWith("Factuur " & number & " "))
+            Dim sent = New IO.DirectoryInfo("/var/lib/smtpsink").GetFiles("*.eml").OrderByDescending(Function(m) m.LastWriteTime).Take(20).
+                Select(Function(m) MimeKit.MimeMessage.Load(m.FullName)).First(Function(m) m.Subject.StartsWith("Factuur " & number & " "))
             Assert.Equal("gast@ok.example", sent.To.Mailboxes.Single().Address)
             Assert.Contains(sent.Attachments, Function(a) a.ContentDisposition.FileName = "invoice_" & id & ".pdf")
             f.Close()

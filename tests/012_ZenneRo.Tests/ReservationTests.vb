@@ -111,7 +111,21 @@ Public Module Host
     ''' <summary>Marks the rows of one test; each test class instance takes a new one.</summary>
     Public Tag As String
     Private serial As Integer
-    Public Main As MainHost
+    Private host As MainHost, hostThread As Integer
+
+    ''' <summary>The main window, made on the thread of the running test (xunit may move a test
+    ''' between threads, and a window serves only its own thread).</summary>
+    Public ReadOnly Property Main As MainHost
+        Get
+            If host Is Nothing OrElse hostThread <> Threading.Thread.CurrentThread.ManagedThreadId Then
+                host = New MainHost
+                hostThread = Threading.Thread.CurrentThread.ManagedThreadId
+                host.Show()
+            End If
+            clGlobal.Mainform = host
+            Return host
+        End Get
+    End Property
 
     Public Function Exec(sql As String) As Long
         Dim m As New clMySQL
@@ -138,10 +152,6 @@ Public Module Host
         ' The program runs on a Belgian machine (README: LANG=nl_BE.UTF-8).
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-BE")
         Start()
-        ' A main window of this test's own thread.
-        Main = New MainHost
-        clGlobal.Mainform = Main
-        Main.Show()
     End Sub
 
     Private started As Boolean
