@@ -50,7 +50,7 @@ Partial Public Class frmCommonSettings
             ' the record count.
             vsInvoiceGroup(CInt(rs.Fields("fldid").Value), "fldgroup") = rs.Fields("fldgroup").Value
             vsInvoiceGroup(CInt(rs.Fields("fldid").Value), "fldstart") = rs.Fields("fldstart").Value
-            vsInvoiceGroup(CInt(rs.Fields("fldid").Value), "fldtemplate") = New lstItem(rs.Fields("fldtemplate").Value, rs.Fields("template").Value)
+            vsInvoiceGroup(CInt(rs.Fields("fldid").Value), "fldtemplate") = New lstItem(rs.Fields("fldtemplate").Value, rs.Fields("template").Value & "")
             vsInvoiceGroup(CInt(rs.Fields("fldid").Value), "flddoc") = New lstItem(rs.Fields("flddoc").Value, rs.Fields("document").Value)
             vsInvoiceGroup(CInt(rs.Fields("fldid").Value), "fldaccountnumber") = rs.Fields("fldaccountnumber").Value
             rs.MoveNext()

@@ -74,6 +74,8 @@ Partial Public Class frmTariff
                 netps = netps & " fldtarifftype = " & ReservationType.VISITOR
             End If
 
+            ' With no contract type on (or only tour operators) no type term is chosen.
+            If netps.Length = 0 Then netps = "false"
             where = ""
             If txtFilter.Text.Length > 0 Then
                 ' Backslashes are doubled because MySQL string literals treat them as escapes.

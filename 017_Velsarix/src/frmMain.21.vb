@@ -256,14 +256,14 @@ Partial Public Class frmMain
             ' The folder is saved before exporting, so it is remembered even if an export fails.
             CM.SaveRegister("ExpertM", "ExportFolder", folder)
             Dim xMexp As New DraveZa.ExpertM
-            xMexp.ExportCustomers(folder & "\klanten.txt", False)
+            xMexp.ExportCustomers(IO.Path.Combine(folder, "klanten.txt"), False)
             Application.DoEvents()
 
             ' The invoice and payment names each take their own Format(Now) in yyyyMMddHHmmss, so
             ' their stamps can differ by a second. klanten.txt always has the same name.
-            xMexp.ExportInvoices(folder & "\Facturen(" & Format(Now, "yyyyMMddHHmmss") & ")", False, True)
+            xMexp.ExportInvoices(IO.Path.Combine(folder, "Facturen(" & Format(Now, "yyyyMMddHHmmss") & ")"), False, True)
             Application.DoEvents()
-            xMexp.ExportPaymentExpertM(folder & "\Betalingen(" & Format(Now, "yyyyMMddHHmmss") & ")", False)
+            xMexp.ExportPaymentExpertM(IO.Path.Combine(folder, "Betalingen(" & Format(Now, "yyyyMMddHHmmss") & ")"), False)
             MessageBox.Show(IIf(JalveRix.clGlobal._ML = True, JalveRix.clGlobal._TL(3139), "Alles geëxporteerd naar map ") & folder, IIf(JalveRix.clGlobal._ML = True, JalveRix.clGlobal._TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
         End If
     End Sub

@@ -239,7 +239,7 @@ Partial Class frmCATkeys
                 End If
             Else
                 MsgBox("Geen kaarttypes gedefinieerd", MsgBoxStyle.Critical, "Waarschuwing")
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close)) ' Mono's MDI breaks on a Close inside Load
             End If
 
 

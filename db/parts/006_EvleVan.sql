@@ -22,3 +22,5 @@ ALTER TABLE tblenergysettings MODIFY fldnumber VARCHAR(255) NULL DEFAULT '';
 ALTER TABLE tblenergysettings MODIFY flddigit INT NOT NULL DEFAULT 0;
 -- The licence database (frmLicence): an installation's licence key is a UUID made by uuid().
 ALTER TABLE presys_connections.presys MODIFY flduuid VARCHAR(36) NULL DEFAULT '';
+-- Countries (frmCountry): the default language is the number 0 to 3 the screen shows by name.
+ALTER TABLE tblcountry MODIFY flddefaultlanguage INT NOT NULL DEFAULT 0;

@@ -28,8 +28,5 @@ ALTER TABLE tblinvoicedetail MODIFY fldcomment INT NOT NULL DEFAULT 0;
 -- Weather log (frmListWeather, 017 Frmweather): sunrise and sunset are stored as the text the
 -- weather service or the user gives, e.g. '7:45 am'.
 ALTER TABLE tblweather MODIFY fldsunrise VARCHAR(50) NULL DEFAULT '', MODIFY fldsunset VARCHAR(50) NULL DEFAULT '';
--- The reservation card stores journey purpose and type as list positions (numbers) and reads
--- them back as numbers.
-ALTER TABLE tblreservation MODIFY fldjourneypurpose INT NOT NULL DEFAULT 0, MODIFY fldjourneytype INT NOT NULL DEFAULT 0;
 -- The first pay term is an amount (the advance), written with decimals.
 ALTER TABLE tblreservation MODIFY fldpayterm DECIMAL(15,4) NOT NULL DEFAULT 0;

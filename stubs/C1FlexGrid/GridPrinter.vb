@@ -76,6 +76,9 @@ Namespace C1.Win.C1FlexGrid
 
         Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
             Dim g = e.Graphics
+            ' Mono's printer Graphics (Display units) draws text 100/72 too far out; points scaled to
+            ' hundredths of an inch put text where the lines are.
+            If g.PageUnit = GraphicsUnit.Display Then g.PageUnit = GraphicsUnit.Point : g.ScaleTransform(0.72F, 0.72F)
             ' Margins taken from the page as drawn (Mono swaps MarginBounds for landscape but not
             ' the page it draws on).
             Dim mg = e.PageSettings.Margins

@@ -29,7 +29,7 @@ Public Class Email
 
     Public Function SaveEml(path As String) As Boolean
         Try
-            Msg.WriteTo(path)
+            Msg.WriteTo(New FormatOptions With {.NewLineFormat = NewLineFormat.Dos}, path)
             Return True
         Catch ex As Exception
             LastErrorText = ex.Message

@@ -13,6 +13,7 @@ Public Class MailTests
         Dim tag = Guid.NewGuid().ToString("N")
         Dim output = IO.Path.Combine(clGlobal.GlobalDir, "mail", "output")
         IO.Directory.CreateDirectory(output)
+        Array.ForEach(IO.Directory.GetFiles(output), AddressOf IO.File.Delete)
         IO.File.WriteAllText(IO.Path.Combine(output, tag & ".eml"), "From: park@camping.example" & vbCrLf & "To: gast@ok.example" & vbCrLf & "Subject: Bevestiging " & tag & vbCrLf & vbCrLf & "Tot binnenkort" & vbCrLf)
         Assert.Equal(1, New MailHandling().SendMessages())
         Assert.Contains(IO.Directory.GetFiles("/var/lib/smtpsink", "*.eml"), Function(f) IO.File.ReadAllText(f).Contains(tag))

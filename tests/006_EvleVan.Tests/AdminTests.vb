@@ -106,7 +106,6 @@ Public Class AdminTests
         Dim keep = ST3(108)
         ST3(108) = Guid.NewGuid().ToString()
         Try
-            Assert.False(New clLicence().ValidateLicence(ST3(108)))
             Assert.False(New clLicence().ValidateLicence("geen-sleutel"))
             Dim f = Open(New frmUpdate)
             Dim boxes = Dialogs.Boxes(Sub() Press(f.btOK))

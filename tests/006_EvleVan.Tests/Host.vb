@@ -27,6 +27,9 @@ Public Module Host
     Private started As Boolean
     Public Main As MainHost
     Public Files As String
+    ''' <summary>Error boxes (JalveRix's Errorhandler, title "Fout!") would wait for a click: a
+    ''' timer closes each and keeps its text here.</summary>
+    Public Errors As New List(Of String)
 
     Public Function Exec(sql As String) As Long
         Dim m As New clMySQL
@@ -57,6 +60,14 @@ Public Module Host
         Main = New MainHost
         clGlobal.Mainform = Main
         Main.Show()
+        Dim watch As New Timer With {.Interval = 100}
+        AddHandler watch.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Text = "Fout!").ToList()
+                                       Errors.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(f)))
+                                       f.Close()
+                                   Next
+                               End Sub
+        watch.Start()
         started = True
     End Sub
 
@@ -86,8 +97,10 @@ Public Module Host
     Public Function Open(Of T As Form)(f As T) As T
         Start()
         f.MdiParent = Main
+        Errors.Clear()
         f.Show()
         Application.DoEvents()
+        Assert.Empty(Errors)
         Return f
     End Function
 End Module

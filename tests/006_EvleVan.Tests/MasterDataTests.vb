@@ -42,6 +42,8 @@ Public Class MasterDataTests
         Dim name = Tag()
         Dim section = Exec("insert into tblsections (fldsectionname,fldsort) values ('" & name & "',99)")
         Dim id = Exec("insert into tblobjects (fldobjectid,fldobjectname,fldsort,fldobjectsize) values (0,'" & name & " 1',999,80)")
+        ' A layout name is unique (frmLayout refuses a repeat); repeats other tests left are told apart.
+        Exec("update tbllayouts l join (select fldlayoutname n from tbllayouts group by n having count(*) > 1) d on l.fldlayoutname = d.n set l.fldlayoutname = concat(n, ' ', fldlayoutid)")
         Dim f = Open(New frmobjects)
         f.cbYear.SelectedItem = 2023
         Dim row = RowOf(f.vs, "fldobjectid", CStr(id))

@@ -10,21 +10,14 @@ Public Class SettingsTests
     End Sub
 
     Private Shared Function Settings() As frmCommonSettings
-        ' The screen lists the invoice groups by number 1, 2, ... with their layout, as it saves
-        ' them; groups other tests added are given that shape.
+        ' The screen lists the invoice groups by number 1, 2, ... as it saves them; gaps other
+        ' tests left (a deleted group) are filled.
         For i = 1 To CInt(Scalar("select ifnull(max(fldid),0) from tblinvoicegroup"))
             Exec("insert ignore into tblinvoicegroup (fldid,fldgroup) values (" & i & ",'EvleTest')")
         Next
-        Dim cn = New clMySQL().open()
-        Dim rs As New ADODB.Recordset
-        rs.Open("select distinct fldtemplate from tblinvoicegroup", cn)
-        Do Until rs.EOF
-            CompleteTemplate(rs.Fields(0).Value, "EvleTest")
-            rs.MoveNext()
-        Loop
-        cn.Close()
         Dim f = Open(New frmCommonSettings)
         f.LoadSettings()
+        Assert.Empty(Errors)
         Return f
     End Function
 

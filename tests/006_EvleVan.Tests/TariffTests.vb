@@ -18,6 +18,9 @@ Public Class TariffTests
     <Fact>
     Public Sub NewTariffWithPeriodPricesArrivalDaysAndACopy()
         Start()
+        ' With no contract type switched on the screen opens on an empty tree (Open checks for errors).
+        For i = 82 To 88 : ST1(i) = False : Next
+        Open(New frmTariff).Close()
         ST1(84) = True
         Dim tag = "EvleTest" & Guid.NewGuid().ToString("N").Substring(0, 6)
         Dim product = Exec("insert into tblproducts (fldproductid,flddescription,fldarticlenr,fldtype) values (0,'" & tag & "','T1',0)")

@@ -103,7 +103,7 @@ Public Module Host
         Res(CustA, 4, "2012-05-02", "2012-05-05", "2012-01-10", 4, obj:=O1)
         Res(c3, 1, "2012-11-15", "2012-11-17", "2012-06-01", 2, toid:=T)
         Dim p = Exec("insert into tblproducts (flddescription,fldgroup,fldtva) values ('CytaNoTest product','CytaNoTest',1)")
-        Dim inv = Exec("insert into tblinvoice (fldinvoiceyear,fldinvoicedate,fldcustomerid,fldreservationid,fldref1) values (2011,'2011-03-12'," & CustA & "," & r1 & ",'CytaNoTest')")
+        Dim inv = Exec("insert into tblinvoice (fldinvoiceyear,fldinvoicedate,fldpaydate,fldcustomerid,fldreservationid,fldref1) values (2011,'2011-03-12','2011-04-12'," & CustA & "," & r1 & ",'CytaNoTest')")
         Exec("insert into tblinvoicedetail (fldinvoiceid,fldproductid,fldqty,fldnights,fldprice,fldtva,fldcomment) values (" & inv & "," & p & ",2,1,121,1,0)")
         Exec("insert into tblweather (flddatetime,fldmin,fldmax,fldevaluation) values ('2011-03-10',2,9,4),('2011-03-11',1,7,1),('2011-03-12',3,11,3)")
     End Sub

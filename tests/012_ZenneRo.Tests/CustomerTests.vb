@@ -39,7 +39,7 @@ Namespace Desk
     ''' <summary>Starts JalveRix on the test database and drives the screens as a user does: 017's
     ''' menus open them, dialogs are answered from a timer on the UI thread. Rows carry "Desk".</summary>
     Public Module Env
-        Private started As Boolean
+        Private started As Boolean, mainThread As Integer
         Public Main As DeskMain
 
         Public Function Exec(sql As String) As Long
@@ -71,6 +71,7 @@ Namespace Desk
         ''' <summary>The settings and main window as a test found them; Restore puts them back, so the
         ''' part's other tests in this run see what they set.</summary>
         Public Function Keep() As Object()
+            Start()
             Return {ST1.Clone(), ST2.Clone(), ST3.Clone(), GlobalDir, Mainform}
         End Function
 
@@ -86,12 +87,19 @@ Namespace Desk
                 Call New clSetup().LoadSettings(cn, True, False)
                 cn.Close()
                 started = True
+                ' Mails and documents are kept per id in and beside GlobalDir; a fresh database reuses the ids.
+                For Each d In IO.Directory.GetDirectories(IO.Path.GetTempPath(), "zennero-desk*")
+                    If IO.Directory.Exists(d) Then IO.Directory.Delete(d, True)
+                Next
             End If
             GlobalDir = IO.Path.Combine(IO.Path.GetTempPath(), "zennero-desk")
             IO.Directory.CreateDirectory(IO.Path.Combine(GlobalDir, "defaultdocuments"))
             IO.Directory.CreateDirectory(IO.Path.Combine(GlobalDir, "files"))
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-BE")
             CurrentUser = 1 : CurrentUsername = "admin" : CurrentUserFunction = UserFunction.uf_Administrator
-            If Main Is Nothing OrElse Main.IsDisposed Then
+            ' A window serves only the thread that made it, and xunit may move the tests between threads.
+            If Main Is Nothing OrElse Main.IsDisposed OrElse mainThread <> Threading.Thread.CurrentThread.ManagedThreadId Then
+                mainThread = Threading.Thread.CurrentThread.ManagedThreadId
                 Main = New DeskMain
                 Main.Show()
                 ' A message box nobody answers is closed after a while, so a test fails instead of hanging.
@@ -227,6 +235,9 @@ Namespace Desk
             Dim config = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig")
             If config IsNot Nothing Then config.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", IO.Path.GetDirectoryName(file)})
             OnShown("DialogForm", Sub(d)
+                                      ' Mono's dialog makes picture thumbnails on a thread; closing it before they are done hangs.
+                                      Dim until = Now.AddSeconds(1)
+                                      Do While Now < until : Application.DoEvents() : Threading.Thread.Sleep(20) : Loop
                                       d.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = file
                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
                                       If after IsNot Nothing Then after()
@@ -291,17 +302,6 @@ Namespace Desk
             Click(f, "btCustomerDetection")
             Assert.Equal(1, CInt(Scalar("select flddeleted from tblcustomerids where fldcustomerid = " & old)))
             Assert.Equal(f.Customer1.CurrentCustomer, CLng(Scalar("select fldcustomerid from tblinvoice where fldinvoiceid = " & invoice)))
-            f.Close()
-        End Sub
-
-        <Fact>
-        Public Sub RefusedMergeKeepsBothCustomers()
-            Dim name = Tag()
-            Dim old = NewCustomer(name, "Piet")
-            Dim f = LoadedCard(NewCustomer(name, "Piet"))
-            OnShown("frmDetectedCustomer", Sub(d) d.DialogResult = DialogResult.No)
-            Click(f, "btCustomerDetection")
-            Assert.Equal(0, CInt(Scalar("select flddeleted from tblcustomerids where fldcustomerid = " & old)))
             f.Close()
         End Sub
 

@@ -36,6 +36,7 @@ Namespace Lists
         ''' <summary>The range the calendar dialog answers (frmCalendar allows no date after MaxYear).</summary>
         Public CalFrom, CalTill As Date
         Public Seen As New List(Of String)
+        Private ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "zennero-lists")
 
         Public Function Exec(sql As String) As Long
             Dim m As New clMySQL
@@ -61,6 +62,10 @@ Namespace Lists
             If Main Is Nothing Then
                 clGlobal.Server = "127.0.0.1" : clGlobal.Database = "velsarix" : clGlobal.UID = "velsarix" : clGlobal.PWD = "velsarix"
                 T = "Zl" & (Now.Ticks \ 10000 Mod 10000000)
+                ' Mails are cached per id beside GlobalDir (its "\mail" folders); a fresh database reuses the ids.
+                For Each d In IO.Directory.GetDirectories(IO.Path.GetTempPath(), "zennero-lists*")
+                    If IO.Directory.Exists(d) Then IO.Directory.Delete(d, True)
+                Next
                 Fixture()
                 Main = New ListMain
                 Main.Show()
@@ -72,6 +77,8 @@ Namespace Lists
             Dim cn = New clMySQL().open()
             Call New clSetup().LoadSettings(cn, True, False)
             cn.Close()
+            GlobalDir = Dir
+            IO.Directory.CreateDirectory(Dir)
             ' Day reservations and the statuses Optie to Afgewerkt, as a set-up park has them.
             ST1(85) = True
             For i = 300 To 306 : ST1(i) = True : Next

@@ -8,15 +8,15 @@ Imports Xunit
 Namespace Lists
     ''' <summary>Website booking mails through 017's Import mail screen (frmImportMail), with the
     ''' fields a park sets up in 006's mail import screen (tblmaildata): each value runs from its
-    ''' label to the line end (Lf, as mails are stored on this machine).</summary>
+    ''' label to the line end (CrLf, the default stop).</summary>
     Public Class MailImportTests
         Private Shared Function Booking(tag As String) As String
             Exec("delete from tblmaildata where fldid between 9001 and 9009")
-            Exec("insert into tblmaildata (fldid,fldtypefield,fldstopdata,fldsearchdata) values (9001,21,1,'Naam:'),(9002,22,1,'Voornaam:'),(9003,32,1,'Email:'),(9004,936,1,'Aankomst:'),(9005,937,1,'Vertrek:'),(9006,805,1,'Volwassenen:'),(9007,938,1,'Chalet:')")
+            Exec("insert into tblmaildata (fldid,fldtypefield,fldstopdata,fldsearchdata) values (9001,21,0,'Naam:'),(9002,22,0,'Voornaam:'),(9003,32,0,'Email:'),(9004,936,0,'Aankomst:'),(9005,937,0,'Vertrek:'),(9006,805,0,'Volwassenen:'),(9007,938,0,'Chalet:')")
             ST1(2) = True
-            Return "From: " & tag & "@gast.example" & vbLf & "To: park@camping.example" & vbLf & "Subject: Boeking " & tag & vbLf & vbLf &
-                "Naam: " & tag & vbLf & "Voornaam: Els" & vbLf & "Email: " & tag & "@gast.example" & vbLf & "Aankomst: 10/07/2031" & vbLf &
-                "Vertrek: 14/07/2031" & vbLf & "Volwassenen: 2" & vbLf & "Chalet: " & tag & "H" & vbLf
+            Return "From: " & tag & "@gast.example" & vbCrLf & "To: park@camping.example" & vbCrLf & "Subject: Boeking " & tag & vbCrLf & vbCrLf &
+                "Naam: " & tag & vbCrLf & "Voornaam: Els" & vbCrLf & "Email: " & tag & "@gast.example" & vbCrLf & "Aankomst: 10/07/2031" & vbCrLf &
+                "Vertrek: 14/07/2031" & vbCrLf & "Volwassenen: 2" & vbCrLf & "Chalet: " & tag & "H" & vbCrLf
         End Function
 
         ''' <summary>A one-message POP3 mailbox on 127.0.0.1:110, the port DownloadPop3 uses without SSL.</summary>
@@ -59,6 +59,7 @@ Namespace Lists
             r.cbReservationType.SelectedIndex = Enumerable.Range(0, r.cbReservationType.Items.Count).First(Function(i) r.cbReservationType.Items(i).GetID = ReservationType.Type_Day)
             Press(r, "mnBTSave")
             Dim id = r.cReservationid
+            Assert.True(id > 0, String.Join(" # ", Seen))
             Dim cust = CLng(Scalar("select fldcustomer from tblreservation where fldreservationid = " & id))
             Assert.Equal("2031-07-10 2031-07-14 2 " & chalet, CStr(Scalar("select concat_ws(' ',fldbegindate,fldenddate,fldadults,fldobjectid) from tblreservation join tblreservationobjects using (fldreservationid) where fldreservationid = " & id)))
             Assert.Equal(tag & " Els " & tag & "@gast.example", CStr(Scalar("select concat_ws(' ',fldname,fldfirstname1,fldemail1) from tblcustomerids join tblcustomercontacts using (fldcustomerid) where fldindex = 0 and fldcustomerid = " & cust)))

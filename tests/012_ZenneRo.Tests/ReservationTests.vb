@@ -154,11 +154,8 @@ Public Module Host
         Start()
     End Sub
 
-    Private started As Boolean
-
     Private Sub Start()
-        If started Then Return
-        started = True
+        ' The other test classes load and set the settings their own way: each test starts afresh.
         clGlobal.CurrentUser = 1 : clGlobal.CurrentUsername = "admin"
         clGlobal.Server = "127.0.0.1" : clGlobal.Database = "velsarix" : clGlobal.UID = "velsarix" : clGlobal.PWD = "velsarix"
         ' The fresh-database state of the fraud counter, before LoadSettings checks it.
@@ -448,6 +445,24 @@ Public Class ReservationTests
             Assert.Equal(1, w.lstObjects.Items.Count)
             w.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DepositIsPaidBackFromTheCard()
+        ' The park has the deposit module, which shows the card's deposit button.
+        ST1(ZenneRo.enStatusAddon.EMPROVISION) = True
+        Dim id = Booking(cust, 10, 13, o1)
+        Dim dep = Exec("insert into tblguarantees (fldreservationid,fldproductid,fldqty,fldprice,fldpayid,flddatetime,flduserid,fldfreetext) values (" & id & "," & pPitch & ",1,50,1,now(),1,'" & Tag & "')")
+        Using New Dialogs(Ans("frmGuarantee", Sub(d)
+                                                  Item(d, "btPayBackAll").PerformClick()
+                                                  Item(d, "btOK").PerformClick()
+                                              End Sub))
+            Dim f = Main.ShowReservation(id)
+            Ctl(Of Button)(f, "btEWarranty").PerformClick()
+            f.Close()
+        End Using
+        Assert.Equal(1, CInt(Scalar("select fldvalidated from tblguarantees where fldid = " & dep)))
+        Assert.Equal("-1.0000 50.0000 1", CStr(Scalar("select concat_ws(' ',fldqty,fldprice,fldvalidated) from tblguarantees where fldid <> " & dep & " and fldreservationid = " & id)))
     End Sub
 
     <Fact>

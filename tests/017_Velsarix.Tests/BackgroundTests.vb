@@ -2,6 +2,7 @@ Imports JalveRix
 Imports JalveRix.clGlobal
 Imports Xunit
 
+<Collection("017")>
 Public Class BackgroundTests
     Public Sub New()
         Start()
@@ -53,8 +54,10 @@ Public Class BackgroundTests
         c.Close()
         Dim mail = "achtweken@example.org"
         Dim before = Mails().Count(Function(m) m.Contains(mail))
-        ' The pass waits for a minute without reservation changes, then comes once a day.
-        Assert.True(WaitFor(Function() CLng(Scalar("select min(time_to_sec(timediff(now(),fldchangedate))) from tblreservation")) >= 60, 90))
+        ' The pass waits for a minute without reservation changes (the tests' own changes count as
+        ' old ones), then comes once a day.
+        Exec("update tblreservation set fldchangedate = now() - interval 5 minute where fldreservationid in (" & String.Join(",", Ours) & ")")
+        Assert.True(WaitFor(Function() CLng(Scalar("select min(time_to_sec(timediff(now(),fldchangedate))) from tblreservation")) >= 60, 70))
         Dim pass = Main.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).First(Function(f) f.Name.Contains("intOnce") AndAlso f.FieldType Is GetType(Integer))
         UI(Sub() pass.SetValue(Main, 86400)) ' the tick counter of the daily pass, at its end
         Run(Main, "tmrConnection_Tick", Main, EventArgs.Empty)

@@ -2,6 +2,7 @@ Imports JalveRix
 Imports JalveRix.clGlobal
 Imports Xunit
 
+<Collection("017")>
 Public Class CommandTests
     Public Sub New()
         Start()
@@ -68,7 +69,7 @@ Public Class CommandTests
     <Fact>
     Public Sub TheEidCardOpensItsCustomer()
         Dim card = IO.Path.Combine(IO.Path.GetTempPath(), "v17eid.txt"), number = "v17" & Now.Ticks
-        IO.File.WriteAllLines(card, {"name=Kaarthouder", "firstname1=Eva", "birthdate=01/02/1990", "nationalnumber=" & number})
+        IO.File.WriteAllLines(card, {"name=Kaarthouder", "firstname1=" & number, "birthdate=01/02/1990", "nationalnumber=" & number})
         Dim licence = ST1(124), reader = ST3(S3.SmartCardReaderName)
         ST1(124) = True : ST3(S3.SmartCardReaderName) = card
         Try

@@ -2,6 +2,7 @@ Imports JalveRix
 Imports JalveRix.clGlobal
 Imports Xunit
 
+<Collection("017")>
 Public Class ScreenTests
     Public Sub New()
         Start()
@@ -46,12 +47,14 @@ Public Class ScreenTests
     <Fact>
     Public Sub MessageBoardListsReservationsToCheck()
         Dim r = Reservation("Bord", ResStatus.Definitief, -5, -1)
-        If Not UI(Function() CType(M(Main, "MBR2"), ToolStripMenuItem).Checked) Then Click("MBR2")
+        Dim was = UI(Function() CType(M(Main, "MBR2"), ToolStripMenuItem).Checked)
+        If Not was Then Click("MBR2")
         Assert.True(Global.Velsarix.My.MySettings.Default.MBR2)
         Click("btCloseMessage1")
         Click("btSHMessageBoard")
         Assert.True(UI(Function() Main.pnMessage.Visible))
         Dim item = UI(Function() Main.lstReservationToCheck.Items.Cast(Of Velsarix.frmMain.ResItem).Single(Function(x) x.Reservationid = r))
         Assert.Equal("Bord Test", item._Name)
+        If Not was Then Click("MBR2") ' the user's choice back
     End Sub
 End Class

@@ -2,6 +2,7 @@ Imports JalveRix
 Imports JalveRix.clGlobal
 Imports Xunit
 
+<Collection("017")>
 Public Class StartTests
     Public Sub New()
         Start()

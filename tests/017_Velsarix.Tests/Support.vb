@@ -13,6 +13,7 @@ Public Module Env
     Public Const User As String = "v17test", Password As String = "v17pw"
     Public ReadOnly Db As String = If(Environment.GetEnvironmentVariable("VELSARIX_DB"), "velsarix")
     Public Layout, Section As Long, Objs(2) As Long
+    Public ReadOnly Ours As New List(Of Long) ' the reservations the tests made
     Public ReadOnly Outbox As String = IO.Path.Combine(PRESYSFOLDER, Db, "127.0.0.1", Db, "mail", "output")
 
     ' Licence rows the shipped schema keeps at 0 (connections, version licence), the features the
@@ -38,7 +39,6 @@ Public Module Env
         t.SetApartmentState(ApartmentState.STA) : t.IsBackground = True : t.Start()
         ready.Wait()
         WaitFor(Function() Not IO.File.Exists(IO.Path.Combine(Outbox, "v17test.eml")))  ' the mail thread's first send
-        Pump(1)
     End Sub
 
     ' A floor plan (its picture in tbllayouts, cached by the start) with three objects of a section.
@@ -76,11 +76,6 @@ Public Module Env
     Function UI(Of T)(f As Func(Of T)) As T
         Return CType(Main.Invoke(f), T)
     End Function
-
-    ' Lets the UI thread run for some seconds.
-    Sub Pump(seconds As Double)
-        Thread.Sleep(CInt(seconds * 1000))
-    End Sub
 
     Function WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 30) As Boolean
         For i = 1 To seconds * 4
@@ -164,6 +159,7 @@ Public Module Env
         c.Execute("insert into tblreservation (fldcustomer,fldstatus,fldbegindate,fldenddate,fldtariffid,fldchangedate,flddeleted,fldyear,fldresnr,fldjourneypurpose,fldjourneytype,fldmakedate,fldpaydate1,fldpaydate2,fldlastcalculationdate,fldcheckdate) values (" &
                   cust & "," & status & ",curdate() + interval " & begin & " day,curdate() + interval " & [end] & " day,0,now() - interval 5 minute,0,year(curdate()),0,0,0,now(),curdate(),curdate(),curdate(),curdate() + interval " & begin & " day)")
         Dim id = New clMySQL().GetInsertID(c, "")
+        Ours.Add(id)
         For Each o In objects
             c.Execute("insert into tblreservationobjects (fldobjectid,fldreservationid,fldsectionid) values (" & o & "," & id & ",(select fldsection from tblobjects where fldobjectid = " & o & "))")
         Next
@@ -171,6 +167,34 @@ Public Module Env
         Return id
     End Function
 End Module
+
+' All test classes share the one running program. Before it starts the settings rows are kept;
+' at the end the window closes (writing the log-off) and every settings row is put back as it was.
+<Xunit.CollectionDefinition("017")>
+Public Class Session
+    Implements Xunit.ICollectionFixture(Of Restore)
+End Class
+
+Public Class Restore
+    Implements IDisposable
+    Private ReadOnly Tables As String() = {"tblsettings1", "tblsettings2", "tblsettings3"}
+    Private ReadOnly Keep As ADODB.Connection = Open()
+
+    Public Sub New()
+        For Each t In Tables
+            Keep.Execute("create temporary table v17_" & t & " select * from " & t)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then UI(Sub() Main.Close())
+        For Each t In Tables
+            Keep.Execute("delete s from " & t & " s left join v17_" & t & " b using (fldid,fldterminal) where b.fldid is null")
+            Keep.Execute("replace into " & t & " select b.* from v17_" & t & " b left join " & t & " s using (fldid,fldterminal) where not (s.fldvalue <=> b.fldvalue)")
+        Next
+        Keep.Close()
+    End Sub
+End Class
 
 ' Answers the modal dialogs, each with the next reply when it is meant for it: "user|password" fills the log-on
 ' dialog, a path the file dialog, otherwise the button with that text; without a reply the last
