@@ -117,8 +117,7 @@ Partial Public Class frmCommonSettings
     Private Sub SavePicture(ByVal lID As Integer, ByVal lFile As String)
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
         Try
-            Dim rs As New ADODB.Recordset
-            rs.Open("select * from tblpictures where fldpictureid = " & lID & ";", dbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+            Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "select * from tblpictures where fldpictureid = ?;", lID)
             If rs.EOF Then
                 rs.AddNew()
                 rs.Fields("fldpictureid").Value = lID
@@ -148,7 +147,7 @@ Partial Public Class frmCommonSettings
     Private Sub DeleteAttachment_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btDeleteAtt1.Click, btDeleteAtt2.Click, btDeleteAtt3.Click, btDeleteAtt4.Click, btDeleteAtt5.Click
         Dim n As Integer = CInt(Strings.Right(CType(sender, Control).Name, 1))
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-        dbconn.Execute("delete from tblpictures where fldpictureid = " & (DBPictures.Attachement1 + n - 1) & ";")
+        ExecuteWithParameters(dbconn, "delete from tblpictures where fldpictureid = ?;", DBPictures.Attachement1 + n - 1)
         mysql.Close(dbconn)
         GroupBox18.Controls("txtAtt" & n).Text = ""
     End Sub

@@ -8,8 +8,7 @@ Partial Public Class frmTariff
     Private Sub LoadPrices(ByVal dbconn As ADODB.Connection, ByVal lTariff As Tariff, ByVal lAppend As Boolean)
         vsprices.Redraw = False
         If Not lAppend Then vsprices.Rows.Count = 1
-        Dim rs As New ADODB.Recordset
-        rs.Open("select fldproductid, fldprice,fldto,fld1n,flddefault,(select flddescription from tblproducts where tblproducts.fldproductid = tbltariffprices.fldproductid) as flddescription,fldmax,fldinternet from tbltariffprices where fldperiodid = " & lTariff.getPeriod & " ORDER BY fldsort;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "select fldproductid, fldprice,fldto,fld1n,flddefault,(select flddescription from tblproducts where tblproducts.fldproductid = tbltariffprices.fldproductid) as flddescription,fldmax,fldinternet from tbltariffprices where fldperiodid = ? ORDER BY fldsort;", lTariff.getPeriod)
         While Not rs.EOF
             vsprices.Rows.Count += 1
             Dim row As Integer = vsprices.Rows.Count - 1
@@ -100,11 +99,13 @@ Partial Public Class frmTariff
     ' rules already stored for those days are replaced.
     Private Sub CreateARRDEP(ByVal dbconn As ADODB.Connection, ByVal lTariff As Long, ByVal dBegin As Date, ByVal dEnd As Date, Optional ByVal lMin As Integer = 0)
         Dim sql As String = ""
+        Dim values As New List(Of Object)
         For x As Integer = 0 To DateDiff(DateInterval.Day, dBegin, dEnd)
             If sql.Length > 0 Then sql &= ","
-            sql &= "(" & lTariff & ",'" & Format(dBegin.AddDays(x), "yyyy-MM-dd") & "',1,1," & lMin & ",now())"
+            sql &= "(?,?,1,1,?,now())"
+            values.AddRange({lTariff, dBegin.AddDays(x).Date, lMin})
         Next
-        If sql.Length > 0 Then dbconn.Execute("replace into tbltariffarrdep (fldtariffid,flddate,fldarr,flddep,fldmin,fldupdate)values" & sql & ";")
+        If sql.Length > 0 Then JalveRix.RunSql(dbconn, "replace into tbltariffarrdep (fldtariffid,flddate,fldarr,flddep,fldmin,fldupdate)values" & sql & ";", values.ToArray())
     End Sub
 
     ' On a tariff type: a new tariff of that type. On a tariff: a new period, which may not overlap
@@ -148,12 +149,11 @@ Partial Public Class frmTariff
                 Dim lTariff As Long = CType(node.Tag, TNAME).getID
                 Dim beginDate As Date = Now.Date, endDate As Date = Now.Date
                 If CM.Selectdates(beginDate, endDate) Then
-                    Dim rs As New ADODB.Recordset
-                    rs.Open("select fldperiodid from tbltariffperiod where fldtariffid = " & lTariff & " and fldtill >= '" & Format(beginDate, "yyyy-MM-dd") & "' and fldfrom <= '" & Format(endDate, "yyyy-MM-dd") & "';", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+                    Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "select fldperiodid from tbltariffperiod where fldtariffid = ? and fldtill >= ? and fldfrom <= ?;", lTariff, beginDate.Date, endDate.Date)
                     Dim free As Boolean = rs.EOF Or (CType(node.Tag, TNAME).gettType = 3 And ST1(260))
                     rs.Close()
                     If free Then
-                        dbconn.Execute("insert into tbltariffperiod (fldperiodid,fldtariffid,fldfrom,fldtill,fldupdate)values(0," & lTariff & ",'" & Format(beginDate, "yyyy-MM-dd") & "','" & Format(endDate, "yyyy-MM-dd") & "',now());")
+                        JalveRix.RunSql(dbconn, "insert into tbltariffperiod (fldperiodid,fldtariffid,fldfrom,fldtill,fldupdate)values(0,?,?,?,now());", lTariff, beginDate.Date, endDate.Date)
                         LastNodename = lTariff & " _ " & mysql.GetInsertID(dbconn, "")
                         CreateARRDEP(dbconn, lTariff, beginDate, endDate)
                         LoadTree(dbconn)

@@ -7,9 +7,8 @@ Partial Public Class frmobjects
         If txtYear.Text.Length > 0 And IsNumeric(txtYear.Text) Then year = CInt(txtYear.Text)
         vs.Redraw = False
         vs.Rows.Count = 1
-        Dim rs As New ADODB.Recordset
-        rs.Open("select o.*,ifnull(l.fldlayoutname,'') as fldlayoutname,ifnull((select s.fldsectionname from tblsections s where s.fldsectionid = ifnull((select fldsectionid from tblobjectsections where fldyear = " & year & " and fldobjectid = o.fldobjectid),o.fldsection)),'') as fldsectionname," &
-                "ifnull((select fldgroup from tblinvoicegroup where fldid = o.fldgroupid),'') as fldgroup from tblobjects o left join tbllayouts l on l.fldlayoutid = o.fldlayoutid where o.flddeleted = 0 order by o.fldsort,o.fldobjectid;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+        Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "select o.*,ifnull(l.fldlayoutname,'') as fldlayoutname,ifnull((select s.fldsectionname from tblsections s where s.fldsectionid = ifnull((select fldsectionid from tblobjectsections where fldyear = ? and fldobjectid = o.fldobjectid),o.fldsection)),'') as fldsectionname," &
+                "ifnull((select fldgroup from tblinvoicegroup where fldid = o.fldgroupid),'') as fldgroup from tblobjects o left join tbllayouts l on l.fldlayoutid = o.fldlayoutid where o.flddeleted = 0 order by o.fldsort,o.fldobjectid;", year)
         Do Until rs.EOF
             vs.Rows.Count += 1
             Dim i As Integer = vs.Rows.Count - 1
@@ -25,13 +24,13 @@ Partial Public Class frmobjects
         Loop
         rs.Close()
         For i As Integer = 1 To vs.Rows.Count - 1
-            rs.Open("select flditem,fldtext from tblobjectextrainfo where fldobjectid = " & vs(i, "fldobjectid") & " and flditem between 1 and 5;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            rs = JalveRix.RunSql(dbconn, "select flditem,fldtext from tblobjectextrainfo where fldobjectid = ? and flditem between 1 and 5;", vs(i, "fldobjectid"))
             Do Until rs.EOF
                 vs(i, "txt" & rs.Fields("flditem").Value) = rs.Fields("fldtext").Value
                 rs.MoveNext()
             Loop
             rs.Close()
-            rs.Open("select fldlinkedid from tblobjectlinked where fldobjectid = " & vs(i, "fldobjectid") & ";", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            rs = JalveRix.RunSql(dbconn, "select fldlinkedid from tblobjectlinked where fldobjectid = ?;", vs(i, "fldobjectid"))
             Do Until rs.EOF
                 If vs.Cols.IndexOf(CStr("Setting" & rs.Fields("fldlinkedid").Value)) > 0 Then vs(i, "Setting" & rs.Fields("fldlinkedid").Value) = True
                 rs.MoveNext()

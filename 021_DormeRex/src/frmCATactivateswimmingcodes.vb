@@ -84,22 +84,12 @@ Public Class frmCATactivateswimmingcodes
             Next
             If cReservationid = 0 AndAlso vsproducts.Rows.Count > 1 Then
                 Dim db As ADODB.Connection = mysql.open()
-                Dim cmd As New ADODB.Command
-                cmd.ActiveConnection = db
-                cmd.CommandText = "insert into tblticket (fldticketid,flddatetime,flduserid,fldpayementid,fldref1,fldupdatable,fldterminal,fldaccounting,fldreservationid,fldcustomerid)values(0,now(),?,?,?,1,?,0,0,0);"
-                For Each v As Object In New Object() {CurrentUser, CLng(ST2(S2.enDefaultPayMethod)), "zwembadcodes", intTerminal}
-                    cmd.Parameters.Append(cmd.CreateParameter("", If(TypeOf v Is String, ADODB.DataTypeEnum.adVarWChar, ADODB.DataTypeEnum.adBigInt), ADODB.ParameterDirectionEnum.adParamInput, 255, v))
-                Next
-                cmd.Execute()
+                RunSql(db, "insert into tblticket (fldticketid,flddatetime,flduserid,fldpayementid,fldref1,fldupdatable,fldterminal,fldaccounting,fldreservationid,fldcustomerid)values(0,now(),?,?,?,1,?,0,0,0);",
+                       CurrentUser, CLng(ST2(S2.enDefaultPayMethod)), "zwembadcodes", intTerminal)
                 NewTicket = mysql.GetInsertID(db)
                 For r As Integer = 1 To vsproducts.Rows.Count - 1
-                    Dim d As New ADODB.Command
-                    d.ActiveConnection = db
-                    d.CommandText = "insert into tblticketdetail (fldticketid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldprice,fldtva)values(?,?,?,?,1,?,?,(select fldtva from tblproducts where fldproductid = ?));"
-                    For Each v As Object In New Object() {NewTicket, r, CLng(vsproducts(r, "fldproductid")), CStr(vsproducts(r, "flddescription")), CDbl(vsproducts(r, "fldqty")), CDbl(vsproducts(r, "fldprice")), CLng(vsproducts(r, "fldproductid"))}
-                        d.Parameters.Append(d.CreateParameter("", If(TypeOf v Is String, ADODB.DataTypeEnum.adVarWChar, If(TypeOf v Is Double, ADODB.DataTypeEnum.adDouble, ADODB.DataTypeEnum.adBigInt)), ADODB.ParameterDirectionEnum.adParamInput, 255, v))
-                    Next
-                    d.Execute()
+                    RunSql(db, "insert into tblticketdetail (fldticketid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldprice,fldtva)values(?,?,?,?,1,?,?,(select fldtva from tblproducts where fldproductid = ?));",
+                           NewTicket, r, CLng(vsproducts(r, "fldproductid")), CStr(vsproducts(r, "flddescription")), CDbl(vsproducts(r, "fldqty")), CDbl(vsproducts(r, "fldprice")), CLng(vsproducts(r, "fldproductid")))
                 Next
                 mysql.Close(db)
             End If

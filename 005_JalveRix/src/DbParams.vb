@@ -1,8 +1,8 @@
 ''' <summary>
-''' Runs SQL whose values are bound to its "?" marks, for the screens written for this part.
+''' Runs SQL whose values are bound to its "?" marks, for the code written for this build.
 ''' </summary>
-Friend Module DbParams
-    Friend Function RunSql(cn As ADODB.Connection, sql As String, ParamArray values() As Object) As ADODB.Recordset
+Public Module DbParams
+    Public Function RunSql(cn As ADODB.Connection, sql As String, ParamArray values() As Object) As ADODB.Recordset
         Dim cmd As New ADODB.Command With {.ActiveConnection = cn, .CommandText = sql}
         For Each v In values
             cmd.Parameters.Append(cmd.CreateParameter("", , , , v))
