@@ -118,12 +118,7 @@ Partial Public Class frmTariff
             If node.Parent Is Nothing AndAlso GetTarifftype(node.Name) > 0 Then
                 Dim frm As New frmInput("Tariefnaam :", "Nieuw tarief")
                 If frm.ShowDialog(Me) = DialogResult.OK AndAlso frm.Result.Length > 0 Then
-                    Dim cmd As New ADODB.Command
-                    cmd.ActiveConnection = dbconn
-                    cmd.CommandText = "insert into tbltariffnames (fldtariffname,fldtarifftype,fldupdate)values(?,?,now());"
-                    cmd.Parameters.Append(cmd.CreateParameter("name", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, frm.Result.Length, frm.Result))
-                    cmd.Parameters.Append(cmd.CreateParameter("type", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, CInt(GetTarifftype(node.Name))))
-                    cmd.Execute()
+                    JalveRix.RunSql(dbconn, "insert into tbltariffnames (fldtariffname,fldtarifftype,fldupdate)values(?,?,now());", frm.Result, CInt(GetTarifftype(node.Name)))
                     LastNodename = CStr(mysql.GetInsertID(dbconn, ""))
                     LoadTree(dbconn)
                 End If

@@ -55,31 +55,15 @@ Public Class frmUsers
         For Each r As DataGridViewRow In vs.Rows
             If r.IsNewRow OrElse ("" & r.Cells("fldusername").Value).Length = 0 Then Continue For
             Dim id As Long = Val("" & r.Cells("flduserid").Value)
-            Dim cmd As New ADODB.Command
-            cmd.ActiveConnection = dbconn
-            cmd.CommandText = If(id = 0, "insert into tblusers (fldusername,fldpassword,fldalias,fldfunction,fldlanguage,fldmailque,fldtimeregistration,flddescription,flddeleted)values(?,?,?,?,?,?,?,?,?);",
-                                         "update tblusers set fldusername = ?,fldpassword = ?,fldalias = ?,fldfunction = ?,fldlanguage = ?,fldmailque = ?,fldtimeregistration = ?,flddescription = ?,flddeleted = ? where flduserid = ?;")
-            AddStr(cmd, r.Cells("fldusername").Value) : AddStr(cmd, r.Cells("fldpassword").Value) : AddStr(cmd, r.Cells("fldalias").Value)
-            AddInt(cmd, Math.Max(0, Array.IndexOf(Functions, r.Cells("fldfunction").Value)))
-            AddInt(cmd, Math.Max(0, Array.IndexOf(Languages, r.Cells("fldlanguage").Value)))
-            AddInt(cmd, IIf(r.Cells("fldmailque").Value = True, 1, 0))
-            AddInt(cmd, IIf(r.Cells("fldtimeregistration").Value = True, 1, 0))
-            AddStr(cmd, r.Cells("flddescription").Value)
-            AddInt(cmd, IIf(r.Visible, 0, 1))
-            If id <> 0 Then AddInt(cmd, id)
-            cmd.Execute()
+            Dim values As New List(Of Object) From {"" & r.Cells("fldusername").Value, "" & r.Cells("fldpassword").Value, "" & r.Cells("fldalias").Value,
+                Math.Max(0, Array.IndexOf(Functions, r.Cells("fldfunction").Value)), Math.Max(0, Array.IndexOf(Languages, r.Cells("fldlanguage").Value)),
+                If(r.Cells("fldmailque").Value = True, 1, 0), If(r.Cells("fldtimeregistration").Value = True, 1, 0), "" & r.Cells("flddescription").Value, If(r.Visible, 0, 1)}
+            If id <> 0 Then values.Add(id)
+            JalveRix.RunSql(dbconn, If(id = 0, "insert into tblusers (fldusername,fldpassword,fldalias,fldfunction,fldlanguage,fldmailque,fldtimeregistration,flddescription,flddeleted)values(?,?,?,?,?,?,?,?,?);",
+                                               "update tblusers set fldusername = ?,fldpassword = ?,fldalias = ?,fldfunction = ?,fldlanguage = ?,fldmailque = ?,fldtimeregistration = ?,flddescription = ?,flddeleted = ? where flduserid = ?;"), values.ToArray())
             If id = 0 Then r.Cells("flduserid").Value = mysql.GetInsertID(dbconn, "")
         Next
         mysql.Close(dbconn)
-    End Sub
-
-    Private Shared Sub AddStr(ByVal cmd As ADODB.Command, ByVal value As Object)
-        Dim s As String = "" & value
-        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, s.Length), s))
-    End Sub
-
-    Private Shared Sub AddInt(ByVal cmd As ADODB.Command, ByVal value As Integer)
-        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, value))
     End Sub
 
     Private Sub mnbtDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnbtDelete.Click

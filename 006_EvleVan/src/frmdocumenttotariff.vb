@@ -50,14 +50,8 @@ Public Class frmdocumenttotariff
         Dim column As String = CType(cbMoment.SelectedItem, lstItem).GetInfo
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
         For Each t As lstItem In lstTariffs.CheckedItems
-            Dim cmd As New ADODB.Command
-            cmd.ActiveConnection = dbconn
-            cmd.CommandText = "insert into tbltarifflanguage (fldtariffid,fldlanguage,fldtariffname," & column & ")values(?,?,?,?) on duplicate key update " & column & " = values(" & column & ");"
-            cmd.Parameters.Append(cmd.CreateParameter("t", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, CInt(t.GetID)))
-            cmd.Parameters.Append(cmd.CreateParameter("l", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, cbLanguage.SelectedIndex))
-            cmd.Parameters.Append(cmd.CreateParameter("n", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, t.GetDescription.Length), t.GetDescription))
-            cmd.Parameters.Append(cmd.CreateParameter("d", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, CInt(Document)))
-            cmd.Execute()
+            JalveRix.RunSql(dbconn, "insert into tbltarifflanguage (fldtariffid,fldlanguage,fldtariffname," & column & ")values(?,?,?,?) on duplicate key update " & column & " = values(" & column & ");",
+                            CInt(t.GetID), cbLanguage.SelectedIndex, t.GetDescription, CInt(Document))
         Next
         mysql.Close(dbconn)
         DialogResult = DialogResult.OK

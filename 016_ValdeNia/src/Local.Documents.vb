@@ -75,7 +75,7 @@ Partial Public Class Local
     ''' is not there yet; Nothing when no such template exists.
     ''' </summary>
     Friend Function GetTemplate(dbconn As ADODB.Connection, lID As Long, ByRef lFile As String) As Document
-        Dim rs As ADODB.Recordset = Query(dbconn, "SELECT fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter FROM tbldefaultletters WHERE fldletterid = ?", lID)
+        Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "SELECT fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter FROM tbldefaultletters WHERE fldletterid = ?", lID)
         Dim doc As Document = Nothing
         If Not rs.EOF Then
             doc = New Document(lID, rs.Fields("fldlettername").Value, rs.Fields("fldlanguageid").Value, rs.Fields("fldcategoryid").Value, rs.Fields("fldversion").Value)
@@ -84,16 +84,6 @@ Partial Public Class Local
         End If
         rs.Close()
         Return doc
-    End Function
-
-    Friend Function Query(dbconn As ADODB.Connection, sql As String, ParamArray values() As Object) As ADODB.Recordset
-        Dim cmd As New ADODB.Command
-        cmd.ActiveConnection = dbconn
-        cmd.CommandText = sql
-        For Each v As Object In values
-            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adBigInt, ADODB.ParameterDirectionEnum.adParamInput, 0, v))
-        Next
-        Return cmd.Execute()
     End Function
 
     ''' <summary>
@@ -154,7 +144,7 @@ Partial Public Class Local
 
     ' Reads the row of sql; a column named c<code> gives the text of field <code>.
     Private Sub Fill(v As Dictionary(Of Long, String), dbconn As ADODB.Connection, sql As String, ParamArray values() As Object)
-        Dim rs As ADODB.Recordset = Query(dbconn, sql, values)
+        Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, sql, values)
         If Not rs.EOF Then
             For i As Integer = 0 To rs.Fields.Count - 1
                 Dim o As Object = rs.Fields(i).Value

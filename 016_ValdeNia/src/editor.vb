@@ -75,7 +75,7 @@ Public Class editor
 
     ''' <summary>The work-sheet template (ST2(189)) merged with work sheet lSheet and its customer.</summary>
     Public Sub MergeSheet(dbconn As ADODB.Connection, lSheet As Long)
-        Dim rs As ADODB.Recordset = New Local().Query(dbconn, "SELECT fldcustomerid FROM tblsheet WHERE fldsheetid = ?", lSheet)
+        Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "SELECT fldcustomerid FROM tblsheet WHERE fldsheetid = ?", lSheet)
         Dim lCustomer As Long = IIf(rs.EOF, 0, rs.Fields("fldcustomerid").Value)
         rs.Close()
         Dim f As frmMain = NewEditor(Enums.EditorType.Merge)
@@ -133,7 +133,7 @@ Public Class editor
                 lc.Mergedocument(dbconn, tx, True, 10, True, lCustomer, lReservation, lInvoice, 0, 0, 0)
             End If
             If lEmail = "" Then
-                Dim rs As ADODB.Recordset = lc.Query(dbconn, "SELECT fldemail1 FROM tblcustomerids WHERE fldcustomerid = ?", lCustomer)
+                Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "SELECT fldemail1 FROM tblcustomerids WHERE fldcustomerid = ?", lCustomer)
                 If Not rs.EOF Then lEmail = rs.Fields("fldemail1").Value
                 rs.Close()
             End If

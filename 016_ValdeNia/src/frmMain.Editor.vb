@@ -26,7 +26,7 @@ Partial Public Class frmMain
 
     ''' <summary>Loads customer letter lID of tblcustomerletters, as FileOpen does for the one picked in View mode.</summary>
     Friend Sub OpenCustomerLetter(dbconn As ADODB.Connection, lID As Long)
-        Dim rs As ADODB.Recordset = New Local().Query(dbconn, "SELECT * FROM tblcustomerletters WHERE fldid = ?", lID)
+        Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "SELECT * FROM tblcustomerletters WHERE fldid = ?", lID)
         If Not rs.EOF Then
             cCustomerid1 = rs.Fields("fldcustomerid").Value : cReservationID1 = rs.Fields("fldreservationid").Value
             CurrentCustomerDocument = New Local.CustomerDocument(lID, cCustomerid1, cReservationID1, rs.Fields("flddocument").Value, rs.Fields("flddatetime").Value, rs.Fields("fldversion").Value)

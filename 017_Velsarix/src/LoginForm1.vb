@@ -32,10 +32,7 @@ Public Class LoginForm1
         Dim mysql As New clMySQL
         Dim cn As Connection = mysql.open()
         Try
-            Dim cmd As New Command With {.ActiveConnection = cn, .CommandText = "select flduserid,fldusername,fldfunction,fldlanguage from tblusers where flddeleted = 0 and fldusername = ? and fldpassword = ?;"}
-            cmd.Parameters.Append(cmd.CreateParameter("fldusername", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, 255, txtUsername.Text))
-            cmd.Parameters.Append(cmd.CreateParameter("fldpassword", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, 255, txtPassword.Text))
-            Dim rs As Recordset = cmd.Execute()
+            Dim rs As Recordset = RunSql(cn, "select flduserid,fldusername,fldfunction,fldlanguage from tblusers where flddeleted = 0 and fldusername = ? and fldpassword = ?;", txtUsername.Text, txtPassword.Text)
             If rs.EOF Then
                 lblMessage.Text = "Gebruiker of wachtwoord is niet correct."
                 Return

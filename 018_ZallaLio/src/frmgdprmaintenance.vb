@@ -44,14 +44,12 @@ Public Class frmgdprmaintenance
         If Not IsDate(dtBefore.Text) Then Exit Sub
         Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
         Try
-            Dim cmd As New ADODB.Command With {.ActiveConnection = cn, .CommandText =
+            Dim rs As ADODB.Recordset = RunSql(cn,
                 "SELECT i.fldcustomerid, trim(concat(c.fldname,' ',c.fldfirstname1)) AS name, greatest(ifnull(i.fldcreatedate,'1900-01-01')," &
                 " ifnull((SELECT max(fldenddate) FROM tblreservation r WHERE r.fldcustomer = i.fldcustomerid),'1900-01-01')," &
                 " ifnull((SELECT max(fldinvoicedate) FROM tblinvoice v WHERE v.fldcustomerid = i.fldcustomerid),'1900-01-01')) AS last" &
                 " FROM tblcustomerids i LEFT JOIN tblcustomercontacts c ON c.fldcustomerid = i.fldcustomerid AND c.fldindex = 0" &
-                " WHERE i.fldcustomerid > 0 AND c.fldname <> 'GDPR' HAVING last < ? ORDER BY name;"}
-            cmd.Parameters.Append(cmd.CreateParameter("before", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 10, Format(CDate(dtBefore.Text), "yyyy-MM-dd")))
-            Dim rs As ADODB.Recordset = cmd.Execute()
+                " WHERE i.fldcustomerid > 0 AND c.fldname <> 'GDPR' HAVING last < ? ORDER BY name;", Format(CDate(dtBefore.Text), "yyyy-MM-dd"))
             vs.Rows.Count = 1
             Do While Not rs.EOF
                 vs.AddItem(vbTab & rs.Fields("fldcustomerid").Value & vbTab & rs.Fields("name").Value & vbTab & Format(CDate(rs.Fields("last").Value), "dd/MM/yyyy"))
@@ -78,9 +76,7 @@ Public Class frmgdprmaintenance
                     Dim id As Long = CLng(vs(i, "id"))
                     For Each q As String In {"UPDATE tblcustomercontacts SET fldname = 'GDPR', fldfirstname1 = '', fldfirstname2 = '', fldadress = '', fldcity = '', fldbirthdate = NULL, fldbirthplace = '', fldnationalnumber = '', fldidcard = '', fldchipid = '' WHERE fldcustomerid = ?;",
                                      "UPDATE tblcustomerids SET fldemail1 = '', fldemail2 = '', fldemail3 = '', fldphone1 = '', fldphone2 = '', fldmobile1 = '', fldmobile2 = '', fldfax1 = '', fldfax2 = '', fldcarid1 = '', fldcarid2 = '', fldcarid3 = '', fldccnumber = '', fldccnameoncard = '', fldccsecurity = '', fldmailing = 0 WHERE fldcustomerid = ?;"}
-                        Dim cmd As New ADODB.Command With {.ActiveConnection = cn, .CommandText = q}
-                        cmd.Parameters.Append(cmd.CreateParameter("id", ADODB.DataTypeEnum.adBigInt, ADODB.ParameterDirectionEnum.adParamInput, 0, id))
-                        cmd.Execute()
+                        RunSql(cn, q, id)
                     Next
                     cm.UpdateGdprTransactions(cn, CurrentUsername, id, CStr(vs(i, "name")), "Anonimiseren", "Geen activiteit sinds " & dtBefore.Text, "Geen", "GDPR onderhoud")
                     vs.RemoveItem(i)

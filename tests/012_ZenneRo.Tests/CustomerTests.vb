@@ -42,24 +42,6 @@ Namespace Desk
         Private started As Boolean, mainThread As Integer
         Public Main As DeskMain
 
-        Public Function Exec(sql As String) As Long
-            Dim m As New clMySQL
-            Dim cn = m.open()
-            cn.Execute(sql)
-            Dim id = m.GetInsertID(cn)
-            cn.Close()
-            Return id
-        End Function
-
-        Public Function Scalar(sql As String) As Object
-            Dim cn = New clMySQL().open()
-            Dim rs As New ADODB.Recordset
-            rs.Open(sql, cn)
-            Dim v = If(rs.EOF, Nothing, rs.Fields(0).Value)
-            cn.Close()
-            Return v
-        End Function
-
         Private ReadOnly Pending As New List(Of Timer)
 
         ''' <summary>Stops the answers a previous test left waiting, so they take no dialog of this test.</summary>

@@ -38,24 +38,6 @@ Namespace Lists
         Public Seen As New List(Of String)
         Private ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "zennero-lists")
 
-        Public Function Exec(sql As String) As Long
-            Dim m As New clMySQL
-            Dim cn = m.open()
-            cn.Execute(sql)
-            Dim id = m.GetInsertID(cn)
-            cn.Close()
-            Return id
-        End Function
-
-        Public Function Scalar(sql As String) As Object
-            Dim cn = New clMySQL().open()
-            Dim rs As New ADODB.Recordset
-            rs.Open(sql, cn)
-            Dim v = If(rs.EOF, Nothing, rs.Fields(0).Value)
-            cn.Close()
-            Return v
-        End Function
-
         Public Sub Start()
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-BE")
             CalFrom = #10/1/2023# : CalTill = #10/31/2023#
