@@ -852,11 +852,13 @@ CREATE TABLE `tblreservation` (
   PRIMARY KEY (`fldreservationid`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE `tblreservationfollowup` (
+  `fldid` INT NOT NULL AUTO_INCREMENT,
   `fldreservationid` INT NOT NULL DEFAULT 0,
   `flddatetime` DATETIME NULL,
   `fldaction` INT NOT NULL DEFAULT 0,
   `flduserid` INT NOT NULL DEFAULT 0,
-  `fldterminal` INT NOT NULL DEFAULT 0
+  `fldterminal` INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (`fldid`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE `tblreservationitems` (
   `fldreservationid` INT NOT NULL DEFAULT 0,
