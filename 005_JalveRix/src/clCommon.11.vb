@@ -472,8 +472,8 @@ Partial Public Class clCommon
                         End If
                     End If
                 Next
+                lresult = True
             End If
-            lresult = True
         Catch ex As Exception
             MessageBox.Show("Error reading config file!" & vbNewLine & ex.Message, "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

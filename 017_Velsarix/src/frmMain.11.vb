@@ -243,7 +243,7 @@ Partial Public Class frmMain
 
                     'stuur reservaties 1 week op voorhand
                     sqltdl = "select fldreservationid, tblcustomerids.fldcustomerid,tblcustomerids.fldlanguage,tblcustomerids.fldemail1, " & _
-                             "ifnull((select flddoc4weekbefore from tbltarifflanguage where fldtariffid = tblreservation.fldtariffid and fldlanguage = tblcustomerids.fldlanguage),0)as flddoc, " & _
+                             "ifnull((select flddoc1weekbefore from tbltarifflanguage where fldtariffid = tblreservation.fldtariffid and fldlanguage = tblcustomerids.fldlanguage),0)as flddoc, " & _
                              " ifnull((select fldlettername from tbldefaultletters where fldletterid = flddoc),'?') as flddocumentname from tblreservation " & _
                              "left join tblcustomerids on tblreservation.fldcustomer = tblcustomerids.fldcustomerid where " & _
                              "curdate() = date_add(fldbegindate, interval -7 day) and flddocsend1weekbefore = '0' and fldtariffid <> 0 and tblreservation.flddeleted = 0 having flddoc <> 0;"

@@ -195,7 +195,7 @@ Partial Public Class frmMain
             ' The export only runs when ST1(208) is set and ST3(120) is not empty.
             If JalveRix.clGlobal.ST3(120).Length > 0 Then
                 Dim camping_barometer As New DormeRex.campingbarometer
-                camping_barometer.CreateXML(2009, 3, 2, 1)
+                camping_barometer.CreateXML(Now.AddMonths(-1).Year, Now.AddMonths(-1).Month)
             Else
                 MessageBox.Show(IIf(JalveRix.clGlobal._ML = True, JalveRix.clGlobal._TL(283), "Camping barometer id is niet ingegeven!") & vbLf & IIf(JalveRix.clGlobal._ML = True, JalveRix.clGlobal._TL(284), "Algemene instellingen ==> ID cammping barometer)"), IIf(JalveRix.clGlobal._ML = True, JalveRix.clGlobal._TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If

@@ -17,7 +17,7 @@ Partial Public Class frmMain
 
 
     Private Sub KaartenLoskoppelenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KaartenLoskoppelenToolStripMenuItem.Click
-        Dim Dalnorio As New DormeRex.DalnorioAddNewCard
+        Dim Dalnorio As New DormeRex.DalnorioResetCard
         Dalnorio.MdiParent = Me
         Dalnorio.Show()
     End Sub
@@ -349,7 +349,7 @@ Partial Public Class frmMain
         Try
             Dim msyconn As ADODB.Connection
             msyconn = mysql.open
-            msyconn.Execute("delete from tblreservationproducts where tblreservationproducts.fldproductid IN (select tblreservation.fldreservationid from tblreservation where fldstatus = " & ResStatus.Afgewerkt & " and tblreservation.fldcustomer <> 0);")
+            msyconn.Execute("delete from tblreservationproducts where tblreservationproducts.fldreservationid IN (select tblreservation.fldreservationid from tblreservation where fldstatus = " & ResStatus.Afgewerkt & " and tblreservation.fldcustomer <> 0);")
             mysql.Close(msyconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)

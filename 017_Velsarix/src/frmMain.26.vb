@@ -85,7 +85,7 @@ Partial Public Class frmMain
         ch.Show()
         ' DoEvents lets the child form paint before the document is loaded into it.
         DoEvents()
-        ch.loaddocument(Application.StartupPath & "\wijzigingen.rtf")
+        ch.loaddocument(IO.Path.Combine(Application.StartupPath, "wijzigingen.rtf"))
     End Sub
 
     Private Sub BookdirectInternetModuleToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BookdirectInternetModuleToolStripMenuItem.Click
@@ -94,7 +94,7 @@ Partial Public Class frmMain
         ch.Show()
         ' DoEvents lets the child form paint before the document is loaded into it.
         DoEvents()
-        ch.loaddocument(Application.StartupPath & "\bookdirect.rtf")
+        ch.loaddocument(IO.Path.Combine(Application.StartupPath, "bookdirect.rtf"))
     End Sub
 
     Private Sub InternetSpeedtestslqcloudserverToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InternetSpeedtestslqcloudserverToolStripMenuItem.Click
@@ -327,7 +327,7 @@ Partial Public Class frmMain
                 ' Barcodes are printed one per list item, even when no ticket was created.
                 If frm.lstBarcodes.Count > 0 Then
                     For Each lst As JalveRix.clsLibrary.lstItem In frm.lstBarcodes
-                        clPrt.PrintCatSwimmingPoolBarcode(lst.GetDescription, lst.GetInfo)
+                        clPrt.PrintCatSwimmingPoolBarcode(lst.GetInfo, lst.GetDescription)
                     Next
                 End If
 

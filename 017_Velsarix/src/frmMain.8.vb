@@ -106,7 +106,7 @@ Partial Public Class frmMain
                             If Not My.Computer.FileSystem.DirectoryExists(PRESYSFOLDER) Then
                                 My.Computer.FileSystem.CreateDirectory(PRESYSFOLDER)
                             End If
-                            Dim strPresysconnectionPath As String = PRESYSFOLDER & "last_velsarix_connection.pdn"
+                            Dim strPresysconnectionPath As String = PRESYSFOLDER & "last_presys_connection.pdn"
 
                             strconnection = "server:" & Server & vbNewLine & _
                                             "database:" & Database & vbNewLine & _

@@ -209,7 +209,7 @@ Partial Public Class frmMain
 
     Public Sub delete_connection_settings()
         Application.DoEvents()
-        Dim connectionfile As String = PRESYSFOLDER & "last_velsarix_connection.pdn"
+        Dim connectionfile As String = PRESYSFOLDER & "last_presys_connection.pdn"
         If My.Computer.FileSystem.FileExists(connectionfile) Then
             My.Computer.FileSystem.DeleteFile(connectionfile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
         End If

@@ -66,7 +66,7 @@ Public Class frmCATactivateswimmingcodes
         vsproducts(r, "fldproductid") = p.GetID
         vsproducts(r, "flddescription") = p.GetDescription
         vsproducts(r, "fldqty") = CInt(udQty.Value)
-        vsproducts(r, "fldprice") = Val(p.GetInfo)
+        vsproducts(r, "fldprice") = CDbl(p.GetInfo)
     End Sub
 
     Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click

@@ -35,33 +35,36 @@ Public Class BackgroundTests
         Assert.True(UI(Function() Main.btWarningMessage.Available))
     End Sub
 
-    ' A reservation 8 weeks ahead whose tariff names an 8-week letter gets it on the daily pass.
-    <Fact>
-    Public Sub TheAutomaticMailingSendsTheLettersDue()
-        Dim tx As New TXTextControl.TextControl With {.Text = "Nog acht weken tot uw verblijf"}
+    ' A reservation 8 weeks (1 week) ahead whose tariff names an 8-week (1-week) letter gets it on the daily pass.
+    <Theory>
+    <InlineData("8week", 56, "Achtweken")>
+    <InlineData("1week", 7, "Eenweek")>
+    Public Sub TheAutomaticMailingSendsTheLettersDue(stage As String, days As Integer, name As String)
+        Dim tx As New TXTextControl.TextControl With {.Text = "Nog " & days & " dagen tot uw verblijf"}
         Dim doc = IO.Path.GetTempFileName()
         tx.Save(doc, TXTextControl.StreamType.MSWord)
         Dim c = Open()
-        Dim cmd As New ADODB.Command With {.ActiveConnection = c, .CommandText = "insert into tbldefaultletters (fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter) values ('v17 acht weken',0,0,1,?)"}
+        Dim cmd As New ADODB.Command With {.ActiveConnection = c, .CommandText = "insert into tbldefaultletters (fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter) values ('v17 " & stage & "',0,0,1,?)"}
         cmd.Parameters.Append(cmd.CreateParameter("", , , , IO.File.ReadAllBytes(doc)))
         cmd.Execute()
         Dim letter = New clMySQL().GetInsertID(c, "")
         c.Execute("insert into tbltariffnames (fldtariffname,fldtarifftype,flddeleted) values ('v17 tarief',3,0)")
         Dim tariff = New clMySQL().GetInsertID(c, "")
-        c.Execute("insert into tbltarifflanguage (fldtariffid,fldlanguage,flddoc8weekbefore) values (" & tariff & ",0," & letter & ")")
-        Dim r = Reservation("Achtweken", ResStatus.Definitief, 56, 60)
+        c.Execute("insert into tbltarifflanguage (fldtariffid,fldlanguage,flddoc" & stage & "before) values (" & tariff & ",0," & letter & ")")
+        Dim r = Reservation(name, ResStatus.Definitief, days, days + 4)
         c.Execute("update tblreservation set fldtariffid = " & tariff & " where fldreservationid = " & r)
         c.Close()
-        Dim mail = "achtweken@example.org"
+        Dim mail = name.ToLower & "@example.org"
         Dim before = Mails().Count(Function(m) m.Contains(mail))
         ' The pass waits for a minute without reservation changes (the tests' own changes count as
         ' old ones), then comes once a day.
         Exec("update tblreservation set fldchangedate = now() - interval 5 minute where fldreservationid in (" & String.Join(",", Ours) & ")")
         Assert.True(WaitFor(Function() CLng(Scalar("select min(time_to_sec(timediff(now(),fldchangedate))) from tblreservation")) >= 60, 70))
         Dim pass = Main.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).First(Function(f) f.Name.Contains("intOnce") AndAlso f.FieldType Is GetType(Integer))
+        Run(Main, "tmrConnection_Tick", Main, EventArgs.Empty) ' a first tick sets the counter's start value
         UI(Sub() pass.SetValue(Main, 86400)) ' the tick counter of the daily pass, at its end
         Run(Main, "tmrConnection_Tick", Main, EventArgs.Empty)
-        Assert.Equal(1, CInt(Scalar("select flddocsend8weekbefore from tblreservation where fldreservationid = " & r)))
+        Assert.Equal(1, CInt(Scalar("select flddocsend" & stage & "before from tblreservation where fldreservationid = " & r)))
         Assert.True(Mails().Count(Function(m) m.Contains(mail)) > before)
     End Sub
 End Class
