@@ -12,7 +12,8 @@ Partial Public Class clSetup
 
     ''' <summary>
     ''' Brings the database from lVersion up to DBversion: every table of the schema at DBversion
-    ''' (db/schema.sql, embedded) that is missing is created, and the version is stored in ST2(1).
+    ''' (db/schema.sql, embedded) that is missing is created, the schema's start-up rows (settings,
+    ''' admin user, countries) are added where missing, and the version is stored in ST2(1).
     ''' Returns the version reached.
     ''' </summary>
     Public Function UpgradeDB(ByVal dbconn As ADODB.Connection, ByVal lVersion As Integer) As Integer
@@ -25,6 +26,8 @@ Partial Public Class clSetup
             Dim sql As String = String.Join(vbLf, statement.Split(vbLf).Where(Function(l) Not l.TrimStart().StartsWith("--"))).Trim()
             If sql.StartsWith("CREATE TABLE ", StringComparison.OrdinalIgnoreCase) Then
                 dbconn.Execute("CREATE TABLE IF NOT EXISTS " & sql.Substring(13) & ";")
+            ElseIf sql.StartsWith("INSERT INTO ", StringComparison.OrdinalIgnoreCase) Then
+                dbconn.Execute("INSERT IGNORE INTO " & sql.Substring(12) & ";")
             End If
         Next
         dbconn.Execute("replace into tblsettings2 (fldid,fldterminal,fldvalue)values(1,0," & clGlobal.DBversion & ");")

@@ -101,6 +101,7 @@ Partial Public Class frmMain
                 ' The user logs on again before the database is reopened. The reservation form is
                 ' created last, once the new connection is open.
                 UserLogon(False, Nothing, True)
+                databaseconnected()
                 Initdatabase(DatabaseAction.open)
                 frmreservation = New frmReservation
             End If

@@ -52,10 +52,13 @@ Public Class ServiceTests
         conn.Execute("drop database if exists jr005_upgrade")
         conn.Execute("create database jr005_upgrade")
         conn.Execute("create table jr005_upgrade.tblsettings2 (fldid int, fldterminal int, fldvalue double, primary key (fldid, fldterminal))")
+        conn.Execute("insert into jr005_upgrade.tblsettings2 values (265, 0, 25)") ' a row of its own stays as it is
         conn.Close()
         conn = sc.open("127.0.0.1", "jr005_upgrade", "velsarix", "velsarix", True)
         Assert.Equal(clGlobal.DBversion, New clSetup().UpgradeDB(conn, 0))
         Assert.Equal(clGlobal.DBversion, CInt(conn.Execute("select fldvalue from tblsettings2 where fldid = 1").Fields(0).Value))
+        Assert.Equal(25, CInt(conn.Execute("select fldvalue from tblsettings2 where fldid = 265").Fields(0).Value))
+        Assert.Equal(401, CInt(conn.Execute("select count(*) from tblsettings3 where fldterminal = 0").Fields(0).Value)) ' the start-up rows
         conn.Execute("select count(*) from tblerrors")
         conn.Execute("drop database jr005_upgrade")
         conn.Close()

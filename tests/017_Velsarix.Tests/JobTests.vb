@@ -31,6 +31,49 @@ Public Class JobTests
         End Try
     End Sub
 
+    ' A start with no database: File -> Converteren database makes an empty database, File -> Open of
+    ' it loads its settings (no error) and the user logs on.
+    <Fact>
+    Public Sub AConvertedEmptyDatabaseOpensAndTakesTheLogOn()
+        Dim settings = Global.Velsarix.My.MySettings.Default, preload = PreLoadConnection, named = {settings.server, settings.database}
+        Dim last = IO.Path.Combine(PRESYSFOLDER, "last_presys_connection.pdn"), pdn = IO.Path.Combine(IO.Path.GetTempPath(), "v17leeg.pdn")
+        Exec("drop database if exists v17leeg", "create database v17leeg")
+        If IO.File.Exists(last) Then IO.File.Delete(last)
+        Try
+            PreLoadConnection = "" : settings("server") = "" : settings("database") = ""
+            Run(Main, "frmmain_Load", Main, EventArgs.Empty)
+            Array.Clear(ST1, 0, ST1.Length) : Array.Clear(ST2, 0, ST2.Length) : Array.Clear(ST3, 0, ST3.Length) ' no settings loaded, as in a process of its own
+            Answers.Clear()
+            Click("ConverterenDatabaseToolStripMenuItem")
+            Dim f = Children().OfType(Of EvleVan.frmConvert).Single()
+            UI(Sub()
+                   CType(M(f, "txtServer"), TextBox).Text = "127.0.0.1" : CType(M(f, "txtDatabase"), TextBox).Text = "v17leeg"
+                   CType(M(f, "txtUID"), TextBox).Text = "velsarix" : CType(M(f, "txtPWD"), TextBox).Text = "velsarix"
+               End Sub)
+            Click("btConvert", f)
+            Dim c = New clMySQL().open("127.0.0.1", "v17leeg", "velsarix", "velsarix") ' licensed, with the test user
+            c.Execute("update tblsettings2 set fldvalue = case fldid when 141 then 100 else " & ProgramVersion * 159 & " end where fldid in (141,241) and fldterminal = 0")
+            c.Execute("insert into tblusers (fldusername,fldpassword,fldfunction,fldlanguage,flddeleted,fldmailque) values ('" & User & "','" & Password & "',0,0,0,0)")
+            c.Close()
+            IO.File.WriteAllText(pdn, "server:127.0.0.1" & vbCrLf & "database:v17leeg" & vbCrLf & "pwd:velsarix" & vbCrLf & "uid:velsarix" & vbCrLf & "port:3306")
+            Answers.Reply(pdn)
+            Click("OpenToolStripMenuItem")
+            Assert.Equal("v17leeg", Database)
+            Assert.DoesNotContain(Answers.Seen, Function(s) s.StartsWith("Fout!"))
+            Logon()
+            Assert.StartsWith(User, UI(Function() Main.lblCurrentuser.Text))
+        Finally
+            PreLoadConnection = preload : settings("server") = named(0) : settings("database") = named(1)
+            IO.File.WriteAllText(pdn, "server:127.0.0.1" & vbCrLf & "database:" & Db & vbCrLf & "pwd:velsarix" & vbCrLf & "uid:velsarix" & vbCrLf & "port:3306")
+            Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (191,0,0)")
+            Answers.Reply(pdn)
+            Click("OpenToolStripMenuItem")
+            Logon()
+            Exec("drop database v17leeg")
+            IO.File.Delete(pdn)
+        End Try
+    End Sub
+
     ' Onderhoud -> Afgewerkte reserveringen opruimen: the finished stay's product lines go, a running
     ' stay's stay (even one whose product id equals the finished reservation's id).
     <Fact>
