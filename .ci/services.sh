@@ -43,4 +43,7 @@ dotnet build "$ROOT/stubs/IcyPosts/IcyPosts.vbproj" -v q -nologo >/dev/null
 start icyposts 27011 dotnet "$ROOT/stubs/IcyPosts/bin/Debug/IcyPosts.dll" 27011 icy icy
 dotnet build "$ROOT/stubs/LicenceServer/LicenceServer.vbproj" -v q -nologo >/dev/null
 start licenceserver 27070 dotnet "$ROOT/stubs/LicenceServer/bin/Debug/LicenceServer.dll" 27070
+# Postal codes, camping barometer and speed test; 27092 opens last.
+dotnet build "$ROOT/stubs/WebServices/WebServices.vbproj" -v q -nologo >/dev/null
+start webservices 27092 dotnet "$ROOT/stubs/WebServices/bin/Debug/WebServices.dll" 27090 27091 27092 /var/lib/campingbarometer
 echo "stand-ins ready"

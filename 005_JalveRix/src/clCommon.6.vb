@@ -403,6 +403,8 @@ Partial Public Class clCommon
             Dim Reader As New System.IO.StreamReader(Stream, encode)
 
             Page = Reader.ReadToEnd
+            ' Closing the response frees its connection; Mono keeps two to a host and waits for a free one.
+            Response.Close()
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
@@ -427,7 +429,7 @@ Partial Public Class clCommon
                 lZip2 = Right(lzip, 2)
             End If
 
-            strUrl = "http://www.zipinfo.example/presys/getzip.php?country=" & lCountry & "&zip=" & lZip1 & "&zipcom=" & lZip2
+            strUrl = My.Settings.postalcodeurl & "?country=" & lCountry & "&zip=" & lZip1 & "&zipcom=" & lZip2
             ' step_ tells the error handler how far the lookup got.
             step_ = 1
             data = strUrl

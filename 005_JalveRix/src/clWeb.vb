@@ -92,13 +92,13 @@ Public Class clWeb
             strSQL = " SELECT fldlayoutid,fldfilename,fldversion from tbllayouts where fldlayoutid = " & ST2(231) & ";"
             rstMYSQL.Open(strSQL, cnMYSQL)
             If rstMYSQL.EOF = False Then
-                If My.Computer.FileSystem.DirectoryExists(GlobalDir & "\tmp") = False Then
-                    My.Computer.FileSystem.CreateDirectory(GlobalDir & "\tmp")
+                If My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(GlobalDir, "tmp")) = False Then
+                    My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(GlobalDir, "tmp"))
                 End If
                 layoutFile = rstMYSQL.Fields("fldfilename").Value
                 layoutFile = layoutFile.ToLower
                 layoutFile = ST3(108) & My.Computer.FileSystem.GetFileInfo(layoutFile).Extension
-                strFilename = GlobalDir & "\tmp\" & layoutFile
+                strFilename = IO.Path.Combine(GlobalDir, "tmp", layoutFile)
            
                 If My.Computer.FileSystem.FileExists(strFilename) Then
                         My.Computer.FileSystem.DeleteFile(strFilename)
@@ -175,11 +175,11 @@ Public Class clWeb
         Dim returnVal As Boolean = False
         Dim xFile As String = ""
         Try
-            Dim xDir As String = GlobalDir & "\tmp"
+            Dim xDir As String = IO.Path.Combine(GlobalDir, "tmp")
             If My.Computer.FileSystem.DirectoryExists(xDir) = False Then
                 My.Computer.FileSystem.CreateDirectory(xDir)
             End If
-            xFile = xDir & "\" & Format(Now(), "yyyy-MM-dd-HH-mm-ss-") & ST3(108) & ".sql"
+            xFile = IO.Path.Combine(xDir, Format(Now(), "yyyy-MM-dd-HH-mm-ss-") & ST3(108) & ".sql")
             If My.Computer.FileSystem.FileExists(xFile) Then
                 My.Computer.FileSystem.DeleteFile(xFile)
             End If
@@ -390,7 +390,7 @@ Public Class clWeb
         Dim data As String = cCom.GetFileContents(XML, "", False)
         data = "id=" & ST3(120) & "&xml=" & data
         Dim myRequest As System.Net.HttpWebRequest, myResponse As System.Net.HttpWebResponse, str As System.IO.StreamReader, answer As String
-        Dim url As String = "http://www.steunpunttoerisme.be/campingbarometer/importXMLbestand.php"
+        Dim url As String = My.Settings.campingbarometerurl
         ' Voor de POST
         myRequest = DirectCast(System.Net.WebRequest.Create(url), System.Net.HttpWebRequest)
         myRequest.Method = "POST"

@@ -107,11 +107,11 @@ Partial Public Class frmMain
         Dim spd As Single
         Dim sw As System.Diagnostics.Stopwatch
         Dim totaltime As String, sPath As String
-        sSourceURL = "https://bookdirect.cloudhost.example/speedtest/nothing.tst"
+        sSourceURL = JalveRix.My.MySettings.Default.speedtesturl
 
         sDestinationPath = CM.GetDownloadDir
         If My.Computer.FileSystem.DirectoryExists(sDestinationPath) = False Then My.Computer.FileSystem.CreateDirectory(sDestinationPath)
-        sDestinationPath &= "\tempfile.dump"
+        sDestinationPath = IO.Path.Combine(sDestinationPath, "tempfile.dump")
         sPath = "..."
         totaltime = "..."
         client = New System.Net.WebClient()

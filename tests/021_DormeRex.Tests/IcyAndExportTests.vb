@@ -44,35 +44,18 @@ Public Class IcyAndExportTests
     Public Sub CampingBarometerSendsTheMonthsArrivalsAndFlagsThem()
         Guest(2101050, "Barometer", 2101050)
         Exec("velsarix", "update tblreservation set fldbegindate = '2033-03-05', fldenddate = '2033-03-12', fldcbexported = 0 where fldreservationid = 2101050")
-        ' The barometer site is reached through a proxy on this machine that answers as the site does.
-        Dim site As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        site.Start()
-        Dim received As String = ""
-        Dim server = Task.Run(Sub()
-                                                  Using c = site.AcceptTcpClient(), s = c.GetStream()
-                                                      Dim buf(65535) As Byte, n = 0
-                                                      Do
-                                                          n += s.Read(buf, n, buf.Length - n)
-                                                          received = Text.Encoding.UTF8.GetString(buf, 0, n)
-                                                      Loop Until received.Contains("</boekingen>")
-                                                      Dim reply = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 4" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & "DONE")
-                                                      s.Write(reply, 0, reply.Length)
-                                                  End Using
-                                              End Sub)
-        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(site.LocalEndpoint, Net.IPEndPoint).Port)
+        ' The barometer import is the stand-in (setting campingbarometerurl), which keeps each upload
+        ' in /var/lib/campingbarometer; the park's barometer id is set as the menu asks for it.
+        ST3(120) = "PARK2101050"
         Dim file = Path.Combine(Path.GetTempPath(), "barometer921050.xml")
-        Try
-            Using answers As New Dialogs()
-                Call New campingbarometer().CreateXML(2033, 3, file)
-            End Using
-            server.Wait(5000)
-        Finally
-            Net.WebRequest.DefaultWebProxy = Nothing
-            site.Stop()
-        End Try
-        Assert.Contains("<boeknr>2101050</boeknr>", IO.File.ReadAllText(file))
-        Assert.Contains("<nachten>7</nachten>", IO.File.ReadAllText(file))
-        Assert.Contains("2101050", Uri.UnescapeDataString(received))
+        Dim before = Directory.GetFiles("/var/lib/campingbarometer")
+        Using answers As New Dialogs()
+            Call New campingbarometer().CreateXML(2033, 3, file)
+        End Using
+        Dim kept = IO.File.ReadAllText(Directory.GetFiles("/var/lib/campingbarometer").Except(before).Single())
+        Assert.Contains("<bedrijf>PARK2101050</bedrijf>", kept)
+        Assert.Contains("<boeknr>2101050</boeknr>", kept)
+        Assert.Contains("<nachten>7</nachten>", kept)
         Assert.Equal(1, CInt(Scalar("velsarix", "select fldcbexported from tblreservation where fldreservationid = 2101050")))
     End Sub
 

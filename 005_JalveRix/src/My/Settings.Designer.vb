@@ -5,9 +5,9 @@ Option Explicit On
 Namespace My
 
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(), _
-     Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "12.0.0.0"), _
+     Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.PublicSettingsSingleFileGenerator", "12.0.0.0"), _
      Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
-    Partial Friend NotInheritable Class MySettings
+    Partial Public NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
 
         Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings), MySettings)
@@ -41,6 +41,33 @@ Namespace My
                     End If
 #End If
                 Return defaultInstance
+            End Get
+        End Property
+
+        ' The postal-code lookup (getzip.php) that clCommon.GetPostalInfo asks.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:27090/presys/getzip.php")> _
+        Public ReadOnly Property postalcodeurl() As String
+            Get
+                Return CType(Me("postalcodeurl"), String)
+            End Get
+        End Property
+
+        ' The camping-barometer import that clWeb.SendXML posts the month's bookings to.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:27091/campingbarometer/importXMLbestand.php")> _
+        Public ReadOnly Property campingbarometerurl() As String
+            Get
+                Return CType(Me("campingbarometerurl"), String)
+            End Get
+        End Property
+
+        ' The cloud server's speed-test file that 017's Help → Speedtest downloads.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:27092/speedtest/nothing.tst")> _
+        Public ReadOnly Property speedtesturl() As String
+            Get
+                Return CType(Me("speedtesturl"), String)
             End Get
         End Property
     End Class
