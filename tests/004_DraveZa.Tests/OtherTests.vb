@@ -1,38 +1,22 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports Xunit
 Imports JalveRix
 Imports JalveRix.clGlobal
 Imports DraveZa
 
 Public Class OtherTests
-    ''' <summary>017 Postcodes: the lookup service (reached through a proxy on 127.0.0.1 that answers as
-    ''' the service does) returns the town for a Dutch postal code.</summary>
+    ''' <summary>017 Postcodes: the lookup service (the stand-in of setting postalcodeurl) returns the
+    ''' town and street for a Dutch postal code, asked as its digits and letters.</summary>
     <Fact>
     Public Sub PostalSearchReturnsTheTown()
         Start()
         ST1(142) = True : ST1(204) = False
-        Dim server As New TcpListener(IPAddress.Loopback, 0)
-        server.Start()
-        Dim asked As String = ""
-        Dim t = Threading.Tasks.Task.Run(Sub()
-                                              Using c = server.AcceptTcpClient(), s = c.GetStream(), r As New StreamReader(s)
-                                                  asked = r.ReadLine()
-                                                  Dim reply = Text.Encoding.UTF8.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf & "NL/1234/Zwolle/Dorpsstraat/Overijssel<br>")
-                                                  s.Write(reply, 0, reply.Length)
-                                              End Using
-                                          End Sub)
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", CType(server.LocalEndpoint, IPEndPoint).Port)
         Dim f As New frmSearchPostal
         f.Show()
         f.cbCountry.SelectedItem = f.cbCountry.Items.Cast(Of clsLibrary.lstCountry)().First(Function(c) c.GetISO = "NL")
-        f.txtPostal.Text = "1234AB"
+        f.txtPostal.Text = "1012JS"
         f.btOK.PerformClick()
-        t.Wait(5000)
-        server.Stop()
-        Assert.Contains("country=NL&zip=1234&zipcom=AB", asked)
-        Assert.Equal({"Zwolle", "Dorpsstraat", "Overijssel"}, {f.txtCity.Text, f.txtstreet.Text, f.txtstate.Text})
+        Assert.Equal({"Amsterdam", "Dam", "Noord-Holland"}, {f.txtCity.Text, f.txtstreet.Text, f.txtstate.Text})
         f.btExit.PerformClick()
         Assert.False(f.Visible)
         Assert.Empty(Messages)
