@@ -235,10 +235,10 @@ Public Class frmEmployees
         Dim number As String
         'REM De kaart uitlezer stuurt \r\n terug, vandaar dat we eerst deze berichten controleren.
 
-        If txtAdd.Text.EndsWith(vbCrLf) Then
-            ' The last two characters are the CR LF sent by the reader; for example "00123" plus
-            ' CR LF gives "00123".
-            number = txtAdd.Text.Substring(0, txtAdd.Text.Length - 2)
+        If txtAdd.Text.EndsWith(vbLf) Then
+            ' The reader ends with Enter: CR LF, or LF alone where Enter gives only that (Mono); the
+            ' line end is cut off, so "00123" plus Enter gives "00123".
+            number = txtAdd.Text.TrimEnd(vbCr, vbLf)
             txtAdd.Clear()
             AddKey(number)
             ' A contact becomes active as soon as it has at least one card.

@@ -6,10 +6,10 @@ Public Class frmReleaseCards
     End Sub
 
     Private Sub txtCard_TextChanged(sender As Object, e As EventArgs) Handles txtCard.TextChanged
-        If txtCard.Text.EndsWith(vbNewLine) Then
-            ' The scanner ends each read with Enter; only then is the scan handled, with the
-            ' two-character CR LF cut off.
-            Dim sCard As String = txtCard.Text.Substring(0, txtCard.Text.Length - 2)
+        If txtCard.Text.EndsWith(vbLf) Then
+            ' The scanner ends each read with Enter (CR LF, or LF alone under Mono); only then is
+            ' the scan handled, with the line end cut off.
+            Dim sCard As String = txtCard.Text.TrimEnd(vbCr, vbLf)
             ' Clearing fires this handler again, but empty text has no line end, so nothing is
             ' handled twice.
             txtCard.Clear()

@@ -89,4 +89,16 @@ Public Class EmployeesTests
         Assert.Null(Guest(Code(a.Cid, 0)).badgeItemInfos)
         Assert.Equal(CLng(card), Guest(Code(b.Cid, 0)).badgeItemInfos.Single().badgeNumber)
     End Sub
+
+    <Fact>
+    Public Sub ACardReadEndingWithEnterIsTaken()
+        Dim g = NewGuest(#2031-08-01#, #2031-08-10#)
+        Dim card = CStr(9400000 + g.Cid)
+        Using f = OpenEmployees(g.Rid, #2031-08-01#, #2031-08-10#)
+            TypeLine(Ctl(Of TextBox)(f, "txtAdd"), "0" & card)
+            Assert.Equal(card, Ctl(Of C1FlexGrid)(f, "vsCards")(1, "number"))
+            ClickTool(f, "btExit")
+        End Using
+        Assert.Equal(card, Scalar("select fldkey from tblkeys where fldcustomerid = " & g.Cid))
+    End Sub
 End Class

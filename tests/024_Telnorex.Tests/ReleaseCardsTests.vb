@@ -24,4 +24,16 @@ Public Class ReleaseCardsTests
         Assert.Null(Guest(lcode).badgeItemInfos)
         Assert.Equal("2,6", Scalar("select concat(fldinout,',',fldstatus) from tblreservation where fldreservationid = " & g.Rid))
     End Sub
+
+    <Fact>
+    Public Sub ACardReadEndingWithEnterIsReleased()
+        Dim g = NewGuest(Today.AddDays(-7), Today.AddDays(-1))
+        Dim card = CStr(9500000 + g.Cid)
+        Exec("insert into tblkeys (fldkey,fldcustomerid,fldcustomerindex,fldindex) values ('" & card & "'," & g.Cid & ",0,1)")
+        Using f As New Global.Telnorex.frmReleaseCards
+            f.Show()
+            TypeLine(Ctl(Of TextBox)(f, "txtCard"), card)
+        End Using
+        Assert.Null(Scalar("select fldkey from tblkeys where fldkey = '" & card & "'"))
+    End Sub
 End Class
