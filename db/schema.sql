@@ -14,7 +14,7 @@ CREATE TABLE `tbl3cxmessages` (
   `fldprocessed` INT NOT NULL DEFAULT 0,
   `fldfunction` VARCHAR(255) NULL DEFAULT '',
   `fldinfo` TEXT NULL DEFAULT '',
-  `fldstatus` INT NOT NULL DEFAULT 0,
+  `fldstatus` VARCHAR(255) NOT NULL DEFAULT '',
   `fldmessage` TEXT NULL DEFAULT '',
   `fldextention` VARCHAR(255) NULL DEFAULT '',
   PRIMARY KEY (`fldid`)

@@ -131,4 +131,17 @@ Public Class PhoneLinkTests
         WriteCdr("9" & L.Code, ext, "0.80")
         Assert.Contains("Geen reservering gevonden", CStr(PhoneLink.WaitFor("select fldinfo from tbl3cxmessages where fldfunction = 'CDR' and fldextention = @p0", ext)))
     End Sub
+
+    <Fact>
+    Public Sub WakeUpTimeReachesThePhoneWithItsLeadingZero()
+        ' As 021's frm3CXObjectStatus queues it: "Wekdienst" 07:30, then the cancel (four spaces).
+        JalveRix.clGlobal.Server = "127.0.0.1" : JalveRix.clGlobal.Database = "velsarix" : JalveRix.clGlobal.UID = "velsarix" : JalveRix.clGlobal.PWD = "velsarix"
+        Dim cm As New JalveRix.clCommon
+        cm.InsertInto3xcDB("WKP", "0730", "", L.Ext)
+        Assert.NotNull(PhoneLink.WaitFor("select fldid from tbl3cxmessages where fldsource = 1 and fldfunction = 'WKP' and fldextention = @p0 and fldprocessed = 1", L.Ext))
+        Assert.Contains("WKP=0730", PhoneLink.Phone("STATE " & L.Ext))
+        cm.InsertInto3xcDB("WKP", "    ", "", L.Ext)
+        Assert.Equal(2L, CLng(PhoneLink.WaitFor("select if(count(*) = 2, 2, null) from tbl3cxmessages where fldsource = 1 and fldfunction = 'WKP' and fldextention = @p0 and fldprocessed = 1", L.Ext)))
+        Assert.Matches("(^|;)WKP=(;|$)", PhoneLink.Phone("STATE " & L.Ext))
+    End Sub
 End Class
