@@ -6,7 +6,9 @@
 ' - update: the same card; fields are set, a credit amount "+n"/"-n" is added, "n" replaces;
 ' - print: the card is printed on <printername> (its lines are appended to the print log) and then
 '   lies on that reader; place: lays a card on a reader (what a person does at the desk).
-' Credits: 1 = amount in cents, 2 = turn points, 3 = time points. Errors come back as <error>.
+' Credits: 1 = amount in cents, 2 = turn points, 3 = time points. Errors come back as <error>,
+' except a select by a key the server does not know: that gets no answer, which the callers' WRITE
+' (009's daily run, 021's frmCATkeys) turns into an empty reply after its wait.
 ' Usage: dotnet CatServer.dll [port=27010] [print log=/var/lib/catserver/prints.log]
 Imports System.IO
 Imports System.Net
@@ -53,8 +55,10 @@ Module Program
                         reply = Answer(line.Trim())
                     End SyncLock
                     Console.WriteLine("< " & line.Trim() & vbLf & "> " & reply)
-                    Dim bytes = Text.Encoding.ASCII.GetBytes(String.Concat(reply.Select(Function(ch) If(AscW(ch) > 127, "&#" & AscW(ch) & ";", CStr(ch)))) & vbCrLf)
-                    stream.Write(bytes, 0, bytes.Length)
+                    If reply IsNot Nothing Then
+                        Dim bytes = Text.Encoding.ASCII.GetBytes(String.Concat(reply.Select(Function(ch) If(AscW(ch) > 127, "&#" & AscW(ch) & ";", CStr(ch)))) & vbCrLf)
+                        stream.Write(bytes, 0, bytes.Length)
+                    End If
                 End If
                 line = reader.ReadLine()
             End While
@@ -82,12 +86,13 @@ Module Program
                 Readers(printer) = card.Id
             Case "select", "update", "print", "place"
                 Dim id As Long
+                Dim isSelect = request.Name.LocalName.ToLowerInvariant() = "select"
                 If conditionId IsNot Nothing Then
-                    If Not Long.TryParse(conditionId, id) Then Return "<RESULT><error>card id " & Esc(conditionId) & " is not a number</error></RESULT>"
+                    If Not Long.TryParse(conditionId, id) AndAlso Not isSelect Then Return "<RESULT><error>card id " & Esc(conditionId) & " is not a number</error></RESULT>"
                 ElseIf Not Readers.TryGetValue(printer, id) Then
                     Return "<RESULT><error>no card on reader " & Esc(printer) & "</error></RESULT>"
                 End If
-                If Not Cards.TryGetValue(id, card) Then Return "<RESULT><error>card " & id & " does not exist</error></RESULT>"
+                If Not Cards.TryGetValue(id, card) Then Return If(isSelect AndAlso conditionId IsNot Nothing, Nothing, "<RESULT><error>card " & id & " does not exist</error></RESULT>")
                 Select Case request.Name.LocalName.ToLowerInvariant()
                     Case "update"
                         ' A debit ("-n") larger than the credit it comes off is refused, as the card system does.

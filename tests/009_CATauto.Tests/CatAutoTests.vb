@@ -103,4 +103,16 @@ Public Class CatAutoTests
         Assert.Equal("info@company.example", mail.To.ToString())
         Assert.Contains("Dit is een test", mail.HtmlBody)
     End Sub
+
+    <Fact>
+    Public Sub AKeyTheCatServerDoesNotKnowIsWarned()
+        Dim key = CStr(90000000 + New Random().Next(9999999)) ' never made on the card server
+        Guest(909004, 0, 2, key)
+        Run()
+        Dim c = New clMySQL().open("127.0.0.1", "velsarix", "velsarix", "velsarix")
+        Dim rs As New ADODB.Recordset
+        rs.Open("select count(*) from tblwarning where fldwarning = 'kaart " & key & " is niet gekend Integer cat server'", c)
+        Assert.Equal(1, CInt(rs.Fields(0).Value))
+        c.Close()
+    End Sub
 End Class
