@@ -446,7 +446,8 @@ Public Class frmCATconnection
                 Try
                     lCustomer = cm.CustomerFromReservation(lcn, lreservering)
 
-                    ' Action "-" books the amount negated. An lMethod of -1 uses payment method
+                    ' Action "-" books the amount negated, "+" as it is; "" only writes the amount
+                    ' (frmCATkeys' print) and books nothing. An lMethod of -1 uses payment method
                     ' ST2(288). With a reservation and lMethod 99999, the amount is added to the
                     ' reservation as product ST2(289) with quantity -1 or 1 instead of a payment.
                     ' A booking failure is ignored and True is still returned, since the card is
@@ -465,7 +466,7 @@ Public Class frmCATconnection
                         Else
                             cm.RegisterPayment(lcn, 0, Amount * -1, "opwaarding kaart", 0, 0, ST2(288), Now, CurrentUser)
                         End If
-                    Else
+                    ElseIf Action = "+" Then
                         If lMethod <> -1 Then
                             If lreservering = 0 Then
                                 cm.RegisterPayment(lcn, 0, Amount, "opwaarding kaart", 0, 0, lMethod, Now, CurrentUser)

@@ -84,6 +84,26 @@ Public Class CatTests
     End Sub
 
     <Fact>
+    Public Sub UpdateAndWriteKeepsTheBalanceAndBooksNoTopUp()
+        Dim id = CardOnReader()
+        Cat.WRITE("<MESSAGE><update><condition><id>" & id & "</id></condition><card><begindate>01-06-2031</begindate><enddate>10-06-2031</enddate><begintime>08:00</begintime><endtime>23:59</endtime><credits><credit><id>1</id><amount>4217</amount></credit></credits></card></update></MESSAGE>")
+        Guest(2101040, "Kaart", 2101040)
+        Exec("velsarix", "insert into tblkeys (fldcustomerid,fldcustomerindex,fldindex,fldkey,fldtype) values (2101040,0,0,'" & id & "',0)")
+        Const TopUps = "select count(*) from tblinvoicepayment where fldinfo = 'opwaarding kaart' and fldsum = 42.17"
+        Dim before = CLng(Scalar("velsarix", TopUps))
+        Using f As New frmCATkeys, answers As New Dialogs("Yes")
+            f.LoadKeys(2101040)
+            f.Show()
+            Find(Of ListBox)(f, "lstKeys").SelectedIndex = 0
+            Click(f, "btUpdateAndWrite")
+            Assert.Contains("C A T connection", answers.Seen)
+        End Using
+        Dim read As Long
+        Assert.Equal(42.17, Cat.getCardAmount(read))
+        Assert.Equal(before, CLng(Scalar("velsarix", TopUps)))
+    End Sub
+
+    <Fact>
     Public Sub SwimmingCodesGetABarcodeEachAndATicketWithoutReservation()
         Exec("velsarix", "replace into tblproducts (fldproductid,flddescription,flddefaultprice,flddeleted) values (2101,'Zwembad 921',3.5,0)")
         Using f As New frmCATactivateswimmingcodes
