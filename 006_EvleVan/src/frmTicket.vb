@@ -176,14 +176,14 @@ Public Class frmTicket
     End Sub
     Private Sub LoadLogo(ByVal dbconn As ADODB.Connection)
         Try
-            ' GlobalDir\tickets\Logo.bmp is the local copy of the logo. The same path is built in
-            ' the delete and load handlers and must stay the same in all three places.
-            Dim Settingsdir As String = GlobalDir & "\tickets"
+            ' Logo.bmp in GlobalDir's tickets folder is the local copy of the logo. The same path
+            ' is built in the delete and load handlers and must stay the same in all three places.
+            Dim Settingsdir As String = IO.Path.Combine(GlobalDir, "tickets")
             Dim logofile As String
             If My.Computer.FileSystem.DirectoryExists(Settingsdir) = False Then
                 My.Computer.FileSystem.CreateDirectory(Settingsdir)
             End If
-            logofile = Settingsdir & "\Logo.bmp"
+            logofile = IO.Path.Combine(Settingsdir, "Logo.bmp")
             Dim rs As New ADODB.Recordset
             rs.Open(" SELECT * from tblpictures WHERE fldpictureid = " & DBPictures.TicketLogo & ";", dbconn, _
                           ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
@@ -287,12 +287,12 @@ Public Class frmTicket
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
                 dbconn.Execute("DELETE FROM tblpictures where fldpictureid = " & DBPictures.TicketLogo & ";")
                 mysql.Close(dbconn)
-                Dim Settingsdir As String = GlobalDir & "\tickets"
+                Dim Settingsdir As String = IO.Path.Combine(GlobalDir, "tickets")
                 Dim logofile As String
                 If My.Computer.FileSystem.DirectoryExists(Settingsdir) = False Then
                     My.Computer.FileSystem.CreateDirectory(Settingsdir)
                 End If
-                logofile = Settingsdir & "\Logo.bmp"
+                logofile = IO.Path.Combine(Settingsdir, "Logo.bmp")
                 If My.Computer.FileSystem.FileExists(logofile) = True Then
                     My.Computer.FileSystem.DeleteFile(logofile)
                 End If
@@ -307,12 +307,12 @@ Public Class frmTicket
             OpenFileDialog1.Filter = "*.bmp|*.bmp"
             OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyPictures
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim Settingsdir As String = GlobalDir & "\tickets"
+                Dim Settingsdir As String = IO.Path.Combine(GlobalDir, "tickets")
                 Dim logofile As String
                 If My.Computer.FileSystem.DirectoryExists(Settingsdir) = False Then
                     My.Computer.FileSystem.CreateDirectory(Settingsdir)
                 End If
-                logofile = Settingsdir & "\Logo.bmp"
+                logofile = IO.Path.Combine(Settingsdir, "Logo.bmp")
                 ' The chosen file is copied first and the database value is read from the copy, so
                 ' disk and database hold the same bytes.
                 My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, logofile, True)

@@ -169,20 +169,20 @@ Partial Public Class frmInterface
                     ' ST3(108) with dashes removed and the lower-case extension. Example: tariff
                     ' 7, "AB-12", .JPG gives 017AB12.jpg and 117AB12.jpg.
                     If clGlobal.ST3(128).Length > 0 Then
-                        Dim originalpath As String = clGlobal.ST3(128) & "\tariffpictures"
+                        Dim originalpath As String = IO.Path.Combine(clGlobal.ST3(128), "tariffpictures")
                         If My.Computer.FileSystem.DirectoryExists(originalpath) Then
                             If rs2b.Fields("fldpic1").Value <> "" Then
-                                Dim pic1 As String = originalpath & "\" & rs2b.Fields("fldpic1").Value
+                                Dim pic1 As String = IO.Path.Combine(originalpath, rs2b.Fields("fldpic1").Value)
                                 If My.Computer.FileSystem.FileExists(pic1) Then
                                     Dim PictureExtension As String = My.Computer.FileSystem.GetFileInfo(pic1).Extension.ToLower
                                     Dim dest1 As String = "01" & tariffid & clGlobal.ST3(108).Replace("-", "") & PictureExtension
                                     ' An earlier resized copy is deleted before resizing. The new
                                     ' copy stays in the folder after upload.
-                                    If My.Computer.FileSystem.FileExists(originalpath & "\" & dest1) Then My.Computer.FileSystem.DeleteFile(originalpath & "\" & dest1)
+                                    If My.Computer.FileSystem.FileExists(IO.Path.Combine(originalpath, dest1)) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(originalpath, dest1))
                                     ' The full picture uses 600 as the first size argument and the
                                     ' thumbnail uses 90. Both pass 150 as the second.
-                                    If cm.ResizeImage(pic1, originalpath & "\" & dest1, 600, 150) Then
-                                        If web.uploadTariffPicture(originalpath & "\" & dest1) Then
+                                    If cm.ResizeImage(pic1, IO.Path.Combine(originalpath, dest1), 600, 150) Then
+                                        If web.uploadTariffPicture(IO.Path.Combine(originalpath, dest1)) Then
                                             ' The picture column is set only after a successful
                                             ' upload. Otherwise it stays as the REPLACE above left
                                             ' it, and that statement does not set it.
@@ -195,9 +195,9 @@ Partial Public Class frmInterface
                                     ' The thumbnail is attempted even when the full-size resize or
                                     ' upload failed.
                                     dest1 = "11" & tariffid & clGlobal.ST3(108).Replace("-", "") & PictureExtension
-                                    If My.Computer.FileSystem.FileExists(originalpath & "\" & dest1) Then My.Computer.FileSystem.DeleteFile(originalpath & "\" & dest1)
-                                    If cm.ResizeImage(pic1, originalpath & "\" & dest1, 90, 150) Then
-                                        If web.uploadTariffPicture(originalpath & "\" & dest1) Then
+                                    If My.Computer.FileSystem.FileExists(IO.Path.Combine(originalpath, dest1)) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(originalpath, dest1))
+                                    If cm.ResizeImage(pic1, IO.Path.Combine(originalpath, dest1), 90, 150) Then
+                                        If web.uploadTariffPicture(IO.Path.Combine(originalpath, dest1)) Then
                                             outputstring &= "update tbltariffname set fldpic1thumb = '" & dest1 & "' where fldclientid = " & WebClientID & " and fldtariffid = " & tariffid & ";"
                                             SetMessage(False, dest1 & " uploaded")
                                         Else
@@ -208,13 +208,13 @@ Partial Public Class frmInterface
                             End If
                             ' Same steps for the second picture, with prefixes 02 and 12.
                             If rs2b.Fields("fldpic2").Value <> "" Then
-                                Dim pic2 As String = originalpath & "\" & rs2b.Fields("fldpic2").Value
+                                Dim pic2 As String = IO.Path.Combine(originalpath, rs2b.Fields("fldpic2").Value)
                                 If My.Computer.FileSystem.FileExists(pic2) Then
                                     Dim PictureExtension As String = My.Computer.FileSystem.GetFileInfo(pic2).Extension.ToLower
                                     Dim dest2 As String = "02" & tariffid & clGlobal.ST3(108).Replace("-", "") & PictureExtension
-                                    If My.Computer.FileSystem.FileExists(originalpath & "\" & dest2) Then My.Computer.FileSystem.DeleteFile(originalpath & "\" & dest2)
-                                    If cm.ResizeImage(pic2, originalpath & "\" & dest2, 600, 150) Then
-                                        If web.uploadTariffPicture(originalpath & "\" & dest2) Then
+                                    If My.Computer.FileSystem.FileExists(IO.Path.Combine(originalpath, dest2)) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(originalpath, dest2))
+                                    If cm.ResizeImage(pic2, IO.Path.Combine(originalpath, dest2), 600, 150) Then
+                                        If web.uploadTariffPicture(IO.Path.Combine(originalpath, dest2)) Then
                                             outputstring &= "update tbltariffname set fldpic2 = '" & dest2 & "' where fldclientid = " & WebClientID & " and fldtariffid = " & tariffid & ";"
                                             SetMessage(False, dest2 & " uploaded")
                                         Else
@@ -222,9 +222,9 @@ Partial Public Class frmInterface
                                         End If
                                     End If
                                     dest2 = "12" & tariffid & clGlobal.ST3(108).Replace("-", "") & PictureExtension
-                                    If My.Computer.FileSystem.FileExists(originalpath & "\" & dest2) Then My.Computer.FileSystem.DeleteFile(originalpath & "\" & dest2)
-                                    If cm.ResizeImage(pic2, originalpath & "\" & dest2, 90, 150) Then
-                                        If web.uploadTariffPicture(originalpath & "\" & dest2) Then
+                                    If My.Computer.FileSystem.FileExists(IO.Path.Combine(originalpath, dest2)) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(originalpath, dest2))
+                                    If cm.ResizeImage(pic2, IO.Path.Combine(originalpath, dest2), 90, 150) Then
+                                        If web.uploadTariffPicture(IO.Path.Combine(originalpath, dest2)) Then
                                             outputstring &= "update tbltariffname set fldpic2thumb = '" & dest2 & "' where fldclientid = " & WebClientID & " and fldtariffid = " & tariffid & ";"
                                             SetMessage(False, dest2 & " uploaded")
                                         Else
@@ -235,13 +235,13 @@ Partial Public Class frmInterface
                             End If
                             ' Same steps for the third picture, with prefixes 03 and 13.
                             If rs2b.Fields("fldpic3").Value <> "" Then
-                                Dim pic3 As String = originalpath & "\" & rs2b.Fields("fldpic3").Value
+                                Dim pic3 As String = IO.Path.Combine(originalpath, rs2b.Fields("fldpic3").Value)
                                 If My.Computer.FileSystem.FileExists(pic3) Then
                                     Dim PictureExtension As String = My.Computer.FileSystem.GetFileInfo(pic3).Extension.ToLower
                                     Dim dest3 As String = "03" & tariffid & clGlobal.ST3(108).Replace("-", "") & PictureExtension
-                                    If My.Computer.FileSystem.FileExists(originalpath & "\" & dest3) Then My.Computer.FileSystem.DeleteFile(originalpath & "\" & dest3)
-                                    If cm.ResizeImage(pic3, originalpath & "\" & dest3, 600, 150) Then
-                                        If web.uploadTariffPicture(originalpath & "\" & dest3) Then
+                                    If My.Computer.FileSystem.FileExists(IO.Path.Combine(originalpath, dest3)) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(originalpath, dest3))
+                                    If cm.ResizeImage(pic3, IO.Path.Combine(originalpath, dest3), 600, 150) Then
+                                        If web.uploadTariffPicture(IO.Path.Combine(originalpath, dest3)) Then
                                             outputstring &= "update tbltariffname set fldpic3 = '" & dest3 & "' where fldclientid = " & WebClientID & " and fldtariffid = " & tariffid & ";"
                                             SetMessage(False, dest3 & " uploaded")
                                         Else
@@ -249,9 +249,9 @@ Partial Public Class frmInterface
                                         End If
                                     End If
                                     dest3 = "13" & tariffid & clGlobal.ST3(108).Replace("-", "") & PictureExtension
-                                    If My.Computer.FileSystem.FileExists(originalpath & "\" & dest3) Then My.Computer.FileSystem.DeleteFile(originalpath & "\" & dest3)
-                                    If cm.ResizeImage(pic3, originalpath & "\" & dest3, 90, 150) Then
-                                        If web.uploadTariffPicture(originalpath & "\" & dest3) Then
+                                    If My.Computer.FileSystem.FileExists(IO.Path.Combine(originalpath, dest3)) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(originalpath, dest3))
+                                    If cm.ResizeImage(pic3, IO.Path.Combine(originalpath, dest3), 90, 150) Then
+                                        If web.uploadTariffPicture(IO.Path.Combine(originalpath, dest3)) Then
                                             outputstring &= "update tbltariffname set fldpic3thumb = '" & dest3 & "' where fldclientid = " & WebClientID & " and fldtariffid = " & tariffid & ";"
                                             SetMessage(False, dest3 & " uploaded")
                                         Else

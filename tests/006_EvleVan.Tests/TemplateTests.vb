@@ -91,4 +91,18 @@ Public Class TemplateTests
         Assert.Contains("Camping " & tag, Enumerable.Range(1, f.vsHeader.Rows.Count - 1).Select(Function(r) CStr(f.vsHeader(r, 1))))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub TicketLogoIsKeptInTheTicketsFolder()
+        Dim bmp = IO.Path.Combine(Files, "EvleTestLogo.bmp")
+        Using b As New Drawing.Bitmap(40, 20)
+            b.SetPixel(3, 3, Drawing.Color.Red)
+            b.Save(bmp, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Dim f = Open(New frmTicket)
+        OpenFile(bmp)
+        Press(f.btLoadLogo)
+        f.Close()
+        Assert.Equal(IO.File.ReadAllBytes(bmp), IO.File.ReadAllBytes(IO.Path.Combine(GlobalDir, "tickets", "Logo.bmp")))
+    End Sub
 End Class
