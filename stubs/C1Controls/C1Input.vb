@@ -154,8 +154,10 @@ Namespace Global.C1.Win.C1Input
             Return True
         End Function
 
+        ''' <summary>A date takes its value when the typing is done (leaving the box, Validating): a
+        ''' half-typed year such as 20/12/202 is a date of its own.</summary>
         Protected Overrides Sub OnTextChanged(e As EventArgs)
-            If Not _showing AndAlso Focused Then ParseText()
+            If Not _showing AndAlso Focused AndAlso _dataType IsNot GetType(Date) Then ParseText()
             MyBase.OnTextChanged(e)
         End Sub
 
@@ -172,6 +174,7 @@ Namespace Global.C1.Win.C1Input
         End Sub
 
         Protected Overrides Sub OnLeave(e As EventArgs)
+            If Text <> FormatValue(_value, True) Then ParseText()
             MyBase.OnLeave(e)
             _showing = True
             Text = FormatValue(_value, False)

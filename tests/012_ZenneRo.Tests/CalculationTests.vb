@@ -77,6 +77,18 @@ Public Class CalculationTests
     End Sub
 
     <Fact>
+    Public Sub RecalculatingEverythingReplacesTheLines()
+        Using New Dialogs(Ans("frmCalcSelection", Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Alles opnieuw berekenen").PerformClick()))
+            f = NewCard(cust, 10, 13, "tarief", "A", "B")
+            ' Back to the card's first page, the calculation button again.
+            Ctl(Of C1.Win.C1Command.C1DockingTab)(f, "C1DockingTab1").TabPages(0).Show()
+            Ctl(Of Button)(f, "btCalculation").PerformClick()
+            Assert.Equal("150,00", Total(f))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EmptyCalculationIsNotInvoiced()
         Using New Dialogs()
             Item(Calc, "AlleLijnenVerwijderenToolStripMenuItem").PerformClick()

@@ -328,6 +328,24 @@ Public Class ReservationTests
     End Sub
 
     <Fact>
+    Public Sub TypedArrivalDateIsTakenWhenTheBoxIsLeft()
+        Using New Dialogs(Ans("frmCalcSelection", Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Alles opnieuw berekenen").PerformClick()))
+            Dim f = NewCard(cust, 10, 13, "tarief", "A", "B")
+            Dialogs.Seen.Clear()
+            ' Typed key by key, then Tab to the departure date.
+            f.dtFrom.Focus()
+            Dim typed = "11/06/2030"
+            For i = 1 To typed.Length : f.dtFrom.Text = typed.Substring(0, i) : Next
+            f.dtTill.Focus()
+            Assert.Equal(New Date(2030, 6, 11), CDate(f.dtFrom.Value))
+            Assert.Equal("2", Ctl(Of TextBox)(f, "txtnightsdbl").Text)
+            Assert.Equal("100,00", Total(f))
+            Assert.Equal(1, Dialogs.Seen.Count)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SaveRefusesAnObjectBookedMeanwhile()
         Dim a, b As ZenneRo.frmReservation
         Using New Dialogs()
