@@ -482,12 +482,27 @@ CREATE TABLE `tblinvoicepayment` (
   PRIMARY KEY (`fldid`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE `tblinvoicesettings` (
-  `fldid` INT NOT NULL AUTO_INCREMENT,
+  `fldid` INT NOT NULL DEFAULT 0,
   `fldvalue` TEXT NULL DEFAULT '',
   `fldtemplate` INT NOT NULL DEFAULT 0,
   `fldterminal` INT NOT NULL DEFAULT 0,
-  PRIMARY KEY (`fldid`)
+  PRIMARY KEY (`fldid`,`fldtemplate`,`fldterminal`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+-- Invoice layout 0 (ST2 164 and 186, invoice group 1), one row per InvoiceSettings index, as 006's
+-- frmInvoice saves a layout: sizes in twips, A4, one copy, the detail box with its six columns
+-- (the tax column hidden), Arial 10 black. The print and the layout screen read every index, so a
+-- new database needs them; the park places its fields and edits the layout in that screen.
+INSERT INTO tblinvoicesettings (fldid,fldtemplate,fldterminal,fldvalue) VALUES
+  (0,0,0,'Factuur'),(1,0,0,'11910'),(2,0,0,'16845'),(3,0,0,'0'),(4,0,0,'0'),(5,0,0,'1'),
+  (6,0,0,'Artikel'),(7,0,0,'Omschrijving'),(8,0,0,'Aantal'),(9,0,0,'Prijs'),(10,0,0,'Totaal'),(11,0,0,'BTW'),
+  (12,0,0,'1200'),(13,0,0,'4710'),(14,0,0,'1200'),(15,0,0,'1200'),(16,0,0,'1500'),(17,0,0,'900'),
+  (18,0,0,'600'),(19,0,0,'6000'),(20,0,0,'Arial'),(21,0,0,'10'),(22,0,0,'-16777216'),
+  (23,0,0,'False'),(24,0,0,'False'),(25,0,0,'False'),(26,0,0,'False'),
+  (69,0,0,'0'),(70,0,0,'0'),(71,0,0,'0'),(72,0,0,'10710'),(73,0,0,'7500'),(74,0,0,'0'),(75,0,0,'0'),
+  (76,0,0,'-1'),(77,0,0,'0'),(78,0,0,'0');
+-- The column headings' fonts, seven indexes a column from 27: name, size, colour, bold, italic,
+-- underline, strike-through.
+INSERT INTO tblinvoicesettings (fldid,fldtemplate,fldterminal,fldvalue) WITH RECURSIVE n(i) AS (SELECT 27 UNION ALL SELECT i+1 FROM n WHERE i<68) SELECT i,0,0,ELT((i-27)%7+1,'Arial','10','-16777216','False','False','False','False') FROM n;
 CREATE TABLE `tblkeys` (
   `fldid` INT NOT NULL AUTO_INCREMENT,
   `fldcustomerid` INT NOT NULL DEFAULT 0,

@@ -194,7 +194,9 @@ Partial Public Class frmInvoice
         lblitem.Tag = lID
         lblitem.TextAlign = ContentAlignment.MiddleCenter
         lblitem.BackColor = Color.White
-        lblitem.ForeColor = Color.FromArgb(lColor)
+        ' The callers' colour 0 is black: it is made opaque, as Color.FromArgb(0) is transparent and
+        ' the field would be saved and printed invisible.
+        lblitem.ForeColor = Color.FromArgb(255, Color.FromArgb(lColor))
 
         AddHandler lblitem.MouseDown, AddressOf item_MouseDown
         AddHandler lblitem.MouseMove, AddressOf item_MouseMove

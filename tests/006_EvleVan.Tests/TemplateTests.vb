@@ -51,6 +51,30 @@ Public Class TemplateTests
     End Sub
 
     <Fact>
+    Public Sub ShippedLayoutTakesAFieldAndPrints()
+        ' Layout 0, as a new database has it (no fields placed), prints the invoices of group 1.
+        Exec("delete from tblfields where fldtype = 0 and fldtemplate = 0")
+        Dim f = Open(New frmInvoice)
+        Check(f.clstInvoice, 51)
+        Press(f.mnbtSave)
+        f.Close()
+        Assert.Equal(Color.Black.ToArgb, CInt(Scalar("select fldfontcolor from tblfields where fldtype = 0 and fldtemplate = 0 and fldid = 51")))
+        Dim customer = Exec("insert into tblcustomerids (fldcustomerid,fldcountry) values (0,1)")
+        Exec("insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1,fldnation) values (" & customer & ",0,'EvleTest','Jan',1)")
+        Dim invoice = Exec("insert into tblinvoice (fldinvoiceid,fldcustomerid,fldgroupid,fldinvoiceyear,fldinvoicenumber,fldinvoicedate,fldpaydate,fldref1,fldref2,fldpayref) values (0," & customer & ",1,2030,4711,'2030-01-05','2030-01-20','','','')")
+        Exec("insert into tblinvoicedetail (fldinvoiceid,fldsequence,fldcomment,fldarticlenr,flddescription,fldnights,fldqty,fldprice,fldproductid,fldtva) values (" & invoice & ",1,0,'A1','Staanplaats',3,1,25,0,1)")
+        Dim cn = New clMySQL().open()
+        Dim pdf = New clPrintPreview().PrintTemplate(cn, TemplateType.Invoice, invoice, True, InvoiceDestination.mailinvoice)
+        cn.Close()
+        Dim txt = IO.Path.ChangeExtension(pdf, ".txt")
+        Process.Start("pdftotext", """" & pdf & """ """ & txt & """").WaitForExit()
+        Dim printed = IO.File.ReadAllText(txt)
+        Assert.Contains("2030/ 4711", printed)
+        Assert.Contains("Omschrijving", printed)
+        Assert.Contains("Staanplaats", printed)
+    End Sub
+
+    <Fact>
     Public Sub AddressLabelLayoutIsSaved()
         Dim f = Open(New frmLabels)
         f.nmCols.Value = 3
