@@ -15,10 +15,6 @@ INSERT IGNORE INTO tblpaymethods (fldpayid, fldmethod, fldsort) VALUES (1, 'Cont
 -- The default pay method (ST2 262, used for tickets made outside the till) points at it; a ticket on
 -- method 0 names no method and stopped the cash control (frmKasControl) with a DBNull.
 UPDATE tblsettings2 SET fldvalue = 1 WHERE fldid = 262 AND fldterminal = 0 AND fldvalue = 0;
--- Each invoice group prints with its own layout: tblinvoicesettings holds one row per setting
--- (fldid) per template and terminal, and fldid 0 is the template's name (006's frmInvoice inserts it
--- with fldid 0), so the key is the three together and fldid is not numbered by the server.
-ALTER TABLE tblinvoicesettings MODIFY fldid INT NOT NULL DEFAULT 0, DROP PRIMARY KEY, ADD PRIMARY KEY (fldid, fldtemplate, fldterminal);
 -- Mail import (frmImportMail.RunMail, 006 frmMailImportFields): fldsearchdata is the text searched for
 -- in a mail, e.g. 'Naam:'.
 ALTER TABLE tblmaildata MODIFY fldsearchdata VARCHAR(255) NULL DEFAULT '';
