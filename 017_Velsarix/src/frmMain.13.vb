@@ -294,11 +294,11 @@ Partial Public Class frmMain
                 Dim conn As Connection = mysql.open("", "", "", "", True)
                 conn.Execute("delete from tblconnections where flduserid = " & CurrentUser & " and fldpc = '" & Replace(My.Computer.Name, "'", "''") & "';")
                 mysql.Close(conn)
-                ' A normal logoff leaves the child form named frmWeather open. closeAll closes
-                ' every child form.
+                ' A normal logoff leaves the child forms named frmWeather and frmReminders (opened at
+                ' start) open. closeAll closes every child form.
                 If closeAll = False Then
                     For Each ChildForm As Form In Me.MdiChildren
-                        If ChildForm.Name <> "frmWeather" Then
+                        If ChildForm.Name <> "frmWeather" And ChildForm.Name <> "frmReminders" Then
                             ChildForm.Close()
                         End If
                     Next

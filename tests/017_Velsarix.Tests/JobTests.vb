@@ -160,4 +160,21 @@ Public Class JobTests
         Assert.Contains(ChrW(29) & "kE" & ChrW(barcode.Length) & barcode & ChrW(0), printed)
         Assert.Equal(4.5D, CDec(Scalar("select fldprice from tblticketdetail where fldproductid = " & product)))
     End Sub
+
+    ' With reminders on (ST1(7)), a start shows the due reminders, and the start's own log-off
+    ' state leaves them open.
+    <Fact>
+    Public Sub AStartShowsTheDueReminders()
+        Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (7,0,1),(191,0,0)",
+             "insert into tblschedule (fldstart,fldsubject,fldreminder,flddismiss) values (now() - interval 1 hour,'v17 herinnering',1,0)")
+        Try
+            Run(Main, "frmmain_Load", Main, EventArgs.Empty)
+            Dim f = Children().OfType(Of MelteVik.frmReminders).Single()
+            Dim grid As Object = M(f, "vs")
+            Assert.Equal("v17 herinnering", UI(Function() CStr(grid(1, "subject"))))
+        Finally
+            Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (7,0,0)", "delete from tblschedule where fldsubject = 'v17 herinnering'")
+            ST1(7) = False
+        End Try
+    End Sub
 End Class
