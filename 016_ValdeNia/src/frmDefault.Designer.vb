@@ -92,6 +92,8 @@ Partial Class frmDefault
         Me.txtLanguage.Name = "txtLanguage"
         Me.txtLanguage.ReadOnly = True
         Me.txtLanguage.Size = New System.Drawing.Size(132, 39)
+        ' Mono sizes a tool-strip text box after its text; the minimum keeps the width set here.
+        Me.txtLanguage.TextBox.MinimumSize = New System.Drawing.Size(132, 0)
         '
         'btSelectLanguage
         '
@@ -126,6 +128,7 @@ Partial Class frmDefault
         Me.txtCategorie.Name = "txtCategorie"
         Me.txtCategorie.ReadOnly = True
         Me.txtCategorie.Size = New System.Drawing.Size(132, 39)
+        Me.txtCategorie.TextBox.MinimumSize = New System.Drawing.Size(132, 0)
         '
         'btSelectCategorie
         '
@@ -152,6 +155,7 @@ Partial Class frmDefault
         '
         Me.txtSaveAs.Name = "txtSaveAs"
         Me.txtSaveAs.Size = New System.Drawing.Size(240, 39)
+        Me.txtSaveAs.TextBox.MinimumSize = New System.Drawing.Size(240, 0)
         '
         'ToolStripSeparator3
         '

@@ -106,7 +106,9 @@ Partial Public Class frmMain
                 mnuInsert_File.Visible = False
             End If
             Translate()
-            Dim cmda As String = Command()
+            ' The command line names a document only when the editor is the program started; inside
+            ' another program (017's server;db;uid;pwd) it is that program's own argument.
+            Dim cmda As String = IIf(Reflection.Assembly.GetEntryAssembly() Is GetType(frmMain).Assembly, Command(), "")
 
             Dim installedFontCollection As New System.Drawing.Text.InstalledFontCollection()
             ' Get the array of FontFamily objects.

@@ -149,6 +149,31 @@ Public Class EditorTests
         Assert.Contains("<<21>>, tot ziens", Blob("select fldletter from tbldefaultletters where fldletterid = ", id))
     End Sub
 
+    ' Inside a program started with its own argument (017's server;db;uid;pwd, the test host's
+    ' options here) the editor starts on a new document, not on a file named after it.
+    <Fact>
+    Public Sub SimpleEditorStartsOnANewDocumentWhateverTheProgramsArgument()
+        Assert.NotEqual("", Command())
+        Call New editor().simpleEditor()
+        Assert.Equal("document - [onbekend]", Editor.Text)
+    End Sub
+
+    ' "Bewaren als" of a template: the language, category and name boxes are wide enough for
+    ' their text under Mono, which sizes a tool-strip text box after its text.
+    <Fact>
+    Public Sub SaveAsBoxesShowTheirText()
+        Dim d As New frmDefault
+        d.Getdocuments(Db.open(), 255, DocumentAction.SaveAS)
+        d.Show()
+        d.txtSaveAs.Text = "Welkomstbrief " & tag
+        Application.DoEvents()
+        For Each box In {d.txtLanguage, d.txtCategorie, d.txtSaveAs}
+            Assert.NotEqual("", box.Text)
+            Assert.True(box.TextBox.Width >= TextRenderer.MeasureText(box.Text, box.Font).Width, box.Name & " is " & box.TextBox.Width & " wide")
+        Next
+        d.Close()
+    End Sub
+
     <Fact>
     Public Sub MergeEditorFillsTheCustomerAndReservation()
         Dim cust = NewCustomer("Merge"), res = NewReservation(cust)
