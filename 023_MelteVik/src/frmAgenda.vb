@@ -25,7 +25,7 @@ Public Class frmAgenda
             frm.PrepareNewItem(0, 0)
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim dbconn As Connection = mysql.open("", "", "", "", True)
-                LoadAll(dbconn)
+                LoadAll(dbconn, False)
                 mysql.Close(dbconn)
             End If
         Catch ex As Exception
@@ -242,7 +242,7 @@ Public Class frmAgenda
                 btReservation.Visible = False
                 cCustomerid = 0
                 cReservationid = 0
-                LoadAll(dbconn)
+                LoadAll(dbconn, False)
                 mysql.Close(dbconn)
             End If
         End If

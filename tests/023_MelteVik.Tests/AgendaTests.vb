@@ -103,6 +103,33 @@ Public Class AgendaTests
         a.MdiParent.Close()
     End Sub
 
+    ''' <summary>Nieuw, Bewaren, the agenda's 10 s sync while the dialog is open, then OK: the
+    ''' appointment is drawn once, and Verwijderen takes it off at once.</summary>
+    <Fact>
+    Public Sub SavedTwiceInTheDialogIsShownOnceAndDeletedAtOnce()
+        Db.Start()
+        Dim a = OpenAgenda()
+        Dim tag = NewTag()
+        Dim sync = Sub() a.GetType().GetMethod("tmrCalendar_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(a, {Nothing, EventArgs.Empty})
+        Ui.Answer(Sub(f)
+                      Ui.Ctl(Of TextBox)(f, "txtSubject").Text = tag
+                      Ui.Item(f, "btSave").PerformClick()
+                      sync()
+                      Threading.Thread.Sleep(1100)
+                      Fill(tag)(f)
+                  End Sub)
+        Ui.Item(a, "btNew").PerformClick()
+        Assert.Equal(1, Subjects(a, "common_schedule").Where(Function(s) s = tag).Count())
+        Dim schedule = Ui.Ctl(Of C1Schedule)(a, "common_schedule")
+        Dim app = schedule.DataStorage.AppointmentStorage.Appointments.First(Function(x) x.Subject = tag)
+        a.GetType().GetMethod("Common_Schedule_SelectedAppointmentsChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(a, {schedule, New SelectedAppointmentsChangedEventArgs(New List(Of C1.C1Schedule.Appointment) From {app})})
+        Threading.Thread.Sleep(1100)
+        Ui.Answer(Ui.Press("Yes"))
+        Ui.Item(a, "btDelete").PerformClick()
+        Assert.DoesNotContain(tag, Subjects(a, "common_schedule"))
+        a.MdiParent.Close()
+    End Sub
+
     <Fact>
     Public Sub AddsAnAppointmentForACustomerAndAReservation()
         Db.Start()
