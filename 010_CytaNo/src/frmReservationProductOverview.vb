@@ -72,7 +72,7 @@ Public Class frmReservationProductOverview
         " where fldproductid in (select fldproductid from tblreservationproducts where fldreservationid in " & _
         "(select fldreservationid from tblreservation where flddeleted = 0 and fldbegindate >= '" & cYear & "-01-01' and fldenddate <= '" & cYear & "-12-31')) " & _
         " or fldproductid in (select fldproductid from tblinvoicedetail where fldinvoiceid in (select fldinvoiceid from tblinvoice where fldreservationid in " & _
-        "(select fldreservationid from tblreservation where flddeleted = 0 and fldbegindate <= '" & cYear & "-01-01' and fldenddate <= '" & cYear & "-12-31'))) " & _
+        "(select fldreservationid from tblreservation where flddeleted = 0 and fldbegindate >= '" & cYear & "-01-01' and fldenddate <= '" & cYear & "-12-31'))) " & _
         " order by fldtva,flddescription;"
 
         Dim connection As ADODB.Connection = mysql.open("", "", "", "", True)

@@ -303,15 +303,15 @@ Public Class frmSCustomer
                             Dim lQry1 As String = ""
                             Select Case lStatistic
                                 Case Enums.TypeStatistic._NewCustomer
-                                    lQry1 = " SELECT Count(fldcustomerid) as qty from tblcustomerids where flddeleted = 0 and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate <= '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & IIf(lQryLanguage.Length = 0, "", " AND (" & lQryLanguage & ")") & ";"
+                                    lQry1 = " SELECT Count(fldcustomerid) as qty from tblcustomerids where flddeleted = 0 and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate < '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & IIf(lQryLanguage.Length = 0, "", " AND (" & lQryLanguage & ")") & ";"
                                 Case Enums.TypeStatistic._AverageAge
                                     ' Age in years is the number of days between birth and
                                     ' creation divided by 365; for example, 10950 days gives 30.0.
                                     ' Only the contact with fldindex 0 counts here, while
                                     ' _AverageAgeAll below joins every contact of the customer.
-                                    lQry1 = "select avg(datediff(tblcustomerids.fldcreatedate,tblcustomercontacts.fldbirthdate)/365)as qty from tblcustomerids LEFT JOIN tblcustomercontacts on tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = 0 WHERE tblcustomerids.flddeleted = 0 and tblcustomercontacts.fldbirthdate is not null and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate <= '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & IIf(lQryLanguage.Length = 0, "", " AND (" & lQryLanguage & ")") & ";"
+                                    lQry1 = "select avg(datediff(tblcustomerids.fldcreatedate,tblcustomercontacts.fldbirthdate)/365)as qty from tblcustomerids LEFT JOIN tblcustomercontacts on tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = 0 WHERE tblcustomerids.flddeleted = 0 and tblcustomercontacts.fldbirthdate is not null and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate < '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & IIf(lQryLanguage.Length = 0, "", " AND (" & lQryLanguage & ")") & ";"
                                 Case Enums.TypeStatistic._AverageAgeAll
-                                    lQry1 = "select avg(datediff(tblcustomerids.fldcreatedate,tblcustomercontacts.fldbirthdate)/365) as qty from tblcustomerids LEFT JOIN tblcustomercontacts on tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid  WHERE tblcustomerids.flddeleted = 0 and tblcustomercontacts.fldbirthdate is not null and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate <= '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & IIf(lQryLanguage.Length = 0, "", " AND (" & lQryLanguage & ")") & IIf(lQryAdvertising.Length = 0, "", " and (" & lQryAdvertising & ")") & ";"
+                                    lQry1 = "select avg(datediff(tblcustomerids.fldcreatedate,tblcustomercontacts.fldbirthdate)/365) as qty from tblcustomerids LEFT JOIN tblcustomercontacts on tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid  WHERE tblcustomerids.flddeleted = 0 and tblcustomercontacts.fldbirthdate is not null and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate < '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & IIf(lQryLanguage.Length = 0, "", " AND (" & lQryLanguage & ")") & IIf(lQryAdvertising.Length = 0, "", " and (" & lQryAdvertising & ")") & ";"
                             End Select
 
                             Dim lRs As New ADODB.Recordset
@@ -378,7 +378,7 @@ Public Class frmSCustomer
                                     ' Counts customers created in the period for this one source.
                                     ' The type filter applies here, but the language filter does
                                     ' not.
-                                    lQry1 = " SELECT Count(fldcustomerid) as qty from tblcustomerids where flddeleted = 0 and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate <= '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & " AND fldreclame = " & lItem.Tag & ";"
+                                    lQry1 = " SELECT Count(fldcustomerid) as qty from tblcustomerids where flddeleted = 0 and fldcreatedate >= '" & Format(lDateStart, "yyyy-MM-dd") & "' and fldcreatedate < '" & Format(lDateEND, "yyyy-MM-dd") & "'" & IIf(lQryCustomerTypes.Length = 0, "", " AND (" & lQryCustomerTypes & ")") & " AND fldreclame = " & lItem.Tag & ";"
 
                                     Dim lRs As New ADODB.Recordset
                                     lRs.Open(lQry1, lConn1, 0, 1)
