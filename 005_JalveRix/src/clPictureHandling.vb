@@ -133,6 +133,7 @@ Public Class clPictureHandling
     Sub SaveBitmapToCustomer(ByVal Customerid As Long, ByVal Photo As System.Drawing.Bitmap)
         ' The photo goes through a JPEG file so the ADODB stream can load it as bytes.
         Dim lfilepath As String = IO.Path.Combine(GlobalDir, "cpictures", "tmp.jpg")
+        If Not My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(GlobalDir, "cpictures")) Then My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(GlobalDir, "cpictures"))
         If My.Computer.FileSystem.FileExists(lfilepath) Then My.Computer.FileSystem.DeleteFile(lfilepath)
         Photo.Save(lfilepath, ImageFormat.Jpeg)
 

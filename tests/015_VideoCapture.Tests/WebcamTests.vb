@@ -56,6 +56,25 @@ Public Class WebcamTests
         conn.Close()
     End Sub
 
+    ''' <summary>On a fresh install (no cpictures folder yet) the photo is still saved.</summary>
+    <Fact>
+    Public Sub PhotoIsSavedOnAFreshInstall()
+        clGlobal.Server = "127.0.0.1" : clGlobal.Database = If(Environment.GetEnvironmentVariable("JR_DB"), "velsarix")
+        clGlobal.UID = "velsarix" : clGlobal.PWD = "velsarix"
+        clGlobal.GlobalDir = IO.Path.Combine(clGlobal.PRESYSFOLDER, "fresh" & Now.Ticks)
+        Dim sc As New clMySQL
+        Dim conn = sc.open()
+        conn.Execute("insert into tblcustomerids (fldcustomerid,fldcreatedate) values (0,curdate())")
+        Dim cust = sc.GetInsertID(conn)
+        Using photo As New Bitmap(32, 24)
+            Call New clPictureHandling().SaveBitmapToCustomer(cust, photo)
+        End Using
+        Dim rs As New ADODB.Recordset
+        rs.Open("select length(fldpicture) from tblcpicture where fldcustomerid = " & cust, conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
+        Assert.True(rs.Fields(0).Value > 0)
+        conn.Close()
+    End Sub
+
     <Fact>
     Public Sub NoPhotoWithoutTakingOneOrOnCancel()
         Camera(Color.Blue)
