@@ -1065,9 +1065,9 @@ CREATE TABLE `tbltariffnames` (
   `fldcriteria` INT NOT NULL DEFAULT 0,
   `fldcriteriafrom` VARCHAR(255) NULL DEFAULT '',
   `fldcriteriatill` VARCHAR(255) NULL DEFAULT '',
-  `fldpic1` INT NOT NULL DEFAULT 0,
-  `fldpic2` INT NOT NULL DEFAULT 0,
-  `fldpic3` INT NOT NULL DEFAULT 0,
+  `fldpic1` VARCHAR(255) NOT NULL DEFAULT '',
+  `fldpic2` VARCHAR(255) NOT NULL DEFAULT '',
+  `fldpic3` VARCHAR(255) NOT NULL DEFAULT '',
   `fldpic4` INT NOT NULL DEFAULT 0,
   PRIMARY KEY (`fldtariffid`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -168,13 +168,13 @@ Partial Public Class frmInvoice
     Private Sub LoadLogo()
         Dim intwidth As Integer
         Try
-            If My.Computer.FileSystem.FileExists(GlobalDir + "\customerlogo.bmp") Then
+            If My.Computer.FileSystem.FileExists(IO.Path.Combine(GlobalDir, "customerlogo.bmp")) Then
                 blnpictureloading = True
                 Me.piclogo.Location = New Drawing.Point(InvoiceTemplate(74) / 15, InvoiceTemplate(75) / 15)
                 ' AutoSize has to come before Load so that Width and Height read back the image's
                 ' own dimensions for the ratio.
                 Me.piclogo.SizeMode = PictureBoxSizeMode.AutoSize
-                Me.piclogo.Load(GlobalDir + "\customerlogo.bmp")
+                Me.piclogo.Load(IO.Path.Combine(GlobalDir, "customerlogo.bmp"))
                 intwidth = InvoiceTemplate(4) / 15
                 ' A stored width under 25 px falls back to 100 px.
                 If intwidth < 25 Then intwidth = 100

@@ -258,7 +258,7 @@ Partial Public Class frmTariff
                 ' name stored; in virtual mode it is uploaded and only kept in the database.
                 If VIRTUAL = False Then
                     If ST3(128).Length > 0 Then
-                        Dim sMap As String = ST3(128) & "\tariffpictures"
+                        Dim sMap As String = IO.Path.Combine(ST3(128), "tariffpictures")
                         If My.Computer.FileSystem.DirectoryExists(sMap) = False Then
                             ' A failure to create the folder is swallowed. The copy below is also
                             ' guarded, so the picture still reaches the database when the folder
@@ -279,7 +279,7 @@ Partial Public Class frmTariff
                             If My.Computer.FileSystem.FileExists(fName) = True Then
 
                                 Dim fPic As String = My.Computer.FileSystem.GetName(fName)
-                                Dim fHere As String = sMap & "\" & fPic
+                                Dim fHere As String = IO.Path.Combine(sMap, fPic)
                                 ' FileSystem.CopyFile without an overwrite flag throws when the
                                 ' target exists, so a same-named picture in the folder is deleted
                                 ' first and replaced.

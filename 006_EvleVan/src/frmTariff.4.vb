@@ -55,10 +55,10 @@ Partial Public Class frmTariff
                             End Select
                         Next
                     Else
-                        Dim mainpic As String = clGlobal.ST3(128) & "\tariffpictures"
+                        Dim mainpic As String = IO.Path.Combine(clGlobal.ST3(128), "tariffpictures")
                         Dim pathtofile As String
                         If rsd.Fields("fldpic1").Value <> "" Then
-                            pathtofile = mainpic & "\" & rsd.Fields("fldpic1").Value
+                            pathtofile = IO.Path.Combine(mainpic, rsd.Fields("fldpic1").Value)
                             Try
                                 PictureBox1.Load(pathtofile)
                                 ' A picture that loads from file is also stored scaled in the
@@ -71,7 +71,7 @@ Partial Public Class frmTariff
                             End Try
                         End If
                         If rsd.Fields("fldpic2").Value <> "" Then
-                            pathtofile = mainpic & "\" & rsd.Fields("fldpic2").Value
+                            pathtofile = IO.Path.Combine(mainpic, rsd.Fields("fldpic2").Value)
                             Try
                                 PictureBox2.Load(pathtofile)
                                 addpictodb(dbconn, pathtofile, CurrentTariff, 2)
@@ -81,7 +81,7 @@ Partial Public Class frmTariff
                             End Try
                         End If
                         If rsd.Fields("fldpic3").Value <> "" Then
-                            pathtofile = mainpic & "\" & rsd.Fields("fldpic3").Value
+                            pathtofile = IO.Path.Combine(mainpic, rsd.Fields("fldpic3").Value)
                             Try
                                 PictureBox3.Load(pathtofile)
                                 addpictodb(dbconn, pathtofile, CurrentTariff, 3)

@@ -72,4 +72,23 @@ Public Class TariffTests
         Assert.Equal(0, CInt(Scalar("select flddep from tbltariffarrdep where fldtariffid = " & other & " and flddate = '2023-07-02'")))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub PictureAddedToATariffIsCopiedToTheTariffPicturesFolder()
+        ST1(84) = True
+        ST3(128) = IO.Directory.CreateDirectory(IO.Path.Combine(Files, "documents")).FullName
+        Dim tag = "EvleTest" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim tariff = Exec("insert into tbltariffnames (fldtariffname,fldtarifftype) values ('" & tag & "',3)")
+        Dim jpg = IO.Path.Combine(Files, tag & ".jpg")
+        Using b As New Drawing.Bitmap(120, 60)
+            b.Save(jpg, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim f = Open(New frmTariff)
+        SelectNode(f, CStr(tariff))
+        OpenFile(jpg)
+        Boxes(Sub() Press(f.btOpenPic))
+        f.Close()
+        Assert.Equal(tag & ".jpg", CStr(Scalar("select fldpic1 from tbltariffnames where fldtariffid = " & tariff)))
+        Assert.Equal(IO.File.ReadAllBytes(jpg), IO.File.ReadAllBytes(IO.Path.Combine(ST3(128), "tariffpictures", tag & ".jpg")))
+    End Sub
 End Class

@@ -139,6 +139,28 @@ Public Class WebInterfaceTests
     End Sub
 
     <Fact>
+    Public Sub TariffPictureIsResizedForTheSite()
+        Dim folder = Directory.CreateDirectory(Path.Combine(JalveRix.clGlobal.GlobalDir, "docs" & W.Tag, "tariffpictures")).FullName
+        Using b As New Drawing.Bitmap(1200, 600)
+            b.Save(Path.Combine(folder, "chalet.jpg"), Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim tariff = CLng(Sql("insert into tbltariffnames (fldtariffname,fldtarifftype,fldinternet,fldpic1) values (@p0,3,1,'chalet.jpg'); select last_insert_id()", "Foto " & W.Tag))
+        Sql("update tblsettings3 set fldvalue = @p0 where fldterminal = 0 and fldid = 128", Path.GetDirectoryName(folder)) ' the documents folder
+        Dim con = New JalveRix.clMySQL().open()
+        Try
+            W.Run("ResetTariff", con)
+        Finally
+            con.Close()
+            Sql("update tblsettings3 set fldvalue = '' where fldterminal = 0 and fldid = 128")
+        End Try
+        Dim name = tariff & JalveRix.clGlobal.ST3(108).Replace("-", "") & ".jpg"
+        Using full = Drawing.Image.FromFile(Path.Combine(folder, "01" & name)), thumb = Drawing.Image.FromFile(Path.Combine(folder, "11" & name))
+            Assert.Equal(New Drawing.Size(600, 300), full.Size)
+            Assert.Equal(New Drawing.Size(90, 45), thumb.Size)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TariffResetStopsAtTheLockedUpload()
         Dim since = Now.AddSeconds(-1)
         Sql("update tblsettings1 set fldvalue = 1 where fldterminal = 0 and fldid = 217")
