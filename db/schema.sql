@@ -1085,10 +1085,10 @@ CREATE TABLE `tbltariffperiod` (
   PRIMARY KEY (`fldperiodid`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE `tbltariffpictures` (
-  `fldid` INT NOT NULL AUTO_INCREMENT,
+  `fldid` INT NOT NULL DEFAULT 0,
   `fldtariffid` INT NOT NULL DEFAULT 0,
   `fldpicture` LONGBLOB NULL,
-  PRIMARY KEY (`fldid`)
+  PRIMARY KEY (`fldtariffid`,`fldid`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE `tbltariffprices` (
   `fldproductid` INT NOT NULL DEFAULT 0,

@@ -83,12 +83,14 @@ Public Class TariffTests
         Using b As New Drawing.Bitmap(120, 60)
             b.Save(jpg, Drawing.Imaging.ImageFormat.Jpeg)
         End Using
+        Exec("insert into tbltariffpictures (fldtariffid,fldid) values (" & -tariff & ",1)") ' another tariff's picture in slot 1
         Dim f = Open(New frmTariff)
         SelectNode(f, CStr(tariff))
         OpenFile(jpg)
-        Boxes(Sub() Press(f.btOpenPic))
+        Assert.Empty(Boxes(Sub() Press(f.btOpenPic)))
         f.Close()
         Assert.Equal(tag & ".jpg", CStr(Scalar("select fldpic1 from tbltariffnames where fldtariffid = " & tariff)))
         Assert.Equal(IO.File.ReadAllBytes(jpg), IO.File.ReadAllBytes(IO.Path.Combine(ST3(128), "tariffpictures", tag & ".jpg")))
+        Assert.Equal(1, CInt(Scalar("select count(*) from tbltariffpictures where fldid = 1 and fldtariffid = " & tariff)))
     End Sub
 End Class
