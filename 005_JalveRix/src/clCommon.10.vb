@@ -437,9 +437,8 @@ Partial Public Class clCommon
         ' Extensions are tried in the order of extentions, and the first existing file wins. The
         ' result is an empty string when no file exists.
         For Each extention As String In extentions
-            ' Example: product 42 with ".jpg" gives the ST3(128) prefix followed by
-            ' \product42.jpg.
-            Dim picture As String = ST3(128) & "\product" & lproduct & extention
+            ' Example: product 42 with ".jpg" gives product42.jpg in the ST3(128) folder.
+            Dim picture As String = IO.Path.Combine(ST3(128), "product" & lproduct & extention)
             If My.Computer.FileSystem.FileExists(picture) Then
                 Return picture
             End If

@@ -852,7 +852,7 @@ Public Class frmProducts
                         Dim sitem As String = f.FileName
                         If My.Computer.FileSystem.DirectoryExists(ST3(128)) Then
                             Dim sextension As String = My.Computer.FileSystem.GetFileInfo(sitem).Extension
-                            Dim stargetfile As String = ST3(128) & "\product" & currentproduct & sextension
+                            Dim stargetfile As String = IO.Path.Combine(ST3(128), "product" & currentproduct & sextension)
                             ' An earlier picture is removed first. CopyFile without the overwrite
                             ' flag throws if the target exists.
                             deleteProductPicture()
@@ -878,7 +878,7 @@ Public Class frmProducts
     Private Sub Loadpicture(ByVal lProductid As Long)
         PictureBox1.Image = Nothing
         For Each ext In extentions
-            Dim PictureFile As String = ST3(128) & "\" & "product" & currentproduct & ext
+            Dim PictureFile As String = IO.Path.Combine(ST3(128), "product" & currentproduct & ext)
             If My.Computer.FileSystem.FileExists(PictureFile) Then
                 PictureBox1.Load(PictureFile)
                 Exit Sub
