@@ -133,8 +133,11 @@ Public Module Db
         tm.Start()
     End Sub
 
-    ''' <summary>Answers the next file dialog with path, as a user picking that file.</summary>
+    ''' <summary>Answers the next file dialog with path, as a user picking that file. Where the program's
+    ''' folder is gone, Mono's dialog opens in the one it used last: its pictures get thumbnails on a
+    ''' thread, and closing the dialog while that runs hangs. It starts in the file's own folder here.</summary>
     Public Sub PickFile(path As String)
+        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", IO.Path.GetDirectoryName(path)})
         OnShown(Function(f) f.GetType().Name = "DialogForm",
                 Sub(f)
                     ' Mono's dialog: type the name into its file name box and press its open button.

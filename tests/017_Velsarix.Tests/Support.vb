@@ -8,7 +8,7 @@ Imports JalveRix.clGlobal
 ' The program as its start runs it: frmMain with the connection argument, on a UI thread of its
 ' own with a message loop; tests act on it through UI(...). Modal dialogs are answered by Answers.
 Public Module Env
-    Public Main As Velsarix.frmMain
+    Public Main As Velsarix.frmMain, Window As Thread
     Public Answers As Dialogs
     Public Const User As String = "v17test", Password As String = "v17pw"
     Public ReadOnly Db As String = If(Environment.GetEnvironmentVariable("VELSARIX_DB"), "velsarix")
@@ -30,13 +30,13 @@ Public Module Env
         IO.Directory.CreateDirectory(Outbox)
         IO.File.WriteAllText(IO.Path.Combine(Outbox, "v17test.eml"), "From: park@example.org" & vbCrLf & "To: guest@example.org" & vbCrLf & "Subject: v17 outbox test" & vbCrLf & vbCrLf & "Hallo" & vbCrLf)
         Dim ready As New ManualResetEventSlim
-        Dim t As New Thread(Sub()
+        Window = New Thread(Sub()
                                 Answers = New Dialogs
                                 Main = NewMain()
                                 ready.Set()
                                 Application.Run()
                             End Sub)
-        t.SetApartmentState(ApartmentState.STA) : t.IsBackground = True : t.Start()
+        Window.SetApartmentState(ApartmentState.STA) : Window.IsBackground = True : Window.Start()
         ready.Wait()
         WaitFor(Function() Not IO.File.Exists(IO.Path.Combine(Outbox, "v17test.eml")))  ' the mail thread's first send
     End Sub
@@ -169,7 +169,8 @@ Public Module Env
 End Module
 
 ' All test classes share the one running program. Before it starts the settings rows are kept;
-' at the end the window closes (writing the log-off) and every settings row is put back as it was.
+' at the end the window closes (writing the log-off), its thread's message loop ends and every
+' settings row is put back as it was.
 <Xunit.CollectionDefinition("017")>
 Public Class Session
     Implements Xunit.ICollectionFixture(Of Restore)
@@ -187,7 +188,13 @@ Public Class Restore
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then UI(Sub() Main.Close())
+        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then
+            UI(Sub()
+                   Main.Close()
+                   Application.ExitThread()
+               End Sub)
+            Window.Join(10000)
+        End If
         For Each t In Tables
             Keep.Execute("delete s from " & t & " s left join v17_" & t & " b using (fldid,fldterminal) where b.fldid is null")
             Keep.Execute("replace into " & t & " select b.* from v17_" & t & " b left join " & t & " s using (fldid,fldterminal) where not (s.fldvalue <=> b.fldvalue)")
