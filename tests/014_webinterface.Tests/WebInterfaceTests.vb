@@ -145,13 +145,13 @@ Public Class WebInterfaceTests
             b.Save(Path.Combine(folder, "chalet.jpg"), Drawing.Imaging.ImageFormat.Jpeg)
         End Using
         Dim tariff = CLng(Sql("insert into tbltariffnames (fldtariffname,fldtarifftype,fldinternet,fldpic1) values (@p0,3,1,'chalet.jpg'); select last_insert_id()", "Foto " & W.Tag))
-        Sql("update tblsettings3 set fldvalue = @p0 where fldterminal = 0 and fldid = 128", Path.GetDirectoryName(folder)) ' the documents folder
+        Sql("update tblsettings3 set fldvalue = @p0 where fldid = 128", Path.GetDirectoryName(folder)) ' the documents folder, also where a terminal has its own
         Dim con = New JalveRix.clMySQL().open()
         Try
             W.Run("ResetTariff", con)
         Finally
             con.Close()
-            Sql("update tblsettings3 set fldvalue = '' where fldterminal = 0 and fldid = 128")
+            Sql("update tblsettings3 set fldvalue = '' where fldid = 128")
         End Try
         Dim name = tariff & JalveRix.clGlobal.ST3(108).Replace("-", "") & ".jpg"
         Using full = Drawing.Image.FromFile(Path.Combine(folder, "01" & name)), thumb = Drawing.Image.FromFile(Path.Combine(folder, "11" & name))
