@@ -33,7 +33,7 @@ Public Class EmployeesTests
         Dim g = NewGuest(#2031-06-01#, #2031-06-10#)
         Dim card = CStr(9000000 + g.Cid)
         Using f = OpenEmployees(g.Rid, #2031-06-01#, #2031-06-10#)
-            Scan(Ctl(Of TextBox)(f, "txtAdd"), "00" & card)
+            TypeLine(Ctl(Of TextBox)(f, "txtAdd"), "00" & card) ' as a reader types it, ending with Enter
             Assert.Equal(card, Ctl(Of C1FlexGrid)(f, "vsCards")(1, "number"))
             ClickTool(f, "btExit")
         End Using
@@ -88,17 +88,5 @@ Public Class EmployeesTests
         Assert.Equal(CLng(b.Cid), CLng(Scalar("select fldcustomerid from tblkeys where fldkey = '" & card & "'")))
         Assert.Null(Guest(Code(a.Cid, 0)).badgeItemInfos)
         Assert.Equal(CLng(card), Guest(Code(b.Cid, 0)).badgeItemInfos.Single().badgeNumber)
-    End Sub
-
-    <Fact>
-    Public Sub ACardReadEndingWithEnterIsTaken()
-        Dim g = NewGuest(#2031-08-01#, #2031-08-10#)
-        Dim card = CStr(9400000 + g.Cid)
-        Using f = OpenEmployees(g.Rid, #2031-08-01#, #2031-08-10#)
-            TypeLine(Ctl(Of TextBox)(f, "txtAdd"), "0" & card)
-            Assert.Equal(card, Ctl(Of C1FlexGrid)(f, "vsCards")(1, "number"))
-            ClickTool(f, "btExit")
-        End Using
-        Assert.Equal(card, Scalar("select fldkey from tblkeys where fldcustomerid = " & g.Cid))
     End Sub
 End Class

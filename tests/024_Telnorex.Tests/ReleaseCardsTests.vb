@@ -17,23 +17,11 @@ Public Class ReleaseCardsTests
         Assert.True(Guest(lcode).active)
         Using f As New Global.Telnorex.frmReleaseCards
             f.Show()
-            Ctl(Of TextBox)(f, "txtCard").Text = "0" & card & vbCrLf
+            TypeLine(Ctl(Of TextBox)(f, "txtCard"), "0" & card) ' as a reader types it, ending with Enter
         End Using
         Assert.Null(Scalar("select fldkey from tblkeys where fldkey = '" & card & "'"))
         Assert.False(Guest(lcode).active)
         Assert.Null(Guest(lcode).badgeItemInfos)
         Assert.Equal("2,6", Scalar("select concat(fldinout,',',fldstatus) from tblreservation where fldreservationid = " & g.Rid))
-    End Sub
-
-    <Fact>
-    Public Sub ACardReadEndingWithEnterIsReleased()
-        Dim g = NewGuest(Today.AddDays(-7), Today.AddDays(-1))
-        Dim card = CStr(9500000 + g.Cid)
-        Exec("insert into tblkeys (fldkey,fldcustomerid,fldcustomerindex,fldindex) values ('" & card & "'," & g.Cid & ",0,1)")
-        Using f As New Global.Telnorex.frmReleaseCards
-            f.Show()
-            TypeLine(Ctl(Of TextBox)(f, "txtCard"), card)
-        End Using
-        Assert.Null(Scalar("select fldkey from tblkeys where fldkey = '" & card & "'"))
     End Sub
 End Class
