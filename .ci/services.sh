@@ -5,8 +5,9 @@ set -e
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 [ -n "$KEEP_DB" ] || bash "$ROOT/.ci/mariadb.sh"   # KEEP_DB=1: start the stand-ins only
 # A new database starts the door system afresh too: its service and the local card files that
-# 024 keeps per guest code (the codes repeat with the customer ids).
-[ -n "$KEEP_DB" ] || { pkill -f EmployeeService.dll && sleep 1; rm -rf /tmp/telnorex; }
+# 024 keeps per guest code (the codes repeat with the customer ids), and the program folder's
+# caches, such as the letters cached by id (the ids repeat too).
+[ -n "$KEEP_DB" ] || { pkill -f EmployeeService.dll && sleep 1; rm -rf /tmp/telnorex /var/lib/presysfolder; }
 mkdir -p /var/lib/presysfolder/log /var/lib/presysfolder/zenvanex/bookdirect.example/zenvanex/defaultdocuments /var/lib/smtpsink
 # A printer queue: Mono prints and previews only when one is installed. cups-pdf writes the
 # pages as PDF files (~/PDF), the plainest printer this machine has.

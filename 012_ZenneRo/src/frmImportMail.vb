@@ -173,7 +173,9 @@ Public Class frmImportMail
             lblQTY.Text = 0
             txtMessageID.Text = ""
             body.Visible = False
-            Me.Close()
+            ' Closed once the current event is done: an MDI child closed inside its Load fails
+            ' under Mono on its way to the screen.
+            BeginInvoke(New MethodInvoker(AddressOf Close))
         End If
     End Sub
     Private Sub mnbtPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbtPrevious.Click

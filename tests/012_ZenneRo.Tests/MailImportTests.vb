@@ -89,7 +89,8 @@ Namespace Lists
             ' A subject "cus<id>;..." names the customer the mail belongs to.
             Dim id = Exec("insert into tblmails (fldmail,flddatetime,fldremark) values ('From: a@b.example" & vbCrLf & "Subject: cus" & Cust & ";vraag" & vbCrLf & vbCrLf & "Tot dan',now(),'')")
             Dim f = Open(New ZenneRo.frmImportMail)
-            Press(f, "mnbtLast")
+            ' The mail is the last one; alone, it is linked at once and the screen closes.
+            If Not f.IsDisposed Then Press(f, "mnbtLast")
             Assert.Equal("1 " & Cust, CStr(Scalar("select concat_ws(' ',fldhandled,fldcustomerid) from tblmails where fldmailid = " & id)))
             If Not f.IsDisposed Then f.Close()
         End Sub
