@@ -31,7 +31,7 @@ Public Class CommandTests
     Public Sub FortisCsvPaysTheInvoiceOfItsCommunication()
         Dim number As Integer, id = Invoice(number)
         Dim paper = "2049-" & number, c = "2049" & number.ToString("000000") & "97"
-        Import("FortisToolStripMenuItem", IO.Path.Combine(IO.Path.GetTempPath(), "v17fortis.csv"),
+        Import("FortisToolStripMenuItem", IO.Path.Combine(Files, "v17fortis.csv"),
                "Volgnummer;Uitvoeringsdatum;Valutadatum;Bedrag;Valuta;Tegenpartij;Details;Rekening" & vbCrLf &
                paper & ";14/12/2049;14/12/2049;100,00;EUR;BE68539007547034;MEDEDELING : +++" & c.Substring(0, 3) & "/" & c.Substring(3, 4) & "/" & c.Substring(7) & "+++ BANKREFERENTIE 1;BE71096123456769" & vbCrLf)
         Assert.Equal(100D, CDec(Scalar("select sum(fldsum) from tblinvoicepayment where fldinvoiceid = " & id)))
@@ -45,7 +45,7 @@ Public Class CommandTests
         Dim reference = ("V17" & number).PadRight(21)
         Dim line = Function(s As String) s.PadRight(128).Substring(0, 128)
         Dim communication = "101" & ("2049" & number.ToString("000000") & "97").PadRight(50)
-        Import("INGcodasToolStripMenuItem", IO.Path.Combine(IO.Path.GetTempPath(), "v17.bc2"), String.Join(vbCrLf,
+        Import("INGcodasToolStripMenuItem", IO.Path.Combine(Files, "v17.bc2"), String.Join(vbCrLf,
             line("0000014124930005        "),
             line("12001BE71096123456769           EUR"),
             line("2100010000" & reference & "0" & "000000000100000" & "141249" & "00000000" & "0" & communication & "141249" & "001" & "0" & "1" & "00"),

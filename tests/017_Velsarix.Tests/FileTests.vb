@@ -11,7 +11,7 @@ Public Class FileTests
     <Fact>
     Public Sub FileOpenTakesTheConnectionOfAPdnFile()
         Logon()
-        Dim pdn = IO.Path.Combine(IO.Path.GetTempPath(), "v17park.pdn")
+        Dim pdn = IO.Path.Combine(Files, "v17park.pdn")
         IO.File.WriteAllText(pdn, "server:127.0.0.1" & vbCrLf & "database:" & Db & vbCrLf & "pwd:velsarix" & vbCrLf & "uid:velsarix" & vbCrLf & "port:3306")
         Dim last = IO.Path.Combine(PRESYSFOLDER, "last_presys_connection.pdn")
         If IO.File.Exists(last) Then IO.File.Delete(last)

@@ -36,7 +36,7 @@ Public Class JobTests
     <Fact>
     Public Sub AConvertedEmptyDatabaseOpensAndTakesTheLogOn()
         Dim settings = Global.Velsarix.My.MySettings.Default, preload = PreLoadConnection, named = {settings.server, settings.database}
-        Dim last = IO.Path.Combine(PRESYSFOLDER, "last_presys_connection.pdn"), pdn = IO.Path.Combine(IO.Path.GetTempPath(), "v17leeg.pdn")
+        Dim last = IO.Path.Combine(PRESYSFOLDER, "last_presys_connection.pdn"), pdn = IO.Path.Combine(Files, "v17leeg.pdn")
         Exec("drop database if exists v17leeg", "create database v17leeg")
         If IO.File.Exists(last) Then IO.File.Delete(last)
         Try

@@ -15,6 +15,7 @@ Public Module Env
     Public Layout, Section As Long, Objs(2) As Long
     Public ReadOnly Ours As New List(Of Long) ' the reservations the tests made
     Public ReadOnly Outbox As String = IO.Path.Combine(PRESYSFOLDER, Db, "127.0.0.1", Db, "mail", "output")
+    Public ReadOnly Files As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "v17files")).FullName ' the files the file dialogs open
 
     ' Licence rows the shipped schema keeps at 0 (connections, version licence), the features the
     ' menus need, the planning period, a test user and an outgoing mail; then the start.
@@ -212,8 +213,11 @@ Public Class Dialogs
     Private WithEvents timer As New System.Windows.Forms.Timer With {.Interval = 150, .Enabled = True}
     Private ReadOnly tries As New Dictionary(Of Form, Integer)
 
+    ''' <summary>A path's folder is where Mono's file dialog opens next (its last folder otherwise, such as a
+    ''' crowded /tmp, which it lists on a thread that can take the program down when the dialog closes).</summary>
     Public Sub Reply(ParamArray answers As String())
         For Each a In answers
+            If a.StartsWith("/") Then GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", IO.Path.GetDirectoryName(a)})
             replies.Enqueue(a)
         Next
     End Sub
