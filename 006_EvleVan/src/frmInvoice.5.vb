@@ -188,6 +188,9 @@ Partial Public Class frmInvoice
         ' This name is how clstSociety_ItemCheck finds the label again to remove it.
         lblitem.Name = "item" & lID
         lblitem.AutoSize = True
+        ' Drawn as the print draws it (GDI+). Under Mono the other text rendering sizes an AutoSize
+        ' label for its text alone, the border takes two pixels of that and the line is not drawn.
+        lblitem.UseCompatibleTextRendering = True
         lblitem.Location = New Point(lLeft / 15, lTop / 15)
         lblitem.BorderStyle = BorderStyle.FixedSingle
         lblitem.Text = lText

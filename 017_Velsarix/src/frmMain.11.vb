@@ -37,6 +37,7 @@ Partial Public Class frmMain
         '----------------
 
         Try
+            If DBLOADED And Not blnDBOK Then Exit Try ' the database work waits until Initdatabase opened one
             If Not DBLOADED Then
                 ' doOnce is never reset. The program shuts down on the 120th tick in which
                 ' DBLOADED is still False. The log line is written only when VIRTUAL, but the

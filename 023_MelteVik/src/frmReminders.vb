@@ -28,7 +28,7 @@ Public Class frmReminders
                        "from tblcustomercontacts" & _
                        " WHERE tblschedule.fldlinkedcustomer = tblcustomercontacts.fldcustomerid and tblcustomercontacts.fldindex = 0)" & _
                     "as customer" & _
-                    " FROM tblschedule WHERE flddismiss = 0 and fldstart < now() AND fldreminder = 1" & _
+                    " FROM tblschedule WHERE flddismiss = 0 and flddeleted = 0 and fldstart < now() AND fldreminder = 1" & _
                     " ORDER BY fldstart,fldsubject;", db)
 
             ' Row 0 is the header, so the grid needs one row more than there are records. For

@@ -82,7 +82,7 @@ Public Class CommandTests
         Assert.Contains(Children(), Function(c) TypeOf c Is ZenneRo.frmCustomer)
     End Sub
 
-    ' What closing the window runs (the window itself stays for the other tests).
+    ' What closing the window runs (the window itself stays for the other tests, started anew).
     <Fact>
     Public Sub ClosingTheWindowWritesTheLogOff()
         Dim rows = Function() CLng(Scalar("select count(*) from tblconnections where fldpc = '" & Environment.MachineName & "' and flduserid = " & CurrentUser))
@@ -90,5 +90,7 @@ Public Class CommandTests
         Run(Main, "frmmain_FormClosing", Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
         Assert.Equal(0L, rows())
         Assert.Equal("*****", UI(Function() Main.lblCurrentuser.Text))
+        Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (191,0,0)")
+        Run(Main, "frmmain_Load", Main, EventArgs.Empty)
     End Sub
 End Class

@@ -31,8 +31,8 @@ Public Class JobTests
         End Try
     End Sub
 
-    ' A start with no database: File -> Converteren database makes an empty database, File -> Open of
-    ' it loads its settings (no error) and the user logs on.
+    ' A start with no database: its timer does no database work (no error box), File -> Converteren
+    ' database makes an empty database, File -> Open of it loads its settings and the user logs on.
     <Fact>
     Public Sub AConvertedEmptyDatabaseOpensAndTakesTheLogOn()
         Dim settings = Global.Velsarix.My.MySettings.Default, preload = PreLoadConnection, named = {settings.server, settings.database}
@@ -43,7 +43,11 @@ Public Class JobTests
             PreLoadConnection = "" : settings("server") = "" : settings("database") = ""
             Run(Main, "frmmain_Load", Main, EventArgs.Empty)
             Array.Clear(ST1, 0, ST1.Length) : Array.Clear(ST2, 0, ST2.Length) : Array.Clear(ST3, 0, ST3.Length) ' no settings loaded, as in a process of its own
+            Main.GetType().GetField("blnDBOK", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Main, False) ' no database opened yet
             Answers.Clear()
+            For i = 1 To 21 ' the warning count is read every 20th tick
+                Run(Main, "tmrConnection_Tick", Main, EventArgs.Empty)
+            Next
             Click("ConverterenDatabaseToolStripMenuItem")
             Dim f = Children().OfType(Of EvleVan.frmConvert).Single()
             UI(Sub()

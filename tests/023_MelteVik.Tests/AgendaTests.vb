@@ -168,4 +168,26 @@ Public Class AgendaTests
         Assert.DoesNotContain(tag, Enumerable.Range(1, vs.Rows.Count - 1).Select(Function(i) CStr(vs(i, "subject"))))
         r.MdiParent.Close()
     End Sub
+
+    ''' <summary>Of two due reminders, the one deleted in its appointment dialog is no longer reminded.</summary>
+    <Fact>
+    Public Sub ADeletedAppointmentIsNoLongerReminded()
+        Db.Start()
+        Dim kept = NewTag(), gone = NewTag()
+        Db.Exec("insert into tblschedule (fldstart,fldduration,fldsubject,fldreminder,flddismiss,fldupdate) values (now() - interval 1 hour,15,'" & kept & "',1,0,now())")
+        Dim id = Db.Exec("insert into tblschedule (fldstart,fldduration,fldsubject,fldreminder,flddismiss,fldupdate) values (now() - interval 1 hour,15,'" & gone & "',1,0,now())")
+        Dim g As New frmAppointement
+        g.LoadItem(id)
+        g.Show()
+        Ui.Answer(Ui.Press("Yes"))
+        Ui.Item(g, "btDelete").PerformClick()
+        Dim r As New frmReminders With {.MdiParent = NewMain()}
+        r.Show()
+        Dim vs = Ui.Ctl(Of C1FlexGrid)(r, "vs")
+        Dim listed = Enumerable.Range(1, vs.Rows.Count - 1).Select(Function(i) CStr(vs(i, "subject"))).ToList()
+        Assert.Contains(kept, listed)
+        Assert.DoesNotContain(gone, listed)
+        Db.Exec("update tblschedule set flddismiss = 1 where fldsubject = '" & kept & "'")
+        r.MdiParent.Close()
+    End Sub
 End Class
