@@ -48,8 +48,8 @@ Partial Public Class frmMain
                 End If
             End If
         End If
-        ' Static keeps the count across ticks. The update runs on the 301st tick with a database open. At the 60000 ms
-        ' interval that is about every 5 hours.
+        ' Static keeps the count across ticks. The update runs on the 301st tick with a database
+        ' open. At the 60000 ms interval that is about every 5 hours.
         Static statustimer As Integer
         statustimer = statustimer + 1
         If statustimer > 300 And blnDBOK Then
