@@ -107,9 +107,13 @@ Public Class frmserver
 
             ' Each .eml in the outbox has a .txt with the same base name, written by
             ' checkbookdirectdb as "host;database;user;password". If that .txt is missing,
-            ' ReadAllText throws, the outer Catch ends this pass and the .eml stays for the next
-            ' pass.
+            ' ReadAllText throws, the error is logged, the .eml stays for the next pass and the
+            ' other mails are still handled.
             For Each strmailfile As String In My.Computer.FileSystem.GetFiles(mailbox, FileIO.SearchOption.SearchTopLevelOnly, "*.eml")
+                Dim message As Chilkat.Email = Nothing
+                Dim dbconn As ADODB.Connection = Nothing
+                Dim mailman As Chilkat.MailMan = Nothing
+                Try
 
                 intPosition = 100
                 WriteLog("mail gevonden :" & strmailfile)
@@ -119,7 +123,7 @@ Public Class frmserver
 
                 intPosition = 102
 
-                Dim message As Chilkat.Email = New Chilkat.Email()
+                message = New Chilkat.Email()
 
                 intPosition = 103
 
@@ -157,7 +161,7 @@ Public Class frmserver
                 Dim pwd As String = arrData(3)
 
                 intPosition = 115
-                Dim dbconn As New ADODB.Connection
+                dbconn = New ADODB.Connection
                 intPosition = 116
                 dbconn.ConnectionString = "DRIVER={MySQL ODBC 5.1 Driver};SERVER=" & server & ";DATABASE=" & database & ";UID=" & uid & ";PWD=" & pwd & ";OPTION=1 + 2 + 8 + 32 + 2048 + 16384"
                 intPosition = 117
@@ -240,7 +244,7 @@ Public Class frmserver
 
                 intPosition = 136
                 'verstuur van de mail
-                Dim mailman As New Chilkat.MailMan()
+                mailman = New Chilkat.MailMan()
                 intPosition = 137
                 mailman.UnlockComponent("CHILKAT_UNLOCK_CODE")
                 intPosition = 138
@@ -371,6 +375,13 @@ Public Class frmserver
                 dbconn.Close()
                 ' Pauses half a second between messages; this runs on the UI thread.
                 System.Threading.Thread.Sleep(500)
+                Catch ex As Exception
+                    If mailman IsNot Nothing Then mailman.Dispose()
+                    If dbconn IsNot Nothing AndAlso (dbconn.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then dbconn.Close()
+                    If message IsNot Nothing Then message.Dispose()
+                    WriteLog(Now & " : " & strmailfile & " : " & ex.Message & " --> errorline :" & Str(intPosition))
+                    addmessage(ex.Message)
+                End Try
             Next
         Catch ex As Exception
             WriteLog(Now & " : " & ex.Message & " --> errorline :" & Str(intPosition))
@@ -433,8 +444,8 @@ Public Class frmserver
     End Sub
     ''' <summary>
     ''' Sets the process-wide globals the shared library uses, then loads this database's settings.
-    ''' It always returns True, even when loading threw, so each database is loaded at most once per
-    ''' pass. It must run before ST1/ST2 or GlobalDir are read.
+    ''' It returns True once loading succeeded, so each database is loaded at most once per pass; a
+    ''' loading error is passed on to the caller. It must run before ST1/ST2 or GlobalDir are read.
     ''' </summary>
     Private Function loadsettings(dbconn As ADODB.Connection, db As JalveRix.clsLibrary.cldb) As Boolean
         Try
@@ -449,7 +460,7 @@ Public Class frmserver
             JalveRix.clGlobal.GlobalDir = JalveRix.clGlobal.PRESYSFOLDER & db.getDatabase
 
         Catch ex As Exception
-
+            Throw
         End Try
         addmessage("ophalen setting voor " & JalveRix.clGlobal.Database & ".")
 
@@ -470,6 +481,7 @@ Public Class frmserver
             WriteLog("database open >" & db.getDatabase)
             Try
                 Dim mailed As Boolean = False
+                Dim resetids As New List(Of String)
                 Dim rs As New ADODB.Recordset
                 ' A non-empty fldextra marks a pending password reset and holds the language code
                 ' used below. The email column comes from the customer's fldemail1.
@@ -483,6 +495,7 @@ Public Class frmserver
                     End If
                     'document laden en mergen
                     mailed = True
+                    resetids.Add(rs.Fields("fldcustomerid").Value.ToString())
                     Dim doc As Long = 0
                     Dim language As JalveRix.clGlobal.Languages = JalveRix.clGlobal.Languages.Dutch
                     Dim lang As String = rs.Fields("fldextra").Value
@@ -544,6 +557,8 @@ Public Class frmserver
                             Dim CM As New JalveRix.clCommon
                             CM.CreateWarning("Reset paswoord kon niet verstuurd worden.", rs.Fields("fldcustomerid").Value, 0, dbconn, False)
                             addmessage("Reset paswoord kon niet verstuurd worden.")
+                            myeditor.blnDirty = False
+                            myeditor.Close()
                         End If
 
                     Else
@@ -556,12 +571,12 @@ Public Class frmserver
                 Loop
                 rs.Close()
 
-                ' Once any reset row was processed, fldextra is cleared for every bookdirect row,
-                ' whether or not its mail was created. Each request is therefore handled only in
+                ' Once any reset row was processed, fldextra is cleared for every bookdirect row read
+                ' in this pass, whether or not its mail was created. Each request is therefore handled only in
                 ' this pass.
                 If mailed Then
                     'verwijderen van het paswoord
-                    dbconn.Execute("update tblpasswords set fldextra = '' where fldgroup = 'bookdirect';")
+                    dbconn.Execute("update tblpasswords set fldextra = '' where fldgroup = 'bookdirect' and fldcustomerid in (" & String.Join(",", resetids) & ");")
                 End If
 
                 addmessage("mailverswerking voor nieuwe reserveringen")
