@@ -84,6 +84,7 @@ Public Class frmConvert
                     exp.Export(fname & "tmp.pdf")
                     My.Computer.FileSystem.DeleteFile(fPath)
                     exp = Nothing
+                    If My.Computer.FileSystem.FileExists(fname & ".pdf") Then My.Computer.FileSystem.DeleteFile(fname & ".pdf")
                     My.Computer.FileSystem.RenameFile(fname & "tmp.pdf", Path.GetFileNameWithoutExtension(fPath) + ".pdf")
             End Select
 
