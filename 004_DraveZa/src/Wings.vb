@@ -67,21 +67,21 @@ Public Class Wings
                 buf = buf & "CustomerID=" & setCustomerID(rs.Fields("fldcustomerid").Value) & vbCrLf
                 buf = buf + "Name1=" & rs.Fields("fldname").Value & " " & rs.Fields("fldfirstname1").Value & vbCrLf
                 lStr = ""
-                lStr = rs.Fields("fldadress").Value
+                lStr = rs.Fields("fldadress").Value & ""
                 If lStr.Length > 0 Then
                     buf = buf + "Address1=" & lStr & vbCrLf
                 End If
-                lStr = rs.Fields("fldstate").Value
+                lStr = rs.Fields("fldstate").Value & ""
                 If lStr.Length > 0 Then
                     buf = buf + "Address2=" & lStr & vbCrLf
                 End If
                 buf = buf + "CountryID=" & rs.Fields("country").Value & vbCrLf
                 buf = buf + "CountryISO2=" & rs.Fields("iso").Value & vbCrLf
-                lStr = rs.Fields("fldzipcode").Value
+                lStr = rs.Fields("fldzipcode").Value & ""
                 If lStr.Length > 0 Then
                     buf = buf + "PostCode=" & lStr & vbCrLf
                 End If
-                lStr = rs.Fields("fldcity").Value
+                lStr = rs.Fields("fldcity").Value & ""
                 If lStr.Length > 0 Then
                     buf = buf + "PlaceName=" & lStr & vbCrLf
                 End If
@@ -108,8 +108,9 @@ Public Class Wings
     Private Function ExportInvoices(ByVal dbconn As Connection, ByVal lyear As Integer, Optional ByVal lMonth As Integer = 0) As String
         Dim retstr As String
         Dim sqlstr As String
-        Dim rs As Recordset
-        Dim rs2 As Recordset
+        Dim rs As Recordset = Nothing
+        Dim rs2 As Recordset = Nothing
+        Dim lIds As String = ""
         Dim buf, buf2 As String
         Dim lStr As String
         Dim lRun As String
@@ -124,7 +125,7 @@ Public Class Wings
         Try
             ' The header total is the sum of nights × qty × price over product lines. Only
             ' invoices not yet marked with fldaccounting are picked up.
-            sqlstr = "select tblinvoice.*,(select sum(fldnights*fldqty*fldprice) from tblinvoicedetail where tblinvoicedetail.fldinvoiceid = tblinvoice.fldinvoiceid and fldproductid > 0) as total,fldref1,fldref2 from tblinvoice where fldinvoiceyear = " & lyear & " and fldaccounting = 0"
+            sqlstr = "select tblinvoice.*,(select coalesce(sum(fldnights*fldqty*fldprice),0) from tblinvoicedetail where tblinvoicedetail.fldinvoiceid = tblinvoice.fldinvoiceid and fldproductid > 0) as total,fldref1,fldref2 from tblinvoice where fldinvoiceyear = " & lyear & " and fldaccounting = 0"
             If lMonth > 0 Then
                 ' The month filter is a half-open range from the first of the month to the first
                 ' of the next one. Month 12 ends on 1 January of the following year.
@@ -161,7 +162,7 @@ Public Class Wings
                 buf = buf + "Accountid=" & setCustomerID(rs.Fields("fldcustomerid").Value) & vbCrLf
 
                 lStr = Trim(rs.Fields("fldref1").Value & " / " & rs.Fields("fldref2").Value)
-                If lStr.Length > 0 Then
+                If lStr.Length > 0 AndAlso lStr <> "/" Then
                     buf = buf & "Comment=" & lStr & vbCrLf
                 End If
 
@@ -217,13 +218,14 @@ Public Class Wings
                 buf = buf & "SendBooking" & vbCrLf
                 buf = buf & "SendBatch" & vbCrLf
                 retstr = retstr & buf
+                lIds = lIds & "," & rs.Fields("fldinvoiceid").Value
                 rs.MoveNext()
             End While
             rs.Close()
             ' This repeats the selection filter, so only the exported year and month are marked.
             ' It runs only after every invoice has been read, so a failure during the loop leaves
             ' all invoices unmarked.
-            sqlstr = "update tblinvoice set fldaccounting = 1 where fldinvoiceyear = " & lyear & " and fldaccounting = 0"
+            sqlstr = "update tblinvoice set fldaccounting = 1 where fldinvoiceyear = " & lyear & " and fldaccounting = 0 and fldinvoiceid in (" & lIds.TrimStart(","c) & ")"
 
             If lMonth > 0 Then
                 lstart = DateSerial(lyear, lMonth, 1)
@@ -231,9 +233,12 @@ Public Class Wings
                 sqlstr = sqlstr & " and fldinvoicedate >= '" & Format(lstart, "yyyy-MM-dd") & "' and fldinvoicedate < '" & Format(lend, "yyyy-MM-dd") & "' "
             End If
             sqlstr = sqlstr & ";"
-            dbconn.Execute(sqlstr)
+            If lIds.Length > 0 Then dbconn.Execute(sqlstr)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message(), ex.ToString)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If rs2 IsNot Nothing AndAlso rs2.State <> ObjectStateEnum.adStateClosed Then rs2.Close()
         End Try
         Return retstr
     End Function
