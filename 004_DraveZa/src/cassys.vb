@@ -7,13 +7,13 @@ Public Class cassys
     Public Function ImportCassysProducts(Optional lMessage As Boolean = True, Optional lCassys As Boolean = True) As Boolean
         Dim res As Boolean = False
         Dim strcatalog As String
+        Dim CassysConn As ADODB.Connection = Nothing
+        Dim myconn As ADODB.Connection = Nothing
         Try
-            Dim CassysConn As ADODB.Connection
             Dim strtype As String = "3"
             ' lCassys picks both the settings slots, 69 to 72 or 82 to 85, and the product type,
             ' so the two must stay in step.
             If Not lCassys Then strtype = "4"
-            Dim myconn As ADODB.Connection
             myconn = mysql.open("", "", "", "", True)
             Dim strServer As String
             Dim strUser As String
@@ -85,11 +85,12 @@ Public Class cassys
             ' res becomes True only after every article row has been processed. Any exception goes
             ' to the error handler and returns False, and rows already written remain written.
             res = True
-            mysql.Close(CassysConn)
-            mysql.Close(myconn)
             If lMessage Then MsgBox("Import OK", vbInformation, "Velsarix.net")
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            If CassysConn IsNot Nothing Then mysql.Close(CassysConn)
+            If myconn IsNot Nothing Then mysql.Close(myconn)
         End Try
         Return res
 
@@ -100,7 +101,7 @@ Public Class cassys
         Try
             ' The product import runs without a message box, and its result is ignored, so a
             ' failed import does not stop the invoice.
-            ImportCassysProducts(False)
+            ImportCassysProducts(False, lCassys)
             Dim strServer As String = ""
             Dim strcatalog As String = ""
             Dim strUser As String = ""
@@ -153,11 +154,16 @@ Public Class cassys
                 Dim iProductPrice As Double
 
                 CassysConn = mysql.open(strServer, strcatalog, strUser, strTest, True)
+                ' Only receipts up to the highest unexported receipt number found here take part
+                ' in this run.
                 rst = New ADODB.Recordset
-                rst.Open(" SELECT COUNT(fldBonNumber) as totalRecords " & _
+                rst.Open(" SELECT MAX(fldBonNumber) as maxBon FROM tblBackupOfficial WHERE not fldExport ;", CassysConn)
+                Dim maxBon As Object = rst.Fields("maxBon").Value
+                rst.Close()
+                rst = CreateCommand(CassysConn, " SELECT COUNT(fldBonNumber) as totalRecords " & _
                             " FROM tblBackupOfficial " & _
-                            "  WHERE not fldExport " & _
-                            " AND fldpaymethod <> 8 AND fldpaymethod <> 9  ;", CassysConn)
+                            "  WHERE not fldExport AND fldBonNumber <= ? " & _
+                            " AND fldpaymethod <> 8 AND fldpaymethod <> 9  ;", maxBon).Execute()
                 Dim iSize As Long = rst.Fields("totalrecords").Value
                 rst.Close()
                 ' With no qualifying receipts, no invoice is created and the function returns 0.
@@ -171,14 +177,14 @@ Public Class cassys
                     ' There is one invoice line per distinct PLU, description, price and VAT rate,
                     ' so the same article sold at two prices gives two lines. The quantities are
                     ' summed across all unexported receipts.
-                    rst.Open(" SELECT fldPLU, fldDescription, fldPrice, fldBTW, sum(fldQTY) as QTY " & _
+                    rst = CreateCommand(CassysConn, " SELECT fldPLU, fldDescription, fldPrice, fldBTW, sum(fldQTY) as QTY " & _
                                         " FROM tblBackupOfficial LEFT JOIN tblBackupOfficialDetail " & _
                                         " ON tblBackupOfficial.fldBonNumber = tblBackupOfficialDetail.fldBonNumber " & _
-                                        " WHERE NOT fldExport " & _
+                                        " WHERE NOT fldExport AND tblBackupOfficial.fldBonNumber <= ? " & _
                                         " AND fldpaymethod <> 8 and fldpaymethod <> 9" & _
                                         " GROUP BY fldPLU, fldDescription, fldPrice, fldBTW " & _
                                         " ORDER BY fldPLU, fldDescription, fldPrice, fldBTW " & _
-                                        " ;", CassysConn)
+                                        " ;", maxBon).Execute()
                     lp = 0
                     strvalues = ""
                     Dim lineValues As New List(Of Object)
@@ -251,14 +257,14 @@ Public Class cassys
                     rst = New ADODB.Recordset
                     ' There is one payment per pay method, using the same filter as the invoice
                     ' lines, so the payments add up to the invoiced quantity times price.
-                    rst.Open(" SELECT fldPayMethod, SUM(fldQTY*fldprice) as total " & _
+                    rst = CreateCommand(CassysConn, " SELECT fldPayMethod, SUM(fldQTY*fldprice) as total " & _
                             " FROM tblBackupOfficial LEFT JOIN tblBackupOfficialDetail " & _
                             "ON tblBackupOfficial.fldBonnumber = tblBackupOfficialDetail.fldBonnumber " & _
-                            " WHERE NOT fldExport " & _
+                            " WHERE NOT fldExport AND tblBackupOfficial.fldBonNumber <= ? " & _
                             " AND fldpaymethod <> 8 AND fldpaymethod <> 9" & _
                             " GROUP BY fldPaymethod " & _
                             " ORDER BY fldPayMethod " & _
-                            " ;", CassysConn)
+                            " ;", maxBon).Execute()
                     While Not rst.EOF
                         ' A null total becomes 0, and a zero total writes no payment row.
                         Dim iValue As Double = IIf(IsDBNull(rst.Fields("total").Value), 0, rst.Fields("total").Value)
@@ -302,21 +308,21 @@ Public Class cassys
                     End While
                     rst.Close()
                     rst = Nothing
-                    ' This marks every unexported receipt, including pay methods 8 and 9 that the
-                    ' queries above leave out, so those are never picked up by a later run. It
-                    ' runs only after the invoice lines and payments are written, so an error
+                    ' This marks every unexported receipt up to maxBon, including pay methods 8
+                    ' and 9 that the queries above leave out, so those are never picked up by a
+                    ' later run. It runs only after the invoice lines and payments are written, so an error
                     ' before this point leaves the sales unexported.
-                    CassysConn.Execute(" UPDATE tblBackupOfficial " & _
+                    CreateCommand(CassysConn, " UPDATE tblBackupOfficial " & _
                                         " SET fldExport = TRUE " & _
-                                        " WHERE NOT fldExport " & _
-                                        " ;")
+                                        " WHERE NOT fldExport AND fldBonNumber <= ? " & _
+                                        " ;", maxBon).Execute()
 
                     res = iInvoiceid
-                    mysql.Close(CassysConn)
                 End If
-                'real close
-                mysql.Close(myconn)
+                mysql.Close(CassysConn)
             End If
+            'real close
+            mysql.Close(myconn)
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
