@@ -330,6 +330,8 @@ Public Class easi
                     Dim strV5 As String = ""
                     Dim strSQL As String
                     Dim tmpconnection As ADODB.Connection = mysql.open("", "", "", "", False)
+                    Dim strInvoiceIds As String = ""
+                    Try
                     Dim rstInvoice As ADODB.Recordset
                     rstInvoice = New Recordset
                     ' "total" is the unrounded sum of qty*price*nights over non-comment product
@@ -471,7 +473,7 @@ Public Class easi
                             End If
                             If IsDBNull(rstInvoiceDetail.Fields("fldkey4").Value) = False Then
                                 If IsNumeric(rstInvoiceDetail.Fields("fldkey4").Value) = True Then
-                                    strKey4 = Left(rstInvoiceDetail.Fields("fldkey4").Value & "          ", 10)
+                                    strKey4 = Right("0000000000" & rstInvoiceDetail.Fields("fldkey4").Value, 10)
                                 Else
                                     strKey4 = Left(rstInvoiceDetail.Fields("fldkey4").Value & "          ", 10)
                                 End If
@@ -641,9 +643,9 @@ Public Class easi
                             rstInvoiceDetail.MoveNext()
                         Loop
                         rstInvoiceDetail.Close()
-                        ' Each invoice is flagged as soon as its lines are built. fldaccounting =
-                        ' 1 keeps it out of later runs and out of the customer query.
-                        tmpconnection.Execute(" update tblinvoice set fldnochange = 1, fldaccounting = 1 where fldinvoiceid = " & rstInvoice.Fields("fldinvoiceid").Value & ";")
+                        ' Each invoice id is collected here and flagged once V1 and V2 are saved.
+                        ' fldaccounting = 1 keeps it out of later runs and out of the customer query.
+                        strInvoiceIds &= "," & rstInvoice.Fields("fldinvoiceid").Value
                         rstInvoice.MoveNext()
                     Loop
                     rstInvoice.Close()
@@ -651,6 +653,9 @@ Public Class easi
                     ' only when ST1(98) is set.
                     If CM.SaveTextToFile(CM.ReplaceAccountingChar(strV1), Facturen & "-V1.txt", "", ST1(219)) = True Then
                         If CM.SaveTextToFile(CM.ReplaceAccountingChar(strV2), Facturen & "-V2.txt", "", ST1(219)) = True Then
+                            If strInvoiceIds.Length > 0 Then
+                                tmpconnection.Execute(" update tblinvoice set fldnochange = 1, fldaccounting = 1 where fldinvoiceid in (" & strInvoiceIds.Substring(1) & ");")
+                            End If
                             If ST1(98) = True Then
                                 If CM.SaveTextToFile(CM.ReplaceAccountingChar(strV5), Facturen & "-V5.txt", "", ST1(219)) = True Then
                                     If lMessage = True Then
@@ -664,7 +669,9 @@ Public Class easi
                             End If
                         End If
                     End If
-                    mysql.Close(tmpconnection)
+                    Finally
+                        mysql.Close(tmpconnection)
+                    End Try
                 End If
             End If
 
@@ -705,6 +712,8 @@ Public Class easi
                 Dim strMain As String = ""
                 Dim strDetail As String = ""
                 Dim tmpconnection As ADODB.Connection = mysql.open("", "", "", "", False)
+                Dim strPaymentIds As String = ""
+                Try
                 Dim rstSQL As ADODB.Recordset
                 rstSQL = New Recordset
                 ' Only payments linked to an invoice and with a non-zero sum are read, in fldId
@@ -745,6 +754,7 @@ Public Class easi
                     End Try
 
                     If strMain.Length > 0 Then strMain &= vbCrLf
+                    strPaymentIds &= "," & rstSQL.Fields("fldID").Value
                     ' One B1 line per payment, keyed by the payment id padded to 9 digits.
                     strMain &= Right("000000000" & ST3(59), 9)
                     strMain &= Right("000000000" & rstSQL.Fields("fldID").Value, 9)
@@ -921,13 +931,15 @@ Public Class easi
                         Dim tmpname As String = filename & "-B2.txt"
                         If CM.SaveTextToFile(CM.ReplaceAccountingChar(strDetail), tmpname, "", ST1(219)) = True Then
                             ' Payments are flagged only after both B1 and B2 are saved, so a
-                            ' failed write leaves them for the next run. This update flags every
-                            ' unexported payment with an invoice id, not only the rows read above.
-                            tmpconnection.Execute("UPDATE tblinvoicepayment SET fldexport = 1 WHERE fldexport = 0 AND fldinvoiceid <> 0;")
+                            ' failed write leaves them for the next run. This update flags only
+                            ' the payments read above.
+                            tmpconnection.Execute("UPDATE tblinvoicepayment SET fldexport = 1 WHERE fldexport = 0 AND fldid IN (" & strPaymentIds.Substring(1) & ");")
                         End If
                     End If
                 End If
-                mysql.Close(tmpconnection)
+                Finally
+                    mysql.Close(tmpconnection)
+                End Try
                 If lMessage = True Then
                     MessageBox.Show(IIf(_ML, _TL(3138), "Betalingen werden geëxporteerd!") & vbCrLf & filename & "-B1.txt" & vbCrLf & filename & "-B2.txt", "Expert M", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 End If
