@@ -34,6 +34,8 @@ Public Class frmCassysOverview
     Private Sub GetOverview(Optional Allproducts As Boolean = False)
         ' Declared outside the Try so the error handler can log the SQL that failed.
         Dim Command As String = ""
+        Dim CNCassys As ADODB.Connection = Nothing
+        Dim rs As Recordset = New Recordset
         Try
             If From = Till Then
                 txtPeriod.Text = From
@@ -88,7 +90,6 @@ Public Class frmCassysOverview
                 Command = Command & " ORDER BY fldGroep,fldPLU, fldDescription "
             End If
 
-            Dim CNCassys As ADODB.Connection
             CNCassys = mysql.open(LocalHost, LocalDatabase, LocalUID, LocalPWD, True)
             Dim cmd As New ADODB.Command
             cmd.ActiveConnection = CNCassys
@@ -97,8 +98,7 @@ Public Class frmCassysOverview
             ' marks.
             cmd.Parameters.Append(cmd.CreateParameter("pFrom", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, 50, OFrom))
             cmd.Parameters.Append(cmd.CreateParameter("pTill", DataTypeEnum.adVarChar, ParameterDirectionEnum.adParamInput, 50, OTill))
-            Dim rs As Recordset = New Recordset
-            rs.Open(cmd, , CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly, -1)
+            rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly, -1)
             Dim index As Integer = 1
             ' Row 0 is left for the header, so data rows start at index 1.
             vs.Rows.Count = rs.RecordCount + 1
@@ -120,6 +120,8 @@ Public Class frmCassysOverview
             vs.AutoSizeCols(1)
             mysql.Close(CNCassys)
         Catch ex As Exception
+            If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If CNCassys IsNot Nothing Then mysql.Close(CNCassys)
             mysql.Errorhandler(ex.Message, ex.ToString, True, Command, 0, False, False)
         End Try
     End Sub
