@@ -62,11 +62,13 @@ Public Class frmExportedInvoices
     ''' </summary>
     Private Sub Loadinvoices(Optional lyear As Integer = 2000)
         Dim sql As String = ""
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             '----------------------------------------------------------------------------------------------------------------------------
             'This SQL query is quite large , but allows me to get all invoice data from multiple tables in one run (faster processing)
             '----------------------------------------------------------------------------------------------------------------------------
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
 
             sql = "select " & _
                   "fldinvoiceid,fldinvoiceyear,fldinvoicenumber,fldinvoicedate,tblinvoice.fldcustomerid," & _
@@ -76,7 +78,7 @@ Public Class frmExportedInvoices
                   "where fldinvoiceyear = " & lyear & " " & _
                   "ORDER by fldinvoicenumber;"
 
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
 
             rs.Open(sql, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
 
@@ -101,6 +103,8 @@ Public Class frmExportedInvoices
             rs.Close()
             mysql.Close(cn)
         Catch ex As Exception
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql, 0, False, False)
         End Try
     End Sub
@@ -124,12 +128,12 @@ Public Class frmExportedInvoices
         ' print preview of this grid
         ''''''''''''''''''''''''''''''
         Dim pp As New clPrintPreview
-        pp.PrintFlex(vs, clGlobal.Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, False, Me.Text + " ==> " + cbYear.SelectedText, False)
+        pp.PrintFlex(vs, clGlobal.Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, False, Me.Text + " ==> " + cbYear.Text, False)
     End Sub
 
     Private Sub btPreview_Click(sender As System.Object, e As System.EventArgs) Handles btPreview.Click
         Dim pp As New clPrintPreview
-        pp.PrintFlex(vs, clGlobal.Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, True, Me.Text + " ==> " + cbYear.SelectedText, False)
+        pp.PrintFlex(vs, clGlobal.Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, True, Me.Text + " ==> " + cbYear.Text, False)
     End Sub
 #End Region
 
