@@ -16,6 +16,7 @@ Public Class frmImportcustomer
             Dim csid As Int64
             Dim cn As ADODB.Connection
             o = Split(item, ";")
+            If o.Length < 3 Then Continue For
             Customer1.Emptyfields(True)
             Customer1.SetEmail(o(1))
             ' An empty name falls back to the email.
