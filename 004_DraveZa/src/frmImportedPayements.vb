@@ -175,6 +175,7 @@ Public Class frmImportedPayements
                             Dim str() As String = Split(strcontent, vbCrLf)
                             Dim cn2 As ADODB.Connection
                             cn2 = mysql.open()
+                            Try
                             For Each Item As String In str
                                 Dim code As String = Mid(Item, 1, 1)
                                 Select Case code
@@ -272,7 +273,9 @@ Public Class frmImportedPayements
 
                                 End Select
                             Next Item
-                            mysql.Close(cn2)
+                            Finally
+                                mysql.Close(cn2)
+                            End Try
                         End If
                     End If
                 Case PaymentImport.Fortis
@@ -296,6 +299,7 @@ Public Class frmImportedPayements
 
                             Dim cn2 As ADODB.Connection
                             cn2 = mysql.open()
+                            Try
                             Dim str() As String = Split(strcontent, vbCrLf)
                             Dim i As Integer = 0
                             For Each item As String In str
@@ -338,7 +342,9 @@ Public Class frmImportedPayements
                                 i = i + 1
                             Next
 
-                            mysql.Close(cn2)
+                            Finally
+                                mysql.Close(cn2)
+                            End Try
                         End If
                     End If
                 Case PaymentImport.Cyteren
@@ -362,6 +368,7 @@ Public Class frmImportedPayements
 
                             Dim cn2 As ADODB.Connection
                             cn2 = mysql.open()
+                            Try
                             Dim str() As String = Split(strcontent, vbCrLf)
 
                             For Each item As String In str
@@ -369,7 +376,7 @@ Public Class frmImportedPayements
                                 ' ignored.
                                 If item.Length > 75 Then
                                     Dim lAccount As String = Mid(item, 1, 12)
-                                    Dim lIDTransaction As String = Mid(item, 12, 3)
+                                    Dim lIDTransaction As String = Mid(item, 13, 3)
                                     Dim ldate As String = Mid(item, 16, 8)
                                     ' Positions 16 to 23 hold the date as yyyyMMdd.
                                     Dim dDatePayment As Date = DateSerial(CInt(Mid(ldate, 1, 4)), CInt(Mid(ldate, 5, 2)), CInt(Mid(ldate, 7, 2)))
@@ -392,7 +399,9 @@ Public Class frmImportedPayements
                                     CreateTextCommand(cn2, strSql, lAccount, lIDTransaction, lMessage1, lMessage2).Execute()
                                 End If
                             Next item
-                            mysql.Close(cn2)
+                            Finally
+                                mysql.Close(cn2)
+                            End Try
                         End If
                         ' The file is deleted once the loop ends, whether or not any line was
                         ' stored; an error before this point jumps to the handler and leaves the
