@@ -57,8 +57,9 @@ Public Class MailHandling
                     ' Each message adds 2 to the error location, so the handler can tell which
                     ' message failed: with the count starting at 4, the third message reports 9
                     ' before its file is saved and 10 while it is being stored.
-                    iErrorloc = iErrorloc + 1
-                    Dim email As Chilkat.Email
+                    iErrorloc = CInt(5 + 2 * i)
+                    Dim email As Chilkat.Email = Nothing
+                    Try
 
                     ' Get the next email.
                     email = bundle.GetEmail(i)
@@ -76,9 +77,10 @@ Public Class MailHandling
                     iErrorloc = iErrorloc + 1
 
                     If email.SaveEml(lFileLocationEML) = True Then
-                        Dim con As Connection
-                        Dim rs As Recordset
+                        Dim con As Connection = Nothing
+                        Dim rs As Recordset = Nothing
                         Dim eo As Stream
+                        Try
                         con = mysql.open("", "", "", "", True)
                         rs = New Recordset
                         ' The filter on id 0 matches no row, so the open only supplies the table's
@@ -102,16 +104,25 @@ Public Class MailHandling
                         eo.Close()
                         eo = Nothing
                         rs.Update()
-                        rs.Close()
-                        mysql.Close(con)
 
                         lCount = lCount + 1
+                        Finally
+                            If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then
+                                If rs.EditMode <> EditModeEnum.adEditNone Then rs.CancelUpdate()
+                                rs.Close()
+                            End If
+                            If con IsNot Nothing Then mysql.Close(con)
+                        End Try
 
                     End If
 
+                    Catch exMail As Exception
+                        mysql.Errorhandler(exMail.Message, exMail.ToString, False, , iErrorloc)
+                    Finally
                     ' Discard the email (frees the memory) now
                     ' that we're done with it.
-                    email.Dispose()
+                    If email IsNot Nothing Then email.Dispose()
+                    End Try
 
                 Next
                 iErrorloc = 5000
@@ -191,6 +202,8 @@ Public Class MailHandling
                         ' Archiving failures are caught here so a message that was already sent
                         ' still counts as sent, and the Finally removes its file so it is not sent
                         ' twice on the next run.
+                        Dim con As Connection = Nothing
+                        Dim rs As Recordset = Nothing
                         Try
                             If ST1(20) = True Then
                                 If ST1(21) = True Then
@@ -200,8 +213,6 @@ Public Class MailHandling
                                     mail.DropAttachments()
                                     mail.SaveEml(File)
                                 End If
-                                Dim con As Connection
-                                Dim rs As Recordset
                                 con = mysql.open("", "", "", "", True)
                                 rs = New Recordset
                                 ' As with incoming mail, the id 0 filter returns an empty set that
@@ -234,7 +245,6 @@ Public Class MailHandling
                                     rs.Fields("fldNoAttachements").Value = 0
                                 End If
                                 rs.Update()
-                                mysql.Close(con)
                             End If
                         Catch ex As Exception
                             mysql.Errorhandler(ex.Message, ex.ToString, False)
@@ -242,6 +252,11 @@ Public Class MailHandling
                             If My.Computer.FileSystem.FileExists(File) = True Then
                                 My.Computer.FileSystem.DeleteFile(File)
                             End If
+                            If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then
+                                If rs.EditMode <> EditModeEnum.adEditNone Then rs.CancelUpdate()
+                                rs.Close()
+                            End If
+                            If con IsNot Nothing Then mysql.Close(con)
                         End Try
 
                         strStatusMessages = "Mail verstuurd en bewaard!"
@@ -304,6 +319,8 @@ Public Class MailHandling
 
         Public Sub New(ByVal lReceived As Boolean, ByVal lID As Long)
             Dim mysql As New clMySQL
+            Dim con As Connection = Nothing
+            Dim rs As Recordset = Nothing
             Try
                 Received = lReceived
                 id = lID
@@ -335,8 +352,6 @@ Public Class MailHandling
                 ' A cached .eml is reused as it is, and the database is only queried when it is
                 ' missing.
                 If My.Computer.FileSystem.FileExists(lMailDir & lMailFile) = False Then
-                    Dim con As Connection
-                    Dim rs As Recordset
                     Dim eo As Stream
                     con = mysql.open("", "", "", "", True)
                     rs = New Recordset
@@ -379,8 +394,6 @@ Public Class MailHandling
                         End If
 
                     End If
-                    rs.Close()
-                    mysql.Close(con)
                 Else
                     liExists = True
                 End If
@@ -413,6 +426,11 @@ Public Class MailHandling
                 End If
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString, True)
+            Finally
+                If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then
+                    rs.Close()
+                End If
+                If con IsNot Nothing Then mysql.Close(con)
             End Try
         End Sub
 
