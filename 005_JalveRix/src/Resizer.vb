@@ -17,10 +17,22 @@ Public Class Resizer
         Public cLeft, cTop, cWidth, cHeight As Long
     End Structure
     ''' <summary>
-    ''' Key is parent name plus control name. A duplicate key makes Add throw; the message is only
+    ''' Key is parent name plus control name, or plus a per-control number for unnamed controls.
+    ''' A duplicate key makes Add throw; the message is only
     ''' printed and the first entry stays.
     ''' </summary>
     Private ctrlDict As New Dictionary(Of String, ControlInfo)
+    Private unnamedKeys As New Dictionary(Of Control, String)
+
+    Private Function ControlKey(ByVal ctrl As Control) As String
+        If ctrl.Name <> "" Then Return ctrl.Parent.Name & ctrl.Name
+        Dim key As String = Nothing
+        If Not unnamedKeys.TryGetValue(ctrl, key) Then
+            key = ctrl.Parent.Name & "#" & unnamedKeys.Count.ToString()
+            unnamedKeys.Add(ctrl, key)
+        End If
+        Return key
+    End Function
 
     '##############################################################################
     Public Sub FindAllControls(ByVal thisCtrl As Control, Optional ByVal DefaultWidth As Integer = 0, Optional ByVal DefaultHeight As Integer = 0)
@@ -54,7 +66,7 @@ Public Class Resizer
 
                         cInfo = New ControlInfo
 
-                        cInfo.name = childCtrl.Parent.Name & childCtrl.Name
+                        cInfo.name = ControlKey(childCtrl)
 
 
                         cInfo.originalFontSize = childCtrl.Font.Size
@@ -128,7 +140,7 @@ Public Class Resizer
                         Try
                             ' Controls added after FindAllControls are not found and keep their
                             ' size.
-                            bSuccess = ctrlDict.TryGetValue(childCtrl.Parent.Name & childCtrl.Name, cInfo)
+                            bSuccess = ctrlDict.TryGetValue(ControlKey(childCtrl), cInfo)
                             If bSuccess Then
                                 ' Computed from the stored originals, not from the current values.
                                 childCtrl.Top = Int(cInfo.cTop + (cInfo.cTop * CurrentHeightIndex / 100))
