@@ -145,7 +145,7 @@ Partial Public Class clCommon
     ''' Unlike the progress-bar helpers, this has no Try, so a failure reaches the caller.
     ''' </summary>
     Public Sub SetStatus(ByVal lText As String)
-        Mainform.lblstatus = lText
+        Mainform.lblstatus.text = lText
         Mainform.lblstatus.refresh()
     End Sub
     ''' <summary>
@@ -171,7 +171,7 @@ Partial Public Class clCommon
         CharTranslation = CharTranslation.Replace("%C2%A7", "§")
         CharTranslation = CharTranslation.Replace("%c2%a7", "§")
         CharTranslation = CharTranslation.Replace("%C2%A8", "¨")
-        CharTranslation = CharTranslation.Replace("%Cc%a8", "¨")
+        CharTranslation = CharTranslation.Replace("%c2%a8", "¨")
         CharTranslation = CharTranslation.Replace("%C2%A9", "©")
         CharTranslation = CharTranslation.Replace("%c2%a9", "©")
         CharTranslation = CharTranslation.Replace("%C2%AA", "ª")
@@ -204,8 +204,8 @@ Partial Public Class clCommon
         CharTranslation = CharTranslation.Replace("%c2%b7", "·")
         CharTranslation = CharTranslation.Replace("%C2%B8", "¸")
         CharTranslation = CharTranslation.Replace("%c2%b8", "¸")
-        CharTranslation = CharTranslation.Replace("%C2%B8", "¸")
-        CharTranslation = CharTranslation.Replace("%c2%b8", "¸")
+        CharTranslation = CharTranslation.Replace("%C2%B9", "¹")
+        CharTranslation = CharTranslation.Replace("%c2%b9", "¹")
         CharTranslation = CharTranslation.Replace("%C2%BA", "º")
         CharTranslation = CharTranslation.Replace("%c2%ba", "º")
         CharTranslation = CharTranslation.Replace("%C2%BB", "»")
@@ -346,9 +346,9 @@ Partial Public Class clCommon
         CharTranslation = CharTranslation.Replace("%c3%bc", "ü")
         CharTranslation = CharTranslation.Replace("%c3%bd", "ý")
         CharTranslation = CharTranslation.Replace("%c3%be", "þ")
-        CharTranslation = CharTranslation.Replace("%C3%bf", "ÿ")
+        CharTranslation = CharTranslation.Replace("%c3%bf", "ÿ")
 
-        CharTranslation = CharTranslation.Replace("Ã", "à")
+        CharTranslation = CharTranslation.Replace("Ã" & ChrW(&HA0), "à")
         CharTranslation = CharTranslation.Replace("Ã¡", "á")
         CharTranslation = CharTranslation.Replace("Ã¢", "â")
         CharTranslation = CharTranslation.Replace("Ã£", "ã")
@@ -539,21 +539,24 @@ Partial Public Class clCommon
         Dim strSQL As String = ""
         ' 0 when the object does not exist or the query fails.
         Get3CXExtention = 0
+        Dim localConn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             strSQL = "select fld3cxextention from tblobjects where fldobjectid = " & lObjectid & ";"
-            Dim localConn As ADODB.Connection = mysql.open("", "", "", "", True)
+            localConn = mysql.open("", "", "", "", True)
 
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             rs.Open(strSQL, localConn)
             If rs.EOF = False Then
                 ' A NULL fld3cxextention cannot be converted to Int64. The error is logged and 0
                 ' is returned.
                 Get3CXExtention = rs.Fields("fld3cxextention").Value
             End If
-            rs.Close()
-            mysql.Close(localConn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strSQL, 0, False, False)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If localConn IsNot Nothing Then mysql.Close(localConn)
         End Try
     End Function
     ''' <summary>
@@ -568,7 +571,7 @@ Partial Public Class clCommon
         Dim NewHeight As Integer = 0
         Dim NewWidth As Integer = 0
         Dim PercentOfWidth As Double
-        If NewHeight <> 0 Then
+        If TargetHeight <> 0 Then
             PercentOfWidth = ((100 * TargetHeight) / OldImage.Height)
             NewWidth = OldImage.Width * PercentOfWidth / 100
             NewHeight = TargetHeight
