@@ -15,6 +15,9 @@ Partial Public Class clCommon
 
         ' Load image from source-file
         Dim loadedImage As Bitmap = New Bitmap(source)
+        Dim thumbnail As Bitmap = Nothing
+        Dim resizedImage As Graphics = Nothing
+        Try
 
         ' Creating resized image
 
@@ -30,8 +33,8 @@ Partial Public Class clCommon
         End If
 
 
-        Dim thumbnail As Bitmap = New Bitmap(width, height)
-        Dim resizedImage As Graphics = Graphics.FromImage(thumbnail)
+        thumbnail = New Bitmap(width, height)
+        resizedImage = Graphics.FromImage(thumbnail)
 
         ' Setting necessary options for high-quality resizing
         resizedImage.InterpolationMode = InterpolationMode.HighQualityBicubic
@@ -58,9 +61,16 @@ Partial Public Class clCommon
                 thumbnail.Save(target, ImageFormat.Png)
             Case ".gif"
                 thumbnail.Save(target, ImageFormat.Gif)
+            Case Else
+                Return False
         End Select
 
         thumbnail.Dispose()
+        Finally
+            If Not IsNothing(resizedImage) Then resizedImage.Dispose()
+            loadedImage.Dispose()
+            If Not IsNothing(thumbnail) Then thumbnail.Dispose()
+        End Try
 
         result = True
         Return result
@@ -434,7 +444,7 @@ Partial Public Class clCommon
                 End If
                 Dim pat() As String = Split(_config, vbNewLine)
                 For Each l As String In pat
-                    Dim det() As String = Split(l, ":")
+                    Dim det() As String = Split(l, ":", 2)
                     If LCase(det(0)) = "server" Then
                         clGlobal.Server = det(1)
                     ElseIf LCase(det(0)) = "database" Then
@@ -484,14 +494,18 @@ Partial Public Class clCommon
         Dim lresult As Double = 0
         Dim det() As Object = Split(data, ".")
         lresult = lresult + CLng(det(0))
-
+        If UBound(det) > 0 AndAlso det(1).ToString.Length > 0 Then
+            Dim lfrac As Double = CLng(det(1)) / (10 ^ det(1).ToString.Length)
+            If data.Trim.StartsWith("-") Then lresult = lresult - lfrac Else lresult = lresult + lfrac
+        End If
+        Return lresult
     End Function
 
     Public Sub search_wrong_reservations(dbconn As ADODB.Connection)
         Dim lsql As String = "select fldreservationid,fldyear,fldresnr,fldcustomer from tblreservation where flddeleted = 0 and fldtype <> " & 8 & " and fldbegindate >= date_add(now(), interval -1 day) and fldreservationid not in (select fldreservationid from tblreservationobjects);"
+        Dim lrec As New ADODB.Recordset
         Try
 
-            Dim lrec As New ADODB.Recordset
             lrec.Open(lsql, dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             While Not lrec.EOF
                 Me.CreateWarning("Reservering " & lrec.Fields("fldyear").Value & ", " & lrec.Fields("fldresnr").Value & " heeft geen object", lrec.Fields("fldcustomer").Value, lrec.Fields("fldreservationid").Value, dbconn, True)
@@ -500,7 +514,8 @@ Partial Public Class clCommon
             End While
             lrec.Close()
         Catch ex As Exception
-
+            If lrec.State = ADODB.ObjectStateEnum.adStateOpen Then lrec.Close()
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
     End Sub
