@@ -116,7 +116,6 @@ Partial Public Class clCommon
             End Select
 
             If totalfreeunits > 0 Then
-                commentlang = commentlang + 1
                 If ST1(245) = 0 Then
                     Select Case Customerlanguage
                         Case Languages.Dutch
@@ -318,6 +317,7 @@ Partial Public Class clCommon
                         lLimit = 9999999999
                 End Select
             End If
+            lEnergy.Close()
 
             ' Normal case: new minus old minus free units. The result is clamped at 0, so free
             ' units never produce a negative consumption.
