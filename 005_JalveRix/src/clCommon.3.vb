@@ -159,13 +159,12 @@ Partial Public Class clCommon
                             "                            when '3' then flddescdu " & _
                             "                            else flddescription " & _
                             "                            end as flddescription from tblproducts where fldproductid = " & lProduct & " )" & _
-                            ",' (" & Format(Now, "dd/MM/yyyy hh:mm") & ")'), " & _
+                            ",' (" & Format(Now, "dd/MM/yyyy HH:mm") & ")'), " & _
                             "1," & Trim(Str(qty)) & "," & _
                             Trim(Str(Price)) & "," & _
                     1 & ",0,0);"
 
             dbconn.Execute(sql)
-            mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
