@@ -33,7 +33,7 @@ Partial Public Class clCommon
                 rsTemp.Open("select fldcustomerid,fldreservationid from tblinvoice where fldinvoiceid = " & invoiceid & ";", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
                 If rsTemp.EOF = False Then
                     lInvoiceCustomer = rsTemp.Fields("fldcustomerid").Value
-                    If ReservationId = 0 Then lReservationId = rsTemp.Fields("fldreservationid").Value
+                    If ReservationId = 0 Then ReservationId = rsTemp.Fields("fldreservationid").Value
                 End If
                 rsTemp.Close()
             End If
@@ -116,6 +116,7 @@ Partial Public Class clCommon
                             Sum1 += rsTemp.Fields(0).Value
                         End If
                     End If
+                    rsTemp.Close()
                     Sum2 = 0
                     tSQL = "select ifnull(sum(fldsum),0) from tblinvoicepayment where fldreservationid = " & ReservationId & ";"
                     rsTemp = New ADODB.Recordset
