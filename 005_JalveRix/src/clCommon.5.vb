@@ -133,12 +133,12 @@ Partial Public Class clCommon
         larr(0) = 0
         Dim i As Integer = 0
         Dim sSQL As String = ""
+        Dim dbconn As Connection = Nothing
+        Dim rs As Recordset = Nothing
         Try
             Dim frm As New frmSelectReservation()
             If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 sSQL = "select fldreservationid from tblreservation " & frm.Result
-                Dim dbconn As Connection
-                Dim rs As Recordset
                 dbconn = mysql.Open("", "", "", "", True)
                 rs = New Recordset
                 rs.Open(sSQL, dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
@@ -148,14 +148,14 @@ Partial Public Class clCommon
                     larr(i) = rs.Fields("fldreservationid").Value
                     rs.MoveNext()
                 End While
-                mysql.Close(dbconn)
             End If
             frm.Close()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, , sSQL)
 
         Finally
-
+            If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
         Return larr
     End Function
@@ -250,6 +250,7 @@ Partial Public Class clCommon
             If rs.EOF = False Then
                 sref = rs.Fields("fldlettername").Value
             End If
+            rs.Close()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, False)
         End Try
@@ -282,6 +283,7 @@ Partial Public Class clCommon
                 Return i
             End If
         Next
+        Return -1
     End Function
 
     Public Function CheckObjectFree(ByVal dbconn As Connection, ByVal lObjectid As Long, ByVal lBegin As Date, ByVal lend As Date, Optional ByVal lReservation As Long = 0) As Boolean
@@ -307,6 +309,7 @@ Partial Public Class clCommon
             rs.Close()
 
         Catch ex As Exception
+            success = False
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
 
@@ -335,8 +338,8 @@ Partial Public Class clCommon
                 End If
                 sname += ControlChars.Lf & rs.Fields("fldadress").Value
                 sname += ControlChars.Lf & rs.Fields("fldzipcode").Value & " " & rs.Fields("fldcity").Value
-                Dim lstate As String = rs.Fields("fldstate").Value
-                If lstate.Length > 0 Then sname += lstate
+                Dim lstate As String = rs.Fields("fldstate").Value & ""
+                If lstate.Length > 0 Then sname += " " & lstate
                 sname += ControlChars.Lf & rs.Fields("country").Value
                 sReturn = sname
             End If
@@ -437,8 +440,8 @@ Partial Public Class clCommon
         Dim lReturn As Boolean = False
         Dim frm As New frmCalendar
         frm.MC.MaxSelectionCount = 1
-        frm.MC.SelectionRange.Start = SelectedDate
-        frm.MC.SelectionRange.End = SelectedDate
+        frm.MC.SelectionStart = SelectedDate
+        frm.MC.SelectionEnd = SelectedDate
 
         If Description.Length > 0 Then
             frm.Text = Description
