@@ -297,7 +297,7 @@ Partial Public Class clCommon
         Else
             ' This branch has no Try, so file errors reach the caller. Characters outside ASCII
             ' are written as "?".
-            Dim fs As New IO.FileStream(FullPath, IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite)
+            Dim fs As New IO.FileStream(FullPath, IO.FileMode.Create, IO.FileAccess.ReadWrite)
             Dim s() As Byte = System.Text.Encoding.ASCII.GetBytes(strData)
             fs.Write(s, 0, s.Length)
             fs.Close()
@@ -355,6 +355,7 @@ Partial Public Class clCommon
                 lReturn = rs.Fields("qty").Value
             End If
         End If
+        rs.Close()
         Return lReturn
     End Function
 
@@ -403,6 +404,7 @@ Partial Public Class clCommon
             Dim Reader As New System.IO.StreamReader(Stream, encode)
 
             Page = Reader.ReadToEnd
+            Reader.Close()
             ' Closing the response frees its connection; Mono keeps two to a host and waits for a free one.
             Response.Close()
 
