@@ -12,9 +12,10 @@ Partial Public Class clCommon
         Dim lReturn As Long = 0
         Dim sSql As String = ""
         Dim bCheck As Boolean = True
+        Dim dbconn As ADODB.Connection = Nothing
 
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             ' Criteria are matched only against the contact row with fldindex 0.
             sSql = " select tblcustomerids.fldcustomerid from tblcustomerids left join tblcustomercontacts on tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid and tblcustomercontacts.fldindex = 0 WHERE tblcustomerids.flddeleted = 0 "
             Dim sWhere As String = ""
@@ -70,20 +71,22 @@ Partial Public Class clCommon
                     lReturn = rs.Fields("fldcustomerid").Value
                 End If
                 rs.Close()
-                mysql.Close(dbconn)
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sSql, 0, False, False)
+        Finally
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
         Return lReturn
     End Function
 
     Public Sub ReplaceExistingCustomer(ByVal oldcustomer As Long, ByVal newcustomer As Long)
         Dim sSql As String = ""
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             ' Each statement runs separately. If one fails, the remaining updates are skipped and
             ' the error goes to Errorhandler.
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             sSql = "update tblassurance set fldcustomerid = " & newcustomer & " WHERE fldcustomerid = " & oldcustomer & ";"
             dbconn.Execute(sSql)
             sSql = "update tblcompubonuscards set fldcustomerid = " & newcustomer & " where fldcustomerid = " & oldcustomer & ";"
@@ -119,9 +122,10 @@ Partial Public Class clCommon
             dbconn.Execute(sSql)
             sSql = "update tblticket set fldcustomerid = " & newcustomer & " where fldcustomerid = " & oldcustomer & ";"
             dbconn.Execute(sSql)
-            mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sSql, 0, False, False)
+        Finally
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 
@@ -170,9 +174,11 @@ Partial Public Class clCommon
     ''' </summary>
     Public Sub GetTariffs(ByVal lList As Object)
         Dim sSql As String = ""
+        Dim dbconn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
+            dbconn = mysql.open("", "", "", "", True)
+            rs = New ADODB.Recordset
             sSql = "Select fldtariffid,fldtarifftype,fldtariffname,(select trim(concat(fldname,' ',fldfirstname1)) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tbltariffnames.fldto and fldindex = 0) as name from tbltariffnames where flddeleted = 0 " & _
                 " and tbltariffnames.fldtarifftype <> " & 8 & " order by tbltariffnames.fldtarifftype,tbltariffnames.fldto,tbltariffnames.fldtariffid;"
             rs.Open(sSql, dbconn, 0, 1)
@@ -196,9 +202,11 @@ Partial Public Class clCommon
                 rs.MoveNext()
             End While
             rs.Close()
-            mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sSql, 0, False, False)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 
