@@ -33,7 +33,7 @@ Partial Public Class clCommon
                     sender.SaveExcel(SaveDialog.FileName, title, FileFlags.VisibleOnly)
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
         Else
             Try
