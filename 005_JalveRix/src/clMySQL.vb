@@ -40,9 +40,11 @@ Partial Public Class clMySQL
                             Open_SSH_Tunnel = True
                         Else
                             errortext = tunnel.LastErrorText
+                            tunnel.CloseTunnel(True)
                         End If
                     Else
                         errortext = tunnel.LastErrorText
+                        tunnel.CloseTunnel(True)
                     End If
 
                 Else
@@ -223,31 +225,40 @@ Partial Public Class clMySQL
                                 End If
 
                                 SmtpClient.Send(msg)
-                                ' Set only after Send succeeds. A failed Send jumps to the empty
+                                ' Set only after Send succeeds. A failed Send jumps to the
                                 ' Catch, so the next error tries again.
                                 LastErrorMail = Now()
+                                LastErrorText = ""
                                 msg.Dispose()
+                                SmtpClient.Dispose()
                             End If
                         End If
                     End If
                 Catch ex
+                    If msg IsNot Nothing Then msg.Dispose()
+                    If SmtpClient IsNot Nothing Then SmtpClient.Dispose()
                 End Try
             End If
 
         End If
 
         ' The table row is written whatever lshow and lMail are.
+        Dim localConnection As ADODB.Connection = Nothing
         Try
             Dim Sc As New clMySQL
-            Dim localConnection As ADODB.Connection = Sc.open("", "", "", "", True)
+            localConnection = Sc.open("", "", "", "", True)
 
             Dim strsql As String
             ' Backslashes are escaped before quotes so the added escapes are not doubled: a'b\
             ' becomes a\'b\\. The description holds lToString, a line feed, then Statement.
-            strsql = "INSERT INTO tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'" & lMessage.Replace("\", "\\").Replace("'", "\'") & "','" & lToString.Replace("\", "\\").Replace("'", "\'") & vbLf & Statement.Replace("\", "\\").Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');"
+            strsql = "INSERT INTO tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'" & lMessage.Replace("\", "\\").Replace("'", "\'") & "','" & lToString.Replace("\", "\\").Replace("'", "\'") & vbLf & Statement.Replace("\", "\\").Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("\", "\\").Replace("'", "\'") & "');"
             localConnection.Execute(strsql)
             Sc.Close(localConnection)
         Catch ex As Exception
+            Try
+                If localConnection IsNot Nothing Then Close(localConnection)
+            Catch
+            End Try
         End Try
         Return lMessage
     End Function
@@ -258,7 +269,7 @@ Partial Public Class clMySQL
     Public Sub addErrTransaction(ByVal dbconn As ADODB.Connection, ByVal message As String, Optional ByVal description As String = "")
         ' Error log in transactions
 
-        Dim strSql As String = "INSERT INTO tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'" & message.Replace("\", "\\").Replace("'", "\'") & "','" & description.Replace("\", "\\").Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');"
+        Dim strSql As String = "INSERT INTO tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'" & message.Replace("\", "\\").Replace("'", "\'") & "','" & description.Replace("\", "\\").Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("\", "\\").Replace("'", "\'") & "');"
         dbconn.Execute(strSql)
 
     End Sub
@@ -289,11 +300,11 @@ Partial Public Class clMySQL
 
     End Function
     ''' <summary>
-    ''' Escapes quotes only, not backslashes.
+    ''' Escapes backslashes, then quotes.
     ''' </summary>
     Public Function sqlChar(ByVal lText As String) As String
 
-        sqlChar = lText.Replace("'", "\'")
+        sqlChar = lText.Replace("\", "\\").Replace("'", "\'")
 
     End Function
 
