@@ -6,6 +6,9 @@ Public Class clPictureHandling
     Public Function GetCustomerPicture(ByVal lCustomer As Long) As List(Of Long)
         Dim llist As New List(Of Long)
         Dim ssql As String = ""
+        Dim cm As Connection = Nothing
+        Dim rs As Recordset = Nothing
+        Dim rspic As Recordset = Nothing
         Try
 
             If ((My.Computer.FileSystem.DirectoryExists(IO.Path.Combine(GlobalDir, "cpictures")) = False)) Then
@@ -18,9 +21,9 @@ Public Class clPictureHandling
                 My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(GlobalDir, "cpictures", "pictures"))
             End If
 
-            Dim cm As Connection = mysql.open("", "", "", "", True)
+            cm = mysql.open("", "", "", "", True)
             ssql = "select fldid from tblcpicture where fldcustomerid = " & lCustomer & ";"
-            Dim rs As New Recordset
+            rs = New Recordset
             ' Forward-only, read-only cursor, since the rows are only read once.
             rs.Open(ssql, cm, 0, 1)
 
@@ -32,7 +35,7 @@ Public Class clPictureHandling
                 If My.Computer.FileSystem.FileExists(lpicture) = False Then
 
                     ssql = " select fldpicture from tblcpicture where fldid = " & rs.Fields("fldid").Value & ";"
-                    Dim rspic As New Recordset
+                    rspic = New Recordset
                     rspic.Open(ssql, cm, 0, 1)
 
                     If rspic.EOF = False Then
@@ -90,10 +93,13 @@ Public Class clPictureHandling
                     If My.Computer.FileSystem.FileExists(lpicture) Then
                         ' Thumbnails are built once and never refreshed while the file exists.
                         If My.Computer.FileSystem.FileExists(lthumbpicture) = False Then
-                            Dim orgBitmap As System.Drawing.Bitmap = New System.Drawing.Bitmap(lpicture)
-                            Dim thumb As System.Drawing.Image
-                            thumb = GetThumbnail(orgBitmap, 100)
-                            thumb.Save(lthumbpicture, Imaging.ImageFormat.Jpeg)
+                            Using orgBitmap As System.Drawing.Bitmap = New System.Drawing.Bitmap(lpicture)
+                                Dim thumb As System.Drawing.Image
+                                thumb = GetThumbnail(orgBitmap, 100)
+                                Using thumb
+                                    thumb.Save(lthumbpicture, Imaging.ImageFormat.Jpeg)
+                                End Using
+                            End Using
                         End If
 
                         llist.Add(rs.Fields("fldid").Value)
@@ -108,9 +114,14 @@ Public Class clPictureHandling
             End While
             rs.Close()
             mysql.Close(cm)
+            cm = Nothing
         Catch ex As Exception
             ' On any error the ids collected so far are still returned.
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If rspic IsNot Nothing AndAlso rspic.State <> ObjectStateEnum.adStateClosed Then rspic.Close()
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If cm IsNot Nothing Then mysql.Close(cm)
         End Try
         Return llist
     End Function
@@ -137,8 +148,11 @@ Public Class clPictureHandling
         If My.Computer.FileSystem.FileExists(lfilepath) Then My.Computer.FileSystem.DeleteFile(lfilepath)
         Photo.Save(lfilepath, ImageFormat.Jpeg)
 
-        Dim cm As Connection = mysql.open("", "", "", "", True)
+        Dim cm As Connection = Nothing
         Dim rs As New Recordset
+        Dim stream As ADODB.Stream = Nothing
+        Try
+        cm = mysql.open("", "", "", "", True)
 
         ' This query is meant to give an empty recordset for AddNew. If a row with fldid 0 exists,
         ' its picture is replaced instead.
@@ -152,7 +166,7 @@ Public Class clPictureHandling
             rs.Fields("fldcomment").Value = ""
         End If
 
-        Dim stream As New ADODB.Stream
+        stream = New ADODB.Stream
 
 
         stream.Type = StreamTypeEnum.adTypeBinary
@@ -165,12 +179,21 @@ Public Class clPictureHandling
         rs.Update()
         rs.Close()
         mysql.Close(cm)
+        cm = Nothing
 
         My.Computer.FileSystem.DeleteFile(lfilepath)
+        Finally
+            If stream IsNot Nothing AndAlso stream.State <> ObjectStateEnum.adStateClosed Then stream.Close()
+            If rs.State <> ObjectStateEnum.adStateClosed Then
+                If rs.EditMode <> EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+            If cm IsNot Nothing Then mysql.Close(cm)
+            If My.Computer.FileSystem.FileExists(lfilepath) Then My.Computer.FileSystem.DeleteFile(lfilepath)
+        End Try
     End Sub
     Public Function ConvertX64Base(ByVal lfile As String) As String
-        Dim orgBitmap As System.Drawing.Bitmap = New System.Drawing.Bitmap(lfile)
-        Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(orgBitmap)
+        Using orgBitmap As System.Drawing.Bitmap = New System.Drawing.Bitmap(lfile)
         Dim ms As MemoryStream = New MemoryStream()
         ' Always encoded as JPEG, whatever the source format.
         orgBitmap.Save(ms, ImageFormat.Jpeg)
@@ -184,13 +207,17 @@ Public Class clPictureHandling
         Dim ret As String = Convert.ToBase64String(byteImage)
 
         Return ret
+        End Using
     End Function
     Public Function X64BaseToImage(ByVal data As String) As System.Drawing.Image
         Dim imageBytes As Byte() = Convert.FromBase64String(data)
         Dim ms As MemoryStream = New MemoryStream(imageBytes)
 
         ' Convert byte[] to Image
-        Dim ret As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+        Dim ret As System.Drawing.Image
+        Using img As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+            ret = New System.Drawing.Bitmap(img)
+        End Using
         ms.Dispose()
 
         Return ret
