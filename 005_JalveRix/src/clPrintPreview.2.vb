@@ -110,9 +110,9 @@ Partial Public Class clPrintPreview
                 Dim LinesPerPage As Object = CLng(CDbl(Templates(73)) / 15 - 18) \ 17
 
                 Dim ndets As Integer = Invoice.getDetail.Count
-                ' Integer division plus one, so zero details still give one page. Example: 30
-                ' rows at 22 per page gives 30 \ 22 + 1 = 2 pages.
-                Dim NumberOfPages As Object = (ndets \ LinesPerPage) + 1
+                ' Integer division of one less than the count, plus one, so zero details still
+                ' give one page. Example: 30 rows at 22 per page gives 29 \ 22 + 1 = 2 pages.
+                Dim NumberOfPages As Object = ((ndets - 1) \ LinesPerPage) + 1
 
                 Dim doc As New frmPreview
                 Dim PaperWidth As Integer = Px(CInt(Templates(1)))
@@ -422,14 +422,14 @@ Partial Public Class clPrintPreview
                                 doc.doc.RenderDirectText(s2 & " + 2mm", dtop, Invoice.getDetail.Item(i).getDesciption, Calcmm(CLng(CDbl(Templates(13)) / 15)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Left)
                                 ' Right-aligned amounts use their column width minus 10, which
                                 ' keeps them off the column's right edge.
-                                doc.doc.RenderDirectText(s3, dtop, Invoice.getDetail.Item(i).getSTRQTY, Calcmm(CLng(CDbl(Templates(15)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
+                                doc.doc.RenderDirectText(s3, dtop, Invoice.getDetail.Item(i).getSTRQTY, Calcmm(CLng(CDbl(Templates(14)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
                                 ' ST1(4) chooses the getPriceFormatEx and getSubTotalExFormat
                                 ' pair over getPriceFormat and getSubTotalFormat.
                                 If clGlobal.ST1(4) = True Then
-                                    doc.doc.RenderDirectText(s4, dtop, Invoice.getDetail.Item(i).getPriceFormatEx, Calcmm(CLng(CDbl(Templates(14)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
+                                    doc.doc.RenderDirectText(s4, dtop, Invoice.getDetail.Item(i).getPriceFormatEx, Calcmm(CLng(CDbl(Templates(15)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
                                     doc.doc.RenderDirectText(s5, dtop, Invoice.getDetail.Item(i).getSubTotalExFormat, Calcmm(CLng(CDbl(Templates(16)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
                                 Else
-                                    doc.doc.RenderDirectText(s4, dtop, Invoice.getDetail.Item(i).getPriceFormat, Calcmm(CLng(CDbl(Templates(14)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
+                                    doc.doc.RenderDirectText(s4, dtop, Invoice.getDetail.Item(i).getPriceFormat, Calcmm(CLng(CDbl(Templates(15)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
                                     doc.doc.RenderDirectText(s5, dtop, Invoice.getDetail.Item(i).getSubTotalFormat, Calcmm(CLng(CDbl(Templates(16)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
                                 End If
                                 If CBool(Templates(69)) = True Then doc.doc.RenderDirectText(s6, dtop, CStr(clGlobal.TVA(Invoice.getDetail.Item(i).getTVA)) & "%", Calcmm(CLng(CDbl(Templates(17)) / 15)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Center)
@@ -468,8 +468,8 @@ Partial Public Class clPrintPreview
                                     Case 6
                                         Dim _fdetailNights As New Font(_fdetail.Name, _fdetail.Size, FontStyle.Bold, GraphicsUnit.Point)
                                         doc.doc.RenderDirectText(s1 & " + 2mm", dtop, Invoice.getDetail.Item(i).getDesciption, Calcmm(CLng((CDbl(Templates(13)) / 15) - 5)), _fdetailNights, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
-                                        doc.doc.RenderDirectText(s3, dtop, Invoice.getDetail.Item(i).getSTRNights, Calcmm(CLng(CDbl(Templates(15)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
-                                        doc.doc.RenderDirectText(s4, dtop, Invoice.getDetail.Item(i).getPriceFormat, Calcmm(CLng(CDbl(Templates(14)) / 15 - 10)), _fdetailNights, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
+                                        doc.doc.RenderDirectText(s3, dtop, Invoice.getDetail.Item(i).getSTRNights, Calcmm(CLng(CDbl(Templates(14)) / 15 - 10)), _fdetail, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
+                                        doc.doc.RenderDirectText(s4, dtop, Invoice.getDetail.Item(i).getPriceFormat, Calcmm(CLng(CDbl(Templates(15)) / 15 - 10)), _fdetailNights, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
                                         doc.doc.RenderDirectText(s5, dtop, Invoice.getDetail.Item(i).getSubTotalNightsFormat, Calcmm(CLng(CDbl(Templates(16)) / 15 - 10)), _fdetailNights, Color.FromArgb(CInt(Templates(22))), AlignHorzEnum.Right)
                                 End Select
                             End If
