@@ -64,23 +64,23 @@ Partial Public Class clPrintPreview
 
                 ' With no matching customer every entry stays Nothing, so that label prints empty.
                 If Not rs.EOF Then
-                    contactText(1) = rs.Fields("fldtitle").Value
-                    contactText(2) = rs.Fields("fldname").Value
-                    contactText(3) = rs.Fields("fldfirstname1").Value
+                    contactText(1) = rs.Fields("fldtitle").Value.ToString
+                    contactText(2) = rs.Fields("fldname").Value.ToString
+                    contactText(3) = rs.Fields("fldfirstname1").Value.ToString
                     contactText(4) = Trim(rs.Fields("fldname").Value & " " & rs.Fields("fldfirstname1").Value)
                     contactText(5) = Trim(rs.Fields("fldfirstname1").Value & " " & rs.Fields("fldname").Value)
                     contactText(6) = Trim(rs.Fields("fldtitle").Value & " " & rs.Fields("fldname").Value & " " & rs.Fields("fldfirstname1").Value)
                     contactText(7) = Trim(rs.Fields("fldtitle").Value & " " & rs.Fields("fldfirstname1").Value & " " & rs.Fields("fldname").Value)
-                    contactText(8) = rs.Fields("fldadress").Value
-                    contactText(9) = rs.Fields("fldzipcode").Value
-                    contactText(10) = rs.Fields("fldcity").Value
-                    contactText(11) = rs.Fields("fldstate").Value
-                    contactText(12) = rs.Fields("fldcountry").Value
+                    contactText(8) = rs.Fields("fldadress").Value.ToString
+                    contactText(9) = rs.Fields("fldzipcode").Value.ToString
+                    contactText(10) = rs.Fields("fldcity").Value.ToString
+                    contactText(11) = rs.Fields("fldstate").Value.ToString
+                    contactText(12) = rs.Fields("fldcountry").Value.ToString
                     contactText(13) = Trim(rs.Fields("fldzipcode").Value & " " & rs.Fields("fldcity").Value)
                     contactText(14) = Trim(rs.Fields("fldcountry").Value & " - " & rs.Fields("fldzipcode").Value & " " & rs.Fields("fldcity").Value)
                     ' IIf evaluates both branches, so fldtitle is read even when fldsociety is
                     ' present.
-                    contactText(15) = IIf(IsDBNull(rs.Fields("fldsociety").Value), rs.Fields("fldtitle").Value, rs.Fields("fldsociety").Value)
+                    contactText(15) = IIf(IsDBNull(rs.Fields("fldsociety").Value), rs.Fields("fldtitle").Value, rs.Fields("fldsociety").Value).ToString
 
                 End If
                 rs.Close()
@@ -232,20 +232,25 @@ Partial Public Class clPrintPreview
 
             Dim prn As New Epsonprn
             prn.OpenPrint(ST3(106))
-            ' Centred, emphasized double size title, then mode reset.
-            prnPrint(Chr(27) & Chr(97) & Chr(49) & Chr(27) & Chr(33) & Chr(56) & "ZWEMBAD" & Chr(27) & Chr(33) & Chr(0) & ChrW(10), prn, ST3(106))
-            ' Left aligned, with the date underlined.
-            prnPrint(Chr(27) & Chr(97) & Chr(48) & ChrW(10) & "Datum : " & Chr(27) & ChrW(45) & ChrW(1) & Format(Now.Date, "dd/MM/yyyy") & ChrW(27) & ChrW(45) & ChrW(0) & ChrW(10), prn, ST3(106))
-            prnPrint(ChrW(27) & "w" & ChrW(1) & description & ChrW(27) & "w" & ChrW(0) & ChrW(10) & ChrW(10), prn, ST3(106))
-            ' msg must be at most 255 characters, since its length is sent as a single byte.
-            prnPrint(getBarcodeStr(120, 2, 0, 2, barcode) & ChrW(10), prn, ST3(106))
-            ' Feeds the ticket clear of the cutter before ESC i cuts it.
-            prnPrint(ChrW(10) & ChrW(10) & ChrW(10) & ChrW(10) & ChrW(10) & ChrW(27) & ChrW(105) & ChrW(13) & ChrW(10), prn, ST3(106))
+            Try
+                ' Centred, emphasized double size title, then mode reset.
+                prnPrint(Chr(27) & Chr(97) & Chr(49) & Chr(27) & Chr(33) & Chr(56) & "ZWEMBAD" & Chr(27) & Chr(33) & Chr(0) & ChrW(10), prn, ST3(106))
+                ' Left aligned, with the date underlined.
+                prnPrint(Chr(27) & Chr(97) & Chr(48) & ChrW(10) & "Datum : " & Chr(27) & ChrW(45) & ChrW(1) & Format(Now.Date, "dd/MM/yyyy") & ChrW(27) & ChrW(45) & ChrW(0) & ChrW(10), prn, ST3(106))
+                prnPrint(ChrW(27) & "w" & ChrW(1) & description & ChrW(27) & "w" & ChrW(0) & ChrW(10) & ChrW(10), prn, ST3(106))
+                ' msg must be at most 255 characters, since its length is sent as a single byte.
+                prnPrint(getBarcodeStr(120, 2, 0, 2, barcode) & ChrW(10), prn, ST3(106))
+                ' Feeds the ticket clear of the cutter before ESC i cuts it.
+                prnPrint(ChrW(10) & ChrW(10) & ChrW(10) & ChrW(10) & ChrW(10) & ChrW(27) & ChrW(105) & ChrW(13) & ChrW(10), prn, ST3(106))
 
-            prn.ClosePrint()
+            Finally
+                prn.ClosePrint()
+            End Try
+            lPrint = True
 
         Catch ex As Exception
         End Try
+        Return lPrint
     End Function
 
     Public Function getBarcodeStr(ByVal bar_height As Byte, _
