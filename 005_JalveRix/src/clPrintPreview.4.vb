@@ -12,13 +12,16 @@ Partial Public Class clPrintPreview
         "        where fldreservationid = tblreservation.fldreservationid),'') as objects, " & _
  "ifnull((select group_concat(concat(fldqty*fldnights,' x ',flddescription) order by fldsequence separator ';') from tblreservationproducts where tblreservationproducts.fldreservationid = tblreservation.fldreservationid and tblreservationproducts.fldproductid in (select fldproductid from tblproducts where fldqtyextra>0)),'')as rentproducts," & _
  "ifnull((select group_concat(borg separator ';') " & _
-"        from (select sum(fldqty) as qty,concat(round(fldqty*100,0),'|',round(fldprice*100,0),'|',(select concat(flddescription,'|',flddescnl,'|',flddescfr,'|',flddescen,'|',flddescdu) from tblproducts where tblproducts.fldproductid = tblguarantees.fldproductid))as borg from tblguarantees where tblguarantees.fldreservationid = " & lreservationid & " group by fldproductid having qty <> 0 " & _
+"        from (select sum(fldqty) as qty,concat(round(sum(fldqty)*100,0),'|',round(fldprice*100,0),'|',(select concat(flddescription,'|',flddescnl,'|',flddescfr,'|',flddescen,'|',flddescdu) from tblproducts where tblproducts.fldproductid = tblguarantees.fldproductid))as borg from tblguarantees where tblguarantees.fldreservationid = " & lreservationid & " group by fldproductid having qty <> 0 " & _
  " )as subquery) ,'')as guarantee " & _
  " from tblreservation " & _
  " where fldreservationid = " & lreservationid & ";"
+        Dim lEpsonP As Epsonprn = Nothing
+        Dim lPrintOpen As Boolean = False
         Try
-            Dim lEpsonP As New Epsonprn
+            lEpsonP = New Epsonprn
             lEpsonP.OpenPrint(ST3(106))
+            lPrintOpen = True
             prnPrint(Chr(27) & "!" & Chr(0) & vbCr & Chr(27) & "c6" & Chr(1) & Chr(27) & "R3" & vbCrLf, lEpsonP, ST3(106))
             prnPrint(TicketHF(lConn, 1), lEpsonP, ST3(106))
             Dim MyRS As New ADODB.Recordset
@@ -94,20 +97,25 @@ Partial Public Class clPrintPreview
             If ST1(132) = True Then
                 prnPrint(vbLf & vbLf & vbLf & vbLf & vbLf & vbLf & vbLf & Chr(27) & "i" & vbCrLf, lEpsonP, ST3(106))
             End If
-            lEpsonP.ClosePrint()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             mysql.Close(lConn)
+            If lPrintOpen Then
+                lEpsonP.ClosePrint()
+            End If
         End Try
     End Sub
     Public Sub PrintLogementOnTicket(ByVal lReservation As Long, Optional ByVal lIndex As Integer = 0)
         Dim lConn As ADODB.Connection = mysql.open
         Dim Qry As String = ""
+        Dim lEPSON As Epsonprn = Nothing
+        Dim lPrintOpen As Boolean = False
         Try
-            Dim lEPSON As New Epsonprn
+            lEPSON = New Epsonprn
 
             lEPSON.OpenPrint(ST3(106))
+            lPrintOpen = True
             prnPrint(Chr(27) & "!" & Chr(0) & vbCr & Chr(27) & "c6" & Chr(1) & Chr(27) & "R3" & vbCrLf, lEPSON, ST3(106))
             prnPrint(TicketHF(lConn, 1), lEPSON, ST3(106))
             Dim myres As New clsLibrary.clReservation(lReservation, lConn)
@@ -157,12 +165,14 @@ Partial Public Class clPrintPreview
             If ST1(132) = True Then
                 prnPrint(vbLf & vbLf & vbLf & Chr(27) & "i" & vbCrLf, lEPSON, ST3(106))
             End If
-            lEPSON.ClosePrint()
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             mysql.Close(lConn)
+            If lPrintOpen Then
+                lEPSON.ClosePrint()
+            End If
         End Try
     End Sub
 End Class
