@@ -13,9 +13,10 @@ Partial Public Class clPrintPreview
     ''' footer, cut and drawer commands still go out, with nothing between them.
     ''' </summary>
     Public Sub PrintCalculation(ByVal dbconn As ADODB.Connection, ByVal lReservationid As Long)
+        Dim prn As Epsonprn = Nothing
+        Dim rs2 As Recordset = Nothing
+        Dim rs3 As Recordset = Nothing
         Try
-            Dim prn As Epsonprn
-            Dim rs3 As Recordset
             Dim i As Integer
             Dim value As Double
             Dim maxchar As Byte
@@ -29,7 +30,7 @@ Partial Public Class clPrintPreview
             prnPrint(TicketHF(dbconn, 1), prn, ST3(106))
 
 
-            Dim rs2 As New Recordset
+            rs2 = New Recordset
             ' The LEFT JOINs keep the reservation row when it has no customer or contact, and the
             ' name and address fields then come back null. Only the contact with fldindex 0 is
             ' joined, so there is at most one contact per customer.
@@ -160,7 +161,7 @@ Partial Public Class clPrintPreview
             'Open defined cash drawer
             If ST1(78) Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(0) & Chr(46) & Chr(125), prn, ST3(106))
             ' The two drawer settings are checked separately, so both can fire on one ticket.
-            If ST1(79) Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(0) & Chr(46) & Chr(125), prn, ST3(106))
+            If ST1(79) Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(1) & Chr(46) & Chr(125), prn, ST3(106))
 
             prn.ClosePrint()
 
@@ -168,6 +169,18 @@ Partial Public Class clPrintPreview
             ' The exception is handed to Errorhandler and not rethrown, so the caller cannot see
             ' that printing failed.
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            Try
+                If prn IsNot Nothing Then prn.ClosePrint()
+            Catch
+            End Try
+            Try
+                If rs3 IsNot Nothing AndAlso rs3.State <> ObjectStateEnum.adStateClosed Then rs3.Close()
+            Catch
+            End Try
+            Try
+                If rs2 IsNot Nothing AndAlso rs2.State <> ObjectStateEnum.adStateClosed Then rs2.Close()
+            Catch
+            End Try
         End Try
     End Sub
 
@@ -176,13 +189,14 @@ Partial Public Class clPrintPreview
     ''' those with a total of 0.
     ''' </summary>
     Public Sub TicketInvoice(ByVal dbconn As ADODB.Connection, ByVal lInvoiceID As Long)
+        Dim prn As Epsonprn = Nothing
+        Dim rs2 As Recordset = Nothing
+        Dim rs3 As Recordset = Nothing
         Try
             ' DateOnEXcel and ShowMPO are set to True and never changed here, so the invoice
             ' number and reservation number lines always print.
             Dim DateOnEXcel As Boolean = True
             Dim ShowMPO As Boolean = True
-            Dim prn As Epsonprn
-            Dim rs3 As Recordset
             Dim i As Integer
             Dim value As Double
             Dim maxchar As Byte
@@ -195,7 +209,7 @@ Partial Public Class clPrintPreview
             prnPrint(TicketHF(dbconn, 1), prn, ST3(106))
 
 
-            Dim rs2 As New Recordset
+            rs2 = New Recordset
             rs2.Open(" SELECT fldInvoiceYear, fldInvoiceNumber " & _
                      ", fldInvoiceDate, fldRef1, fldRef2" & _
                      ", trim(concat(tblcustomercontacts.fldName,' ', tblcustomercontacts.fldFirstname1))as name " & _
@@ -319,12 +333,24 @@ Partial Public Class clPrintPreview
 
             'Open defined cash drawer
             If ST1(78) Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(0) & Chr(46) & Chr(125), prn, ST3(106))
-            If ST1(79) Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(0) & Chr(46) & Chr(125), prn, ST3(106))
+            If ST1(79) Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(1) & Chr(46) & Chr(125), prn, ST3(106))
 
             prn.ClosePrint()
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            Try
+                If prn IsNot Nothing Then prn.ClosePrint()
+            Catch
+            End Try
+            Try
+                If rs3 IsNot Nothing AndAlso rs3.State <> ObjectStateEnum.adStateClosed Then rs3.Close()
+            Catch
+            End Try
+            Try
+                If rs2 IsNot Nothing AndAlso rs2.State <> ObjectStateEnum.adStateClosed Then rs2.Close()
+            Catch
+            End Try
         End Try
     End Sub
 
