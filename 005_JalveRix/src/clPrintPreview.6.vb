@@ -10,13 +10,16 @@ Partial Public Class clPrintPreview
     ''' </summary>
     Public Sub TicketPayment(ByVal lID As Long)
 
+        Dim CN As ADODB.Connection = Nothing
+        Dim RS As ADODB.Recordset = Nothing
+        Dim print As Epsonprn = Nothing
+
         Try
 
-            Dim CN As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim RS As ADODB.Recordset
+            CN = mysql.open("", "", "", "", True)
             Dim Query As String
 
-            Dim print As New Epsonprn()       'open the print
+            print = New Epsonprn()       'open the print
 
             print.OpenPrint(ST3(106))
             ' Resets the print mode to normal with ESC ! 0 before anything else, so text from an
@@ -73,18 +76,29 @@ Partial Public Class clPrintPreview
             If ST1(132) = True Then
                 prnPrint(Chr(10) + Chr(10) + Chr(10) + Chr(27) + "i" + vbCrLf, print, ST3(106))
             End If
-            ' ST1(78) and ST1(79) send the same eject sequence. When both are set, the eject is
-            ' sent twice.
+            ' ST1(78) pulses the first drawer pin and ST1(79) the second; both can be sent.
             If ST1(78) = True Then
                 prnPrint(Chr(27) + "@" + Chr(27) + "p" + Chr(0) + "." + "}", print, ST3(106)) 'eject ticket
             End If
             If ST1(79) = True Then
-                prnPrint(Chr(27) + "@" + Chr(27) + "p" + Chr(0) + "." + "}", print, ST3(106)) 'eject ticket
+                prnPrint(Chr(27) + "@" + Chr(27) + "p" + Chr(1) + "." + "}", print, ST3(106)) 'eject ticket
             End If
             print.ClosePrint()
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
+            Try
+                If RS IsNot Nothing AndAlso RS.State <> ADODB.ObjectStateEnum.adStateClosed Then RS.Close()
+            Catch
+            End Try
+            Try
+                If CN IsNot Nothing AndAlso CN.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(CN)
+            Catch
+            End Try
+            Try
+                If print IsNot Nothing Then print.ClosePrint()
+            Catch
+            End Try
         End Try
 
     End Sub
@@ -95,14 +109,16 @@ Partial Public Class clPrintPreview
     ''' </summary>
     Public Sub TicketWarranty(ByVal ReservationID As Long)
 
+        Dim CN As ADODB.Connection = Nothing
+        Dim RS As ADODB.Recordset = Nothing
+        Dim print As Epsonprn = Nothing
 
         Try
 
-            Dim CN As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim RS As ADODB.Recordset
+            CN = mysql.open("", "", "", "", True)
             Dim Query As String
 
-            Dim print As New Epsonprn()       'open the print
+            print = New Epsonprn()       'open the print
 
             print.OpenPrint(ST3(106))
             prnPrint(Chr(27) + "!" + Chr(0) + Chr(13) + Chr(27) + "c6" + Chr(1) + Chr(27) + "R3" + Chr(13) + Chr(10), print, ST3(106))
@@ -173,12 +189,24 @@ Partial Public Class clPrintPreview
                 prnPrint(Chr(27) + "@" + Chr(27) + "p" + Chr(0) + "." + "}", print, ST3(106)) 'eject ticket
             End If
             If ST1(79) = True Then
-                prnPrint(Chr(27) + "@" + Chr(27) + "p" + Chr(0) + "." + "}", print, ST3(106)) 'eject ticket
+                prnPrint(Chr(27) + "@" + Chr(27) + "p" + Chr(1) + "." + "}", print, ST3(106)) 'eject ticket
             End If
             print.ClosePrint()
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
+            Try
+                If RS IsNot Nothing AndAlso RS.State <> ADODB.ObjectStateEnum.adStateClosed Then RS.Close()
+            Catch
+            End Try
+            Try
+                If CN IsNot Nothing AndAlso CN.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(CN)
+            Catch
+            End Try
+            Try
+                If print IsNot Nothing Then print.ClosePrint()
+            Catch
+            End Try
         End Try
 
     End Sub
