@@ -135,10 +135,13 @@ Partial Public Class clPrintPreview
             ' ESC @ reinitialises the printer before ESC p sends the drawer pulse.
             If ST1(78) = True Then prnPrint(Chr(27) & _
                 Chr(64) & Chr(27) & Chr(112) & Chr(0) & "." & Chr(125), prn, ST3(106)) 'open cashdrawer1
-            If ST1(79) = True Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(0) & "." & Chr(125), prn, ST3(106))
-            prn.ClosePrint()
+            If ST1(79) = True Then prnPrint(Chr(27) & Chr(64) & Chr(27) & Chr(112) & Chr(1) & "." & Chr(125), prn, ST3(106))
         Catch Ex As Exception
             mysql.Errorhandler(Ex.Message, Ex.ToString, True, "", 0, False, False)
+        Finally
+            If rs2 IsNot Nothing AndAlso rs2.State <> 0 Then rs2.Close()
+            If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
+            If prn IsNot Nothing Then prn.ClosePrint()
         End Try
     End Sub
 
