@@ -8,6 +8,7 @@ Partial Public Class clPrintPreview
     Public Sub PrintLogement(ByVal dbconn As ADODB.Connection, ByVal lReservation As Long, Optional ByVal lindex As Integer = 0, Optional ByVal ExtraCopy As Integer = 0)
         Dim strSQL As String = ""
         Dim intStatus As Integer = 0
+        Dim oRecPic As ADODB.Recordset = Nothing
         Try
             'If ST1 index 209 is set, the fiche is queued in tblprintfiches. Otherwise it is rendered with the preview function in the code below ...
             If ST1(209) = True Then
@@ -31,7 +32,7 @@ Partial Public Class clPrintPreview
                 Dim pre As New frmPreview
                 Dim pHeight As Integer = 210
                 Dim pWidth As Integer = 297
-                Dim oRecPic = New ADODB.Recordset
+                oRecPic = New ADODB.Recordset
                 oRecPic.Open(" SELECT fldheight,fldwidth from tblpictures where fldpictureid = " & pic & ";", dbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                 If Not oRecPic.EOF Then
                     ' 56.7 is twips per millimetre, so 8391 twips becomes 148 mm. The stored width
@@ -218,11 +219,15 @@ Partial Public Class clPrintPreview
                 Else
                     PrintVirtual(pre)
                 End If
+                pre.Dispose()
             End If
         Catch ex As Exception
             ' Every failure in either path is only logged with the reservation and index; nothing
             ' is rethrown, so the caller cannot tell the card was not printed or queued.
             mysql.Errorhandler(ex.Message, ex.ToString, True, "reservationid = " & lReservation & ", index = " & lindex)
+            If oRecPic IsNot Nothing AndAlso oRecPic.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                oRecPic.Close()
+            End If
         End Try
     End Sub
 
