@@ -139,6 +139,8 @@ dwRop As Int32) As Boolean
             prn.C1PrintPreviewControl1.SuspendLayout()
             If lLandscape Then
                 lflex.PrintParameters.PrintDocument.DefaultPageSettings.Landscape = True
+            Else
+                lflex.PrintParameters.PrintDocument.DefaultPageSettings.Landscape = False
             End If
             step_ = 30
             ' PrintDocument margins are in hundredths of an inch, so 39 gives about 10 mm.
@@ -318,6 +320,8 @@ dwRop As Int32) As Boolean
         gfxScreenshot.ReleaseHdc(dc1)
         ' Each GetHdc must be matched by ReleaseHdc before its Graphics is used again.
         gfxBitmap.ReleaseHdc(dc2)
+        gfxBitmap.Dispose()
+        gfxScreenshot.Dispose()
         Return bmpScreenshot
     End Function
 
@@ -329,7 +333,9 @@ dwRop As Int32) As Boolean
             Dim imgformat As System.Drawing.Imaging.ImageFormat = System.Drawing.Imaging.ImageFormat.Bmp
             screenshot.Save(Mstream, imgformat)
             screenshot.Dispose()
-            Img = Image.FromStream(Mstream)
+            Using streamImg As Image = Image.FromStream(Mstream)
+                Img = New Bitmap(streamImg)
+            End Using
             Mstream.Close()
             Mstream.Dispose()
             ' Stretch and landscape are passed so that the form fills the page, and the form
@@ -347,16 +353,19 @@ dwRop As Int32) As Boolean
         Dim sizeM As New SizeF
         sizeM = gr.MeasureString(txt, lFont)
 
-        ' Characters are cut from the start until the width drops strictly below MaxWidth, so the
-        ' end of the text is what stays. With lfront set, two characters go on each pass.
-        Do Until sizeM.Width < MaxWidth
+        ' Characters are cut from the start until the width drops strictly below MaxWidth or no
+        ' text is left, so the end of the text is what stays. With lfront set, two characters go
+        ' on each pass.
+        Do Until sizeM.Width < MaxWidth OrElse txt.Length = 0
             If lfront = False Then
                 txt = txt.Substring(1, txt.Length - 1)
             Else
-                txt = txt.Substring(2)
+                txt = txt.Substring(Math.Min(2, txt.Length))
             End If
             sizeM = gr.MeasureString(txt, lFont)
         Loop
+        gr.Dispose()
+        bm.Dispose()
         Return txt
     End Function
     Public Function GetCurformat(ByVal lvalue As Double) As String
