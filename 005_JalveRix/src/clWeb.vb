@@ -69,6 +69,8 @@ Public Class clWeb
                 
                 mysql.Errorhandler(http.LastErrorText, "http upload", False, "layout not uploaded", 0, False, False)
                 Dim errorhtml As String = req.LastErrorHtml
+            ElseIf resp.StatusCode >= 400 Then
+                mysql.Errorhandler(resp.BodyStr, "http upload", False, "", 0, False, False)
             Else
 
                 Dim responseStr As String = resp.BodyStr
@@ -82,10 +84,11 @@ Public Class clWeb
     Public Function UploadLayout() As String
         Dim strSQL As String = ""
         Dim layoutFile As String = ""
+        Dim cnMYSQL As ADODB.Connection = Nothing
 
         Try
             ' ok
-            Dim cnMYSQL As ADODB.Connection = mysql.Open("", "", "", "", True)
+            cnMYSQL = mysql.Open("", "", "", "", True)
             Dim rstMYSQL As ADODB.Recordset
             Dim strFilename As String = ""
             rstMYSQL = New ADODB.Recordset()
@@ -120,6 +123,7 @@ Public Class clWeb
                 End If
                 rstMYSQL.Close()
             mysql.Close(cnMYSQL)
+            cnMYSQL = Nothing
             Dim http As New Chilkat.Http()
 
             Dim success As Boolean = False
@@ -162,12 +166,19 @@ Public Class clWeb
                    
                 mysql.Errorhandler(http.LastErrorText, "http upload", False, "layout not uploaded", 0, False, False)
                 layoutFile = ""
+                ElseIf resp.StatusCode >= 400 Then
+                mysql.Errorhandler(resp.BodyStr, "http upload", False, "layout not uploaded", 0, False, False)
+                layoutFile = ""
                 Else
 
                     Dim responseStr As String = resp.BodyStr
                 End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, False, "opladen van het grondplan", 0, False, False)
+            layoutFile = ""
+            If cnMYSQL IsNot Nothing Then
+                mysql.Close(cnMYSQL)
+            End If
         End Try
         Return layoutFile
     End Function
@@ -226,6 +237,8 @@ Public Class clWeb
             If (resp Is Nothing) Then
                 
                 mysql.Errorhandler(http.LastErrorText, "http upload", False, "", 0, False, False)
+            ElseIf resp.StatusCode >= 400 Then
+                mysql.Errorhandler(resp.BodyStr, "http upload", False, "", 0, False, False)
             Else
 
                 Dim responseStr As String = resp.BodyStr
@@ -236,6 +249,10 @@ Public Class clWeb
 
             mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
 
+        Finally
+            If xFile.Length > 0 AndAlso My.Computer.FileSystem.FileExists(xFile) Then
+                My.Computer.FileSystem.DeleteFile(xFile)
+            End If
         End Try
         Return returnVal
     End Function
@@ -322,10 +339,8 @@ Public Class clWeb
 
     Public Sub DownloadManual()
         Dim manualFile As String = GlobalDir & "\manual.pdf"
+        Dim tmpManualFile As String = manualFile & ".part"
 
-        If My.Computer.FileSystem.FileExists(GlobalDir & "\manual.pdf") = True Then
-            My.Computer.FileSystem.DeleteFile(manualFile)
-        End If
         Dim http As New Chilkat.Http
 
         Dim success As Boolean = False
@@ -333,10 +348,15 @@ Public Class clWeb
         If (success = True) Then
             ' verify proxies
             setProxy(http)
-            success = http.Download("http://www.vendor.example/setup/presysdotnet/manual.pdf", manualFile)
+            success = http.Download("http://www.vendor.example/setup/presysdotnet/manual.pdf", tmpManualFile)
 
             If (success <> True) Then
                 mysql.Errorhandler(http.LastErrorText, "download update", True, "", 0, False, False)
+            Else
+                If My.Computer.FileSystem.FileExists(GlobalDir & "\manual.pdf") = True Then
+                    My.Computer.FileSystem.DeleteFile(manualFile)
+                End If
+                My.Computer.FileSystem.MoveFile(tmpManualFile, manualFile, True)
             End If
         Else
             MsgBox(http.LastErrorText)
@@ -372,8 +392,11 @@ Public Class clWeb
                     If ST3(113).Length > 0 Then
                         SmtpMail.Credentials = New NetworkCredential(ST3(113), ST3(114))
                     End If
-                    SmtpMail.Send(mailmessage)
-                    mailmessage.Dispose()
+                    Try
+                        SmtpMail.Send(mailmessage)
+                    Finally
+                        mailmessage.Dispose()
+                    End Try
                 End If
                 returnVal = True
             Else
@@ -388,7 +411,7 @@ Public Class clWeb
     Public Function SendXML(ByVal XML As String) As String
         Dim cCom As New clCommon
         Dim data As String = cCom.GetFileContents(XML, "", False)
-        data = "id=" & ST3(120) & "&xml=" & data
+        data = "id=" & ST3(120) & "&xml=" & WebUtility.UrlEncode(data)
         Dim myRequest As System.Net.HttpWebRequest, myResponse As System.Net.HttpWebResponse, str As System.IO.StreamReader, answer As String
         Dim url As String = My.Settings.campingbarometerurl
         ' Voor de POST
