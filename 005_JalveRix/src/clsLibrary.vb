@@ -418,25 +418,25 @@ Public Class clsLibrary
                 rs.Open(" SELECT tblcustomerids.fldphone1,tblcustomerids.fldmailing, tblcustomerids.fldreclame, tblcustomerids.fldsociety,tblcustomerids.fldtypecustomer, tblcustomercontacts.fldname,tblcustomercontacts.fldfirstname1,tblcustomercontacts.fldfirstname2, tblcustomerids.fldtitle,tblcustomercontacts.fldadress,tblcustomercontacts.fldzipcode,tblcustomercontacts.fldcity,tblcustomercontacts.fldstate,(select tblcountry.fldshortname from tblcountry where tblcustomerids.fldcountry = tblcountry.fldcountry)as fldcountry,(select tblcountry.fldshortname from tblcountry where tblcustomercontacts.fldnation = tblcountry.fldcountry)as fldnation,tblcustomerids.fldemail1,tblcustomerids.fldtva,tblcustomerids.fldlanguage,tblcustomercontacts.fldidcard,tblcustomercontacts.fldidgiveby,tblcustomerids.fldcarid1,tblcustomerids.fldcarid2,tblcustomerids.fldcarid3,tblcustomercontacts.fldbirthdate,tblcustomercontacts.fldbirthplace from tblcustomerids LEFT JOIN tblcustomercontacts on tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = " & rsIndex & " where tblcustomerids.fldcustomerid = " & lID & ";", dbconn, 0, 1)
                 If rs.EOF = False Then
 
-                    ' Concatenating with "" turns a NULL name into an empty string. The direct
-                    ' assignments below throw on a NULL column, and only the birth date is checked
-                    ' first.
+                    ' Concatenating with "" turns a NULL contact column into an empty string. The
+                    ' direct assignments below throw on a NULL column, and only the birth date is
+                    ' checked first.
                     Name = "" & rs.Fields("fldname").Value
-                    Firstname = rs.Fields("fldfirstname1").Value
-                    Firstname2 = rs.Fields("fldfirstname2").Value
+                    Firstname = "" & rs.Fields("fldfirstname1").Value
+                    Firstname2 = "" & rs.Fields("fldfirstname2").Value
                     Title = rs.Fields("fldtitle").Value
-                    Adress = rs.Fields("fldadress").Value
-                    zip = rs.Fields("fldzipcode").Value
-                    city = rs.Fields("fldcity").Value
-                    state = rs.Fields("fldstate").Value
+                    Adress = "" & rs.Fields("fldadress").Value
+                    zip = "" & rs.Fields("fldzipcode").Value
+                    city = "" & rs.Fields("fldcity").Value
+                    state = "" & rs.Fields("fldstate").Value
                     country = rs.Fields("fldcountry").Value
                     TVA = rs.Fields("fldtva").Value
                     Language = rs.Fields("fldlanguage").Value
-                    Nation = rs.Fields("fldnation").Value
+                    Nation = "" & rs.Fields("fldnation").Value
 
 
-                    IDCard = rs.Fields("fldidcard").Value
-                    IDGiveBy = rs.Fields("fldidgiveby").Value
+                    IDCard = "" & rs.Fields("fldidcard").Value
+                    IDGiveBy = "" & rs.Fields("fldidgiveby").Value
 
 
                     CARID1 = rs.Fields("fldcarid1").Value
@@ -447,7 +447,7 @@ Public Class clsLibrary
                         birthdate = rs.Fields("fldbirthdate").Value
                     End If
 
-                    birthplace = rs.Fields("fldbirthplace").Value
+                    birthplace = "" & rs.Fields("fldbirthplace").Value
 
                     email = rs.Fields("fldemail1").Value
                     type = rs.Fields("fldtypecustomer").Value
@@ -475,6 +475,7 @@ Public Class clsLibrary
                         PartnerBirthplace = rs.Fields("fldbirthplace").Value
 
                     End If
+                    rs.Close()
 
                 End If
 
@@ -757,7 +758,7 @@ Public Class clsLibrary
                 rs.Open("select fldfirstname1 from tblcustomercontacts where fldcustomerid = " & ID & " AND fldindex > 1 and fldbirthdate >'" & Format(Now.AddYears(-16), "yyyy-MM-dd") & "';", dbconn, 0, 1)
 
                 Do While rs.EOF = False
-                    If lreturn.Length > 0 Then lreturn &= ",'"
+                    If lreturn.Length > 0 Then lreturn &= ","
                     lreturn += rs.Fields("fldfirstname1").Value
                     rs.MoveNext()
                 Loop
@@ -879,7 +880,7 @@ Public Class clsLibrary
 
         Public Sub New(ByVal lReservationid As Long, ByVal dbconn As ADODB.Connection)
             Dim lrs As ADODB.Recordset
-            ' Any failure while loading is caught and dropped. The fields then stay at their
+            ' Any failure while loading is caught and reported. The fields then stay at their
             ' defaults (year 2009, today's dates, no objects) or stay partly filled.
             Try
                 lrs = New ADODB.Recordset
@@ -891,7 +892,9 @@ Public Class clsLibrary
                     _Begindate = lrs.Fields("fldbegindate").Value
                     _EndDate = lrs.Fields("fldenddate").Value
                     _customer = lrs.Fields("fldcustomer").Value
-                    _ResLinked = lrs.Fields("fldlinkedreservationid").Value
+                    If IsDBNull(lrs.Fields("fldlinkedreservationid").Value) = False Then
+                        _ResLinked = lrs.Fields("fldlinkedreservationid").Value
+                    End If
 
 
                 End If
@@ -907,6 +910,8 @@ Public Class clsLibrary
 
 
             Catch ex As Exception
+                Dim mErr As New clMySQL
+                mErr.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
             End Try
 
@@ -1378,6 +1383,12 @@ Public Class clsLibrary
                     If IsDBNull(rs.Fields("incl5").Value) = False Then
                         Incl5 = rs.Fields("incl5").Value
                     End If
+
+                    Excl1 = mCommon.CalcExclTVA(Incl1, clGlobal.TVA(1))
+                    Excl2 = mCommon.CalcExclTVA(Incl2, clGlobal.TVA(2))
+                    Excl3 = mCommon.CalcExclTVA(Incl3, clGlobal.TVA(3))
+                    Excl4 = mCommon.CalcExclTVA(Incl4, clGlobal.TVA(4))
+                    Excl5 = mCommon.CalcExclTVA(Incl5, clGlobal.TVA(5))
 
                     ' A ticket counts as fully paid when loaded, so getUnpayed returns 0 for it.
                     Payed = Incl1 + Incl2 + Incl3 + Incl4 + Incl5
