@@ -26,9 +26,11 @@ Public Class frmAddMessage
     ''' status.
     ''' </summary>
     Public Sub GetMessage(ByVal lId As Long)
+        Dim MySQLcn As ADODB.Connection = Nothing, rs As New ADODB.Recordset
         Try
             Me.Text = "Melding aanpassen!"
-            Dim MySQLcn As ADODB.Connection = mysql.open, rs As New ADODB.Recordset, sSQL As String
+            Dim sSQL As String
+            MySQLcn = mysql.open
             sSQL = " SELECT tblmessagedetail.fldmessage,tblmessagedetail.fldid, " & _
                    " (select trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1)) from tblcustomercontacts WHERE" & _
                    " tblcustomercontacts.fldcustomerid = tblmessage.fldcustomerid and tblcustomercontacts.fldindex = 0) as name, tblmessage.fldcustomerid,tblmessage.fldstatus" & _
@@ -50,10 +52,11 @@ Public Class frmAddMessage
                 ' LoadStatus adds ids 0, 1 and 2 in that order.
                 cbStatus.SelectedIndex = rs.Fields("fldstatus").Value
             End If
-            rs.Close()
-            mysql.Close(MySQLcn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+            If MySQLcn IsNot Nothing Then mysql.Close(MySQLcn)
         End Try
     End Sub
     ''' <summary>
@@ -61,8 +64,10 @@ Public Class frmAddMessage
     ''' row.
     ''' </summary>
     Public Sub AddMessageFor(ByVal lid As Long)
+        Dim MySQLcn As ADODB.Connection = Nothing, rs As New ADODB.Recordset
         Try
-            Dim sSQL As String, MySQLcn As ADODB.Connection = mysql.open(), rs As New ADODB.Recordset
+            Dim sSQL As String
+            MySQLcn = mysql.open()
             sSQL = " SELECT (select trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1)) from tblcustomercontacts where tblcustomercontacts.fldcustomerid =" & _
                    " tblmessage.fldcustomerid and tblcustomercontacts.fldindex = 0) as name,tblmessage.fldcustomerid,tblmessage.fldstatus from tblmessage where tblmessage.fldid = " & lid & ";"
             rs.Open(sSQL, MySQLcn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
@@ -73,9 +78,11 @@ Public Class frmAddMessage
                 If cbStatus.Items.Count = 0 Then LoadStatus()
                 cbStatus.SelectedIndex = rs.Fields("fldstatus").Value
             End If
-            mysql.Close(MySQLcn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+            If MySQLcn IsNot Nothing Then mysql.Close(MySQLcn)
         End Try
     End Sub
     Public Sub GetCustomer(ByVal lcustomerid As Long)
@@ -89,10 +96,11 @@ Public Class frmAddMessage
         End Try
     End Sub
     Private Sub SaveMessage()
+        Dim MySQLcn As ADODB.Connection = Nothing
         Try
             ' A customer is required; nothing is written until one is chosen.
             If cCustomerid > 0 Then
-                Dim MySQLcn As ADODB.Connection = mysql.open()
+                MySQLcn = mysql.open()
                 Dim nstatus As clsLibrary.lstItem, stext As String
                 nstatus = cbStatus.selectedItem
                 stext = RTMessage.Rtf
@@ -111,7 +119,6 @@ Public Class frmAddMessage
                     MySQLcn.Execute(" UPDATE tblmessage set fldstatus = " & nstatus.GetID & " WHERE fldid = " & ExistingMessage & ";")
                     ExecuteWithText(MySQLcn, " update tblmessagedetail set fldmessage = ? where fldmessageid = " & MessageID & ";", stext)
                 End If
-                mysql.Close(MySQLcn)
                 ' OK is only set after both writes succeed. btOK_Click closes the dialog only on
                 ' OK, so a failure or a missing customer leaves it open.
                 Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -121,6 +128,8 @@ Public Class frmAddMessage
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            If MySQLcn IsNot Nothing Then mysql.Close(MySQLcn)
         End Try
     End Sub
     Private Sub ExecuteWithText(ByVal cn As ADODB.Connection, ByVal sSQL As String, ByVal sText As String)
