@@ -39,6 +39,7 @@ Public Class frmCalendar
     End Sub
 
     Private Sub frmCalendar_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        Translate()
         ' Outside VIRTUAL mode, no date after 31 December of MaxYear can be picked.
         If Not VIRTUAL Then
             MC.MaxDate = DateSerial(CInt(MaxYear), 12, 31)
