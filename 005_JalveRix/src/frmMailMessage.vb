@@ -40,6 +40,7 @@ Public Class frmMailMessage
                 ' Navigate loads asynchronously, so the body may not be shown yet when ShowMail
                 ' returns.
                 body.Navigate(mailItem.GetBodyFile)
+                ShowMail = True
             Else
                 MessageBox.Show(IIf(_ML, _TL(2000), "Mail werd niet gevonden!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
