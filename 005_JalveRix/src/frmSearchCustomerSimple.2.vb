@@ -27,7 +27,7 @@ Partial Public Class frmSearchCustomerSimple
                 chkFrom.Text = _TL(2348) '"With"
                 _lblcaption_32.Text = _TL(2349) '"Information"
                 _lblcaption_31.Text = _TL(2350) '"Until"
-                _lblcaption_30.Text = _TL(2352)
+                _lblcaption_30.Text = _TL(2351)
                 _lblcaption_29.Text = _TL(2352)
                 _lblcaption_28.Text = _TL(2353) '"To"
                 _lblcaption_27.Text = _TL(2354) '"Subscribed from"
