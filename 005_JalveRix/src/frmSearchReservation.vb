@@ -31,7 +31,7 @@ Public Class frmSearchReservation
 
                 vsRes.Cols("reservation").Caption = _TL(2413)
                 vsRes.Cols("customer").Caption = _TL(2414)
-                vsRes.Cols("begindate").Caption = _TL(2515)
+                vsRes.Cols("begindate").Caption = _TL(2415)
                 vsRes.Cols("enddate").Caption = _TL(2416)
                 vsRes.Cols("objects").Caption = _TL(2417)
 
