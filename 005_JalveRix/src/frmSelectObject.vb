@@ -195,11 +195,11 @@ Public Class frmSelectObject
             ' nupT is a tolerance around the size. Size 20 with nupT 2 matches 18 to 22, and 0
             ' means an exact match. A non-numeric size adds no filter.
             If IsNumeric(txtsize.Text) Then
-                Dim objsize As Long = txtsize.Text
+                Dim objsize As Double = txtsize.Text
                 If nupT.Value = 0 Then
-                    lSQL = lSQL & " AND tblobjects.fldobjectsize = " & objsize & " "
+                    lSQL = lSQL & " AND tblobjects.fldobjectsize = " & objsize.ToString(Globalization.CultureInfo.InvariantCulture) & " "
                 Else
-                    lSQL = lSQL & " AND tblobjects.fldobjectsize >= " & objsize - nupT.Value & " AND tblobjects.fldobjectsize <= " & objsize + nupT.Value & " "
+                    lSQL = lSQL & " AND tblobjects.fldobjectsize >= " & (objsize - nupT.Value).ToString(Globalization.CultureInfo.InvariantCulture) & " AND tblobjects.fldobjectsize <= " & (objsize + nupT.Value).ToString(Globalization.CultureInfo.InvariantCulture) & " "
                 End If
             End If
             CPos = 20
@@ -277,6 +277,11 @@ Public Class frmSelectObject
     End Sub
 
     Private Sub Add(ByVal lObject As sObject)
+        For Each lCurrentobject As clsLibrary.clReservationObjects In sObjects
+            If lCurrentobject.GetID = lObject.getID Then
+                Exit Sub
+            End If
+        Next
         sObjects.Add(New clsLibrary.clReservationObjects(lObject.getID, lObject.getSection, lObject.getName, 0))
         txtselected.Text = sObjects.Count
     End Sub
@@ -357,7 +362,7 @@ Public Class frmSelectObject
     End Sub
 
     Private Sub btSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSort.Click
-        Dim strSort As String = cm.SelectFromList(cbSort).ToString
+        Dim strSort As String = cm.SelectFromList(cbSort)?.ToString
         If Not IsNothing(strSort) Then
             txtSort.Text = strSort
             ' Setting SelectedItem raises cbSort_SelectedIndexChanged, which searches again and
