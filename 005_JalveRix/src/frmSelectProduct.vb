@@ -40,7 +40,7 @@ Public Class frmSelectProduct
             Me.vsProduct.Rows.Count = 1
             Me.vsProduct.Redraw = False
             Dim sqladd As String = ""
-            If lTypes <> clGlobal.enTypeProduct.All And lTypes <> clGlobal.enTypeProduct.Rent Then
+            If lTypes <> clGlobal.enTypeProduct.All And lTypes <> clGlobal.enTypeProduct.Rent And lTypes <> clGlobal.enTypeProduct.Guarantee Then
                 sqladd = " AND fldtype = " & lTypes & " "
             ElseIf lTypes = clGlobal.enTypeProduct.Rent Then
                 sqladd = " and fldqtyextra <> 0 "
@@ -136,7 +136,7 @@ Public Class frmSelectProduct
     Private Sub cbGroups_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cboGroups.SelectedIndexChanged
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
         Try
-            LoadProducts(dbconn, Me.MemTypes)
+            LoadProducts(dbconn, Me.MemTypes, txtSearch.Text)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
@@ -148,7 +148,7 @@ Public Class frmSelectProduct
         cm.SaveRegister("shared", "selecttypeproduct", Me.cboTypes.SelectedIndex)
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
         Try
-            LoadProducts(dbconn, MemTypes, , clGlobal.ST1(317))
+            LoadProducts(dbconn, MemTypes, txtSearch.Text, clGlobal.ST1(317))
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
