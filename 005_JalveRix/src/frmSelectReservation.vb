@@ -36,6 +36,7 @@ Public Class frmSelectReservation
     End Sub
 
     Private Sub frmSelectReservation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim cn As ADODB.Connection = Nothing
         Try
             translate()
 
@@ -46,7 +47,7 @@ Public Class frmSelectReservation
             CM.InsertReservationType(lstType)
             CM.InsertReservationStatus(lstStatus)
 
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             Dim oRs As New ADODB.Recordset
 
             oRs.Open(" SELECT fldtariffid,fldtariffname from tbltariffnames where flddeleted = 0;", cn, 0, 1)
@@ -65,8 +66,6 @@ Public Class frmSelectReservation
             End While
             oRs.Close()
 
-            mysql.Close(cn)
-
             For Each o As clsLibrary.lstItem In clGlobal.oCriteria
                 lstCriteria.Items.Add(o)
             Next
@@ -79,6 +78,8 @@ Public Class frmSelectReservation
             chkGuarantee.Visible = ST1(S1.WarrantyInUse)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
         ' Runs outside the Try, so customer criteria are listed even when loading from the
         ' database failed.
@@ -145,7 +146,7 @@ Public Class frmSelectReservation
         Result &= " AND tblreservation.fldcustomer <> 0 "
 
         If chkGroup.Checked = True Then
-            Result &= " AND (select SUM(fldobjectid) from tblreservationobjects where tblreservationobjects.fldreservationid = tblreservation.fldreservationid) > 1 "
+            Result &= " AND (select COUNT(*) from tblreservationobjects where tblreservationobjects.fldreservationid = tblreservation.fldreservationid) > 1 "
         End If
 
         If chkGuarantee.Checked = True Then
@@ -226,10 +227,10 @@ Public Class frmSelectReservation
 
         ' curdate() is the database server's date, not the client's.
         If chkBT1NotOK.Checked = True Then
-            Result &= "  and fldpaydate1 < curdate() and fldpayterm <> 0 and fldpayterm < (select sum(fldsum) from tblinvoicepayment where fldreservationid = tblreservation.fldreservationid)"
+            Result &= "  and fldpaydate1 < curdate() and fldpayterm <> 0 and fldpayterm > (select ifnull(sum(fldsum),0) from tblinvoicepayment where fldreservationid = tblreservation.fldreservationid)"
         End If
         If chkBT2NotOK.Checked = True Then
-            Result &= " and fldpaydate2 < curdate() and (select sum(fldqty*fldsum*fldnights) from tblreservationproducts where tblreservationproducts.fldreservationid = tblreservation.fldreservationid)>=(select sum(fldsum) from tblinvoicepayment where fldreservationid = tblreservation.fldreservationid)"
+            Result &= " and fldpaydate2 < curdate() and (select sum(fldqty*fldsum*fldnights) from tblreservationproducts where tblreservationproducts.fldreservationid = tblreservation.fldreservationid)>=(select ifnull(sum(fldsum),0) from tblinvoicepayment where fldreservationid = tblreservation.fldreservationid)"
         End If
         ' ORDER BY must come last because every clause before it is appended to the WHERE.
         Result &= " ORDER BY tblreservation.fldyear,tblreservation.fldresnr;"
