@@ -14,12 +14,12 @@ Public Class frmSelectTariff
 
     Private Sub frmSelectTariff_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim qrystring As String = ""
+        Dim MyDBConnection As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
 
         Try
             Call Translate()
 
-            Dim MyDBConnection As ADODB.Connection
-            Dim rs As ADODB.Recordset
             'open database
             MyDBConnection = mysql.Open()
             rs = New ADODB.Recordset
@@ -62,6 +62,8 @@ Public Class frmSelectTariff
         Catch ex As Exception
             ' qrystring is declared before Try so the failing query reaches the error handler.
             mysql.Errorhandler(ex.Message, ex.ToString, True, qrystring)
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If MyDBConnection IsNot Nothing AndAlso MyDBConnection.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(MyDBConnection)
         End Try
     End Sub
 
