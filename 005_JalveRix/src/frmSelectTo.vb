@@ -15,10 +15,10 @@ Public Class frmSelectTo
 
     Private Sub frmSelectTo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mysql As New clMySQL
+        Dim MyDBconnection As ADODB.Connection = Nothing
+        Dim rec As ADODB.Recordset = Nothing
         Try
             Call translate()
-            Dim MyDBconnection As ADODB.Connection
-            Dim rec As ADODB.Recordset
             MyDBconnection = mysql.Open() '/// connect with database use open.
             rec = New ADODB.Recordset
             ' The LEFT JOIN keeps customers without a contact row, and with no fldindex filter
@@ -35,6 +35,8 @@ Public Class frmSelectTo
             mysql.Close(MyDBconnection)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+            If rec IsNot Nothing AndAlso rec.State <> ADODB.ObjectStateEnum.adStateClosed Then rec.Close()
+            If MyDBconnection IsNot Nothing AndAlso MyDBconnection.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(MyDBconnection)
         End Try
     End Sub
 
