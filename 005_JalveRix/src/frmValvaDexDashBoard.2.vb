@@ -31,9 +31,10 @@ Partial Public Class frmValvaDexDashBoard
         load_units_in_list()
         ' Set before the database read, so it is true even when that read fails.
         bln_loaded = True
+        Dim conn As Connection = Nothing
+        Dim rs As New Recordset
         Try
-            Dim conn As Connection = mysql.open("", "", "", "", True)
-            Dim rs As New Recordset
+            conn = mysql.open("", "", "", "", True)
             ' One forward-only, read-only pass is enough here. Rows marked deleted are left out.
             rs.Open("select fldobjectname,fldbeflex01,fldbeflex02 from tblobjects where flddeleted = 0;", conn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly, -1)
             While Not rs.EOF
@@ -52,8 +53,6 @@ Partial Public Class frmValvaDexDashBoard
                 End If
                 rs.MoveNext()
             End While
-            rs.Close()
-            mysql.Close(conn)
             If Not rs.EOF Then
                 txtObject.Text = CStr(rs.Fields("fldobjectname").Value)
             Else
@@ -62,6 +61,8 @@ Partial Public Class frmValvaDexDashBoard
             rs.Close()
             mysql.Close(conn)
         Catch ex As Exception
+            If rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+            If conn IsNot Nothing AndAlso conn.State = ObjectStateEnum.adStateOpen Then mysql.Close(conn)
             ' Any failure in this block goes to the handler instead of ending the load, so the
             ' search combos below are still filled.
             mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0L, False, False)
