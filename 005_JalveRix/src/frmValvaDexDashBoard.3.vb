@@ -143,7 +143,7 @@ Partial Public Class frmValvaDexDashBoard
                                     Dim c_diff As Decimal
 
                                     If bln_refresh = False Then
-                                        Dim p_from As Decimal = Me.get_Value(json.StringOf("p_frompuls")) / cDecreaseForPrice
+                                        Dim p_from As Decimal = Me.get_Value(json.StringOf("p_frompulse")) / cDecreaseForPrice
                                         Dim p_till As Decimal = Me.get_Value(json.StringOf("p_tillpulse")) / cDecreaseForPrice
                                         Dim p_diff As Decimal = p_till - p_from
                                         grme1.Visible = True
@@ -170,7 +170,7 @@ Partial Public Class frmValvaDexDashBoard
                                     Dim c_diff As Decimal
 
                                     If bln_refresh = False Then
-                                        Dim p_from As Decimal = Me.get_Value(json.StringOf("p_frompuls")) / cDecreaseForPrice
+                                        Dim p_from As Decimal = Me.get_Value(json.StringOf("p_frompulse")) / cDecreaseForPrice
                                         Dim p_till As Decimal = Me.get_Value(json.StringOf("p_tillpulse")) / cDecreaseForPrice
                                         Dim p_diff As Decimal = p_till - p_from
                                         grmw1.Visible = True
@@ -197,7 +197,7 @@ Partial Public Class frmValvaDexDashBoard
                                 m = (sec - s) / 60
                                 ' TimeSerial rolls 24 hours or more into the next day, so the hour
                                 ' shown is h Mod 24.
-                                Me.txtValvaDex05Time.Text = Format(TimeSerial(h, m, s), "HH-mm:ss")
+                                Me.txtValvaDex05Time.Text = Format(TimeSerial(h, m, s), "HH:mm:ss")
                                 If output_status = 0 Then Me.txtValvaDex05Status.Text = "Uit" Else Me.txtValvaDex05Status.Text = "Aan"
                                 If output_run_status = 0 Then Me.rbValvaDex05Normal.Checked = True Else If output_run_status = 1 Then Me.rbValvaDex05ON.Checked = True Else If output_run_status = 2 Then Me.rbValvaDex05OFF.Checked = True
                                 If bln_refresh = False Then
@@ -209,8 +209,8 @@ Partial Public Class frmValvaDexDashBoard
                                     Me.lblValvaDex05Price.Text = "(" & Format(CalcPrice(Me.nmValvaDex05Value.Value), "fixed") & "€)"
                                 End If
                         End Select
-                        Me.txtNotificationPhone.Text = json.StringOf("email")
-                        Me.txtNotificationmail.Text = json.StringOf("sms")
+                        Me.txtNotificationPhone.Text = json.StringOf("sms")
+                        Me.txtNotificationmail.Text = json.StringOf("email")
 
                         chkSMSStart.Checked = IIf(json.StringOf("sms_on_start") = 0, False, True)
                         chkSMSLow.Checked = IIf(json.StringOf("sms_on_low") = 0, False, True)
