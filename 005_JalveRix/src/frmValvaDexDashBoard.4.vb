@@ -53,12 +53,12 @@ Partial Public Class frmValvaDexDashBoard
                             End If
                         End If
                         If txtSearchID.Text.Length > 0 And bln_choice = True Then
-                            If dic_objects.ContainsKey(txtSearchID.Text) = False Then
+                            If txtSearchID.Text <> full_Unit_ID Then
                                 bln_choice = False
                             End If
                         End If
                         If txtSearchAlias.Text.Length > 0 And bln_choice = True Then
-                            If txtSearchAlias.Text <> jsonResp.StringOf("alias") Then
+                            If txtSearchAlias.Text <> jsonResp.StringOf(index & ";alias") Then
                                 bln_choice = False
                             End If
                         End If
