@@ -399,7 +399,7 @@ Partial Class frmValvaDexDashBoard
         Me.grValvaDex01.Size = New System.Drawing.Size(638, 348)
         Me.grValvaDex01.TabIndex = 0
         Me.grValvaDex01.TabStop = False
-        Me.grValvaDex01.Text = "Tijd sturing"
+        Me.grValvaDex01.Text = "Electriciteit sturing"
         Me.grValvaDex01.Visible = False
         '
         'cbValvaDex01Restriction
