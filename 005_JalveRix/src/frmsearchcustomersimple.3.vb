@@ -11,8 +11,9 @@ Partial Public Class frmSearchCustomerSimple
         ' strWhere is declared outside the Try so the Catch can hand the SQL built so far to the
         ' error handler.
         Dim strWhere As String = ""
+        Dim con As ADODB.Connection = Nothing
         Try
-            Dim con As ADODB.Connection = mysql.open
+            con = mysql.open
             Me.Cursor = Cursors.WaitCursor
 
             ' This base clause holds every search to customers with an ID above 0 that are not
@@ -147,7 +148,7 @@ Partial Public Class frmSearchCustomerSimple
             End If
             ' zoeken op vereniging of PERSONEN 
             If chkSociety.Checked = True Then
-                strWhere &= " AND tblcustomerids.fldtypecustomer = " & 2
+                strWhere &= " AND tblcustomerids.fldtypecustomer = " & 2 & " "
             End If
             '
             ' zoeken op extra persons.
@@ -337,7 +338,7 @@ Partial Public Class frmSearchCustomerSimple
                 ' This update writes to tblinvoice on every search with this box checked. It runs
                 ' before the query, so the fldpayed = 0 test below sees its result. An invoice
                 ' with no payments gives a NULL difference and is not updated.
-                con.Execute("update tblinvoice set fldpayed = 1 where fldpayed = 0 and ((select sum(fldnights*fldqty*fldprice) from tblinvoicedetail where tblinvoicedetail.fldinvoiceid = tblinvoice.fldinvoiceid) - (select sum(fldsum) from tblinvoicepayment where tblinvoicepayment.fldinvoiceid = tblinvoice.fldinvoiceid) >= 0) ;")
+                con.Execute("update tblinvoice set fldpayed = 1 where fldpayed = 0 and ((select sum(fldnights*fldqty*fldprice) from tblinvoicedetail where tblinvoicedetail.fldinvoiceid = tblinvoice.fldinvoiceid) - (select sum(fldsum) from tblinvoicepayment where tblinvoicepayment.fldinvoiceid = tblinvoice.fldinvoiceid) <= 0) ;")
                 strWhere &= " AND tblcustomerids.fldcustomerid in ( select tblinvoice.fldcustomerid from tblinvoice where tblinvoice.fldcustomerid = tblcustomerids.fldcustomerid and tblinvoice.fldpayed = 0)"
             End If
             If chkReservationproducts.Checked = True Then
@@ -411,12 +412,14 @@ Partial Public Class frmSearchCustomerSimple
                         Else
                             intDeleted += 1
                         End If
+                    Else
+                        intDeleted += 1
                     End If
                     rec.MoveNext()
                 Loop
                 rec.Close()
-                ' Rows were reserved up front for the whole recordset; the skipped duplicates are
-                ' removed here.
+                ' Rows were reserved up front for the whole recordset; the skipped duplicates and
+                ' rows without a contact are removed here.
                 vsResult.Rows.Count -= intDeleted
                 vsResult.AutoSizeCols()
                 ' The count excludes the header row and includes rows kept from earlier searches.
@@ -424,6 +427,7 @@ Partial Public Class frmSearchCustomerSimple
             End If
             mysql.Close(con)
         Catch ex As Exception
+            If con IsNot Nothing AndAlso con.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(con)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strWhere)
         Finally
             ' The Finally block restores drawing and the cursor on both success and error, because
