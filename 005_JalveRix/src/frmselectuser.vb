@@ -19,12 +19,14 @@ Public Class frmSelectUser
     End Sub
 
     Private Sub frmSelectUser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             Translate()
 
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
 
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             ' Deleted users are left out; the cursor is read once, top to bottom.
             rs.Open(" SELECT flduserid,fldusername from tblusers where flddeleted = 0 ORDER BY fldusername,fldalias,flddescription;", cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             While Not rs.EOF
@@ -35,6 +37,8 @@ Public Class frmSelectUser
             rs.Close()
             mysql.Close(cn)
         Catch ex As Exception
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
