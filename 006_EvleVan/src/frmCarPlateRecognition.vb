@@ -171,15 +171,21 @@ Public Class frmCarPlateRecognition
 
             Next
 
-            ' With an empty list nothing is deleted, so the stored plates stay as they were.
-            If sqlcommand.Length > 0 Then
-                ' The table is rewritten from the list: existing rows keep their id, plates added
-                ' on this form carry id 0.
+            ' With an empty list every stored plate is deleted.
+            ' The table is rewritten from the list: existing rows keep their id, plates added
+            ' on this form carry id 0.
+            dbconn.BeginTrans()
+            Try
                 dbconn.Execute("delete  from tblglobalplates;")
-
-                sqlcommand = "insert into tblglobalplates (fldid,fldplate,flddescription) values " & sqlcommand & ";"
-                ExecuteWithParameters(dbconn, sqlcommand, plates.ToArray())
-            End If
+                If sqlcommand.Length > 0 Then
+                    sqlcommand = "insert into tblglobalplates (fldid,fldplate,flddescription) values " & sqlcommand & ";"
+                    ExecuteWithParameters(dbconn, sqlcommand, plates.ToArray())
+                End If
+                dbconn.CommitTrans()
+            Catch
+                dbconn.RollbackTrans()
+                Throw
+            End Try
 
             ' Reloading shows the rows as stored and the admitted list with the new hour offsets.
             LoadAlwaysallowed(dbconn)
