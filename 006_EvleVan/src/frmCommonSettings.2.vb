@@ -18,7 +18,7 @@ Partial Public Class frmCommonSettings
                 btAfgewerkt.Text = JalveRix.clGlobal._TL(3057)
                 btBetaald.Text = JalveRix.clGlobal._TL(3048)
                 btDefinitief.Text = JalveRix.clGlobal._TL(3047)
-                btVoorlopig.Text = JalveRix.clGlobal._TL(3047)
+                btVoorlopig.Text = JalveRix.clGlobal._TL(3050)
                 btProspect.Text = JalveRix.clGlobal._TL(3046)
                 ' Toolbar items show their text as a tooltip, so ToolTipText is set here instead
                 ' of Text.
