@@ -437,8 +437,8 @@ Partial Public Class frmCommonSettings
             ' Unlike the VAT fields, a non-numeric advance amount resets the value to 0.
             If IsNumeric(txtvoorschot.Text) Then ST2(242) = txtvoorschot.Text Else ST2(242) = 0
 
-            If IsNumeric(cbLayoutWidth.SelectedText) Then ST2(238) = CInt(cbLayoutWidth.SelectedText)
-            If IsNumeric(cbLayouttHeight.SelectedText) Then ST2(239) = CInt(cbLayouttHeight.SelectedText)
+            If IsNumeric(cbLayoutWidth.Text) Then ST2(238) = CInt(cbLayoutWidth.Text)
+            If IsNumeric(cbLayouttHeight.Text) Then ST2(239) = CInt(cbLayouttHeight.Text)
 
             If cbInternetLayout.SelectedIndex > -1 Then
                 Dim lstlayout As clsLibrary.lstItem = CType(cbInternetLayout.SelectedItem, clsLibrary.lstItem)
