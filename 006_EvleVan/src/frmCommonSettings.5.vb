@@ -116,13 +116,13 @@ Partial Public Class frmCommonSettings
 #Region "Document cat"
 
     Private Sub LoadDocumentCat(ByVal dbconn As ADODB.Connection)
+        Dim RstDoc As New Recordset
         Try
             vsDocCategory.Redraw = False
             vsDocCategory.AllowAddNew = False
-            Dim RstDoc As New Recordset
             ' Deleted categories are skipped, and rows come back in the order SaveDocumentCat
             ' wrote to fldsort.
-            RstDoc.Open(" SELECT fldCategoryid,flddescription  from tbldocumentCategory where flddeleted = 0 ORDER BY fldsort;", dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            RstDoc.Open(" SELECT fldCategoryid,flddescription  from tbldocumentCategory where flddeleted = 0 ORDER BY fldsort;", dbconn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
             vsDocCategory.Rows.Count = RstDoc.RecordCount + 1
             Dim row As Integer = 1
             Do Until RstDoc.EOF
@@ -135,6 +135,9 @@ Partial Public Class frmCommonSettings
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
+            If RstDoc.State = ObjectStateEnum.adStateOpen Then
+                RstDoc.Close()
+            End If
             vsDocCategory.AllowAddNew = True
             vsDocCategory.Redraw = True
         End Try
