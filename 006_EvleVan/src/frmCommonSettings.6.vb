@@ -43,7 +43,7 @@ Partial Public Class frmCommonSettings
                     If sTitle.Length > 0 AndAlso vsTitles.Rows(i).Visible Then
                         Dim sLang As String = vsTitles(i, 1)
                         ' A title with no language falls back to the first entry in Languages.
-                        If sLang.Length = 0 Then sLang = Languages.Item(0).GetDescription
+                        If String.IsNullOrEmpty(sLang) Then sLang = Languages.Item(0).GetDescription
                         If sSQL.Length > 0 Then sSQL = sSQL & ","
                         sSQL = sSQL & "(?"
                         titleValues.Add(sTitle)
@@ -58,8 +58,15 @@ Partial Public Class frmCommonSettings
                 ' non-empty title exists; otherwise tbltitles is left as it was.
                 sSQL = " insert into tbltitles (fldtitle,fldsort,fldlanguage)values" & sSQL & ";"
 
-                dbconn.Execute(" delete from tbltitles;")
-                ExecuteWithParams(dbconn, sSQL, titleValues.ToArray())
+                dbconn.BeginTrans()
+                Try
+                    dbconn.Execute(" delete from tbltitles;")
+                    ExecuteWithParams(dbconn, sSQL, titleValues.ToArray())
+                    dbconn.CommitTrans()
+                Catch
+                    dbconn.RollbackTrans()
+                    Throw
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -298,29 +305,35 @@ Partial Public Class frmCommonSettings
 #End Region
 #Region "Savings"
     Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            ' If saving throws, the connection is not closed here, the restart message is not
+            ' If saving throws, the connection is closed in Catch, the restart message is not
             ' shown and the form stays open.
-            Dim dbconn As ADODB.Connection = Me.mysql.open("", "", "", "", True)
+            dbconn = Me.mysql.open("", "", "", "", True)
             SaveCommonSettings(dbconn)
             mysql.Close(dbconn)
+            dbconn = Nothing
             MessageBox.Show("Het is aan te raden om het programma opnieuw op te starten.", "Waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
     Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btcancel.Click
         Me.Close()
     End Sub
     Private Sub mnbtSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbtSave.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             ' Unlike OK, this saves without the restart message and leaves the form open.
-            Dim dbconn As ADODB.Connection = Me.mysql.open("", "", "", "", True)
+            dbconn = Me.mysql.open("", "", "", "", True)
             SaveCommonSettings(dbconn)
             mysql.Close(dbconn)
+            dbconn = Nothing
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 #End Region
