@@ -65,6 +65,7 @@ Public Class frmCountry
             vs.AutoSizeCols()
             vs.Redraw = True
         Catch ex As Exception
+            vs.Redraw = True
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
         Me.Cursor = Cursors.Default
