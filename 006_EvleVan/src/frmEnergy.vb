@@ -7,6 +7,7 @@ Imports JalveRix.clGlobal
 Public Class frmEnergy
     Dim mysql As New JalveRix.clMySQL
     Dim cm As New JalveRix.clCommon
+    Private saveFailed As Boolean = False
     'ophalen vertalingen
     Private Sub Translate()
         Try
@@ -39,6 +40,7 @@ Public Class frmEnergy
     ''' Any error is passed to Errorhandler, and the cursor is reset afterwards in both cases.
     ''' </summary>
     Private Sub saveValues(ByVal dbconn As ADODB.Connection)
+        saveFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim svalue As String = ""
@@ -111,7 +113,6 @@ Public Class frmEnergy
                     svaluedata &= ",'" & Format(dat, "yyyy-MM-dd") & "'"
                     svaluedata &= ",0"
                     svaluedata &= ")"
-                    vs.Rows(i).UserData = 0
                 End If
             Next
             If svalue.Length > 0 Then
@@ -125,8 +126,12 @@ Public Class frmEnergy
                 ' highest fldid.
                 svaluedata = "insert into tblenergydata (fldid,fldobjectid,fldtype,fldvalue,flddate,fldinvoiceid)values" & svaluedata & ";"
                 dbconn.Execute(svaluedata)
+                For i = 1 To vs.Rows.Count - 1
+                    vs.Rows(i).UserData = 0
+                Next
             End If
         Catch ex As Exception
+            saveFailed = True
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
         Me.Cursor = Cursors.Default
@@ -325,6 +330,7 @@ Public Class frmEnergy
             vs.AutoSizeCols()
             vs.Redraw = True
         Catch ex As Exception
+            vs.Redraw = True
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
@@ -397,7 +403,7 @@ Public Class frmEnergy
         Try
             Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
             saveValues(dbconn)
-            Me.Close()
+            If Not saveFailed Then Me.Close()
             mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -443,6 +449,7 @@ Public Class frmEnergy
                 End If
             Next
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             Me.Cursor = Cursors.Default
             ' This runs on failure too, so the progress bar is never left visible.
