@@ -3,13 +3,15 @@ Imports JalveRix
 Public Class frmGenetec
 
     Private mysql As New clMySQL
+    Private groupsLoaded As Boolean = False
+    Private saveFailed As Boolean = False
 
     Private Sub frmGenetec_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim connection As ADODB.Connection = Nothing
        Try
             ' Nee stays selected when no debug value is stored.
             cbDebugMode.SelectedIndex = 0
 
-            Dim connection As ADODB.Connection
 
 
             connection = mysql.open("", "", "", "", True)
@@ -55,21 +57,23 @@ Public Class frmGenetec
             recordset.Open(sql, connection, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
             While Not recordset.EOF
                 Dim value As String = recordset.Fields("fldvalue").Value
-                ' Fewer than four parts throws, so that row and every later one are not loaded.
+                ' Fewer than three parts throws, so that row and every later one are not loaded.
                 Dim values As String() = value.Split(";")
                 ' The key is the grid row number that save writes. A key at or past the grid's row
                 ' count throws, and loading stops.
                 Dim row As Integer = recordset.Fields("fldkey").Value
                 vs.Item(row, "fldid") = values(0)
-                vs.Item(row, "flddescription") = values(1)
-                vs.Item(row, "flddefault") = IIf(values(3) = 1, True, False)
-                vs.Item(row, "fldguid") = values(2)
+                vs.Item(row, "flddescription") = String.Join(";", values, 1, values.Length - 3)
+                vs.Item(row, "flddefault") = IIf(values(values.Length - 1) = 1, True, False)
+                vs.Item(row, "fldguid") = values(values.Length - 2)
                 recordset.MoveNext()
             End While
             recordset.Close()
-            mysql.Close(connection)
+            groupsLoaded = True
         Catch ex As Exception
             MessageBox.Show("error", "waarschuwing")
+        Finally
+            If connection IsNot Nothing Then mysql.Close(connection)
         End Try
 
 
@@ -79,8 +83,9 @@ Public Class frmGenetec
     ''' including the group delete.
     ''' </summary>
     Private Sub save()
+        Dim connection As ADODB.Connection = Nothing
+        saveFailed = False
         Try
-            Dim connection As ADODB.Connection
             connection = mysql.open("", "", "", "", True)
             ' Backslashes are escaped before quotes. Reversed, O'Brien would become O\\'Brien, and
             ' the quote would end the SQL string.
@@ -100,7 +105,8 @@ Public Class frmGenetec
             sql = "insert into tblregister (fldterminal,fldsection,fldkey,fldvalue)values(0,'genetec','debug','" & cbDebugMode.SelectedIndex & "') ON DUPLICATE KEY UPDATE fldvalue=values(fldvalue);"
             connection.Execute(sql)
             ' All group rows are removed first, so rows emptied in the grid do not stay stored
-            ' under their old row number.
+            ' under their old row number; after a failed load they are left as stored.
+            If groupsLoaded Then
             sql = "delete from tblregister where fldterminal = 0 and fldsection = 'genetec_group';"
             connection.Execute(sql)
             For row As Integer = 1 To vs.Rows.Count - 1
@@ -117,8 +123,12 @@ Public Class frmGenetec
                     connection.Execute(sql)
                 End If
             Next
+            End If
         Catch ex As Exception
-            MessageBox.Show("error", "Waarschuwing")
+            saveFailed = True
+            MessageBox.Show("error: " & ex.Message, "Waarschuwing")
+        Finally
+            If connection IsNot Nothing Then mysql.Close(connection)
         End Try
 
 
@@ -130,9 +140,9 @@ Public Class frmGenetec
     End Sub
 
     Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click
-        ' The form closes even if the save failed, because save only shows a message.
+        ' The form stays open when the save failed, so the edits are not lost.
         save()
-        Me.Close()
+        If Not saveFailed Then Me.Close()
     End Sub
 
     Private Sub btcancel_Click(sender As Object, e As EventArgs) Handles btcancel.Click
