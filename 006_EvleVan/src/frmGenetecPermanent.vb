@@ -15,13 +15,13 @@ Public Class frmGenetecPermanent
             Return CLng(v(0))
         End Function
         Public Function getDescription() As String
-            Return v(1)
+            Return String.Join(";", v, 1, v.Length - 3)
         End Function
         Public Function getGUID() As String
-            Return v(2)
+            Return v(v.Length - 2)
         End Function
         Public Function getDefault() As Boolean
-            Return v(3) = "1"
+            Return v(v.Length - 1) = "1"
         End Function
     End Class
 
@@ -160,13 +160,14 @@ Public Class frmGenetecPermanent
         Catch ex As Exception
             MessageBox.Show(ex.Message, ex.ToString)
         Finally
-
+            vs.AllowAddNew = True
+            vs.Redraw = True
         End Try
     End Sub
 
     Private Sub SavePermanentCustomer()
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "", True)
             Dim li As lstItem
             li = lstcustomers.SelectedItem
@@ -213,7 +214,7 @@ Public Class frmGenetecPermanent
                     Ktype = vs(t_index, "fldtype")
                     strSQL = strSQL & "(" & li.GetID & "," & t_index & ",'" & key.Replace("'", "\'") & "','" + désigniation.Replace("\", "\\").Replace("'", "\'") & "','" + extra2.Replace("\", "\\").Replace("'", "\'") & "','" + extra3.Replace("\", "\\").Replace("'", "\'") & "','" & master & "','" & GetKeyType(Ktype)
                     strSQL = strSQL & "')"
-                    strSQL = strSQL & " On DUPLICATE KEY UPDATE fldkey=values(fldkey),fldcustomerid=VALUES(fldcustomerid),fldindex = VALUES(fldindex),fldextra1 = VALUES(fldextra1),fldextra2 = VALUES(fldextra2),fldextra3 = VALUES(fldextra3),fldmaster = VALUES(fldmaster);"
+                    strSQL = strSQL & " On DUPLICATE KEY UPDATE fldkey=values(fldkey),fldcustomerid=VALUES(fldcustomerid),fldindex = VALUES(fldindex),fldextra1 = VALUES(fldextra1),fldextra2 = VALUES(fldextra2),fldextra3 = VALUES(fldextra3),fldmaster = VALUES(fldmaster),fldtype = VALUES(fldtype);"
                     dbconn.Execute(strSQL)
 
 
@@ -226,9 +227,10 @@ Public Class frmGenetecPermanent
                                 & CStr(li.GetID) & ";0;0;0"
             strSQL = "insert into tblregister(fldterminal,fldsection,fldkey,fldvalue)values(0,'genetec_customer_permanent','" & CStr(li.GetID) & ".0','" & status & "') on duplicate key update fldvalue=values(fldvalue);"
             dbconn.Execute(strSQL)
-            mysql.Close(dbconn)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error")
+        Finally
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 
@@ -320,6 +322,7 @@ Public Class frmGenetecPermanent
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         If MessageBox.Show("Permanente registratie verwijderen?", "Vraag", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
             Dim li As lstItem = lstcustomers.SelectedItem
+            If li Is Nothing Then Exit Sub
             Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
             Dim strSQL As String
             strSQL = "delete from tblregister where fldterminal = 0 and fldsection = 'genetec_permanent_customer' and fldkey =" & li.GetID & ";"
