@@ -55,16 +55,18 @@ Partial Public Class frmInvoice
         ' leaves the main toolbar restored.
         ToolStripManager.RevertMerge(Mainform.toolstrip, ToolStrip1)
 
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open()
+            dbconn = mysql.open()
             Dim ST As New clSetup
             ' Runs the invoice and ticket template loads with the ids held in ST2(164) and
             ' ST2(186), the same ids used on load to show the active names.
             Call ST.LoadInvoiceTemplate(dbconn, ST2(164))
             Call ST.LoadTicketTemplate(dbconn, ST2(186))
-            mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 
@@ -140,9 +142,9 @@ Partial Public Class frmInvoice
     ''' cleared first so repeat calls do not duplicate entries.
     ''' </summary>
     Private Sub LoadTemplateNames(ByVal dbconn As ADODB.Connection, ByVal lList As Object, ByVal lTemplate As Integer)
+        Dim rsto As New ADODB.Recordset
         Try
             lList.items.clear()
-            Dim rsto As New ADODB.Recordset
             ' Rows with fldid 0 hold one name per template, in fldvalue.
             rsto.Open(" SELECT fldvalue,fldtemplate from tblinvoicesettings where fldid = 0;", dbconn)
             While rsto.EOF = False
@@ -159,6 +161,8 @@ Partial Public Class frmInvoice
             rsto.Close()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If (rsto.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rsto.Close()
         End Try
     End Sub
 
