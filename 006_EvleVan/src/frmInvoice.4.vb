@@ -16,7 +16,7 @@ Partial Public Class frmInvoice
     ''' end of the Try, so it is left True if any step throws.
     ''' </summary>
     Private Sub LoadItems(ByVal dbconn As ADODB.Connection, ByVal lTemplate As Byte)
-        Dim RSFields As ADODB.Recordset
+        Dim RSFields As ADODB.Recordset = Nothing
         Dim styles As C1.Win.C1FlexGrid.CellStyle
         Dim FontStyle As Byte
         Dim wtext As String
@@ -25,6 +25,9 @@ Partial Public Class frmInvoice
             'first clear all
             vsDetail.Parent = Me.template
             piclogo.Parent = Me.template
+            For i As Integer = Sheet.Controls.Count - 1 To 0 Step -1
+                If TypeOf Sheet.Controls(i) Is Label Then Sheet.Controls(i).Dispose()
+            Next
             Sheet.Controls.Clear()
             vsDetail.Parent = Me.Sheet
             Me.piclogo.Parent = Me.Sheet
@@ -155,6 +158,8 @@ Partial Public Class frmInvoice
             blnLoading = False
         Catch ex As Exception
             Call mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If Not RSFields Is Nothing AndAlso RSFields.State = ObjectStateEnum.adStateOpen Then RSFields.Close()
         End Try
     End Sub
 #End Region
@@ -198,7 +203,7 @@ Partial Public Class frmInvoice
     ''' <summary>
     ''' Writes every Label on Sheet as one multi-row INSERT into tblfields with fldtype 0. Each
     ''' Label's Tag must hold its field id; a Label without a Tag throws. When Sheet holds no
-    ''' Labels, the VALUES list is empty.
+    ''' Labels, nothing is written.
     ''' </summary>
     Private Sub SaveFields(ByVal dbconn As ADODB.Connection, ByVal lTemplate As Integer)
 
@@ -230,6 +235,7 @@ Partial Public Class frmInvoice
                 wstrim += "," & CStr(lTemplate) & ")"
             End If
         Next
+        If wstrim.Length = 0 Then Exit Sub
         wstrim = "INSERT INTO tblfields (fldtype, fldid,fldtext, fldleft, fldtop, fldfontname, fldfontsize, fldfontbold," _
          + "fldfontitalic,fldfontunderline,fldfontstrikethru,fldfontcolor,fldtemplate)" _
          + "values" + wstrim + ";"
