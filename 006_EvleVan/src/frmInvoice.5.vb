@@ -165,7 +165,7 @@ Partial Public Class frmInvoice
     ''' set.
     ''' </summary>
     Private Function CheckID(ByVal lst As CheckedListBox, ByVal lID As Byte) As String
-        Dim i As Byte
+        Dim i As Integer
         Dim lst2 As lstItem
         Dim result As String = ""
         For i = 0 To lst.Items.Count - 1
@@ -238,10 +238,13 @@ Partial Public Class frmInvoice
                 ItemBeginX = e.X
                 ItemBeginY = e.Y
             Case Windows.Forms.MouseButtons.Right
+                FontDialog1.Font = DirectCast(sender, Label).Font
+                FontDialog1.Color = DirectCast(sender, Label).ForeColor
                 FontDialog1.ShowColor = True
-                FontDialog1.ShowDialog()
-                DirectCast(sender, Label).Font = FontDialog1.Font
-                DirectCast(sender, Label).ForeColor = FontDialog1.Color
+                If FontDialog1.ShowDialog() = DialogResult.OK Then
+                    DirectCast(sender, Label).Font = FontDialog1.Font
+                    DirectCast(sender, Label).ForeColor = FontDialog1.Color
+                End If
         End Select
     End Sub
 
@@ -253,14 +256,16 @@ Partial Public Class frmInvoice
             ' The refresh erases the previous guide lines. Lines drawn through CreateGraphics are
             ' not kept and vanish on the next repaint.
             Sheet.Refresh()
-            Dim pen As New Pen(Color.Black, 1)
-            Try
-                Dim g As Graphics = Sheet.CreateGraphics()
-                g.DrawLine(pen, DirectCast(sender, Label).Location.X, 0, DirectCast(sender, Label).Location.X, template.Height)
-                g.DrawLine(pen, 0, DirectCast(sender, Label).Location.Y, template.Width, DirectCast(sender, Label).Location.Y)
-            Catch ex As Exception
-                mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
-            End Try
+            Using pen As New Pen(Color.Black, 1)
+                Try
+                    Using g As Graphics = Sheet.CreateGraphics()
+                        g.DrawLine(pen, DirectCast(sender, Label).Location.X, 0, DirectCast(sender, Label).Location.X, template.Height)
+                        g.DrawLine(pen, 0, DirectCast(sender, Label).Location.Y, template.Width, DirectCast(sender, Label).Location.Y)
+                    End Using
+                Catch ex As Exception
+                    mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+                End Try
+            End Using
         End If
     End Sub
 
@@ -296,9 +301,12 @@ Partial Public Class frmInvoice
             ' while the form is being filled.
             If Me.blnLoading = False Then
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-                Dim lst As lstItem = DirectCast(cbTemplates.SelectedItem, lstItem)
-                LoadItems(dbconn, lst.GetID())
-                mysql.Close(dbconn)
+                Try
+                    Dim lst As lstItem = DirectCast(cbTemplates.SelectedItem, lstItem)
+                    LoadItems(dbconn, lst.GetID())
+                Finally
+                    mysql.Close(dbconn)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -322,15 +330,17 @@ Partial Public Class frmInvoice
 
     Private Sub Sheet_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Sheet.MouseMove
         Sheet.Refresh()
-        Dim pen As New Pen(Color.Black, 1)
-        Try
-            Dim g As Graphics = Sheet.CreateGraphics()
-            ' The crosshair lines run across the template's full width and height, not just the
-            ' sheet's.
-            g.DrawLine(pen, e.X, 0, e.X, template.Height)
-            g.DrawLine(pen, 0, e.Y, template.Width, e.Y)
-        Catch ex As Exception
-            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
-        End Try
+        Using pen As New Pen(Color.Black, 1)
+            Try
+                Using g As Graphics = Sheet.CreateGraphics()
+                    ' The crosshair lines run across the template's full width and height, not just the
+                    ' sheet's.
+                    g.DrawLine(pen, e.X, 0, e.X, template.Height)
+                    g.DrawLine(pen, 0, e.Y, template.Width, e.Y)
+                End Using
+            Catch ex As Exception
+                mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            End Try
+        End Using
     End Sub
 End Class
