@@ -55,7 +55,7 @@ Partial Public Class frmInvoice
     Private Sub vsDetail_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles vsDetail.DoubleClick
         'when doubleclicing a header, the user wants to give a header name
         Dim str As String = InputBox(IIf(_ML, _TL(3068), "kolomhoofd"), IIf(_ML, _TL(3069), "Geef een nieuw kolomhoofd"), vsDetail.GetDataDisplay(0, CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Col))
-        vsDetail.SetData(0, CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Col, str)
+        If str.Length > 0 Then vsDetail.SetData(0, CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Col, str)
     End Sub
 
     Private Sub vsDetail_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles vsDetail.MouseDown
@@ -63,6 +63,7 @@ Partial Public Class frmInvoice
             ' Each column has a style named "col" plus its column index, which holds that column's
             ' font and color.
             FontDialog1.Font = vsDetail.Styles("col" & CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Col).Font
+            FontDialog1.Color = vsDetail.Styles("col" & CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Col).ForeColor
             FontDialog1.ShowColor = True
             FontDialog1.ShowDialog()
             vsDetail.Styles("col" & CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Col).Font = FontDialog1.Font
@@ -84,6 +85,7 @@ Partial Public Class frmInvoice
                 ' InputBox returns an empty string on Cancel, so no template is created.
                 If templatenaam.Length > 0 Then
                     Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
+                    Try
                     ' Rows with fldid 0 hold template names, so the new number is the highest one
                     ' plus 1. For example, templates 0 to 3 give 4. With no templates MAX is NULL
                     ' and the new template becomes 0.
@@ -116,7 +118,7 @@ Partial Public Class frmInvoice
                         ' second one. This block only runs when a template is selected.
                         For cnt = 1 To 75
                             conn.Execute("replace into tblinvoicesettings (fldid,fldtemplate,fldterminal,fldvalue)values(" & _
-                                                   cnt & "," & I.GetID() & ",0,'" & InvoiceTemplate(cnt) & "');")
+                                                   cnt & "," & newtemplate & ",0,'" & InvoiceTemplate(cnt) & "');")
                         Next
 
                         SaveFields(conn, newtemplate)
@@ -127,7 +129,9 @@ Partial Public Class frmInvoice
                     LoadTemplateNames(conn, cbTemplates, newtemplate)
                     blnLoading = False
 
+                    Finally
                     mysql.close(conn)
+                    End Try
                 End If
             End If
         Catch ex As Exception
@@ -142,10 +146,12 @@ Partial Public Class frmInvoice
     Private Sub btOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btok.Click
         Try
             Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
-            save(conn)
-            Me.Close()
-
-            mysql.close(conn)
+            Try
+                save(conn)
+                Me.Close()
+            Finally
+                mysql.close(conn)
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
@@ -164,6 +170,7 @@ Partial Public Class frmInvoice
                     ' DefaultButton2 makes No the default answer for this destructive action.
                     If MsgBox(IIf(_ML, _TL(2645), "Template verwijderen?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, IIf(_ML, _TL(17), "Waarschuwing")) = MsgBoxResult.Yes Then
                         Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
+                        Try
 
                         ' This also removes the fldid 0 row, so the template name disappears from
                         ' the list.
@@ -176,7 +183,9 @@ Partial Public Class frmInvoice
                         LoadTemplateNames(conn, cbTemplates, ST2(164))
                         blnLoading = False
 
+                        Finally
                         mysql.close(conn)
+                        End Try
                     End If
 
                 End If
