@@ -97,8 +97,8 @@ Public Class frmLabels
     Private Sub AddItem(ByVal lID As Integer, ByVal lText As String, Optional ByVal lLeft As Long = 0, Optional ByVal lTop As Long = 0, Optional ByVal lFont As String = "Times New Roman", Optional ByVal lSize As Single = 10, Optional ByVal lStyle As Byte = 0, Optional ByVal lColor As Long = 0)
         Try
 
-            ' The size is in pixels, so a saved Font.Size is read back in the same unit.
-            Dim neuefont As New Font(lFont, lSize, lStyle, GraphicsUnit.Pixel)
+            ' The size is in points, so a saved Font.Size is read back in the same unit.
+            Dim neuefont As New Font(lFont, lSize, lStyle, GraphicsUnit.Point)
             lblitem = New Label
             lblitem.Font = neuefont
             ' ItemCheck relies on this name to find and remove the label when its field is
@@ -178,11 +178,13 @@ Public Class frmLabels
                     ItemBeginX = e.X
                     ItemBeginY = e.Y
                 Case MouseButtons.Right
+                    Me.FontDialog1.Font = CType(sender, Label).Font
+                    Me.FontDialog1.Color = CType(sender, Label).ForeColor
                     Me.FontDialog1.ShowColor = True
-                    Me.FontDialog1.ShowDialog()
-
-                    CType(sender, Label).Font = Me.FontDialog1.Font
-                    CType(sender, Label).ForeColor = Me.FontDialog1.Color
+                    If Me.FontDialog1.ShowDialog() = DialogResult.OK Then
+                        CType(sender, Label).Font = Me.FontDialog1.Font
+                        CType(sender, Label).ForeColor = Me.FontDialog1.Color
+                    End If
 
             End Select
         Catch ex As Exception
@@ -198,12 +200,11 @@ Public Class frmLabels
             ' The refresh clears the previous guide lines. They are drawn straight onto the panel
             ' and are not kept, so the next repaint or MouseLeave erases them.
             sheet.Refresh()
-            Dim myPen As New Pen(Drawing.Color.Black, 1)
             Try
-                Dim pnt As Graphics
-                pnt = sheet.CreateGraphics
-                pnt.DrawLine(myPen, CType(sender, Label).Location.X, 0, CType(sender, Label).Location.X, picpan.Height)
-                pnt.DrawLine(myPen, 0, CType(sender, Label).Location.Y, picpan.Width, CType(sender, Label).Location.Y)
+                Using myPen As New Pen(Drawing.Color.Black, 1), pnt As Graphics = sheet.CreateGraphics
+                    pnt.DrawLine(myPen, CType(sender, Label).Location.X, 0, CType(sender, Label).Location.X, picpan.Height)
+                    pnt.DrawLine(myPen, 0, CType(sender, Label).Location.Y, picpan.Width, CType(sender, Label).Location.Y)
+                End Using
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString, True)
             End Try
