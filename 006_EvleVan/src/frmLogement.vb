@@ -395,9 +395,10 @@ Public Class frmLogement
                     ItemBeginY = e.Y
                 Case Windows.Forms.MouseButtons.Right
                     FontDialog1.ShowColor = True
-                    FontDialog1.ShowDialog()
-                    CType(sender, Label).Font = FontDialog1.Font
-                    CType(sender, Label).ForeColor = FontDialog1.Color
+                    If FontDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        CType(sender, Label).Font = FontDialog1.Font
+                        CType(sender, Label).ForeColor = FontDialog1.Color
+                    End If
             End Select
         Catch ex As Exception
             mySQL.Errorhandler(ex.Message, ex.ToString, True)
@@ -411,14 +412,16 @@ Public Class frmLogement
             ' Refresh wipes the guide lines of the previous move, because lines drawn with
             ' CreateGraphics are not kept when the panel repaints.
             sheet.Refresh()
-            Dim Pen As New Pen(Color.Black, 1)
-            Try
-                Dim myGraphics As Graphics = sheet.CreateGraphics
-                myGraphics.DrawLine(Pen, CType(sender, Label).Location.X, 0, CType(sender, Label).Location.X, bckground.Height)
-                myGraphics.DrawLine(Pen, 0, CType(sender, Label).Location.Y, bckground.Width, CType(sender, Label).Location.Y)
-            Catch ex As Exception
-                mySQL.Errorhandler(ex.Message, ex.ToString, True)
-            End Try
+            Using Pen As New Pen(Color.Black, 1)
+                Try
+                    Using myGraphics As Graphics = sheet.CreateGraphics
+                        myGraphics.DrawLine(Pen, CType(sender, Label).Location.X, 0, CType(sender, Label).Location.X, bckground.Height)
+                        myGraphics.DrawLine(Pen, 0, CType(sender, Label).Location.Y, bckground.Width, CType(sender, Label).Location.Y)
+                    End Using
+                Catch ex As Exception
+                    mySQL.Errorhandler(ex.Message, ex.ToString, True)
+                End Try
+            End Using
         End If
     End Sub
 
@@ -458,14 +461,16 @@ Public Class frmLogement
     End Sub
     Private Sub Sheet_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sheet.MouseMove
         sheet.Refresh()
-        Dim Pen As New Pen(Color.Black, 1)
-        Try
-            Dim myGraphics As Graphics = sheet.CreateGraphics
-            myGraphics.DrawLine(Pen, e.X, 0, e.X, bckground.Height)
-            myGraphics.DrawLine(Pen, 0, e.Y, bckground.Width, e.Y)
-        Catch ex As Exception
-            mySQL.Errorhandler(ex.Message, ex.ToString, True)
-        End Try
+        Using Pen As New Pen(Color.Black, 1)
+            Try
+                Using myGraphics As Graphics = sheet.CreateGraphics
+                    myGraphics.DrawLine(Pen, e.X, 0, e.X, bckground.Height)
+                    myGraphics.DrawLine(Pen, 0, e.Y, bckground.Width, e.Y)
+                End Using
+            Catch ex As Exception
+                mySQL.Errorhandler(ex.Message, ex.ToString, True)
+            End Try
+        End Using
     End Sub
 
     Private Sub mnbtAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbtAdd.Click
@@ -546,6 +551,7 @@ Public Class frmLogement
 
                 Dim dbconn As ADODB.Connection = mySQL.open()
                 Dim rs As New ADODB.Recordset
+                Try
                 ' An updatable cursor is needed so the row can be added or changed through the
                 ' recordset.
                 rs.Open(" SELECT * from tblpictures where fldpictureid = " & 1 & ";", dbconn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
@@ -569,8 +575,13 @@ Public Class frmLogement
                     astream = Nothing
                 End If
                 rs.Update()
-                rs.Close()
-                mySQL.Close(dbconn)
+                Finally
+                    If rs.State = ObjectStateEnum.adStateOpen Then
+                        If rs.EditMode <> EditModeEnum.adEditNone Then rs.CancelUpdate()
+                        rs.Close()
+                    End If
+                    mySQL.Close(dbconn)
+                End Try
             End If
         Catch ex As Exception
             mySQL.Errorhandler(ex.Message, ex.ToString, True)
