@@ -163,7 +163,7 @@ Public Class frmMailImportFields
                         Else
                             s &= ",0"
                         End If
-                        q = vs.Item(i, 3)
+                        q = vs.Item(i, 3) & ""
                         ' Backslashes are doubled before quotes are escaped; the other order would
                         ' double the backslash just added for the quote. O'Brien becomes O\'Brien.
                         s &= ",'" & q.Replace("\", "\\").Replace("'", "\'") & "')"
@@ -184,7 +184,7 @@ Public Class frmMailImportFields
             ' All four settings are written under fldterminal 0. REPLACE overwrites an existing
             ' row with the same key instead of adding a duplicate.
             s = " REPLACE INTO tblsettings3 (fldterminal,fldid,fldvalue)values"
-            s &= "(0," & 107 & ",'" & ST3(107).Replace("\", "\\").Replace("'", "\'") & "')"
+            s &= "(0," & 107 & ",'" & (ST3(107) & "").Replace("\", "\\").Replace("'", "\'") & "')"
             s &= ",(0," & 52 & ",'" & ST3(52).Replace("\", "\\").Replace("'", "\'") & "')"
             s &= ",(0," & 53 & ",'" & ST3(53).Replace("\", "\\").Replace("'", "\'") & "')"
             s &= ",(0," & 54 & ",'" & ST3(54).Replace("\", "\\").Replace("'", "\'") & "');"
