@@ -62,13 +62,20 @@ Public Class frmNewObject
         ' Typed text takes priority over a list selection. With neither, OK does nothing and the
         ' dialog stays open.
         If txtObject.TextLength > 0 Then 'new object
-            Dim mycon As ADODB.Connection = mysql.open("", "", "", "", True)
-            ' The new row gets fldlayoutid 0, the same value the Load query treats as unassigned.
-            ' GetInsertID is given this connection, so it stays before Close.
-            mycon.Execute("INSERT INTO tblobjects (fldobjectid,fldobjectname,fldlayoutid,fldsection,fldobjecttype,fldpicture,flddeleted)value(0,'" & mysql.sqlChar(txtObject.Text) & "',0,0,0,'',0);")
-            Result = mysql.GetInsertID(mycon, "")
-            ResultName = txtObject.Text
-            mysql.Close(mycon)
+            Dim mycon As ADODB.Connection = Nothing
+            Try
+                mycon = mysql.open("", "", "", "", True)
+                ' The new row gets fldlayoutid 0, the same value the Load query treats as unassigned.
+                ' GetInsertID is given this connection, so it stays before Close.
+                mycon.Execute("INSERT INTO tblobjects (fldobjectid,fldobjectname,fldlayoutid,fldsection,fldobjecttype,fldpicture,flddeleted)value(0,'" & mysql.sqlChar(txtObject.Text) & "',0,0,0,'',0);")
+                Result = mysql.GetInsertID(mycon, "")
+                ResultName = txtObject.Text
+            Catch ex As Exception
+                mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+                Exit Sub
+            Finally
+                If mycon IsNot Nothing Then mysql.Close(mycon)
+            End Try
             ' Hide rather than Close, so the caller can still read Result and ResultName
             ' afterwards.
             Me.Hide()
