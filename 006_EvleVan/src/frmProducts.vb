@@ -366,11 +366,14 @@ Public Class frmProducts
             SetTranslation(e.NewRange.r1)
             getKey(e.OldRange.r1)
             SetKey(e.NewRange.r1)
-            ' A row without a numeric id, such as a new unsaved row, leaves currentproduct and the
-            ' picture unchanged.
+            ' A row without a numeric id, such as a new unsaved row, sets currentproduct to 0 and
+            ' clears the picture.
             If IsNumeric(Me.vsProducts(e.NewRange.r1, "fldproductid")) Then
                 currentproduct = Me.vsProducts(e.NewRange.r1, "fldproductid")
                 Loadpicture(currentproduct)
+            Else
+                currentproduct = 0
+                PictureBox1.Image = Nothing
             End If
         End If
     End Sub
@@ -693,11 +696,12 @@ Public Class frmProducts
     ''' </summary>
     Private Sub CreateWebUpdate()
         Dim Webupdate As String = ""
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             Dim SetupC As New clSetup
             Dim webid = SetupC.getWebClientID(False)
             If webid <> 0 Then
-                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                dbconn = mysql.open("", "", "", "", True)
                 Dim rs As New ADODB.Recordset
                 rs.Open(" select flddescription,flddescnl,flddescfr,flddescen,flddescdu,fldproductid from tblproducts where flddeleted = 0;", dbconn)
                 Do Until rs.EOF
@@ -716,6 +720,7 @@ Public Class frmProducts
                 Loop
                 rs.Close()
                 mysql.Close(dbconn)
+                dbconn = Nothing
                 If Webupdate.Length > 0 Then Webupdate = "replace into tblproducts (fldclientid,fldproductid,fldlg,flddescription)values" & Webupdate & ";"
                 Dim webC As New clWeb
                 If Not webC.ExecuteExternal(Webupdate, True) Then
@@ -723,6 +728,7 @@ Public Class frmProducts
                 End If
             End If
         Catch ex As Exception
+            If Not IsNothing(dbconn) Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, Webupdate, 0, False, False)
         End Try
     End Sub
@@ -761,11 +767,15 @@ Public Class frmProducts
     End Sub
 
     Private Sub btSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btSave.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             SaveValues(dbconn)
             mysql.Close(dbconn)
         Catch ex As Exception
+            If Not IsNothing(dbconn) Then mysql.Close(dbconn)
+            Me.vsProducts.AllowAddNew = True
+            Me.Cursor = Cursors.Default
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
@@ -795,12 +805,17 @@ Public Class frmProducts
         cPreview.PrintForm(Me, True)
     End Sub
     Private Sub btOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btok.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             SaveValues(dbconn)
             mysql.Close(dbconn)
+            dbconn = Nothing
             Me.Close()
         Catch ex As Exception
+            If Not IsNothing(dbconn) Then mysql.Close(dbconn)
+            Me.vsProducts.AllowAddNew = True
+            Me.Cursor = Cursors.Default
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
