@@ -42,8 +42,8 @@ Public Class frmSociety
             ' Keeps only the header row, so reopening never duplicates rows. The AddItem calls
             ' below then make rows 1 to 21 in the order SaveValues reads them back.
             .Rows.Count = 1
-            .SetUserData(0, 0, IIf(_ML = True, _TL(3075), "Gegeven"))
-            .SetUserData(0, 1, IIf(_ML = True, _TL(3076), "Waarde"))
+            .SetData(0, 0, IIf(_ML = True, _TL(3075), "Gegeven"))
+            .SetData(0, 1, IIf(_ML = True, _TL(3076), "Waarde"))
 
             ' The tab splits each item into the label column and the value column.
             .AddItem(IIf(_ML = True, _TL(2880), "Onderneming") & vbTab & ST3(3))
@@ -51,8 +51,8 @@ Public Class frmSociety
             .AddItem(IIf(_ML = True, _TL(2882), "Postcode") & vbTab & ST3(5))
             .AddItem(IIf(_ML = True, _TL(2883), "Woonplaats") & vbTab & ST3(6))
             .AddItem(IIf(_ML = True, _TL(2884), "Land") & vbTab & ST3(7))
-            .AddItem(IIf(_ML = True, _TL(2885), "Telefoon 1") & " 1" & vbTab & ST3(8))
-            .AddItem(IIf(_ML = True, _TL(2886), "Telefoon 2") & " 2" & vbTab & ST3(9))
+            .AddItem(IIf(_ML = True, _TL(2885), "Telefoon") & " 1" & vbTab & ST3(8))
+            .AddItem(IIf(_ML = True, _TL(2886), "Telefoon") & " 2" & vbTab & ST3(9))
             .AddItem(IIf(_ML = True, _TL(2887), "Fax 1") & vbTab & ST3(10))
             .AddItem(IIf(_ML = True, _TL(2888), "Fax 2") & vbTab & ST3(11))
             .AddItem(IIf(_ML = True, _TL(2889), "GSM 1") & vbTab & ST3(12))
