@@ -83,6 +83,7 @@ Partial Public Class frmTariff
 
     Private Sub btDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDelete.Click
         Dim dbconn As ADODB.Connection = mysql.open
+        Try
         With TV1
 
             If .SelectedNode IsNot Nothing Then
@@ -121,7 +122,9 @@ Partial Public Class frmTariff
                 End If
             End If
         End With
-        mysql.Close(dbconn)
+        Finally
+            mysql.Close(dbconn)
+        End Try
         ' This is set even when the user answers No or nothing is selected.
         blnChanged = True
     End Sub
@@ -228,8 +231,9 @@ Partial Public Class frmTariff
     End Sub
 
     Private Sub btChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btChange.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open
+            dbconn = mysql.open
             With TV1
                 If .SelectedNode IsNot Nothing Then
                     Dim objTag As Object = .SelectedNode.Tag
@@ -305,9 +309,10 @@ Partial Public Class frmTariff
 
                 End If
             End With
-            mysql.Close(dbconn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
 
     End Sub
