@@ -19,6 +19,7 @@ Partial Public Class frmTariff
     'object clCommon
 
     Private Sub btEqual_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btEqual.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             If Not IsNothing(cTariff) Then
                 Dim row As Integer
@@ -26,7 +27,6 @@ Partial Public Class frmTariff
                 ' Leaves only the header row, so the grid is emptied even when no earlier period
                 ' exists.
                 vsprices.Rows.Count = 1
-                Dim dbconn As ADODB.Connection
                 dbconn = mysql.open("", "", "", "", True)
 
                 Dim rsPreviousperiod As ADODB.Recordset = New ADODB.Recordset
@@ -78,6 +78,7 @@ Partial Public Class frmTariff
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            If Not IsNothing(dbconn) AndAlso (dbconn.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then mysql.Close(dbconn)
         Finally
             ' Runs in Finally so the grid repaints even when loading fails.
             vsprices.Redraw = True
@@ -88,6 +89,7 @@ Partial Public Class frmTariff
         Dim selectedTariff As lstItem = CM.SelectTariff()
         If Not IsNothing(selectedTariff) Then
             Dim dbconn = mysql.open("", "", "", "", True)
+            Try
             ' A tariff node copies one period; a year node copies every period below it.
             Dim tag = TV1.SelectedNode.Tag
             If (TypeOf tag Is Tariff) Then
@@ -112,7 +114,11 @@ Partial Public Class frmTariff
 
 
             blnChanged = True
-            mysql.Close(dbconn)
+            Catch ex As Exception
+                mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            Finally
+                mysql.Close(dbconn)
+            End Try
         End If
     End Sub
 
