@@ -87,13 +87,16 @@ Partial Public Class frmTariff
             ' With no tariff loaded there is nothing to reset.
             If IsNothing(cTariff) = False Then
                 Dim dbconn As ADODB.Connection = mysql.open
+                Try
 
                 ' The arrival and departure rows are recreated over the tariff's begin-to-end
                 ' range before the grid reloads, so the reload shows the regenerated rows.
                 Call CreateARRDEP(dbconn, cTariff.getID, cTariff.getBegin, cTariff.getEnd, 0)
                 Call LoadArrDep(dbconn, cTariff, TAB.SelectedIndex, True)
 
-                mysql.Close(dbconn)
+                Finally
+                    mysql.Close(dbconn)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
@@ -158,7 +161,7 @@ Partial Public Class frmTariff
             If CurrentTariff <> 0 Then
                 If cbAllObject.SelectedIndex > -1 Then
                     Dim lbi As JalveRix.clsLibrary.lstItem = CType(cbAllObject.SelectedItem, JalveRix.clsLibrary.lstItem)
-                    blnChanged = AddObject(dbconn, New TariffObject(lbi.GetID, lbi.GetDescription, System.Drawing.Color.Red, New Font("Ms Sans Serif", 8.25, 0, System.Drawing.GraphicsUnit.Point, CType(0, Byte)), False, False))
+                    If AddObject(dbconn, New TariffObject(lbi.GetID, lbi.GetDescription, System.Drawing.Color.Red, New Font("Ms Sans Serif", 8.25, 0, System.Drawing.GraphicsUnit.Point, CType(0, Byte)), False, False)) Then blnChanged = True
                 End If
             End If
         Catch ex As Exception
@@ -192,6 +195,7 @@ Partial Public Class frmTariff
             ' painted.
             Dim Couleur As SolidBrush = New SolidBrush(sender.items(e.Index)._Color)
             e.Graphics.DrawString(sender.items(e.Index).ToString(), sender.items(e.Index)._font, Couleur, e.Bounds.Left, e.Bounds.Top)
+            Couleur.Dispose()
         End If
     End Sub
 
@@ -211,10 +215,13 @@ Partial Public Class frmTariff
                 lstcopyObjects.Add(lobject)
             Next
             Dim dbconn As ADODB.Connection = mysql.open
+            Try
 
             Call SavePrices(dbconn, 0)
 
-            mysql.Close(dbconn)
+            Finally
+                mysql.Close(dbconn)
+            End Try
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
@@ -227,7 +234,7 @@ Partial Public Class frmTariff
             ' Each pasted unit goes through AddObject, so units already on this tariff are
             ' skipped.
             For Each lobject As TariffObject In lstcopyObjects
-                AddObject(dbconn, lobject)
+                If AddObject(dbconn, lobject) Then blnChanged = True
             Next
 
         Catch ex As Exception
@@ -311,12 +318,15 @@ Partial Public Class frmTariff
                                 strSQL = "update tbltariffnames set " & sField & " = '" & fPic.Replace("'", "''") & "' where fldtariffid = " & CurrentTariff & ";"
 
                                 Dim dbconn As ADODB.Connection = mysql.open
+                                Try
                                 dbconn.Execute(strSQL)
 
                                 ' Slot numbers are the tab index plus one, giving 1 to 3;
                                 ' btDeletePic uses the same numbering for fldid.
                                 Call addpictodb(dbconn, fName, CurrentTariff, pnPictures.SelectedIndex + 1)
-                                mysql.Close(dbconn)
+                                Finally
+                                    mysql.Close(dbconn)
+                                End Try
                             End If
                         End If
                     Else
@@ -325,6 +335,7 @@ Partial Public Class frmTariff
                 Else
                     Dim sFile As String = CM.VirtualUpload
                     Dim dbconn As ADODB.Connection = mysql.open
+                    Try
                     Call addpictodb(dbconn, sFile, CurrentTariff, pnPictures.SelectedIndex + 1)
                     Select Case pnPictures.SelectedIndex
                         Case 0
@@ -336,7 +347,9 @@ Partial Public Class frmTariff
                         Case 2
                             PictureBox3.Image = getpicture(dbconn, CurrentTariff, pnPictures.SelectedIndex + 1)
                     End Select
-                    mysql.Close(dbconn)
+                    Finally
+                        mysql.Close(dbconn)
+                    End Try
                 End If
             End If
         Catch ex As Exception
@@ -363,6 +376,7 @@ Partial Public Class frmTariff
                         PictureBox3.Image = Nothing
                 End Select
                 Dim dbconn As ADODB.Connection = mysql.open
+                Try
                 ' Clears the stored file name and the database copy; the file in the picture
                 ' folder is left in place.
                 Dim strSQL As String = "update tbltariffnames set " & sField & " = '' where fldtariffid = " & CurrentTariff
@@ -370,7 +384,9 @@ Partial Public Class frmTariff
 
                 strSQL = "delete from tbltariffpictures where fldtariffid = " & CurrentTariff & " and fldid = " & pnPictures.SelectedIndex + 1 & ";"
                 dbconn.Execute(strSQL)
-                mysql.Close(dbconn)
+                Finally
+                    mysql.Close(dbconn)
+                End Try
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString)
             End Try
