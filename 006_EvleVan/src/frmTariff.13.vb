@@ -191,6 +191,7 @@ Partial Public Class frmTariff
                     End While
                     Dim oConn As ADODB.Connection
                     oConn = mysql.open
+                    Try
                     ' 52 weeks cover 364 days, so the last day of the year (two in a leap year)
                     ' gets no period. Nothing is deleted first, so running the same year twice
                     ' inserts every period again.
@@ -227,13 +228,15 @@ Partial Public Class frmTariff
                     ' The tree is reloaded on the still-open connection so the new periods show
                     ' before it closes.
                     LoadTree(oConn)
-                    mysql.Close(oConn)
+                    Finally
+                        mysql.Close(oConn)
+                    End Try
                 End If
 
             End If
 
         Catch ex As Exception
-
+            mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
     End Sub
 #End Region
@@ -249,6 +252,7 @@ Partial Public Class frmTariff
 
                 Dim oConn As ADODB.Connection
                 oConn = mysql.open
+                Try
                 ' With no tariff selected, the connection is opened and closed and nothing is
                 ' written.
                 If Not IsNothing(cTariff) Then
@@ -258,19 +262,24 @@ Partial Public Class frmTariff
                     Dim strSql As String = "select fldperiodid from tbltariffperiod where fldperiodid > " & cTariff.getPeriod & " and fldtariffid = " & cTariff.getID & " and fldfrom >= (select fldfrom from tbltariffperiod where fldtariffid = " & cTariff.getID & " and fldperiodid = " & cTariff.getPeriod & ");"
                     Dim rsPeriod As New Recordset
                     rsPeriod.Open(strSql, oConn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+                    Try
                     While Not rsPeriod.EOF
                         ' SavePrices writes the prices currently on screen into each target
                         ' period, overwriting what it had. The warning above defaults to No.
                         SavePrices(oConn, rsPeriod.Fields("fldperiodid").Value)
                         rsPeriod.MoveNext()
                     End While
-                    rsPeriod.Close()
+                    Finally
+                        rsPeriod.Close()
+                    End Try
 
                 End If
-                mysql.Close(oConn)
+                Finally
+                    mysql.Close(oConn)
+                End Try
             End If
         Catch ex As Exception
-
+            mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
     End Sub
 #End Region
@@ -561,8 +570,11 @@ Partial Public Class frmTariff
             oconn = mysql.open
             ' If no tariff is selected, cTariff is Nothing and the exception message is shown. The
             ' blocked grid is reloaded after the dialog closes.
-            setBlockedDates(oconn, cTariff.getBegin, cTariff.getEnd, TAB.SelectedIndex)
-            mysql.Close(oconn)
+            Try
+                setBlockedDates(oconn, cTariff.getBegin, cTariff.getEnd, TAB.SelectedIndex)
+            Finally
+                mysql.Close(oconn)
+            End Try
         Catch ex As Exception
             MessageBox.Show(ex.Message, "WAARSCHUWING")
         End Try
