@@ -95,6 +95,7 @@ Partial Public Class frmTariff
     End Sub
 
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TV1.AfterSelect
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             Dim refreshPictures As Boolean = False
             enableButtons(True)
@@ -105,7 +106,7 @@ Partial Public Class frmTariff
             LastNodename = TV1.SelectedNode.Name
             Dim targ As Object = TV1.SelectedNode.Tag
 
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             ' The blocked grid is reduced to its header rows for every node type, so a non-tariff
             ' node shows no blocked dates.
             vsblocked.Cols.Count = 1
@@ -230,6 +231,7 @@ Partial Public Class frmTariff
             mysql.Close(dbconn)
             Exit Sub
         Catch ex As Exception
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
             Exit Sub
         Finally
