@@ -11,7 +11,7 @@ Partial Public Class frmTariff
     ''' tab, or tariff 0, runs the clearing branch, even when a tariff is chosen.
     ''' </summary>
     Private Sub LoadCommon(ByVal dbconn As ADODB.Connection, ByVal Selectedtab As Integer)
-        Dim rstTariff As ADODB.Recordset
+        Dim rstTariff As ADODB.Recordset = Nothing
         If Selectedtab = 5 And CurrentTariff <> 0 Then
             Try
                 '******get tariffname**********************************************************
@@ -248,6 +248,9 @@ Partial Public Class frmTariff
                 ' Any failure in either query or in assigning a field stops the load at that
                 ' point. Controls filled before the failure keep their new values, and the rest
                 ' keep what they showed before.
+                If rstTariff IsNot Nothing AndAlso rstTariff.State = ObjectStateEnum.adStateOpen Then
+                    rstTariff.Close()
+                End If
                 mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
             End Try
         Else
