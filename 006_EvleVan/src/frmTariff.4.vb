@@ -213,10 +213,12 @@ Partial Public Class frmTariff
 
                     Dim bmp As Image 'Image of any size
                     ' The size passed is ST2(276), or 800 when that setting is 0.
-                    bmp = CM.ScaleImage(Image.FromFile(lfile), 0, IIf(clGlobal.ST2(276) = 0, 800, clGlobal.ST2(276)))
                     Dim ms As New IO.MemoryStream() 'Namespace System.IO
-                    ' Always stored as JPEG, whatever the source format.
-                    bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    Using src As Image = Image.FromFile(lfile)
+                        bmp = CM.ScaleImage(src, 0, IIf(clGlobal.ST2(276) = 0, 800, clGlobal.ST2(276)))
+                        ' Always stored as JPEG, whatever the source format.
+                        bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    End Using
                     rs.Fields("fldpicture").Value = ms.ToArray
                     rs.Update()
                     rs.Close()
