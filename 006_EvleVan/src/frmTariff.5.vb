@@ -20,6 +20,7 @@ Partial Public Class frmTariff
             Dim mChT As String
             Dim cRad As DateTime
             MyCon = mysql.open
+            Try
             SQL = ""
             If chkInternet.Checked = False Then
                 SQL = "delete from tbltariffname where fldclientid = " & ClientID & " AND fldtariffid = " & CurrentTariff & ";"
@@ -129,7 +130,9 @@ Partial Public Class frmTariff
                 MyCon.Execute(" update tblsettings3 set fldvalue = '2000-01-01 00:00:00' where fldterminal = 0 and fldid = " & 112 & ";")
             End If
 
-            mysql.Close(MyCon)
+            Finally
+                mysql.Close(MyCon)
+            End Try
 
             Dim MyWeb As New JalveRix.clWeb
             If MyWeb.ExecuteExternal(SQL, True) = False Then
