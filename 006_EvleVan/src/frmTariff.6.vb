@@ -132,7 +132,7 @@ Partial Public Class frmTariff
                 rs.Open(" SELECT tblcustomerids.fldcustomerid,trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1)) as name  from tblcustomerids LEFT JOIN tblcustomercontacts ON tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = 0 where tblcustomerids.fldtypecustomer = " & 3 & " AND tblcustomerids.flddeleted = 0 ORDER BY tblcustomercontacts.fldname,tblcustomercontacts.fldfirstname1", dbconn)
                 While Not rs.EOF
                     nodekey = rs.Fields("fldcustomerid").Value
-                    par1 = rs.Fields("name").Value
+                    par1 = IIf(IsDBNull(rs.Fields("name").Value), "", rs.Fields("name").Value)
                     .Nodes.Item(key(7)).Nodes.Add(nodekey, par1)
                     .Nodes.Item(key(7)).Nodes.Item(nodekey).Tag = New tTO(ReservationType.TOUROPERATOR, rs.Fields("fldcustomerid").Value)
 
@@ -149,7 +149,7 @@ Partial Public Class frmTariff
                         rs2.Open(" SELECT fldperiodid,fldfrom,fldtill from tbltariffperiod where fldtariffid = " & subkey & " ORDER BY fldFrom,fldTill;", dbconn)
                         While Not rs2.EOF
                             sbkey = subkey & "year" & CDate(rs2.Fields("fldfrom").Value).Year
-                            n = TV1.Nodes.Find(sbkey, True)
+                            n = .Nodes.Item(key(7)).Nodes.Item(nodekey).Nodes.Item(subkey).Nodes.Find(sbkey, False)
                             If n.Length = 0 Then
                                 .Nodes.Item(key(7)).Nodes.Item(nodekey).Nodes.Item(subkey).Nodes.Add(sbkey, CDate(rs2.Fields("fldfrom").Value).Year)
                                 .Nodes.Item(key(7)).Nodes.Item(nodekey).Nodes.Item(subkey).Nodes.Item(sbkey).Tag = New TNAME(rs1.Fields("fldtariffid").Value, CInt(rs1.Fields("fldtarifftype").Value), rs1.Fields("fldtariffname").Value)
