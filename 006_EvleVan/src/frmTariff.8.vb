@@ -60,6 +60,7 @@ Partial Public Class frmTariff
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
             Finally
+                If rec.State = ADODB.ObjectStateEnum.adStateOpen Then rec.Close()
                 vsarrdep.AutoSizeCols()
                 vsarrdep.Redraw = True
             End Try
