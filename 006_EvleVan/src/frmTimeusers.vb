@@ -6,13 +6,15 @@ Public Class frmTimeUsers
     Dim SQL As String
     Dim cm As New clCommon
     Private Sub LoadPersons()
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
 
 
             SQL = "select * from tbltimeusers order by fldname,fldcardid;"
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
 
-            Dim rs As ADODB.Recordset = New ADODB.Recordset
+            rs = New ADODB.Recordset
             rs.Open(SQL, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
             ' Row 0 is the header and the last row stays empty for adding entries, so 3 records
             ' give 5 rows.
@@ -24,12 +26,16 @@ Public Class frmTimeUsers
                 row = row + 1
                 rs.MoveNext()
             End While
-            mysql.Close(cn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, SQL, 0, False, False)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
     End Sub
     Private Sub SavePersons()
+        Dim cn As ADODB.Connection = Nothing
+        Dim inTrans As Boolean = False
         Try
             SQL = ""
             Dim values As New List(Of String)
@@ -43,7 +49,9 @@ Public Class frmTimeUsers
                 values.Add(cardid)
                 values.Add(pname)
             Next
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
+            cn.BeginTrans()
+            inTrans = True
             ' The delete runs even when the grid has no rows, so saving an empty grid clears the
             ' table.
             cn.Execute("delete from tbltimeusers;")
@@ -60,9 +68,18 @@ Public Class frmTimeUsers
                 Next
                 cmd.Execute()
             End If
-            mysql.Close(cn)
+            cn.CommitTrans()
+            inTrans = False
         Catch ex As Exception
+            If inTrans Then
+                Try
+                    cn.RollbackTrans()
+                Catch
+                End Try
+            End If
             mysql.Errorhandler(ex.Message, ex.ToString, True, SQL, 0, False, False)
+        Finally
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
     End Sub
     Private Sub mnbtsave_Click(sender As System.Object, e As System.EventArgs) Handles mnbtsave.Click
