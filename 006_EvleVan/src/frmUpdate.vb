@@ -62,12 +62,14 @@ Public Class frmUpdate
                         Process.Start(path)
                         Application.Exit()
                     Catch ex As Exception
-                        Application.Exit()
+                        MessageBox.Show(ex.Message, IIf(clGlobal._ML, clGlobal._TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 Else
                     MessageBox.Show(IIf(clGlobal._ML, clGlobal._TL(2992), "De update kon niet gedownloaded worden!"), IIf(clGlobal._ML, clGlobal._TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If
+            btOK.Enabled = True
+            btCancel.Enabled = True
 
         Else
             MsgBox(IIf(clGlobal._ML, clGlobal._TL(2993), "De ingegeven licentie is niet correct.") & vbLf & IIf(clGlobal._ML, clGlobal._TL(2994), "Updates van het programma zijn niet toegestaan!") & vbLf & IIf(clGlobal._ML, clGlobal._TL(2995), "Gebruikte licentie code : ") & clGlobal.ST3(108) & ".", MsgBoxStyle.Exclamation, IIf(clGlobal._ML, clGlobal._TL(17), "Waarschuwing"))
