@@ -100,8 +100,9 @@ Public Class frmobjectrestriction
     Private Sub vs_AfterRowColChange(sender As Object, e As C1.Win.C1FlexGrid.RangeEventArgs) Handles vs.AfterRowColChange
         ' r1 of 0 is the header row, which loads nothing.
         If e.NewRange.r1 > 0 Then
+            Dim dbconn As ADODB.Connection = Nothing
             Try
-                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                dbconn = mysql.open("", "", "", "", True)
                 ' Loading a row also sets the pickers, so a later Save or Delete targets this same
                 ' block.
                 dtFrom.Value = CDate(vs.Item(e.NewRange.r1, 1))
@@ -123,6 +124,7 @@ Public Class frmobjectrestriction
                 rs.Close()
                 mysql.Close(dbconn)
             Catch ex As Exception
+                If dbconn IsNot Nothing Then mysql.Close(dbconn)
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
@@ -136,7 +138,10 @@ Public Class frmobjectrestriction
     ''' </summary>
     Private Sub Save(dbconn As ADODB.Connection)
         Dim sql As String
+        Dim inTrans As Boolean = False
         Try
+            dbconn.BeginTrans()
+            inTrans = True
             ' Dates are written as yyyy-MM-dd, so any time of day on the pickers is ignored when
             ' matching and storing.
             dbconn.Execute("delete from tblobjectsblocked where fldbegin = '" & Format(dtFrom.Value, "yyyy-MM-dd") & "' and fldend = '" & _
@@ -145,14 +150,17 @@ Public Class frmobjectrestriction
                 sql = "insert into tblobjectsblocked (fldobjectid,fldbegin,fldend,fldupdate,fldcomment)values(" & CType(lstObjects.Items.Item(i), clReservationObjects).GetID & ",'" & Format(dtFrom.Value, "yyyy-MM-dd") & "','" & Format(dtTill.Value, "yyyy-MM-dd") & "',now(),'');"
                 dbconn.Execute(sql)
             Next
+            dbconn.CommitTrans()
+            inTrans = False
             LoadRestriction(dbconn)
         Catch ex As Exception
+            If inTrans Then dbconn.RollbackTrans()
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
     Private Sub Delete()
-        Dim dbconn As ADODB.Connection
+        Dim dbconn As ADODB.Connection = Nothing
         Dim sql As String
         Try
             dbconn = mysql.open("", "", "", "", True)
@@ -163,6 +171,8 @@ Public Class frmobjectrestriction
             lstObjects.Items.Clear()
             mysql.Close(dbconn)
         Catch ex As Exception
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
     End Sub
