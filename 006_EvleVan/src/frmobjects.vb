@@ -55,6 +55,13 @@ Partial Public Class frmobjects
         End If
         Return "0"
     End Function
+    Private Function DecimalLiteral(ByVal value As String) As String
+        Dim d As Double
+        If Double.TryParse(value, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.CurrentCulture, d) Then
+            Return d.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        End If
+        Return "0"
+    End Function
     ''' <summary>
     ''' Maps a description back to its code. An unknown or empty description gives 0, so
     ''' descriptions must stay unique.
@@ -343,9 +350,6 @@ Partial Public Class frmobjects
                     ' their ids through the lists filled in Loading.
                     intSectionid = procedures.ColComboID(Sections, .GetDataDisplay(i, "fldsectionname"))
                     intinvoicegroup = procedures.ColComboID(InvoiceGroups, vs(i, "fldgroup"))
-                    If vs(i, "fldobjectname") = "L314*" Then
-                        MsgBox("ok")
-                    End If
                     ' Backslashes are doubled before quotes are escaped, so the backslash added in
                     ' front of a quote is not doubled again, e.g. O'Brien becomes O\'Brien. An
                     ' unknown layout name gives layout id '0' through ifnull. An empty object name
@@ -379,12 +383,12 @@ Partial Public Class frmobjects
                     ' written as flddeleted = 1 rather than removed.
                     strtext = strtext & "," & i _
                     & "," & IIf(.Rows(i).Visible, "0", "1") _
-                    & "," & IIf(IsNumeric(.GetDataDisplay(i, "fld1p")), .GetDataDisplay(i, "fld1p"), "0") _
-                    & "," & IIf(IsNumeric(.GetDataDisplay(i, "fld2p")), .GetDataDisplay(i, "fld2p"), "0") _
-                    & "," & IIf(IsNumeric(.GetDataDisplay(i, "fldobjectsize")), .GetDataDisplay(i, "fldobjectsize"), "0") _
-                    & "," & IIf(IsNumeric(.GetDataDisplay(i, "fldmaxlenght")), .GetDataDisplay(i, "fldmaxlenght"), "0") _
-                    & "," & IIf(IsNumeric(.GetDataDisplay(i, "fldmaxwidth")), .GetDataDisplay(i, "fldmaxwidth"), "0") _
-                    & "," & IIf(IsNumeric(.GetDataDisplay(i, "fldmaxdepth")), .GetDataDisplay(i, "fldmaxdepth"), "0")
+                    & "," & DecimalLiteral(.GetDataDisplay(i, "fld1p")) _
+                    & "," & DecimalLiteral(.GetDataDisplay(i, "fld2p")) _
+                    & "," & DecimalLiteral(.GetDataDisplay(i, "fldobjectsize")) _
+                    & "," & DecimalLiteral(.GetDataDisplay(i, "fldmaxlenght")) _
+                    & "," & DecimalLiteral(.GetDataDisplay(i, "fldmaxwidth")) _
+                    & "," & DecimalLiteral(.GetDataDisplay(i, "fldmaxdepth"))
 
 
                     ' The barometer description in the cell is saved as its numeric code, and an
@@ -473,17 +477,17 @@ Partial Public Class frmobjects
                 End If
 
 
+                ' This clears the whole table, not only these objects. The insert that follows
+                ' holds only the non-empty text cells of the grid.
+                dbconn.Execute("delete from tblobjectextrainfo;")
                 If objectextrainfoinsert1.Length > 0 Then
-                    ' This clears the whole table, not only these objects. The insert that follows
-                    ' holds only the non-empty text cells of the grid.
-                    dbconn.Execute("delete from tblobjectextrainfo;")
                     dbconn.Execute(objectextrainfoinsert1 & ";")
                 End If
 
+                ' This clears the whole table too, then writes one row for each ticked
+                ' linked-option cell in the grid.
+                dbconn.Execute("DELETE FROM tblobjectlinked;")
                 If objectlinkedinsert1.Length > 0 Then
-                    ' This clears the whole table too, then writes one row for each ticked
-                    ' linked-option cell in the grid.
-                    dbconn.Execute("DELETE FROM tblobjectlinked;")
                     dbconn.Execute(objectlinkedinsert1 & ";")
                 End If
 
@@ -593,9 +597,10 @@ Partial Public Class frmobjects
 
         Try
             Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            blnChanged = True
             Save(dbconn)
             mysql.Close(dbconn)
-            Me.Close()
+            If blnChanged = False Then Me.Close()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
@@ -665,7 +670,7 @@ Partial Public Class frmobjects
         Dim tmpResult As String = cm.SelectFromList(cbYear).ToString
         If Not IsNothing(tmpResult) Then
             txtYear.Text = tmpResult
-            cbYear.SelectedItem = tmpResult
+            cbYear.SelectedItem = CInt(Val(tmpResult))
         End If
     End Sub
 
