@@ -96,8 +96,10 @@ Public Class frmsections
             With vs
                 ' The row is only hidden here; its delete runs in savesection. Closing with cancel
                 ' leaves the database unchanged.
-                .Rows(.Row).Visible = False
-                blnchanged = True
+                If .Row >= .Rows.Fixed Then
+                    .Rows(.Row).Visible = False
+                    blnchanged = True
+                End If
             End With
         End If
     End Sub
@@ -152,7 +154,9 @@ Public Class frmsections
                 savesection(dbconn)
             End If
             mysql.Close(dbconn)
-            Me.Close()
+            If blnchanged = False Then
+                Me.Close()
+            End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
