@@ -42,6 +42,19 @@ Public Class Connection
         Db = Nothing
     End Sub
 
+    ' Transactions as MySQL statements on the one session, so every later Execute and Recordset joins them.
+    Public Sub BeginTrans()
+        Run("START TRANSACTION", Nothing)
+    End Sub
+
+    Public Sub CommitTrans()
+        Run("COMMIT", Nothing)
+    End Sub
+
+    Public Sub RollbackTrans()
+        Run("ROLLBACK", Nothing)
+    End Sub
+
     ' Callers pass only CommandText and Options (-1); RecordsAffected is never asked for.
     Public Function Execute(ByVal CommandText As String, Optional ByRef RecordsAffected As Object = Nothing, Optional ByVal Options As Integer = -1) As Recordset
         Return Run(CommandText, Nothing)

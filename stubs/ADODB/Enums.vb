@@ -63,6 +63,12 @@ Public Enum ObjectStateEnum
     adStateOpen = 1
 End Enum
 
+Public Enum EditModeEnum
+    adEditNone = 0
+    adEditInProgress = 1
+    adEditAdd = 2
+End Enum
+
 Public Enum SearchDirectionEnum
     adSearchBackward = -1
     adSearchForward = 1

@@ -61,6 +61,25 @@ Public Class Recordset
         pending = False
     End Sub
 
+    Public ReadOnly Property State As ObjectStateEnum
+        Get
+            Return If(Rows Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+        End Get
+    End Property
+
+    Public ReadOnly Property EditMode As EditModeEnum
+        Get
+            Return If(Not pending, EditModeEnum.adEditNone, If(isNew, EditModeEnum.adEditAdd, EditModeEnum.adEditInProgress))
+        End Get
+    End Property
+
+    ' Drops the pending change: a new row goes, an edited row gets its original values back.
+    Public Sub CancelUpdate()
+        If Not pending Then Return
+        If isNew Then Rows.RemoveAt(Rows.Count - 1) : Pos = Rows.Count Else Rows(Pos) = original
+        pending = False : isNew = False
+    End Sub
+
     Private Sub Need()
         If Rows Is Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is closed.")
     End Sub

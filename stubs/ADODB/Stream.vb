@@ -5,6 +5,12 @@ Public Class Stream
     Public Property Type As StreamTypeEnum = StreamTypeEnum.adTypeText
     Private data As IO.MemoryStream
 
+    Public ReadOnly Property State As ObjectStateEnum
+        Get
+            Return If(data Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+        End Get
+    End Property
+
     Public Sub Open()
         data = New IO.MemoryStream
     End Sub

@@ -1,6 +1,6 @@
 ' Stands in for Chilkat.HttpResponse: status and body of one HTTP reply (read from HttpWebResponse).
 Public Class HttpResponse
-    Friend StatusCode As Integer
+    Public StatusCode As Integer
     Friend Body As Byte()
     Friend Charset As String
 
