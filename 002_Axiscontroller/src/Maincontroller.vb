@@ -22,11 +22,11 @@ Public Class Maincontroller
             Application.DoEvents()
             If My.Computer.FileSystem.FileExists(filenaam) Then
                 Dim s As String = My.Computer.FileSystem.ReadAllText(filenaam)
-                ' Each line is "key:value" with a case-insensitive key. Only the text between the
-                ' first and second colon is used as the value.
+                ' Each line is "key:value" with a case-insensitive key. The text after the first
+                ' colon is the value.
                 Dim lines() As String = Split(s, vbNewLine)
                 For Each line As String In lines
-                    Dim detail() As String = Split(line, ":")
+                    Dim detail() As String = Split(line, ":", 2)
                     If LCase(detail(0)) = "server" Then
                         Server = detail(1)
                     ElseIf LCase(detail(0)) = "database" Then
@@ -44,7 +44,7 @@ Public Class Maincontroller
                 Dim db As Connection = mysql.open("", "", "", "", True)
                 mysetup.LoadSettings(db, False, False)
                 Me.Text = "Axis communication controller" & ST3(3)
-                db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','Startup','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
+                db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','Startup','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("\", "\\").Replace("'", "\'") & "');")
                 moduledir = IO.Path.Combine(GlobalDir, "automail")
                 If Not My.Computer.FileSystem.DirectoryExists(moduledir) Then My.Computer.FileSystem.CreateDirectory(moduledir)
                 Mainform = Me
@@ -62,7 +62,7 @@ Public Class Maincontroller
             Dim db As Connection = mysql.open("", "", "", "", True)
             ' Backslashes are doubled before quotes are escaped. In the other order, the backslash
             ' added for each quote would be doubled too and the quote would close the string.
-            db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','" & ex.Message.Replace("\", "\\").Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
+            db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','" & ex.Message.Replace("\", "\\").Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("\", "\\").Replace("'", "\'") & "');")
             mysql.Close(db)
         End Try
     End Sub

@@ -157,7 +157,7 @@ Public Class frmcatautomation
                                     Dim maileditor As New editor
                                     If Not maileditor.Maildocument(db, rs.Fields("document").Value, "", rs.Fields("fldcustomer").Value, rs.Fields("fldreservationid").Value, 0, "", rs.Fields("docname").Value, rs.Fields("fldemail1").Value, False, "", Nothing, True, "", True) Then
                                         txtreport.AppendText("mail kon niet verstuurd worden naar " & rs.Fields("fldemail1").Value & vbCrLf)
-                                        db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'mail document CAT key update','error creating mail : customer(" & rs.Fields("fldcustomer").Value & ")/reservation(" & rs.Fields("fldreservationid").Value & ")','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
+                                        db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'mail document CAT key update','error creating mail : customer(" & rs.Fields("fldcustomer").Value & ")/reservation(" & rs.Fields("fldreservationid").Value & ")','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("\", "\\").Replace("'", "\'") & "');")
                                     End If
                                 End If
                             End If
@@ -175,7 +175,7 @@ Public Class frmcatautomation
             rs.Close()
         Catch ex As Exception
             txtreport.AppendText(ex.Message & vbCrLf)
-            db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'mail document CAT key update','error creating mail : customer(" & EscapeSql(ex.Message) & ")','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
+            db.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'mail document CAT key update','error creating mail : customer(" & EscapeSql(ex.Message) & ")','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("\", "\\").Replace("'", "\'") & "');")
         Finally
             db.Close()
         End Try

@@ -41,10 +41,9 @@ Public Class frmAutomail
                 Dim temp() As String = Split(regels, vbCrLf)
                 For Each t As String In temp
                     ' Keys are case-insensitive, and a later duplicate key overwrites an earlier
-                    ' one. Only the text between the first and second colon is kept, so a value
-                    ' that contains ":" is cut short. A matching key with no colon throws and ends
-                    ' the load.
-                    Dim splitted() As String = Split(t, ":")
+                    ' one. The text after the first colon is the value. A matching key with no
+                    ' colon throws and ends the load.
+                    Dim splitted() As String = Split(t, ":", 2)
                     If LCase(splitted(0)) = "server" Then
                         Server = splitted(1)
                     ElseIf LCase(splitted(0)) = "database" Then

@@ -42,10 +42,9 @@ Partial Public Class frmInterface
                 ' one single line.
                 Dim setuptxt() As String = Split(Setupdata, vbNewLine)
                 For Each line As String In setuptxt
-                    ' Keys are case-insensitive but values are not trimmed. Only the text between
-                    ' the first and second colon is kept, so a value that itself contains a colon
-                    ' is cut short. A matching key with no colon throws and ends startup.
-                    Dim setupset() As String = Split(line, ":")
+                    ' Keys are case-insensitive but values are not trimmed. The text after the first
+                    ' colon is the value. A matching key with no colon throws and ends startup.
+                    Dim setupset() As String = Split(line, ":", 2)
                     If LCase(setupset(0)) = "server" Then
                         SERVER = setupset(1)
                     ElseIf LCase(setupset(0)) = "database" Then

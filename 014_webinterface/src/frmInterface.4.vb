@@ -30,7 +30,7 @@ Partial Public Class frmInterface
 						resetIsDone = True
 
 						cn.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values" & _
-									"(0,now(),'web interface','Reset','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
+									"(0,now(),'web interface','Reset','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("\", "\\").Replace("'", "\'") & "');")
 					End If
 				End If
 				rsReset.Close()

@@ -40,7 +40,7 @@ Partial Public Class frmMain
                     content = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\account.txt")
                     Dim contentlines() As String = Split(content, vbCrLf)
                     For Each linie As String In contentlines
-                        Dim achtergrond() As String = Split(linie, ":")
+                        Dim achtergrond() As String = Split(linie, ":", 2)
                         If LCase(achtergrond(0)) = "server" Then
                             ACCOUNTSERVER = achtergrond(1)
                         Else

@@ -136,7 +136,7 @@ Public Class frm3cxconnection
                 Dim content As String = My.Computer.FileSystem.ReadAllText(filen)
                 Dim parts() As String = Split(content, vbCrLf)
                 For Each regel In parts
-                    Dim prts() As String = Split(regel, ":")
+                    Dim prts() As String = Split(regel, ":", 2)
                     If LCase(prts(0)) = "server" Then
                         Server = prts(1)
 
