@@ -120,7 +120,7 @@ Public Class frmListingTouroperator
             Dim rs As New ADODB.Recordset
             rs.Open(" SELECT tblcustomerids.fldcustomerid,trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1))as name from tblcustomerids LEFT JOIN tblcustomercontacts ON tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = 0 where tblcustomerids.fldtypecustomer = " & 3 & " AND tblcustomerids.flddeleted = 0 ORDER BY tblcustomercontacts.fldname,tblcustomercontacts.fldfirstname1;", dbconn, 0, 1)
             While Not rs.EOF
-                cbTO.Items.Add(New lstItem(CStr(rs.Fields("fldcustomerid").Value), CStr(rs.Fields("name").Value), "", 0))
+                cbTO.Items.Add(New lstItem(CStr(rs.Fields("fldcustomerid").Value), CStr(rs.Fields("name").Value & ""), "", 0))
                 rs.MoveNext()
             End While
             rs.Close()

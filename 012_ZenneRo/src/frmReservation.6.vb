@@ -446,7 +446,7 @@ FOUND:
                 " where tblcustomerids.fldtypecustomer = " & JalveRix.clGlobal.enCustomerType.Touroperator &
                 " AND tblcustomerids.flddeleted = 0 ORDER BY tblcustomercontacts.fldname,tblcustomercontacts.fldfirstname1;", dbconn, 0, 1)
         While rs.EOF = False
-            cbTO.Items.Add(New JalveRix.clsLibrary.lstItem(rs("fldcustomerid").value, rs("name").value, "", 0))
+            cbTO.Items.Add(New JalveRix.clsLibrary.lstItem(rs("fldcustomerid").value, rs("name").value & "", "", 0))
             If rs("fldcustomerid").value = TariffId Then
                 cbTO.SelectedIndex = cbTO.Items.Count - 1
                 TariffId = 0

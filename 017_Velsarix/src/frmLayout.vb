@@ -332,7 +332,9 @@ Public Class frmLayout
                     ObjectBeginX = e.X
                     ObjectBeginY = e.Y
                 Case Windows.Forms.MouseButtons.Right
-                    FontDialog1.ShowDialog()
+                    FontDialog1.Font = DirectCast(sender, Label).Font
+                    FontDialog1.Color = DirectCast(sender, Label).ForeColor
+                    If FontDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
                     DirectCast(sender, Label).Font = FontDialog1.Font
                     DirectCast(sender, Label).ForeColor = FontDialog1.Color
 
