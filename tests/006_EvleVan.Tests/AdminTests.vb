@@ -72,6 +72,27 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub LastAllowedPlateIsRemoved()
+        Dim plate = "1-EVL-" & Guid.NewGuid().ToString("N").Substring(0, 3).ToUpper()
+        Dim keep = (ST3(249), ST3(250))
+        Exec("insert into tblglobalplates (fldplate) values ('" & plate & "')")
+        Try
+            Dim f = Open(New frmCarPlateRecognition)
+            While f.lstAlways.Items.Count > 0
+                f.lstAlways.SelectedIndex = 0
+                Press(f.btDeletedefaultproduct)
+            End While
+            Press(f.mnbtSave)
+            f.Close()
+            Assert.Equal(0L, CLng(Scalar("select count(*) from tblglobalplates where fldplate = '" & plate & "'")))
+        Finally
+            Exec("delete from tblglobalplates where fldplate = '" & plate & "'")
+            Exec("replace into tblsettings3 (fldid,fldterminal,fldvalue) values (249,0,'" & keep.Item1 & "'),(250,0,'" & keep.Item2 & "')")
+            ST3(249) = keep.Item1 : ST3(250) = keep.Item2
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LicenceIsCreatedAndItsItemsSaved()
         Dim name = Tag()
         Dim f = Open(New frmLicence)

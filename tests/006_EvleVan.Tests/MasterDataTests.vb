@@ -60,6 +60,20 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub ObjectsAreSavedWithADecimalPriceTyped()
+        Dim name = Tag()
+        Dim id = Exec("insert into tblobjects (fldobjectid,fldobjectname,fldsort) values (0,'" & name & "',999)")
+        Dim f = Open(New frmobjects)
+        Dim row = RowOf(f.vs, "fldobjectid", CStr(id))
+        Edit(f.vs, row, "fld1P", (12.5).ToString()) ' shown with the culture's decimal comma
+        Edit(f.vs, row, "fldobjectname", name & " A")
+        Press(f.mnbtSave)
+        f.Close()
+        Assert.Equal(name & " A", Scalar("select fldobjectname from tblobjects where fldobjectid = " & id))
+        Assert.Equal(13, CInt(Scalar("select fld1p from tblobjects where fldobjectid = " & id)))
+    End Sub
+
+    <Fact>
     Public Sub SectionIsAddedAndDeleted()
         Dim name = Tag()
         Dim f = Open(New frmsections)

@@ -69,6 +69,22 @@ Public Class SettingsTests
         Boxes(Sub() Press(f.mnbtSave))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub WebLayoutWidthIsSaved()
+        Dim keep = ST2(238)
+        Dim width = If(CInt(keep) = 450, "460", "450")
+        Try
+            Dim f = Settings()
+            f.cbLayoutWidth.SelectedItem = width
+            Boxes(Sub() Press(f.mnbtSave))
+            f.Close()
+            Assert.Equal(CInt(width), CInt(Scalar("select fldvalue from tblsettings2 where fldterminal = 0 and fldid = 238")))
+        Finally
+            ST2(238) = keep
+            Exec("replace into tblsettings2 (fldid,fldterminal,fldvalue) values (238,0," & CInt(keep) & ")")
+        End Try
+    End Sub
 End Class
 
 ' Company data, countries and the SSH tunnel (Instellingen menu of 017).

@@ -93,4 +93,22 @@ Public Class TariffTests
         Assert.Equal(IO.File.ReadAllBytes(jpg), IO.File.ReadAllBytes(IO.Path.Combine(ST3(128), "tariffpictures", tag & ".jpg")))
         Assert.Equal(1, CInt(Scalar("select count(*) from tbltariffpictures where fldid = 1 and fldtariffid = " & tariff)))
     End Sub
+
+    <Fact>
+    Public Sub PeriodTariffOfATourOperatorWithoutContactShowsUnderTheOperator()
+        Dim keep = ST1(86)
+        ST1(84) = True : ST1(86) = True
+        Dim tag = "EvleTest" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim op = Exec("insert into tblcustomerids (fldtypecustomer,fldemail1) values (3,'" & tag & "')") ' no contact, so no name
+        Try
+            Dim tariff = Exec("insert into tbltariffnames (fldtariffname,fldtarifftype,fldto) values ('" & tag & "',3," & op & ")")
+            Exec("insert into tbltariffperiod (fldtariffid,fldfrom,fldtill) values (" & tariff & ",'2023-07-01','2023-07-03')")
+            Dim f = Open(New frmTariff)
+            Assert.Equal(1, f.TV1.Nodes("touroperator").Nodes(CStr(op)).Nodes(CStr(tariff)).Nodes(tariff & "year2023").Nodes.Count)
+            f.Close()
+        Finally
+            ST1(86) = keep
+            Exec("update tblcustomerids set flddeleted = 1 where fldcustomerid = " & op)
+        End Try
+    End Sub
 End Class

@@ -51,6 +51,20 @@ Public Class TemplateTests
     End Sub
 
     <Fact>
+    Public Sub NewTemplateTakesTheShownLayout()
+        Dim tag = "EvleTest" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim tpl = CInt(Scalar("select ifnull(max(fldtemplate),0) + 1 from tblinvoicesettings"))
+        CompleteTemplate(tpl, tag)
+        Dim f = Open(New frmInvoice)
+        f.cbTemplates.SelectedItem = f.cbTemplates.Items.Cast(Of clsLibrary.lstItem)().First(Function(i) i.GetID = tpl)
+        Answer(Press("Yes"), Typed(tag & " kopie"))
+        Press(f.mnAddtemplate)
+        f.Close()
+        Dim copy = CInt(Scalar("select fldtemplate from tblinvoicesettings where fldid = 0 and fldvalue = '" & tag & " kopie'"))
+        Assert.Equal("7800", Scalar("select fldvalue from tblinvoicesettings where fldid = 72 and fldtemplate = " & copy))
+    End Sub
+
+    <Fact>
     Public Sub ShippedLayoutTakesAFieldAndPrints()
         ' Layout 0, as a new database has it (no fields placed), prints the invoices of group 1.
         Exec("delete from tblfields where fldtype = 0 and fldtemplate = 0")
