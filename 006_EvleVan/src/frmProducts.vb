@@ -945,7 +945,7 @@ Public Class frmProducts
     ''' when the selection actually changes.
     ''' </summary>
     Private Sub btSelectTypes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btSelectTypes.Click
-        Dim stypes As String = CM.SelectFromList(cbTypes).ToString
+        Dim stypes As String = CM.SelectFromList(cbTypes)?.ToString
         If Not IsNothing(stypes) Then
             Me.txtTypes.Text = stypes
             Me.cbTypes.SelectedItem = stypes

@@ -667,7 +667,7 @@ Partial Public Class frmobjects
     End Sub
 
     Private Sub btYear_Click(sender As Object, e As System.EventArgs) Handles btYear.Click
-        Dim tmpResult As String = cm.SelectFromList(cbYear).ToString
+        Dim tmpResult As String = cm.SelectFromList(cbYear)?.ToString
         If Not IsNothing(tmpResult) Then
             txtYear.Text = tmpResult
             cbYear.SelectedItem = CInt(Val(tmpResult))

@@ -166,7 +166,7 @@ Public Class frmAlotment
     End Sub
 
     Private Sub btSelectWeek_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSelectWeek.Click
-        Dim Tmp As String = cm.SelectFromList(cbWeek).ToString
+        Dim Tmp As String = cm.SelectFromList(cbWeek)?.ToString
         If Not IsNothing(Tmp) Then
             txtWeek.Text = Tmp
             ' Keeps cbWeek in sync, because the query cutoff and print titles read cbWeek.Text.

@@ -123,7 +123,7 @@ Public Class frmListPerObject
     End Sub
 
     Private Sub btSelectYear_Click(sender As System.Object, e As System.EventArgs) Handles btSelectYear.Click
-        Dim str As String = cm.SelectFromList(cbyear).ToString
+        Dim str As String = cm.SelectFromList(cbyear)?.ToString
         If Not IsNothing(str) Then
             txtYear.Text = str
             cbyear.SelectedItem = str

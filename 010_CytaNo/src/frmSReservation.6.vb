@@ -78,7 +78,7 @@ Partial Public Class frmSReservation
     Private Sub btWeek_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btWeek.Click
         ' The chosen week is written to both the text box and the combo box selection, so both
         ' controls show the same week.
-        Dim week As String = cm.SelectFromList(cbWeek).ToString
+        Dim week As String = cm.SelectFromList(cbWeek)?.ToString
         If Not IsNothing(week) Then
             txtWeek.Text = week
             cbWeek.SelectedItem = week

@@ -710,7 +710,7 @@ Public Class frmListingPayements
     End Sub
 
     Private Sub btSelectType_Click(sender As Object, e As EventArgs) Handles btSelectType.Click
-        Dim selectedtext = cm.SelectFromList(Me.cbType).ToString
+        Dim selectedtext = cm.SelectFromList(Me.cbType)?.ToString
         If Not IsNothing(selectedtext) Then
             Me.txtType.Text = selectedtext
             ' Setting SelectedItem fires cbType_SelectedIndexChanged, which reloads the list.

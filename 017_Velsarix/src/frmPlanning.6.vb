@@ -81,7 +81,7 @@ Partial Public Class frmPlanning
   End Sub
 
   Private Sub btSelectYear_Click(sender As Object, e As EventArgs) Handles btSelectYear.Click
-    Dim lst As String = cm.SelectFromList(Me.cboyear).ToString
+    Dim lst As String = cm.SelectFromList(Me.cboyear)?.ToString
     If Not IsNothing(lst) Then
       Me.txtYear.Text = lst
       Me.cboyear.SelectedItem = lst
