@@ -33,6 +33,11 @@ Public Class ServerMailRun
         Guest("unpaid", 1, 5, -3)
         Guest("notariff", 2, 10, 0)
         Guest("recent", 1, 5, 0)
+        ' Mails left in the outbox without their .txt data file; they must not hold up the others.
+        Directory.CreateDirectory(Path.GetDirectoryName(Stray(1)))
+        For i = 1 To 5
+            File.WriteAllText(Stray(i), "From: park@bookdirect.example" & vbCrLf & "To: stray@ok.example" & vbCrLf & "Subject: stray" & vbCrLf & vbCrLf & "x")
+        Next
         Dim exe As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "servermailextra.exe") & """") With {.UseShellExecute = False}
         exe.EnvironmentVariables("LANG") = "nl_BE.UTF-8"
         Dim p = Process.Start(exe)
@@ -47,7 +52,14 @@ Public Class ServerMailRun
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Exec("accounts", "delete from tblaccounts where fldid = ?", Account)
+        For i = 1 To 5
+            File.Delete(Stray(i))
+        Next
     End Sub
+
+    Public Function Stray(i As Integer) As String
+        Return Path.Combine(JalveRix.clGlobal.PRESYSFOLDER, "outbox", "stray" & Tag & "-" & i & ".eml")
+    End Function
 
     Private Shared Sub Shell(exe As String, args As String, dir As String)
         Process.Start(New ProcessStartInfo(exe, args) With {.UseShellExecute = False, .WorkingDirectory = dir}).WaitForExit()
@@ -130,5 +142,11 @@ Public Class ServerMailTests
         Assert.Equal(1L, Warnings("Geen document verstuurd"))
         Assert.Equal(5L, Status("recent"))
         Assert.Equal(3L, ServerMailRun.Exec(ServerMailRun.Db, "select count(*) from tblsendmails"))
+    End Sub
+
+    <Fact>
+    Public Sub AMailWithoutItsDataFileStaysWhileTheOthersAreSent()
+        Assert.All(Enumerable.Range(1, 5), Sub(i) Assert.True(File.Exists(Run.Stray(i))))
+        Assert.All({"reset", "booked", "unpaid"}, Sub(n) Assert.NotNull(Received(n)))
     End Sub
 End Class

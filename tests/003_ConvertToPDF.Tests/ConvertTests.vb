@@ -58,6 +58,18 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
+    Public Sub FlxConvertedAgainReplacesItsPdf()
+        Dim g As New C1.Win.C1FlexGrid.C1FlexGrid
+        g.Cols.Count = 1 : g.Rows.Count = 1 : g(0, 0) = "Tweede versie"
+        Dim flx = Path.Combine(Dir, "lijst.flx")
+        g.SaveGrid(flx, C1.Win.C1FlexGrid.FileFormatEnum.Flx, C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
+        File.WriteAllText(Path.Combine(Dir, "lijst.pdf"), "eerste versie")
+        Convert(flx)
+        Assert.Equal({"lijst.pdf"}, Directory.GetFiles(Dir).Select(AddressOf Path.GetFileName))
+        Assert.Contains("Tweede versie", Run("pdftotext", Path.Combine(Dir, "lijst.pdf") & " -"))
+    End Sub
+
+    <Fact>
     Public Sub OtherFilesAreLeftAlone()
         Dim other = Path.Combine(Dir, "brief.doc")
         File.WriteAllText(other, "tekst")

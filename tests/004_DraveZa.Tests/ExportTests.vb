@@ -99,4 +99,25 @@ Public Class ExportTests
                         "AccountType=1" & vbCrLf & "AccountID=700100" & vbCrLf & "LineAmountHC=-121" & vbCrLf & "LineAmountDC=-121" & vbCrLf & "BaseAmountDC=-100" & vbCrLf & "VatAmountDC=-21" & vbCrLf & "VatCodeType=2" & vbCrLf & "VATCode=21" & vbCrLf & "Senddetail" & vbCrLf & "SendBooking" & vbCrLf & "SendBatch", text)
         Assert.Equal(1, CInt(Scalar("select fldaccounting from tblinvoice where fldinvoiceid = ?", inv)))
     End Sub
+
+    <Fact>
+    Public Sub WingsExportsACustomerWithoutContactAndAnInvoiceWithoutProductLines()
+        Start()
+        Dim dir = TempDir()
+        ST3(130) = dir : ST3(129) = "VK1" : ST1(236) = False
+        Dim c = Exec("insert into tblcustomerids (fldlanguage) values (3)")
+        Dim nr = Rnd.Next(100000, 999999), payref = ""
+        Dim inv = NewInvoice(c, nr, 60.5, payref)
+        Exec("delete from tblinvoicedetail where fldinvoiceid = ?", inv)
+        Dim text = File.ReadAllText(New Wings().WingsExportALL(Now.Year, Now.Month))
+        ' The other exports take every customer invoiced lately; this one is not theirs to test.
+        Exec("update tblcustomerids set flddeleted = 1 where fldcustomerid = ?", c)
+
+        Dim id = 50000000 + c
+        Assert.Contains("CustomerID=" & id & vbCrLf & "Name1= " & vbCrLf & "CountryID=" & vbCrLf, text)
+        Assert.Contains("Runningnumber=" & Format(nr Mod 1000000, "000000") & vbCrLf & "OpDate=" & Format(Now, "yyyyMMdd") & vbCrLf & "HdrCurrencyID=EUR" & vbCrLf & "DocumentSort=1" & vbCrLf & "SendHeader" & vbCrLf &
+                        "AccountType=2" & vbCrLf & "Accountid=" & id & vbCrLf & "Comment=R" & nr & " /" & vbCrLf & "LineAmountHC=0.00000000" & vbCrLf & "LineAmountDC=0.00000000" & vbCrLf & "SendDetail" & vbCrLf & "SendBooking", text)
+        Assert.Equal(1, CInt(Scalar("select fldaccounting from tblinvoice where fldinvoiceid = ?", inv)))
+        Assert.Empty(Messages)
+    End Sub
 End Class

@@ -162,6 +162,47 @@ Public Class PickerTests
     End Sub
 
     <Fact>
+    Public Sub ReservationFilterListsUnpaidFirstTermsOnly()
+        Db.Start()
+        Dim unpaid = NewReservation(NewCustomer(Tag(), "8400"), 0, "2031-05-02", "2031-05-09")
+        Dim paid = NewReservation(NewCustomer(Tag(), "8400"), 0, "2031-05-03", "2031-05-10")
+        Db.Exec("update tblreservation set fldpayterm = 100, fldpaydate1 = '2020-01-01' where fldreservationid in (" & unpaid & "," & paid & ")")
+        Db.Exec("insert into tblinvoicepayment (fldsum,fldreservationid) values (100," & paid & ")")
+        Ui.OnShown(Of frmSelectReservation)(Sub(f)
+                                                Ui.Ctl(Of RadioButton)(f, "rbBegin").Checked = True
+                                                Ui.Ctl(Of DateTimePicker)(f, "dtFrom").Value = #2031-05-01#
+                                                Ui.Ctl(Of DateTimePicker)(f, "dtTill").Value = #2031-05-31#
+                                                Ui.Ctl(Of CheckBox)(f, "chkBT1NotOK").Checked = True
+                                                Ui.Click(f, "btOK")
+                                            End Sub)
+        Dim found = New clCommon().SearchReservations().Cast(Of Long)
+        Assert.Contains(unpaid, found)
+        Assert.DoesNotContain(paid, found)
+    End Sub
+
+    <Fact>
+    Public Sub OpenInvoiceSearchLeavesAPartlyPaidInvoiceOpen()
+        Db.Start()
+        Dim name = Tag()
+        Dim customer = NewCustomer(name, "8400")
+        Dim invoice = Db.Exec("insert into tblinvoice (fldcustomerid,fldpayed) values (" & customer & ",0)")
+        Db.Exec("insert into tblinvoicedetail (fldinvoiceid,fldnights,fldqty,fldprice) values (" & invoice & ",1,1,100)")
+        Db.Exec("insert into tblinvoicepayment (fldsum,fldcustomerid,fldinvoiceid) values (40," & customer & "," & invoice & ")")
+        Dim found As Integer
+        Ui.OnShown(Of frmSearchCustomerSimple)(Sub(f)
+                                                   Ui.Ctl(Of TextBox)(f, "txtName").Text = name
+                                                   Ui.Ctl(Of CheckBox)(f, "chkOpenInvoice").Checked = True
+                                                   Ui.Click(f, "btSearch")
+                                                   found = Ui.Ctl(Of C1FlexGrid)(f, "vsResult").Rows.Count - 1
+                                                   Ui.Click(f, "btCancel")
+                                               End Sub)
+        Call New clCommon().GetCustomerID()
+        Assert.Null(Ui.LastError)
+        Assert.Equal(1, found)
+        Assert.Equal(0, CInt(Db.Scalar("select fldpayed from tblinvoice where fldinvoiceid = " & invoice)))
+    End Sub
+
+    <Fact>
     Public Sub AddMessageSavesANoteForTheCustomer()
         Db.Start()
         Dim customer = NewCustomer(Tag(), "8400")

@@ -37,6 +37,23 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
+    Public Sub ReadLastConfigKeepsAColonInThePassword()
+        Dim file = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(file, "server:db.local" & vbCrLf & "pwd:ge:heim" & vbCrLf)
+        Assert.True(New clCommon().Read_Last_Config(file))
+        Dim pwd = clGlobal.PWD
+        IO.File.Delete(file)
+        Db.Start()
+        Assert.Equal("ge:heim", pwd)
+    End Sub
+
+    <Fact>
+    Public Sub SqlCharKeepsABackslashBeforeTheClosingQuote()
+        Db.Start()
+        Assert.Equal("C:\export\", Db.Scalar("select '" & New clMySQL().sqlChar("C:\export\") & "'"))
+    End Sub
+
+    <Fact>
     Public Sub OpenDrawerSendsEscPosToTheReceiptPrinter()
         Dim printer = IO.Path.GetTempFileName()
         clGlobal.ST3(106) = printer
