@@ -759,8 +759,8 @@ Public Class exInvoice
                     ' below throws into the inner Catch.
                     Dim nlinespage = (fieldDef(73) / 15 - 18) \ 17
                     Dim nLines As Integer = tpl.getDetail.Count
-                    ' Example: 40 detail lines at 16 per page give 40 \ 16 + 1 = 3 pages.
-                    Dim nPages = (nLines \ nlinespage) + 1
+                    ' Example: 40 detail lines at 16 per page give 39 \ 16 + 1 = 3 pages.
+                    Dim nPages = ((nLines - 1) \ nlinespage) + 1
 
                     With New JalveRix.frmPreview
                         ' Any page width other than the two handled falls back to A4.
@@ -1110,14 +1110,14 @@ Public Class exInvoice
 
                                         .doc.RenderDirectText(lo2 & " + 2mm", ypos, tpl.getDetail.Item(aline).getDesciption, prview.Calcmm(fieldDef(13) / 15), nFont, System.Drawing.Color.FromArgb(fieldDef(22)))
 
-                                        .doc.RenderDirectText(lo3, ypos, tpl.getDetail.Item(aline).getSTRQTY, prview.Calcmm(fieldDef(15) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
+                                        .doc.RenderDirectText(lo3, ypos, tpl.getDetail.Item(aline).getSTRQTY, prview.Calcmm(fieldDef(14) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
                                         ' When ST1(4) is set, price and subtotal use the Ex
                                         ' formats.
                                         If ST1(4) Then
-                                            .doc.RenderDirectText(lo4, ypos, tpl.getDetail.Item(aline).getPriceFormatEx, prview.Calcmm(fieldDef(14) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
+                                            .doc.RenderDirectText(lo4, ypos, tpl.getDetail.Item(aline).getPriceFormatEx, prview.Calcmm(fieldDef(15) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
                                             .doc.RenderDirectText(lo5, ypos, tpl.getDetail.Item(aline).getSubTotalExFormat, prview.Calcmm(fieldDef(16) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
                                         Else
-                                            .doc.RenderDirectText(lo4, ypos, tpl.getDetail.Item(aline).getPriceFormat, prview.Calcmm(fieldDef(14) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
+                                            .doc.RenderDirectText(lo4, ypos, tpl.getDetail.Item(aline).getPriceFormat, prview.Calcmm(fieldDef(15) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
                                             .doc.RenderDirectText(lo5, ypos, tpl.getDetail.Item(aline).getSubTotalFormat, prview.Calcmm(fieldDef(16) / 15 - 10), nFont, System.Drawing.Color.FromArgb(fieldDef(22)), C1.C1Preview.AlignHorzEnum.Right)
                                         End If
                                         If fieldDef(69) Then
