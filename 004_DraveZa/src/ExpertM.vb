@@ -104,7 +104,7 @@ Public Class ExpertM
                                 End If
                                 ' A country value of "22", or any code that is not two characters
                                 ' long, is written as "BE".
-                                If rscustomers.Fields("fldcountry").Value = "22" Or Not Len(rscustomers.Fields("fldcountry").Value) = 2 Then
+                                If rscustomers.Fields("fldcountry").Value & "" = "22" Or Not Len(rscustomers.Fields("fldcountry").Value & "") = 2 Then
                                     strExpertMString &= strExpertID & "BE"
                                 Else
                                     strExpertMString += strExpertID & rscustomers.Fields("fldcountry").Value
@@ -426,7 +426,7 @@ Public Class ExpertM
                             End If
                             If Not IsDBNull(rs.Fields("fldkey4").Value) Then
                                 If IsNumeric(rs.Fields("fldkey4").Value) Then
-                                    strkey4 = Microsoft.VisualBasic.Left(rs.Fields("fldkey4").Value & "          ", 10)
+                                    strkey4 = Microsoft.VisualBasic.Right("0000000000" & rs.Fields("fldkey4").Value, 10)
                                 Else
                                     strkey4 = Microsoft.VisualBasic.Left(rs.Fields("fldkey4").Value & "          ", 10)
                                 End If
@@ -685,6 +685,7 @@ Public Class ExpertM
             If tmpExportFolder.Length > 0 Then
                 Dim strImportToExpertString As String = ""
                 Dim strImportToExpertString2 As String = ""
+                Dim strPaymentIds As String = ""
 
                 Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
 
@@ -708,6 +709,7 @@ Public Class ExpertM
                 While Not rs.EOF
                     Mainform.pbmain.value += 1
                     If strImportToExpertString.Length > 0 Then strImportToExpertString &= vbNewLine
+                    strPaymentIds &= "," & rs.Fields("fldID").Value
                     ' B1 holds one record per payment: journal ST3(59), fldID as the document
                     ' number, the payment date, the period and the year-month, laid out as in the
                     ' invoice header.
@@ -866,11 +868,9 @@ Public Class ExpertM
 
                 If CM.SaveTextToFile(CM.ReplaceAccountingChar(strImportToExpertString), tmpExportFolder & "B1.txt", "", ST1(219)) Then
                     If CM.SaveTextToFile(CM.ReplaceAccountingChar(strImportToExpertString2), tmpExportFolder & "B2.txt", "", ST1(219)) Then
-                        ' Payments are flagged only after both B1 and B2 were saved. The UPDATE
-                        ' filters on the flag and the invoice id, not on the fldID values written.
-                        ' Unexported payments with fldSum = 0 are flagged too, as is any matching
-                        ' row added after the SELECT.
-                        conn.Execute("UPDATE tblinvoicepayment SET fldexport = 1 WHERE fldexport = 0 AND fldinvoiceid <> 0;")
+                        ' Payments are flagged only after both B1 and B2 were saved, and only the
+                        ' fldID values written above.
+                        If strPaymentIds.Length > 0 Then conn.Execute("UPDATE tblinvoicepayment SET fldexport = 1 WHERE fldexport = 0 AND fldid IN (" & strPaymentIds.Substring(1) & ");")
                     End If
                 End If
                 mysql.Close(conn)

@@ -80,7 +80,11 @@ Public Class frmserver
                 My.Computer.FileSystem.CreateDirectory(mailbox)
             End If
             For Each eml As String In My.Computer.FileSystem.GetFiles(mailbox, FileIO.SearchOption.SearchTopLevelOnly, "*.eml")
-                Dim mail As New Chilkat.Email
+                Dim mail As Chilkat.Email = Nothing
+                Dim connection As ADODB.Connection = Nothing
+                Dim smtp_ As Chilkat.MailMan = Nothing
+                Try
+                mail = New Chilkat.Email
                 mail.LoadEml(eml)
                 Dim fromaddress As String = mail.FromAddress
                 Dim toaddress As String = mail.GetToAddr(0)
@@ -89,14 +93,14 @@ Public Class frmserver
                 Dim filename As String = IO.Path.Combine(folder, emlname & ".txt")
                 Dim txt As String = IO.File.ReadAllText(filename)
                 ' The companion .txt holds server;database;uid;pwd. A missing file or fewer than
-                ' four fields throws to the outer Catch, which ends this run and leaves the .eml
-                ' in the outbox.
+                ' four fields throws to the Catch below, which logs it and leaves the .eml in the
+                ' outbox; the other mails are still handled.
                 Dim line() As String = Split(txt, ";")
                 Dim server As String = line(0)
                 Dim database As String = line(1)
                 Dim uid As String = line(2)
                 Dim pwd As String = line(3)
-                Dim connection As New ADODB.Connection
+                connection = New ADODB.Connection
                 connection.ConnectionString = "DRIVER={MySQL ODBC 5.1 Driver};SERVER=" & server & ";DATABASE=" & database & ";UID=" & uid & ";PWD=" & pwd & ";OPTION=1 + 2 + 8 + 32 + 2048 + 16384"
                 connection.Open()
                 ' These values are reset for each mail, so settings from one customer's database
@@ -149,7 +153,7 @@ Public Class frmserver
                 Loop
                 cn.Close()
 
-                Dim smtp_ As New Chilkat.MailMan
+                smtp_ = New Chilkat.MailMan
                 smtp_.UnlockComponent("YOUR_CHILKAT_UNLOCK_CODE")
                 smtp_.SmtpHost = SMTP
                 ' A failure while logging must not stop the send.
@@ -253,6 +257,12 @@ Public Class frmserver
                 connection.Close()
                 ' Short pause between mails.
                 Thread.Sleep(500)
+                Catch ex As Exception
+                    If smtp_ IsNot Nothing Then smtp_.Dispose()
+                    If connection IsNot Nothing AndAlso (connection.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then connection.Close()
+                    If mail IsNot Nothing Then mail.Dispose()
+                    WriteLog(Now & " : " & eml & " : " & ex.Message)
+                End Try
             Next
         Catch ex As Exception
             WriteLog(Now & " : " & ex.Message)

@@ -110,8 +110,6 @@ Public Class ExportTests
         Dim inv = NewInvoice(c, nr, 60.5, payref)
         Exec("delete from tblinvoicedetail where fldinvoiceid = ?", inv)
         Dim text = File.ReadAllText(New Wings().WingsExportALL(Now.Year, Now.Month))
-        ' The other exports take every customer invoiced lately; this one is not theirs to test.
-        Exec("update tblcustomerids set flddeleted = 1 where fldcustomerid = ?", c)
 
         Dim id = 50000000 + c
         Assert.Contains("CustomerID=" & id & vbCrLf & "Name1= " & vbCrLf & "CountryID=" & vbCrLf, text)
