@@ -121,7 +121,8 @@ Public Class PhoneLinkTests
         WriteCdr(name, L.Ext, "1.37")
         Assert.Equal(1.37D, CDec(PhoneLink.WaitFor("select fldsum from tblreservationproducts where fldreservationid = @p0 and fldproductid = @p1", L.ReservationId, L.CallId)))
         Assert.NotNull(PhoneLink.WaitFor("select fldsum from tblreservationproducts where fldreservationid = @p0 and fldproductid = 0 and flddescription like '%(00:02:35) ===> 003225551234'", L.ReservationId))
-        Assert.False(File.Exists(Path.Combine(L.CdrDir, name & ".txt")))
+        ' The file is deleted after the booking and the CDR message row, so a moment later.
+        Assert.True(Threading.SpinWait.SpinUntil(Function() Not File.Exists(Path.Combine(L.CdrDir, name & ".txt")), 5000))
     End Sub
 
     <Fact>
