@@ -169,18 +169,7 @@ Partial Public Class clPrintPreview
             ' The exception is handed to Errorhandler and not rethrown, so the caller cannot see
             ' that printing failed.
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
-            Try
-                If prn IsNot Nothing Then prn.ClosePrint()
-            Catch
-            End Try
-            Try
-                If rs3 IsNot Nothing AndAlso rs3.State <> ObjectStateEnum.adStateClosed Then rs3.Close()
-            Catch
-            End Try
-            Try
-                If rs2 IsNot Nothing AndAlso rs2.State <> ObjectStateEnum.adStateClosed Then rs2.Close()
-            Catch
-            End Try
+            CloseAfterError(prn, Nothing, rs3, rs2)
         End Try
     End Sub
 
@@ -339,19 +328,25 @@ Partial Public Class clPrintPreview
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
-            Try
-                If prn IsNot Nothing Then prn.ClosePrint()
-            Catch
-            End Try
-            Try
-                If rs3 IsNot Nothing AndAlso rs3.State <> ObjectStateEnum.adStateClosed Then rs3.Close()
-            Catch
-            End Try
-            Try
-                If rs2 IsNot Nothing AndAlso rs2.State <> ObjectStateEnum.adStateClosed Then rs2.Close()
-            Catch
-            End Try
+            CloseAfterError(prn, Nothing, rs3, rs2)
         End Try
     End Sub
 
+    ' Closes what a failed ticket print left open; an error while closing is ignored.
+    Private Sub CloseAfterError(ByVal prn As Epsonprn, ByVal cn As ADODB.Connection, ByVal ParamArray rss() As ADODB.Recordset)
+        For Each rs As ADODB.Recordset In rss
+            Try
+                If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            Catch
+            End Try
+        Next
+        Try
+            If cn IsNot Nothing AndAlso cn.State <> ObjectStateEnum.adStateClosed Then mysql.Close(cn)
+        Catch
+        End Try
+        Try
+            If prn IsNot Nothing Then prn.ClosePrint()
+        Catch
+        End Try
+    End Sub
 End Class

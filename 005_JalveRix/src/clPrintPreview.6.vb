@@ -87,18 +87,7 @@ Partial Public Class clPrintPreview
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
-            Try
-                If RS IsNot Nothing AndAlso RS.State <> ADODB.ObjectStateEnum.adStateClosed Then RS.Close()
-            Catch
-            End Try
-            Try
-                If CN IsNot Nothing AndAlso CN.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(CN)
-            Catch
-            End Try
-            Try
-                If print IsNot Nothing Then print.ClosePrint()
-            Catch
-            End Try
+            CloseAfterError(print, CN, RS)
         End Try
 
     End Sub
@@ -195,18 +184,7 @@ Partial Public Class clPrintPreview
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
-            Try
-                If RS IsNot Nothing AndAlso RS.State <> ADODB.ObjectStateEnum.adStateClosed Then RS.Close()
-            Catch
-            End Try
-            Try
-                If CN IsNot Nothing AndAlso CN.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(CN)
-            Catch
-            End Try
-            Try
-                If print IsNot Nothing Then print.ClosePrint()
-            Catch
-            End Try
+            CloseAfterError(print, CN, RS)
         End Try
 
     End Sub
