@@ -79,6 +79,7 @@ Public Class frmExport
 
             Dim setup As New JalveRix.clSetup
             Dim cn As ADODB.Connection = mysql.open("", "", "", "", False)
+            Try
             setup.LoadSettings(cn, False, False)
             Dim cmd As New ADODB.Command
             cmd.ActiveConnection = cn
@@ -88,7 +89,9 @@ Public Class frmExport
             cmd.Parameters.Append(cmd.CreateParameter("computername", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 255, My.Computer.Name))
             cmd.Parameters.Append(cmd.CreateParameter("username", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 255, My.User.Name))
             cmd.Execute()
+            Finally
             mysql.Close(cn)
+            End Try
 
             Dim errorline As String = export.ExportToEasi(False, exportlocation, txtStatus)
             txtStatus.Text &= vbCrLf & errorline
@@ -99,6 +102,7 @@ Public Class frmExport
         Application.DoEvents()
 
         ' we write the log
+        If exportlocation.Length = 0 Then exportlocation = folder
         Using writer As StreamWriter = New StreamWriter(IO.Path.Combine(exportlocation, "log.txt"), True)
             writer.WriteLine(txtStatus.Text)
         End Using
