@@ -35,6 +35,8 @@ Public Class frmAlotment
 
     Private Sub GetAlotment()
         Dim Sql As String = ""
+        Dim dbs As Connection = Nothing
+        Dim rs As Recordset = Nothing
         Try
 
             txtPeriode.Text = from & " <-> " & Till
@@ -46,7 +48,7 @@ Public Class frmAlotment
             vs.Cols.Count = 1
             vs.Clear(ClearFlags.Content)
 
-            Dim dbs As Connection = mysql.open("", "", "", "", True)
+            dbs = mysql.open("", "", "", "", True)
             Dim dt As Date
             Dim c As Integer = 0
             dt = from
@@ -102,7 +104,7 @@ Public Class frmAlotment
                      & "fldreservationid in (select fldreservationid from tblreservation where flddeleted = 0 and fldcustomer <> 0 and " _
                      & "fldtariffid = " & itm.GetID & " and fldbegindate <= '" & Format(dt, "yyyy-MM-dd") & "' and fldenddate > '" & Format(dt, "yyyy-MM-dd") & "' and " _
                      & "fldmakedate <= '" & Format(connectend, "yyyy-MM-dd") & "');"
-                    Dim rs As New Recordset
+                    rs = New Recordset
 
                     rs.Open(Sql, dbs)
                     If Not rs.EOF Then
@@ -135,10 +137,11 @@ Public Class frmAlotment
                 Next
 
             Next
-            mysql.Close(dbs)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, Sql, 0L, False, False)
         Finally
+            If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+            If dbs IsNot Nothing Then mysql.Close(dbs)
             ' Runs in Finally so redraw is restored even after a query error.
             vs.AutoSizeCols()
             vs.Redraw = True
