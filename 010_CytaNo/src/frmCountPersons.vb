@@ -235,16 +235,16 @@ Public Class frmCountPersons
         End Try
     End Sub
 
-    Private Sub lstType_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles lstType.SelectedIndexChanged
-        GetCount()
+    Private Sub lstType_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles lstType.ItemCheck
+        BeginInvoke(New MethodInvoker(AddressOf GetCount))
     End Sub
      
-    Private Sub lstStatus_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles lstStatus.SelectedIndexChanged
-        GetCount()
+    Private Sub lstStatus_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles lstStatus.ItemCheck
+        BeginInvoke(New MethodInvoker(AddressOf GetCount))
     End Sub
 
-    Private Sub lstTarieven_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles lstTarieven.SelectedIndexChanged
-        GetCount()
+    Private Sub lstTarieven_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles lstTarieven.ItemCheck
+        BeginInvoke(New MethodInvoker(AddressOf GetCount))
     End Sub
 
     ''' <summary>
