@@ -27,7 +27,7 @@ Public Class frmGeoGraph
             Me.vs.Cols.Count = 3
             ' This lets the cleared grid repaint before the modal dialog opens.
             Application.DoEvents()
-            Dim s As New frmGeoGraphSearch
+            Using s As New frmGeoGraphSearch
             Dim result = s.ShowDialog()
             If result = Windows.Forms.DialogResult.OK Then
                 Dim beginloop As Integer = 1
@@ -105,10 +105,10 @@ Public Class frmGeoGraph
                                 For Each criteria As lstItem In s.lstCriteria.CheckedItems
                                     sql = "select count(fldcustomerid)as qty from tblcustomerlinked where fldlinkedid = " & criteria.GetID & " and fldcustomerid "
                                     sql += "in (select fldcustomer from tblreservation where flddeleted = 0 and fldcustomer <> 0 and fldbegindate >= '" & Format(dtBegindate, "yyyy-MM-dd") & "' and fldbegindate <= '" & Format(dtEndDate, "yyyy-MM-dd") & "'"
-                                    sql += " and fldcustomer in (select fldcustomerid from tblcustomercontacts where fldindex = 0 AND fldzipcode LIKE '" & L & "%'));"
-                                    rs = New ADODB.Recordset
-
-                                    rs.Open(sql, cn)
+                                    sql += " and fldcustomer in (select fldcustomerid from tblcustomercontacts where fldindex = 0 AND fldzipcode LIKE '" & L & "%') and fldcustomer in (select fldcustomerid from tblcustomerids where fldcountry = ?));"
+                                    Dim cmd As New ADODB.Command With {.ActiveConnection = cn, .CommandText = sql}
+                                    cmd.Parameters.Append(cmd.CreateParameter("country", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , item.GetID))
+                                    rs = cmd.Execute()
                                     If rs.EOF = False Then
                                         If IsDBNull(rs.Fields("qty").Value) = False Then
                                             vs(row, criteria.GetDescription) = rs.Fields("qty").Value
@@ -122,9 +122,10 @@ Public Class frmGeoGraph
                                     '============== average age ==========================
                                     Dim sql1 As String = "select avg(datediff(now(),fldbirthdate)/365) as age from tblcustomercontacts where  fldindex = 0 and fldcustomerid "
                                     sql1 += "in (select fldcustomer from tblreservation where flddeleted = 0 and fldcustomer <> 0 and fldbegindate >= '" & Format(dtBegindate, "yyyy-MM-dd") & "' and fldbegindate <= '" & Format(dtEndDate, "yyyy-MM-dd") & "'"
-                                    sql1 += " and fldcustomer in (select fldcustomerid from tblcustomercontacts where fldindex = 0 AND fldzipcode LIKE '" & L & "%'));"
-                                    Dim rs1 As New ADODB.Recordset
-                                    rs1.Open(sql1, cn)
+                                    sql1 += " and fldcustomer in (select fldcustomerid from tblcustomercontacts where fldindex = 0 AND fldzipcode LIKE '" & L & "%') and fldcustomer in (select fldcustomerid from tblcustomerids where fldcountry = ?));"
+                                    Dim cmd As New ADODB.Command With {.ActiveConnection = cn, .CommandText = sql1}
+                                    cmd.Parameters.Append(cmd.CreateParameter("country", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , item.GetID))
+                                    Dim rs1 As ADODB.Recordset = cmd.Execute()
                                     If rs1.EOF = False Then
                                         If IsDBNull(rs1.Fields("age").Value) = False Then
                                             vs(row, "AverageAge") = rs1.Fields("age").Value
@@ -136,9 +137,10 @@ Public Class frmGeoGraph
                                     '============== average age family ==========================
                                     Dim sql1 As String = "select avg(datediff(now(),fldbirthdate)/365) as age from tblcustomercontacts where  fldcustomerid "
                                     sql1 += "in (select fldcustomer from tblreservation where flddeleted = 0 and fldcustomer <> 0 and fldbegindate >= '" & Format(dtBegindate, "yyyy-MM-dd") & "' and fldbegindate <= '" & Format(dtEndDate, "yyyy-MM-dd") & "'"
-                                    sql1 += " and fldcustomer in (select fldcustomerid from tblcustomercontacts where fldindex = 0 AND fldzipcode LIKE '" & L & "%'));"
-                                    Dim rs1 As New ADODB.Recordset
-                                    rs1.Open(sql1, cn)
+                                    sql1 += " and fldcustomer in (select fldcustomerid from tblcustomercontacts where fldindex = 0 AND fldzipcode LIKE '" & L & "%') and fldcustomer in (select fldcustomerid from tblcustomerids where fldcountry = ?));"
+                                    Dim cmd As New ADODB.Command With {.ActiveConnection = cn, .CommandText = sql1}
+                                    cmd.Parameters.Append(cmd.CreateParameter("country", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , item.GetID))
+                                    Dim rs1 As ADODB.Recordset = cmd.Execute()
                                     If rs1.EOF = False Then
                                         If IsDBNull(rs1.Fields("age").Value) = False Then
                                             vs(row, "AverageAgeFamily") = rs1.Fields("age").Value
@@ -175,6 +177,7 @@ Public Class frmGeoGraph
             End If
 
             s.Close()
+            End Using
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
