@@ -14,6 +14,9 @@ Public Class frmGeoGraphCountry
     End Sub
 
     Private Sub View()
+        Dim mycn As ADODB.Connection = Nothing
+        Dim myrs As ADODB.Recordset = Nothing
+        Dim myrs2 As ADODB.Recordset = Nothing
         Try
             Cursor = Cursors.WaitCursor
             vs.Redraw = False
@@ -28,8 +31,8 @@ Public Class frmGeoGraphCountry
                 row = row + 1
             Next
 
-            Dim mycn As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim myrs As New ADODB.Recordset
+            mycn = mysql.open("", "", "", "", True)
+            myrs = New ADODB.Recordset
             myrs.Open(" SELECT fldyear from tblreservation  group by fldyear order by fldyear;", mycn)
             ' Column 0 holds the country codes, plus one column per distinct reservation year, in
             ' ascending order.
@@ -51,7 +54,7 @@ Public Class frmGeoGraphCountry
                     ' The query matches on the country's ID, while column 0 shows its ISO code.
                     cmd.Parameters.Append(cmd.CreateParameter("country", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 255, CStr(thiscountry.GetID)))
                     cmd.Parameters.Append(cmd.CreateParameter("year", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 255, CStr(myrs.Fields("fldyear").Value)))
-                    Dim myrs2 As ADODB.Recordset = cmd.Execute()
+                    myrs2 = cmd.Execute()
                     If IsDBNull(myrs2.Fields(0).Value) = False Then
                         vs(row, col) = myrs2.Fields(0).Value
                     Else
@@ -65,6 +68,7 @@ Public Class frmGeoGraphCountry
             End While
             myrs.Close()
             mysql.Close(mycn)
+            mycn = Nothing
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
         Finally
@@ -72,6 +76,9 @@ Public Class frmGeoGraphCountry
             vs.AutoSizeCols()
             vs.Redraw = True
             Me.Cursor = Cursors.Default
+            If myrs2 IsNot Nothing AndAlso myrs2.State = ADODB.ObjectStateEnum.adStateOpen Then myrs2.Close()
+            If myrs IsNot Nothing AndAlso myrs.State = ADODB.ObjectStateEnum.adStateOpen Then myrs.Close()
+            If mycn IsNot Nothing Then mysql.Close(mycn)
         End Try
     End Sub
 
