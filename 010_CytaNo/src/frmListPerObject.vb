@@ -35,8 +35,8 @@ Public Class frmListPerObject
         For i = current - 10 To MaxYear - 1
             cbyear.Items.Add(i)
             If i = current Then
+                txtYear.Text = i.ToString
                 cbyear.SelectedIndex = cbyear.Items.Count - 1
-                txtYear.Text = cbyear.Text
             End If
         Next
     End Sub
