@@ -13,9 +13,10 @@ Public Class frmNIS
     ''' </summary>
     Private Sub eNIS(ByVal lmonth As Integer, ByVal lYear As Integer)
         '01072013 added aparthotel
+        Dim mySQLconnection As ADODB.Connection = Nothing
         Try
             Dim sdata As String = ""
-            Dim mySQLconnection As ADODB.Connection
+            Dim sDone As New List(Of String)
             mySQLconnection = mysql.open()
 
             'first do groups 
@@ -62,7 +63,12 @@ Public Class frmNIS
                     ' Row layout is iso;1;departure dd/MM/yyyy;nights;persons;units, ended by
                     ' CRLF. The fixed 1 matches the "Doel van verblijf" column on the printed
                     ' form. Example: begin 10/03/2014 and end 13/03/2014 give 3 nights.
-                    sdata += rs.Fields("fldiso").Value & ";" & "1" & ";" & Format(rs.Fields("fldenddate").Value, "dd/MM/yyyy") & ";" & DateDiff(DateInterval.Day, rs.Fields("fldbegindate").Value, rs.Fields("fldenddate").Value) & ";" & persons & ";" & qty & vbCrLf
+                    ' In combined mode a reservation spanning several invoice groups is written once.
+                    Dim sID As String = rs.Fields("fldReservationID").Value.ToString()
+                    If ST1(330) OrElse Not sDone.Contains(sID) Then
+                        sDone.Add(sID)
+                        sdata += rs.Fields("fldiso").Value & ";" & "1" & ";" & Format(rs.Fields("fldenddate").Value, "dd/MM/yyyy") & ";" & DateDiff(DateInterval.Day, rs.Fields("fldbegindate").Value, rs.Fields("fldenddate").Value) & ";" & persons & ";" & qty & vbCrLf
+                    End If
 
                     rs.MoveNext()
                 End While
@@ -141,6 +147,8 @@ Public Class frmNIS
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            If mySQLconnection IsNot Nothing AndAlso mySQLconnection.State = ObjectStateEnum.adStateOpen Then mysql.Close(mySQLconnection)
         End Try
     End Sub
 
@@ -197,6 +205,8 @@ Public Class frmNIS
     End Sub
 
     Private Sub NIS(ByVal lMonth As Integer, ByVal lYear As Integer)
+        Dim mySQLconnection As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             Dim pp As New frmPreview
             pp.doc.DocumentInfo.Author = "velsarix"
@@ -213,7 +223,6 @@ Public Class frmNIS
             pp.doc.AllowNonReflowableDocs = True
             pp.doc.StartDoc()
 
-            Dim mySQLconnection As ADODB.Connection
             mySQLconnection = mysql.open()
             Dim lBegin As Date = DateSerial(lYear, lMonth, 1)
 
@@ -242,7 +251,7 @@ Public Class frmNIS
             Dim lLine As Long = 1
             Dim x As Long
             Dim y As Long
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             rs.Open(Sql, mySQLconnection, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
             If Not rs.EOF Then
                 While Not rs.EOF
@@ -251,6 +260,8 @@ Public Class frmNIS
                     ' x=105.
                     Select Case lLine
                         Case 1
+                            ' y is still 0 only for the very first row.
+                            If y > 0 Then pp.doc.NewPage()
                             NISPage(pp, lMonth, lYear)
                             x = 5
                             ' Rows start 15mm below the frame top at 60mm and step 5mm. Row 41
@@ -261,12 +272,11 @@ Public Class frmNIS
                             y = 75
                         Case 82
                     End Select
-                    PrintLine(pp, x, y, rs.Fields("fldbegindate").Value, rs.Fields("fldenddate").Value, rs.Fields("fldiso").Value, rs.Fields("fldcountry").Value, rs.Fields("persons").Value, rs.Fields("qty").Value)
+                    PrintLine(pp, x, y, rs.Fields("fldbegindate").Value, rs.Fields("fldenddate").Value, "" & rs.Fields("fldiso").Value, "" & rs.Fields("fldcountry").Value, rs.Fields("persons").Value, rs.Fields("qty").Value)
                     ' After row 82, lLine is set to 0 and then incremented to 1. The next record
-                    ' therefore triggers NISPage on the new page.
+                    ' therefore starts a new page and triggers NISPage on it.
                     If lLine = 82 Then
                         lLine = 0
-                        pp.doc.NewPage()
                     End If
                     lLine += 1
                     y += 5
@@ -292,6 +302,9 @@ Public Class frmNIS
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+            If mySQLconnection IsNot Nothing AndAlso mySQLconnection.State = ObjectStateEnum.adStateOpen Then mysql.Close(mySQLconnection)
         End Try
     End Sub
 
