@@ -38,7 +38,7 @@ Public Class frmSOccupation
     ''' default to checked.
     ''' </summary>
     Private Sub setMenu()
-        Dim cnSearch As ADODB.Connection
+        Dim cnSearch As ADODB.Connection = Nothing
         Dim rs As ADODB.Recordset
         Dim YearName As String
         Dim Checked As Boolean
@@ -82,6 +82,7 @@ Public Class frmSOccupation
 
             mysql.Close(cnSearch)
         Catch ex As Exception
+            If cnSearch IsNot Nothing Then mysql.Close(cnSearch)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
@@ -226,7 +227,7 @@ Public Class frmSOccupation
     Private Sub getStatistic(ByVal lType As XChart, ByVal lStatistic As Enums.TypeStatistic, Optional ByVal lCumulatief As Boolean = False, Optional ByVal Description As String = "", Optional ByVal VAR1 As String = "", Optional ByVal VAR2 As String = "")
         Dim sqlstring As String = ""
         Dim actualValue As Double
-        Dim cnSearch As ADODB.Connection
+        Dim cnSearch As ADODB.Connection = Nothing
         Dim ToolColumn As ToolStripMenuItem
         Dim ToolSection As ToolStripMenuItem
         Dim col As Integer
@@ -422,6 +423,7 @@ Public Class frmSOccupation
             mysql.Close(cnSearch)
 
         Catch ex As Exception
+            If cnSearch IsNot Nothing Then mysql.Close(cnSearch)
             mysql.Errorhandler(ex.Message, ex.ToString, True, sqlstring, 0, False, False)
         Finally
             ch.ResumeLayout()
