@@ -19,9 +19,11 @@ Partial Public Class frmSReservation
     End Sub
 
     Private Sub setMenu()
+        Dim connection As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
-            Dim connection As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
+            connection = mysql.open("", "", "", "", True)
+            rs = New ADODB.Recordset
             rs.Open(" SELECT fldyear from tblreservation group by fldyear order by fldyear;", connection)
             While Not rs.EOF
                 Dim s As String = rs.Fields("fldyear").Value
@@ -57,16 +59,22 @@ Partial Public Class frmSReservation
                 btSection.DropDownItems.Add(ColumnSection)
                 AddHandler ColumnSection.Click, AddressOf sectionChanged
             Next
-            JaarToolStripMenuItem.Checked = cm.GetRegister(Me.Name, JaarToolStripMenuItem.Text, "1")
-            SeizoenToolStripMenuItem.Checked = cm.GetRegister(Me.Name, SeizoenToolStripMenuItem.Text, "1")
-            PeriodeToolStripMenuItem.Checked = cm.GetRegister(Me.Name, PeriodeToolStripMenuItem.Text, "1")
-            DagberekeningToolStripMenuItem.Checked = cm.GetRegister(Me.Name, DagberekeningToolStripMenuItem.Text, "1")
-            MidWeekEndToolStripMenuItem.Checked = cm.GetRegister(Me.Name, MidWeekEndToolStripMenuItem.Text, "1")
-            TouroperatorToolStripMenuItem.Checked = cm.GetRegister(Me.Name, TouroperatorToolStripMenuItem.Text, "1")
-            BezoekerToolStripMenuItem.Checked = cm.GetRegister(Me.Name, BezoekerToolStripMenuItem.Text, "1")
-            mysql.Close(connection)
+            JaarToolStripMenuItem.Checked = cm.GetRegister(Me.Name & "(statistic)", JaarToolStripMenuItem.Text, "1")
+            SeizoenToolStripMenuItem.Checked = cm.GetRegister(Me.Name & "(statistic)", SeizoenToolStripMenuItem.Text, "1")
+            PeriodeToolStripMenuItem.Checked = cm.GetRegister(Me.Name & "(statistic)", PeriodeToolStripMenuItem.Text, "1")
+            DagberekeningToolStripMenuItem.Checked = cm.GetRegister(Me.Name & "(statistic)", DagberekeningToolStripMenuItem.Text, "1")
+            MidWeekEndToolStripMenuItem.Checked = cm.GetRegister(Me.Name & "(statistic)", MidWeekEndToolStripMenuItem.Text, "1")
+            TouroperatorToolStripMenuItem.Checked = cm.GetRegister(Me.Name & "(statistic)", TouroperatorToolStripMenuItem.Text, "1")
+            BezoekerToolStripMenuItem.Checked = cm.GetRegister(Me.Name & "(statistic)", BezoekerToolStripMenuItem.Text, "1")
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If rs IsNot Nothing AndAlso (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                rs.Close()
+            End If
+            If connection IsNot Nothing Then
+                mysql.Close(connection)
+            End If
         End Try
     End Sub
 
@@ -111,11 +119,11 @@ Partial Public Class frmSReservation
     End Sub
 
     Private Sub CycleSeries(ByVal s As Integer)
-        ' The first cycle creates four slots, so only series 0 to 3 can be cycled or reset; a
-        ' higher index fails on the array.
+        ' The first cycle creates four slots; a higher series adds slots, keeping the saved ones.
         If initialSeriesStuff Is Nothing Then
             initialSeriesStuff = SeriesStuff.Create(4)
         End If
+        If s >= initialSeriesStuff.Length Then initialSeriesStuff = initialSeriesStuff.Concat(SeriesStuff.Create(s + 1 - initialSeriesStuff.Length)).ToArray()
         Dim csd As C1.Win.C1Chart.ChartDataSeries = ch.ChartGroups(0).ChartData(s)
         initialSeriesStuff(s).NextStuff(csd)
     End Sub
@@ -123,7 +131,7 @@ Partial Public Class frmSReservation
     Private Sub ResetSeries(ByVal s As Integer)
         ' Until a series has been cycled once there is nothing to restore, so a reset does
         ' nothing.
-        If initialSeriesStuff Is Nothing Then
+        If initialSeriesStuff Is Nothing OrElse s >= initialSeriesStuff.Length Then
             Exit Sub
         End If
         Dim csd As C1.Win.C1Chart.ChartDataSeries = ch.ChartGroups(0).ChartData(s)
