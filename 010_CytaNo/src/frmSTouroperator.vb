@@ -26,8 +26,9 @@ Public Class frmSTouroperator
     End Sub
 
     Private Sub setMenu()
+        Dim conn As ADODB.Connection = Nothing
         Try
-            Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
+            conn = mysql.open("", "", "", "", True)
             Dim rs As New ADODB.Recordset
             rs.Open(" SELECT fldyear from tblreservation group by fldyear order by fldyear;", conn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             While rs.EOF = False
@@ -50,7 +51,8 @@ Public Class frmSTouroperator
             ' is sorted by that contact's name.
             rsto.Open(" SELECT tblcustomerids.fldcustomerid,trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1))as name from tblcustomerids LEFT JOIN tblcustomercontacts ON tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = 0 where tblcustomerids.fldtypecustomer = " & 3 & " AND tblcustomerids.flddeleted = 0 ORDER BY tblcustomercontacts.fldname,tblcustomercontacts.fldfirstname1;", conn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             While rsto.EOF = False
-                Dim zto As String = rsto("name").Value
+                ' An operator without a contact name is listed under its customer id, as the register key can't be empty.
+                Dim zto As String = If(("" & rsto("name").Value) = "", CStr(rsto("fldcustomerid").Value), rsto("name").Value)
                 column = New ToolStripMenuItem(zto)
                 column.CheckOnClick = True
                 Dim selected As Boolean = cm.GetRegister(Me.Name & "(statistic)", zto, 1)
@@ -66,6 +68,7 @@ Public Class frmSTouroperator
             rsto.Close()
             mysql.Close(conn)
         Catch ex As Exception
+            If conn IsNot Nothing Then mysql.Close(conn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
         End Try
     End Sub
@@ -103,9 +106,11 @@ Public Class frmSTouroperator
     Private Sub CycleSeries(ByVal s As Integer)
         '1 time define the initial values
         If initialSeriesStuff Is Nothing Then
-            ' Created once, with entries for four series, the first time a legend entry is cycled.
+            ' Created once, with entries for four series, the first time a legend entry is cycled,
+            ' and grown below, keeping the saved entries, for a later series.
             initialSeriesStuff = PublicChart.SeriesStuff.Create(4)
         End If
+        If s >= initialSeriesStuff.Length Then initialSeriesStuff = initialSeriesStuff.Concat(PublicChart.SeriesStuff.Create(s + 1 - initialSeriesStuff.Length)).ToArray()
         'cycle through various color, fill, symbol 
         Dim sd As C1.Win.C1Chart.ChartDataSeries = ch.ChartGroups(0).ChartData(s)
         initialSeriesStuff(s).NextStuff(sd)
@@ -113,9 +118,9 @@ Public Class frmSTouroperator
 
     Private Sub ResetSeries(ByVal s As Integer)
         'only when the initial values have been defined
-        If initialSeriesStuff Is Nothing Then
-            ' Until CycleSeries has run there is nothing saved to restore, so a right-click does
-            ' nothing.
+        If initialSeriesStuff Is Nothing OrElse s >= initialSeriesStuff.Length Then
+            ' Until CycleSeries has run for this series there is nothing saved to restore, so a
+            ' right-click does nothing.
             Exit Sub
         End If
         Dim sd As C1.Win.C1Chart.ChartDataSeries = ch.ChartGroups(0).ChartData(s)
@@ -201,6 +206,7 @@ Public Class frmSTouroperator
                             Optional ByVal VAR1 As String = "", _
                             Optional ByVal VAR2 As String = "")
         Dim sum As Double
+        Dim conn As ADODB.Connection = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             ch.SuspendLayout()
@@ -218,7 +224,7 @@ Public Class frmSTouroperator
             End If
             sum = 0
 
-            Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
+            conn = mysql.open("", "", "", "", True)
             ' One series and one grid column is produced per checked year times checked operator,
             ' with years as the outer loop. If nothing is checked in either menu, no series is
             ' produced.
@@ -329,7 +335,7 @@ Public Class frmSTouroperator
                                         ' the period end is cut to endDate.
                                         conn.Execute("update `" & clGlobal.intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM-dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
                                         'aantal_Objecten_per_aantal_nights
-                                        sql = " select ((select count(fldobjectid) from tblreservationobjects where tblreservationobjects.fldreservationid = " & clGlobal.intTerminal & "_tmp.fldreservationid)*datediff(fldenddate,fldbegindate))as qty FROM " & clGlobal.intTerminal & "_tmp;"
+                                        sql = " select sum((select count(fldobjectid) from tblreservationobjects where tblreservationobjects.fldreservationid = " & clGlobal.intTerminal & "_tmp.fldreservationid)*datediff(fldenddate,fldbegindate))as qty FROM " & clGlobal.intTerminal & "_tmp;"
                                     ' Arrivals and departures are counted separately and then
                                     ' added. A reservation that both begins and ends in the same
                                     ' period therefore counts twice.
@@ -356,7 +362,7 @@ Public Class frmSTouroperator
                                         sql = "select count(fldcustomerid) as qty from tblcustomercontacts where fldbirthdate is not null and datediff(now(),fldbirthdate)/365 > " & VAR1 & " and datediff(now(),fldbirthdate)/365 < " & VAR2 & " and fldcustomerid in (select fldcustomer from tblreservation WHERE tblreservation.flddeleted = 0 AND tblreservation.fldcustomer <> 0 and fldtoid = " & tiTO.Tag & " AND fldbegindate >= '" & Format(startDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "');"
                                     Case Enums.TypeStatistic._AveragePersonsPerReservation
                                         '_AveragePersonsPerReservation
-                                        sql = "select avg((select count(fldcustomerid) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tblreservation.fldreservationid))as qty from tblreservation WHERE tblreservation.flddeleted = 0 AND tblreservation.fldcustomer <> 0 and fldtoid = " & tiTO.Tag & " AND fldbegindate >= '" & Format(startDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "';"
+                                        sql = "select avg((select count(fldcustomerid) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tblreservation.fldcustomer))as qty from tblreservation WHERE tblreservation.flddeleted = 0 AND tblreservation.fldcustomer <> 0 and fldtoid = " & tiTO.Tag & " AND fldbegindate >= '" & Format(startDate, "yyyy-MM-dd") & "' AND fldbegindate < '" & Format(endDate, "yyyy-MM-dd") & "';"
                                     ' Revenue is taken by invoice date rather than reservation
                                     ' date. It is nights times quantity times price, skipping
                                     ' comment lines and lines without a product. It is filtered on
@@ -408,6 +414,7 @@ Public Class frmSTouroperator
             mysql.Close(conn)
 
         Catch ex As Exception
+            If conn IsNot Nothing Then mysql.Close(conn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
         Finally
             ' Runs on success and on error alike, so layout, cursor and grid redraw are always
