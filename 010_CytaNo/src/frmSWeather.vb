@@ -38,9 +38,14 @@ Public Class frmSWeather
         ' writes new ones.
         VS.Clear(ClearFlags.Content, 1, 0, VS.Rows.Count - 1, VS.Cols.Count - 1)
 
+        ch.ChartArea.AxisY.AnnoMethod = AnnotationMethodEnum.Values
+        ch.ChartArea.AxisY.ValueLabels.Clear()
+        ch.ChartArea.AxisY.AutoMin = True
+        ch.ChartArea.AxisY.AutoMax = True
         'Temperatuur per dag
         Select Case ltype
             Case 1
+                Dim ConS As Connection = Nothing
                 Try
                     Me.Cursor = Cursors.WaitCursor
                     ' Chart layout and grid redraw are held back while hundreds of cells and
@@ -48,7 +53,6 @@ Public Class frmSWeather
                     ' fails.
                     ch.SuspendLayout()
                     VS.Redraw = False
-                    Dim ConS As Connection
                     Dim dag As Integer
                     ch.ChartArea.AxisY.AutoMax = True
                     ch.ChartArea.AxisX.ValueLabels.Clear()
@@ -107,6 +111,7 @@ Public Class frmSWeather
                     ch.ChartGroups(0).ChartData.SeriesList.Add(wmin) : ch.ChartGroups(0).ChartData.SeriesList.Add(wmax)
                     mysql.Close(ConS)
                 Catch ex As Exception
+                    If ConS IsNot Nothing Then mysql.Close(ConS)
                     Call mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
                 Finally
                     ch.ResumeLayout()
@@ -115,12 +120,12 @@ Public Class frmSWeather
                 End Try
                 'Temperatuur/personen
             Case 2
+                Dim ConS As Connection = Nothing
                 Try
                     Me.Cursor = Cursors.WaitCursor
                     ch.SuspendLayout()
                     VS.Redraw = False
 
-                    Dim ConS As Connection
                     Dim dag As Integer
                     ch.ChartArea.AxisX.ValueLabels.Clear()
                     ch.ChartArea.AxisX.AnnoMethod = AnnotationMethodEnum.ValueLabels
@@ -195,6 +200,7 @@ Public Class frmSWeather
                     ch.ChartGroups(0).ChartData.SeriesList.Add(wmin) : ch.ChartGroups(0).ChartData.SeriesList.Add(wmax)
                     mysql.Close(ConS)
                 Catch ex As Exception
+                    If ConS IsNot Nothing Then mysql.Close(ConS)
                     Call mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
                 Finally
                     ch.ResumeLayout()
@@ -202,11 +208,11 @@ Public Class frmSWeather
                     VS.Redraw = True
                 End Try
             Case 3
+                Dim ConS As Connection = Nothing
                 Try
                     Me.Cursor = Cursors.WaitCursor
                     ch.SuspendLayout()
                     VS.Redraw = False
-                    Dim ConS As Connection
                     Dim dag As Integer
                     ch.ChartArea.AxisY.AutoMax = True
                     ch.ChartArea.AxisX.ValueLabels.Clear()
@@ -233,7 +239,7 @@ Public Class frmSWeather
                         VS(i, 0) = dt1.AddDays(i - 1)
                     Next
                     VS.Cols(0).TextAlign = TextAlignEnum.LeftCenter
-                    ch.ChartArea.AxisY.Text = "Temperatuur/personen"
+                    ch.ChartArea.AxisY.Text = "Temperatuur/objecten"
                     ConS = mysql.open("", "", "", "", True)
                     Dim wmin As New C1.Win.C1Chart.ChartDataSeries, wmax As New C1.Win.C1Chart.ChartDataSeries
                     wmin.Label = "Temperatuur" : wmax.Label = "objecten / 10"
@@ -272,6 +278,7 @@ Public Class frmSWeather
                     ch.ChartGroups(0).ChartData.SeriesList.Add(wmin) : ch.ChartGroups(0).ChartData.SeriesList.Add(wmax)
                     mysql.Close(ConS)
                 Catch ex As Exception
+                    If ConS IsNot Nothing Then mysql.Close(ConS)
                     Call mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
                 Finally
                     ch.ResumeLayout()
@@ -279,11 +286,11 @@ Public Class frmSWeather
                     VS.Redraw = True
                 End Try
             Case 4
+                Dim ConS As Connection = Nothing
                 Try
                     Me.Cursor = Cursors.WaitCursor
                     ch.SuspendLayout()
                     VS.Redraw = False
-                    Dim ConS As Connection
                     Dim dag As Integer
                     ch.ChartArea.AxisY.AutoMax = True
                     ch.ChartArea.AxisX.ValueLabels.Clear()
@@ -310,7 +317,7 @@ Public Class frmSWeather
                         VS(i, 0) = dt1.AddDays(i - 1)
                     Next
                     VS.Cols(0).TextAlign = TextAlignEnum.LeftCenter
-                    ch.ChartArea.AxisY.Text = "Temperatuur/personen"
+                    ch.ChartArea.AxisY.Text = "Temperatuur/reserveringen"
                     ConS = mysql.open("", "", "", "", True)
                     Dim wmin As New C1.Win.C1Chart.ChartDataSeries, wmax As New C1.Win.C1Chart.ChartDataSeries
                     wmin.Label = "Temperatuur" : wmax.Label = "reserveringen / 10"
@@ -349,6 +356,7 @@ Public Class frmSWeather
                     ch.ChartGroups(0).ChartData.SeriesList.Add(wmin) : ch.ChartGroups(0).ChartData.SeriesList.Add(wmax)
                     mysql.Close(ConS)
                 Catch ex As Exception
+                    If ConS IsNot Nothing Then mysql.Close(ConS)
                     Call mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
                 Finally
                     ch.ResumeLayout()
@@ -356,11 +364,11 @@ Public Class frmSWeather
                     VS.Redraw = True
                 End Try
             Case 5
+                Dim ConS As Connection = Nothing
                 Try
                     Me.Cursor = Cursors.WaitCursor
                     ch.SuspendLayout()
                     VS.Redraw = False
-                    Dim ConS As Connection
                     Dim dag As Integer
                     ch.ChartArea.AxisY.AutoMax = True
                     ch.ChartGroups(0).ChartData.SeriesList.Clear()
@@ -394,6 +402,7 @@ Public Class frmSWeather
                     VS.Cols.Count = 3
                     VS(0, 0) = "Datum"
                     VS(0, 1) = "Evaluatie"
+                    VS(0, 2) = ""
 
                     For i = 1 To dag
                         VS(i, 0) = dt1.AddDays(i - 1)
@@ -425,6 +434,7 @@ Public Class frmSWeather
                     ch.ChartGroups(0).ChartData.SeriesList.Add(wmin)
                     mysql.Close(ConS)
                 Catch ex As Exception
+                    If ConS IsNot Nothing Then mysql.Close(ConS)
                     Call mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
                 Finally
                     ch.ResumeLayout()
