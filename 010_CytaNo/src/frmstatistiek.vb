@@ -12,9 +12,11 @@ Public Class frmStatistiek
     ''' register key.
     ''' </summary>
     Private Sub setMenu()
+        Dim Connection As ADODB.Connection = Nothing
+        Dim Rst As ADODB.Recordset = Nothing
         Try
-            Dim Connection As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim Rst As New ADODB.Recordset
+            Connection = mysql.open("", "", "", "", True)
+            Rst = New ADODB.Recordset
 
             Rst.Open(" SELECT fldinvoiceyear from tblinvoice group by fldinvoiceyear order by fldinvoiceyear;", Connection)
 
@@ -35,6 +37,8 @@ Public Class frmStatistiek
             Rst.Close()
             mysql.Close(Connection)
         Catch ex As Exception
+            If Rst IsNot Nothing AndAlso Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Rst.Close()
+            If Connection IsNot Nothing AndAlso Connection.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(Connection)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
@@ -168,6 +172,8 @@ Public Class frmStatistiek
     ''' Cumulative mode adds each period to a running total for that year.
     ''' </summary>
     Private Sub getStatistic(ByVal lType As Enums.XChart, Optional ByVal TVAExcl As Boolean = False, Optional ByVal lCumulatief As Boolean = False)
+        Dim Connection As ADODB.Connection = Nothing
+        Dim Rst As ADODB.Recordset = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             ch.SuspendLayout()
@@ -180,7 +186,7 @@ Public Class frmStatistiek
             Else
                 ch.ChartArea.AxisY.Text = "Bedrag Incl. BTW"
             End If
-            Dim Connection As ADODB.Connection = mysql.open()
+            Connection = mysql.open()
             Dim total As Double = 0
             For Each column As ToolStripMenuItem In btColumn.DropDownItems
                 If column.Checked Then
@@ -250,7 +256,7 @@ Public Class frmStatistiek
                             ' would.
                             query = " SELECT SUM(fldqty*fldnights*fldprice)as total from tblinvoice LEFT JOIN tblinvoicedetail ON tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid WHERE tblinvoice.fldinvoicedate >= '" & Format(dtStart, "yyyy-MM-dd") & "' AND tblinvoice.fldinvoicedate < '" & Format(dtEnd, "yyyy-MM-dd") & "' AND tblinvoicedetail.fldcomment = 0 AND tblinvoicedetail.fldproductid <> 0;"
                         End If
-                        Dim Rst As New ADODB.Recordset
+                        Rst = New ADODB.Recordset
                         Rst.Open(query, Connection)
 
                         ' SUM over no matching rows gives NULL, so a period without invoices is
@@ -283,6 +289,8 @@ Public Class frmStatistiek
             Next
             mysql.Close(Connection)
         Catch ex As Exception
+            If Rst IsNot Nothing AndAlso Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Rst.Close()
+            If Connection IsNot Nothing AndAlso Connection.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(Connection)
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
             ' Runs on error too, so the cursor and grid redraw are always restored.
