@@ -156,7 +156,7 @@ L0:
         GetAges = False
 
         Try
-            Dim dlg As New frmGetAges
+            Using dlg As New frmGetAges
 
             dlg.NumFrom.Value = AgeFrom
             dlg.NumTo.Value = AgeTo
@@ -168,6 +168,7 @@ L0:
             End If
 
             dlg.Close()
+            End Using
 
         Catch ex As Exception
             mySQL.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
