@@ -6,6 +6,7 @@ Public Class frmAutomail
     Dim moduledir As String = ""
     Dim IsServer As Boolean = False
     Private Sub frmAutomail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim startConn As ADODB.Connection = Nothing
         Try
             ' The timer stays off while settings load, so Tick cannot run against an unconfigured
             ' connection. It is switched back on only after a successful load. A missing settings
@@ -58,6 +59,7 @@ Public Class frmAutomail
                 Next
                 Dim obj As New clSetup
                 Dim Dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                startConn = Dbconn
                 obj.LoadSettings(Dbconn, False, False)
                 Me.Text = "AUTOMAIL" & ST3(3)
                 ' tblerrors also serves as the progress log, so this row marks a normal startup.
@@ -67,6 +69,7 @@ Public Class frmAutomail
                 Mainform = Me
                 txtStatus.AppendText("Module start ok " & vbCrLf)
                 mysql.Close(Dbconn)
+                startConn = Nothing
 
                 Timer1.Enabled = True
             Else
@@ -74,6 +77,7 @@ Public Class frmAutomail
                 Application.Exit()
             End If
         Catch ex As Exception
+            If startConn IsNot Nothing Then mysql.Close(startConn)
             mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
             Dim Dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
             Dbconn.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','" & ex.Message.Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
@@ -200,6 +204,7 @@ Public Class frmAutomail
         End Try
     End Sub
     Public Function SendMessages() As Integer
+        Dim archiveConn As ADODB.Connection = Nothing
         Try
             Application.DoEvents()
             ' Without an SMTP host nothing is sent, and queued files stay in the folder for a
@@ -246,6 +251,7 @@ Public Class frmAutomail
                                 email.SaveEml(t)
                             End If
                             Dim Dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                            archiveConn = Dbconn
                             Dim rs As New ADODB.Recordset
                             ' fldsendid = 0 is expected to match nothing. The empty set is opened
                             ' only so AddNew can insert a row, which needs an updatable lock type.
@@ -270,6 +276,7 @@ Public Class frmAutomail
                             End If
                             rs.Update()
                             mysql.Close(Dbconn)
+                            archiveConn = Nothing
                         End If
                     Else
                         txtStatus.AppendText("failed to send mail " & vbCrLf)
@@ -292,6 +299,7 @@ Public Class frmAutomail
                 mailman.Dispose()
             End If
         Catch ex As Exception
+            If archiveConn IsNot Nothing Then mysql.Close(archiveConn)
             mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
             Dim Dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
             Dbconn.Execute("insert into tblerrors (fldid,flddatetime,fldmessage,flddescription,fldcomputername,flduser)values(0,now(),'automail','" & ex.Message.Replace("'", "\'") & "','" & My.Computer.Name.Replace("'", "\'") & "','" & My.User.Name.Replace("'", "\'") & "');")
