@@ -49,9 +49,11 @@ Partial Public Class Calculation
                                 "where fldreservationid = " & lReservationid & ") " & _
                                 "and tblinvoicedetail.fldproductid  <> 0;"
 
+        Dim mysqlconnection As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
-            Dim mysqlconnection As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
+            mysqlconnection = mysql.open("", "", "", "", True)
+            rs = New ADODB.Recordset
             ' The recordset is read once from start to end, so a forward-only cursor (0) is
             ' enough.
             rs.Open(sSQL, mysqlconnection, 0, 3)
@@ -63,6 +65,12 @@ Partial Public Class Calculation
             mysql.Close(mysqlconnection)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
+            If rs IsNot Nothing AndAlso (rs.State And ObjectStateEnum.adStateOpen) = ObjectStateEnum.adStateOpen Then
+                rs.Close()
+            End If
+            If mysqlconnection IsNot Nothing Then
+                mysql.Close(mysqlconnection)
+            End If
         End Try
     End Sub
 
