@@ -123,6 +123,7 @@ Partial Public Class Calculation
                 Dim data As New ADODB.Recordset
                 Dim num As Integer
                 data.Open(sql, dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
                 .AllowAddNew = False
                 .Rows.Count = data.RecordCount + 1
                 While Not data.EOF
@@ -162,21 +163,28 @@ Partial Public Class Calculation
 
                     data.MoveNext()
                 End While
+                Finally
                 data.Close()
                 .AllowAddNew = True
                 .Redraw = True
+                End Try
                 calcTotal()
 
             End With
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql)
+        Finally
+            vs.Redraw = True
         End Try
     End Sub
     Private Sub btSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSave.Click
         Try
             Dim dbconn As ADODB.Connection = mysql.open
-            Save(dbconn)
-            mysql.Close(dbconn)
+            Try
+                Save(dbconn)
+            Finally
+                mysql.Close(dbconn)
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
@@ -273,6 +281,7 @@ Partial Public Class Calculation
                 Dim row As Integer = .Rows.Count - 1
                 Dim data As New ADODB.Recordset
                 data.Open(" SELECT fldarticlenr,fldproductid,flddescription,flddescnl,flddescfr,flddescen,flddescdu, flddefaultprice,fldtva from tblproducts where fldproductid = " & lProductid & ";", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
                 If Not (data.EOF) Then
                     .SetData(row, 1, data.Fields("fldproductid").Value)
                     Select Case Language
@@ -311,10 +320,12 @@ Partial Public Class Calculation
                     End If
                 End If
 
+                Finally
                 data.Close()
 
                 .AllowAddNew = True
                 .Redraw = True
+                End Try
                 calcTotal()
             End With
         Catch ex As Exception
