@@ -277,6 +277,7 @@ Partial Public Class Calculation
   Private Sub TransfererNaarReservatieToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransfererNaarReservatieToolStripMenuItem.Click
     Dim s As Long
     Dim sSQL As String = ""
+    Dim dbconn As ADODB.Connection = Nothing
     Try
       ' The handler of SaveReservation is expected to set ReservationID before the lookup below.
       If ReservationID = 0 Then
@@ -285,7 +286,7 @@ Partial Public Class Calculation
       Dim lwaarschuwing As Boolean = False
 
       Dim llinkedReservation As Long = 0
-      Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+      dbconn = mysql.open("", "", "", "", True)
       sSQL = "select fldlinkedreservationid from tblreservation where fldreservationid = " & ReservationID & ";"
 
       Dim rs As New ADODB.Recordset
@@ -354,7 +355,7 @@ Partial Public Class Calculation
             sSQL = sSQL & Trim(Str(.Rows(i).UserData))
             sSQL = sSQL & ",0,0)"
           Next
-          dbconn.Execute(sSQL)
+          If .Rows.Count > 2 Then dbconn.Execute(sSQL)
           ' The grid is cleared only after Execute returns. A failing insert jumps to the
           ' handler and keeps the calculation.
           KillProducts(dbconn)
@@ -370,6 +371,7 @@ Partial Public Class Calculation
 
 
     Catch ex As Exception
+      If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
       mysql.Errorhandler(ex.Message, ex.ToString, True, sSQL, s, False, False)
     End Try
 
