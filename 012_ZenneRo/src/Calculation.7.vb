@@ -8,6 +8,7 @@ Partial Public Class Calculation
 
     Private Sub TransfererenNaarKlantToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransfererenNaarKlantToolStripMenuItem.Click
         Dim strSQL As String = ""                                                   ' 07.01.2010
+        Dim dbconn As ADODB.Connection = Nothing
         Try
 
             ' The reservation is saved first so KillProducts can find its lines by ReservationID.
@@ -18,7 +19,6 @@ Partial Public Class Calculation
             Dim lCustomer As Long = nCustomer.GetCustomerID(enCustomerType.Common, "")
             ' 0 means no customer was chosen. The same customer means there is nothing to move.
             If ((lCustomer <> 0) And (lCustomer <> CustomerID)) Then
-                Dim dbconn As ADODB.Connection
                 Dim rsCalc As ADODB.Recordset
                 dbconn = mysql.Open("", "", "", "", True)
                 Dim seq As Integer = 0
@@ -33,8 +33,8 @@ Partial Public Class Calculation
                     strSQL = " INSERT INTO tblcustomerproducts (fldcustomerid,fldsequence,fldproductid,flddescription,fldqty,fldsum,fldcalc) values "
 
                     ' Only rows 1 to Count-2 are written. Row 0 and the last row are skipped, so
-                    ' with 5 rows, rows 1 to 3 move. Sequence numbers restart at 1 for each moved
-                    ' row.
+                    ' with 5 rows, rows 1 to 3 move. Sequence numbers continue after the highest
+                    ' sequence the customer already has.
                     For i = 1 To .Rows.Count - 2
                         If i > 1 Then
                             strSQL = strSQL + ","
@@ -44,7 +44,7 @@ Partial Public Class Calculation
                         ' column 4 times column 5, so 2 and 3 store 6. Str always uses a dot
                         ' decimal separator, and Trim removes the leading space Str puts before
                         ' positive numbers.
-                        strSQL = strSQL + "(" & lCustomer & "," & i & "," & CLng(.GetData(i, 1)) & ",'" & Replace(Replace("" & .GetData(i, 3), "\", "\\"), "'", "''") & "'," _
+                        strSQL = strSQL + "(" & lCustomer & "," & (seq + i) & "," & CLng(.GetData(i, 1)) & ",'" & Replace(Replace("" & .GetData(i, 3), "\", "\\"), "'", "''") & "'," _
                         + Trim(Str(.GetData(i, 4) * .GetData(i, 5))) & "," & Trim(Str(.GetData(i, 6))) & ","
                         strSQL = strSQL & Trim(Str(.Rows(i).UserData))
                         strSQL = strSQL & ")"
@@ -58,10 +58,12 @@ Partial Public Class Calculation
                     .Rows.Count = 1
                 End With
                 mysql.Close(dbconn)
+                dbconn = Nothing
             End If
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString(), True, strSQL, 0, False, False)
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 
