@@ -14,8 +14,9 @@ Partial Public Class Calculation
     ''' </summary>
     Private Sub question(ByVal linvoiceid As Long, ByVal lcustomerid As Long, ByVal lReservationid As Long, Optional ByVal Rollback As Boolean = True)
         Dim strSQL As String = ""
+        Dim frmInvoices As frmInvoiceQuestion = Nothing
         Try
-            Dim frmInvoices As New frmInvoiceQuestion
+            frmInvoices = New frmInvoiceQuestion
             frmInvoices.btRollback.Enabled = Rollback
             frmInvoices.cInvoiceId = linvoiceid
             frmInvoices.ShowDialog()
@@ -48,6 +49,7 @@ Partial Public Class Calculation
                     If MessageBox.Show("Weet U zeker dat U het de gemaakte factuur wilt annuleren?" & vbLf & "Dit is enkel mogelijk als dit de laatste factuur is!", "WAARSCUWING", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
 
                         Dim tmpConnection As Connection = mysql.open
+                        Try
                         ' Restored lines are numbered after the booking's highest sequence, or
                         ' from 1 when the booking has none. For example, with a max of 4 the first
                         ' copied line gets 5.
@@ -57,6 +59,15 @@ Partial Public Class Calculation
                         adors.Open(strSQL, tmpConnection, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                         If Not IsDBNull(adors.Fields("sequence").Value) Then
                             volgnr = adors.Fields("sequence").Value + 1
+                        End If
+                        adors.Close()
+
+                        strSQL = "select max(fldinvoiceid)as lastinvoice from tblinvoice;"
+                        Dim lastinvoiceid As Long = 0
+                        adors = New Recordset
+                        adors.Open(strSQL, tmpConnection, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+                        If Not IsDBNull(adors.Fields("lastinvoice").Value) Then
+                            lastinvoiceid = adors.Fields("lastinvoice").Value
                         End If
                         adors.Close()
 
@@ -89,20 +100,12 @@ Partial Public Class Calculation
                         End While
                         adors.Close()
                         ' All lines go in one multi-row insert. It is skipped when the invoice has
-                        ' no lines, because an empty VALUES list is not valid SQL.
-                        If strSQL.Length > 0 Then
+                        ' no lines, because an empty VALUES list is not valid SQL, and when the
+                        ' invoice is not the latest, because it then stays.
+                        If strSQL.Length > 0 AndAlso linvoiceid = lastinvoiceid Then
                             strSQL = "insert into tblreservationproducts (fldreservationid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldsum,fldcalc,fldto,fldextra)values" & strSQL
                             tmpConnection.Execute(strSQL)
                         End If
-
-                        strSQL = "select max(fldinvoiceid)as lastinvoice from tblinvoice;"
-                        Dim lastinvoiceid As Long = 0
-                        adors = New Recordset
-                        adors.Open(strSQL, tmpConnection, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
-                        If Not IsDBNull(adors.Fields("lastinvoice").Value) Then
-                            lastinvoiceid = adors.Fields("lastinvoice").Value
-                        End If
-                        adors.Close()
 
                         ' Deletion is only allowed for the highest invoice id, so no gap opens in
                         ' the numbering.
@@ -119,9 +122,11 @@ Partial Public Class Calculation
                             MessageBox.Show("Deze factuur kan niet meer verwijderd worden. Het is niet de laatste factuur!", "Waarsschuwing", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         End If
                         ' Reloaded even when deletion was refused, so the grid shows the
-                        ' copied-back lines.
+                        ' current lines.
                         LoadCalc(tmpConnection, lReservationid, lcustomerid)
+                        Finally
                         mysql.Close(tmpConnection)
+                        End Try
                     End If
             End Select
 
@@ -130,6 +135,8 @@ Partial Public Class Calculation
         Catch ex As Exception
             ' strSQL is passed so the handler reports the statement that was being built or run.
             mysql.Errorhandler(ex.Message, ex.ToString, True, strSQL)
+        Finally
+            If frmInvoices IsNot Nothing Then frmInvoices.Dispose()
         End Try
     End Sub
 
@@ -154,6 +161,7 @@ Partial Public Class Calculation
                 If Not IsDBNull(adors.Fields(0).Value) Then
                     voldindex = adors.Fields(0).Value
                 End If
+                adors.Close()
             Else
                 strSQL = "delete from tblinvoicedetail where fldinvoiceid = " & linvoiceid & " ;"
                 dbconn.Execute(strSQL)
