@@ -154,6 +154,8 @@ Public Class Customer
             cbType.SelectedIndex = 0
 
             cbLanguage.SelectedIndex = 0 'dutch
+            cbCountry.Items.Clear()
+            cbNation.Items.Clear()
             For Each countries In clGlobal.Country
                 cbCountry.Items.Add(countries)
                 cbNation.Items.Add(countries)
@@ -478,7 +480,7 @@ Public Class Customer
                     txtbirthdatePartner.Clear()
                 End If
             Catch ex As Exception
-                txtbirthdate.Text = ""
+                txtbirthdatePartner.Text = ""
             End Try
 
 
@@ -487,6 +489,7 @@ Public Class Customer
             txtPName.Clear()
             txtPFName.Clear()
         End If
+        lRecordset.Close()
     End Sub
 
     Dim blnZipsearch As Boolean = False
@@ -911,6 +914,8 @@ Public Class Customer
             End If
 
         Catch ex As Exception
+            vsResult.Redraw = True
+            If Not IsNothing(dbconn) AndAlso dbconn.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
@@ -1199,7 +1204,7 @@ cbAdvertising.SelectedIndexChanged, txtPFName.TextChanged, txtPFName.LostFocus, 
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
-    Private Sub txtPName_LostFocus(sender As Object, e As System.EventArgs) Handles txtPFName.LostFocus
+    Private Sub txtPName_LostFocus(sender As Object, e As System.EventArgs) Handles txtPName.LostFocus
         Try
             If clGlobal.ST1(22) = True Then
                 txtPName.Text = UCase(txtPName.Text)
@@ -1289,6 +1294,7 @@ cbAdvertising.SelectedIndexChanged, txtPFName.TextChanged, txtPFName.LostFocus, 
         Dim sms As New frmsendsms
         sms.txtnumber.Text = txtmobile1.Text
         sms.ShowDialog()
+        sms.Dispose()
 
     End Sub
 
