@@ -78,6 +78,7 @@ Public Class frmListingFreePeriods
     ''' </summary>
     Private Sub GetFreePeriods()
         Dim strSQL As String = "", dtTill As DateTime = Now.Date
+        Dim cnadoOBJECTS As ADODB.Connection = Nothing
         Try
             vs.Redraw = False
             ' Keeps only the header row, so earlier results are cleared even if the date dialog is
@@ -112,7 +113,7 @@ Public Class frmListingFreePeriods
                      dtDate.Year & " where flddeleted = 0  ORDER BY section,tblobjects.fldobjectid,tblobjects.fldsort;"
                 End If
 
-                Dim cnadoOBJECTS As ADODB.Connection = mysql.open("", "", "", "", True)
+                cnadoOBJECTS = mysql.open("", "", "", "", True)
 
                 Dim rsOBJECTS As New ADODB.Recordset
 
@@ -174,7 +175,6 @@ Public Class frmListingFreePeriods
                     rsReservations.Close()
                     rsOBJECTS.MoveNext()
                 Loop
-                mysql.Close(cnadoOBJECTS)
                 vs.AutoSizeCols(1)
 
             End If
@@ -184,6 +184,7 @@ Public Class frmListingFreePeriods
             mysql.Errorhandler(ex.Message, ex.ToString(), True, strSQL, 0, False, False)
         Finally
             ' Runs on error too, so the grid never stays frozen with a wait cursor.
+            If cnadoOBJECTS IsNot Nothing Then mysql.Close(cnadoOBJECTS)
             vs.Redraw = True
             Cursor = Cursors.Default
         End Try
