@@ -56,8 +56,8 @@ Public Class Mails
     ''' <param name="lcustomerid"></param>
     ''' <remarks></remarks>
     Public Sub getMails(Optional ByVal lcustomerid As Long = 0)
-        Dim dbconn As ADODB.Connection
-        Dim rs As ADODB.Recordset
+        Dim dbconn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Dim sql As String = ""
 
         Try
@@ -102,6 +102,8 @@ Public Class Mails
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql, 0, False, False)
         Finally
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If dbconn IsNot Nothing AndAlso dbconn.State <> ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
             vsReceived.Redraw = True
             vsSend.Redraw = True
         End Try
@@ -289,13 +291,18 @@ Public Class Mails
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btShowReceivedMail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btShowReceivedMail.Click
-        ' currentmail comes from whichever grid last changed row, so this button can show a sent
-        ' mail. It can also pass Nothing.
-        cm.ViewMail(currentmail)
+        ' The mail is built from the selected row of the received grid.
+        Dim mailid As Long
+
+        If vsReceived.Row > 0 Then
+            mailid = vsReceived(vsReceived.Row, "mailid")
+            cm.ViewMail(New Mail(True, mailid))
+        End If
     End Sub
 
     Private Sub btShowSendMail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btShowSendMail.Click
-        cm.ViewMail(currentmail)
+        ' The mail is built from the selected row of the sent grid, if it is still available.
+        If vsSend.Row > 0 AndAlso vsSend(vsSend.Row, "available") Then cm.ViewMail(New Mail(False, vsSend(vsSend.Row, "mailid")))
     End Sub
 
     Private Sub vsReceived_AfterRowColChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles vsReceived.AfterRowColChange
