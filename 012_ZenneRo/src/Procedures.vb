@@ -27,11 +27,11 @@ Public Class Procedures
             ByVal dwRop As Integer) As Boolean
 
 
-    Private Declare Function apiGetDC Lib "user32" Alias "GetDC" (ByVal hwnd As Long) As Long
+    Private Declare Function apiGetDC Lib "user32" Alias "GetDC" (ByVal hwnd As IntPtr) As IntPtr
 
-    Private Declare Function apiReleaseDC Lib "user32" Alias "ReleaseDC" (ByVal hwnd As Long, ByVal hdc As Long) As Long
+    Private Declare Function apiReleaseDC Lib "user32" Alias "ReleaseDC" (ByVal hwnd As IntPtr, ByVal hdc As IntPtr) As Integer
 
-    Private Declare Function apiGetDeviceCaps Lib "gdi32" Alias "GetDeviceCaps" (ByVal hdc As Long, ByVal nIndex As Long) As Long
+    Private Declare Function apiGetDeviceCaps Lib "gdi32" Alias "GetDeviceCaps" (ByVal hdc As IntPtr, ByVal nIndex As Integer) As Integer
 
     Function fTwipsToPixels(lngTwips As Long, lngDirection As Long) As Long
 
@@ -125,14 +125,16 @@ Public Class Procedures
         ' GDI+ calls on them fail while the HDC is held.
         dc.ReleaseHdc(dcfrom)
         dcresult.ReleaseHdc(dcto)
+        dc.Dispose()
+        dcresult.Dispose()
         Return result
     End Function
 
     Public Function GetRGB(ByVal RGBval As Long, ByVal Num As Integer) As Integer
         Dim lcolor As Integer = -1
         ' Only Num 1 to 3 and a value from 0 to &HFFFFFF are accepted; anything else returns -1. \
-        ' binds tighter than And. For example, &H123456 with Num 1 gives &H1234 And &HFF = &H34.
-        If (Num > 0 And Num < 4) And (RGBval > -1 And RGBval < &H1000000) Then lcolor = RGBval \ (256 ^ (Num * 1)) And &HFF&
+        ' binds tighter than And. For example, &H123456 with Num 2 gives &H1234 And &HFF = &H34.
+        If (Num > 0 And Num < 4) And (RGBval > -1 And RGBval < &H1000000) Then lcolor = RGBval \ (256 ^ (Num - 1)) And &HFF&
         Return lcolor
     End Function
 
@@ -334,23 +336,27 @@ Public Class Procedures
 
             Try
 
-            Dim lform As New frmPayRegistration
-            Dim lconn As ADODB.Connection = mysql.open()
-            lform.Init(lconn, lInvoiceID, lcustomerID, lReservationID)
-            ' The connection is closed again before the dialog is shown, so none is held while the
-            ' user works in it.
-            mysql.Close(lconn)
+            Using lform As New frmPayRegistration
+                Dim lconn As ADODB.Connection = mysql.open()
+                Try
+                    lform.Init(lconn, lInvoiceID, lcustomerID, lReservationID)
+                    ' The connection is closed again before the dialog is shown, so none is held while the
+                    ' user works in it.
+                Finally
+                    mysql.Close(lconn)
+                End Try
 
-            ' The amount is filled in only when it is non-zero.
-            If lamount <> 0 Then
-                Dim lCommon As New JalveRix.clCommon
-                lform.txtRegistration.Text = lCommon.GetCurformat(lamount)
-            End If
-            If lform.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Return True
-            Else
-                Return False
-            End If
+                ' The amount is filled in only when it is non-zero.
+                If lamount <> 0 Then
+                    Dim lCommon As New JalveRix.clCommon
+                    lform.txtRegistration.Text = lCommon.GetCurformat(lamount)
+                End If
+                If lform.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    Return True
+                Else
+                    Return False
+                End If
+            End Using
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
@@ -443,19 +449,23 @@ Public Class Procedures
 
         Try
 
-            Dim lform As New frmSearchReservation
-            Dim lconn As ADODB.Connection = mysql.open()
+            Using lform As New frmSearchReservation
+                Dim lconn As ADODB.Connection = mysql.open()
 
-            lform.Init(lconn, lCustomer, lObject, lStatus)
-            mysql.Close(lconn)
-            ' With searching off, the user can only pick from the list produced by Init.
-            If AllowSearch = False Then
-                lform.btcustomer.Visible = False
-                lform.btsearchReservation.Visible = False
-                lform.pnsearch.Enabled = False
-            End If
-            lform.ShowDialog()
-            If lform.DialogResult = Windows.Forms.DialogResult.OK Then lresult = lform.result
+                Try
+                    lform.Init(lconn, lCustomer, lObject, lStatus)
+                Finally
+                    mysql.Close(lconn)
+                End Try
+                ' With searching off, the user can only pick from the list produced by Init.
+                If AllowSearch = False Then
+                    lform.btcustomer.Visible = False
+                    lform.btsearchReservation.Visible = False
+                    lform.pnsearch.Enabled = False
+                End If
+                lform.ShowDialog()
+                If lform.DialogResult = Windows.Forms.DialogResult.OK Then lresult = lform.result
+            End Using
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
