@@ -39,7 +39,11 @@ Public Class bckCheck
                 Dim Invoiced As Double
                 Dim payed As Double
 
+                Dim rs As New Recordset
+
                 cn = mysql.open("", "", "", "", True)
+
+                Try
 
                 ' Returns one row of subqueries. Each is wrapped in ifnull, so a sum over no rows
                 ' gives 0 instead of NULL and the comparisons below always get numbers.
@@ -51,8 +55,6 @@ Public Class bckCheck
                     "= tblinvoicedetail.fldinvoiceid where tblinvoice.fldreservationid = " &
                     cReservationid & ") ,0) as invoiced, ifnull((select sum(fldsum) from tblinvoicepayment where fldreservationid = " & cReservationid & "),0)as payed," &
                     " ifnull((SELECT sum(fldqty*fldprice) from tblguarantees where fldreservationid = " & cReservationid & "),0)as guarantee"
-
-                Dim rs As New Recordset
 
                 rs.Open(strSQL, cn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
 
@@ -123,9 +125,13 @@ Public Class bckCheck
 
                 End If
 
-                rs.Close()
+                Finally
 
-                mysql.Close(cn)
+                    If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+
+                    mysql.Close(cn)
+
+                End Try
 
             End If
 
