@@ -24,7 +24,7 @@ Public Class frmAssurance
   End Sub
 
   Private Sub LoadA(dbconn As ADODB.Connection, lID As Long)
-    Dim rsLoad As ADODB.Recordset
+    Dim rsLoad As ADODB.Recordset = Nothing
     Dim sSQL As String
     Try
       ' cID is set before the lookup, so emptyfields resets it to 0 when the id is not found.
@@ -46,6 +46,7 @@ Public Class frmAssurance
       End If
       rsLoad.Close()
     Catch ex As Exception
+      If rsLoad IsNot Nothing AndAlso rsLoad.State <> ADODB.ObjectStateEnum.adStateClosed Then rsLoad.Close()
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
     End Try
   End Sub
@@ -151,13 +152,14 @@ Public Class frmAssurance
 
   Private Sub cbVendor_DropDown(sender As System.Object, e As System.EventArgs) Handles cbVendor.DropDown
     Dim common As clCommon
+    Dim dbconn As ADODB.Connection = Nothing
+    Dim rsCustomer As ADODB.Recordset = Nothing
     Try
-      Dim dbconn As ADODB.Connection
       ' The list is rebuilt on every drop-down from the distinct insurers of all customers, not
       ' only the current one.
       cbVendor.Items.Clear()
       dbconn = mysql.open("", "", "", "", True)
-      Dim rsCustomer As New ADODB.Recordset
+      rsCustomer = New ADODB.Recordset
       rsCustomer.Open(" select fldvendor from tblassurance group by fldvendor order by fldvendor;", dbconn)
       While rsCustomer.EOF = False
         cbVendor.Items.Add(rsCustomer.Fields("fldvendor").Value)
@@ -166,6 +168,8 @@ Public Class frmAssurance
       rsCustomer.Close()
       mysql.Close(dbconn)
     Catch ex As Exception
+      If rsCustomer IsNot Nothing AndAlso rsCustomer.State <> ADODB.ObjectStateEnum.adStateClosed Then rsCustomer.Close()
+      If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
     End Try
     ' This runs even when loading the list failed.
@@ -184,54 +188,58 @@ Public Class frmAssurance
   End Sub
 
   Private Sub btLast_Click(sender As System.Object, e As System.EventArgs) Handles btLast.Click
+    Dim dbconn As ADODB.Connection = Nothing
     Try
-      Dim dbconn As ADODB.Connection
       dbconn = mysql.open("", "", "", "", True)
       SearchAssurance(dbconn)
       mysql.Close(dbconn)
     Catch ex As Exception
+      If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
     End Try
   End Sub
 
   Private Sub ToolStripButton6_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton6.Click
+    Dim dbconn As ADODB.Connection = Nothing
     Try
-      Dim dbconn As ADODB.Connection
       dbconn = mysql.open("", "", "", "", True)
       SearchAssurance(dbconn, clGlobal.Search._Next)
       mysql.Close(dbconn)
     Catch ex As Exception
+      If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
     End Try
   End Sub
 
   Private Sub btPrevious_Click(sender As System.Object, e As System.EventArgs) Handles btPrevious.Click
+    Dim dbconn As ADODB.Connection = Nothing
     Try
-      Dim dbconn As ADODB.Connection
       dbconn = mysql.open("", "", "", "", True)
       SearchAssurance(dbconn, clGlobal.Search._Previous)
       mysql.Close(dbconn)
     Catch ex As Exception
+      If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
     End Try
   End Sub
 
   Private Sub btFirst_Click(sender As System.Object, e As System.EventArgs) Handles btFirst.Click
+    Dim dbconn As ADODB.Connection = Nothing
     Try
-      Dim dbconn As ADODB.Connection
       dbconn = mysql.open("", "", "", "", True)
       SearchAssurance(dbconn, clGlobal.Search._First)
       mysql.Close(dbconn)
     Catch ex As Exception
+      If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
     End Try
   End Sub
 
   Private Sub btDelete_Click(sender As System.Object, e As System.EventArgs) Handles btDelete.Click
+    Dim dbconn As ADODB.Connection = Nothing
     Try
       If cID > 0 Then
         If MsgBox(IIf(clGlobal._ML = True, clGlobal._TL(900), "Verzekering verwijderen?"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, IIf(clGlobal._ML = True, clGlobal._TL(17), "Waarschuwing")) = MsgBoxResult.Yes Then
-          Dim dbconn As ADODB.Connection
           dbconn = mysql.open("", "", "", "", True)
           dbconn.Execute("delete from tblassurance where fldpolisid = " & cID & ";")
           ' After a delete, the customer's last remaining policy is shown, or an empty form if
@@ -241,6 +249,7 @@ Public Class frmAssurance
         End If
       End If
     Catch ex As Exception
+      If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
       mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
     End Try
   End Sub
