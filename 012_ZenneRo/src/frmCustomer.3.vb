@@ -136,6 +136,7 @@ Partial Public Class frmCustomer
             txthourPrice.Value = 0
             txtSector.Clear()
             txtURL.Clear()
+            txtinvoicemail.Clear()
             EmptyAccountfields()
             lstcontacts.Items.Clear()
             emptyCriteria()
@@ -198,8 +199,8 @@ Partial Public Class frmCustomer
         Dim lstep As Integer
         strsql = ""
         lstep = 0
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "", True)
             CurrentCustomer = sender
 
@@ -218,10 +219,10 @@ Partial Public Class frmCustomer
                 txtfax1.Text = rdcustomer.Fields("fldfax1").Value
                 txtfax2.Text = rdcustomer.Fields("fldfax2").Value
                 txtMobile2.Text = rdcustomer.Fields("fldmobile2").Value
-                txtNationNumber.Text = rdcustomer.Fields("fldnationalnumber").Value
+                txtNationNumber.Text = rdcustomer.Fields("fldnationalnumber").Value & ""
                 txtPhone2.Text = rdcustomer.Fields("fldphone2").Value
-                txtprof.Text = rdcustomer.Fields("fldprofession").Value
-                txtStatus.Text = rdcustomer.Fields("fldcivilstatus").Value
+                txtprof.Text = rdcustomer.Fields("fldprofession").Value & ""
+                txtStatus.Text = rdcustomer.Fields("fldcivilstatus").Value & ""
                 txttva.Text = rdcustomer.Fields("fldtva").Value
                 chkcontractant.Checked = rdcustomer.Fields("fldcontractant").Value
                 txtSector.Text = rdcustomer.Fields("fldsector").Value
@@ -298,6 +299,7 @@ Partial Public Class frmCustomer
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, lstep, False, False)
         Finally
+            If dbconn IsNot Nothing AndAlso dbconn.State = ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
             Me.Text = _TL(922) & " ==> " & Customer1.txtfirstname.Text & " " & Customer1.txtname.Text
         End Try
     End Sub
