@@ -9,7 +9,7 @@ Partial Public Class frmCustomer
     Private Sub Customer1_CustomerSaved(sender As Object, e As EventArgs) Handles Customer1.CustomerSaved
 
         Dim cSql As String = ""
-        Dim mycon As ADODB.Connection
+        Dim mycon As ADODB.Connection = Nothing
 
         Try
             mycon = mysql.open("", "", "", "", True)
@@ -123,6 +123,7 @@ Partial Public Class frmCustomer
             mysql.Close(mycon)
 
         Catch ex As Exception
+            If mycon IsNot Nothing AndAlso mycon.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(mycon)
             'card data is never written to the error log
             If cSql.Contains("fldcc") Then cSql = ""
             mysql.Errorhandler(ex.Message, ex.ToString, True, cSql, 0, False, False)
@@ -131,7 +132,7 @@ Partial Public Class frmCustomer
     End Sub
 
     Private Sub btExtraPersons_Click(sender As System.Object, e As System.EventArgs) Handles btExtraPersons.Click
-        Dim mycon As ADODB.Connection
+        Dim mycon As ADODB.Connection = Nothing
 
         Try
             If Customer1.CurrentCustomer > 0 Then
@@ -150,6 +151,8 @@ Partial Public Class frmCustomer
                 frm.Close()
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            If mycon IsNot Nothing AndAlso mycon.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(mycon)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
@@ -303,7 +306,7 @@ Partial Public Class frmCustomer
     End Sub
 
     Private Sub btReadFromCard_ButtonClick(sender As System.Object, e As System.EventArgs) Handles btReadFromCard.ButtonClick
-        Dim customerid As Long, mycon As ADODB.Connection
+        Dim customerid As Long, mycon As ADODB.Connection = Nothing
         Try
             If clGlobal.ST1(124) = True Then
                 If Customer1.CurrentCustomer > 0 Then
@@ -325,21 +328,27 @@ Partial Public Class frmCustomer
             End If
 
         Catch ex As Exception
+            If mycon IsNot Nothing AndAlso mycon.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(mycon)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
     End Sub
 
     Private Sub PartnerGegevensInlezenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PartnerGegevensInlezenToolStripMenuItem.Click
-        Dim mycon As ADODB.Connection
+        Dim mycon As ADODB.Connection = Nothing
         If clGlobal.ST1(124) = True Then
             If Customer1.CurrentCustomer > 0 Then
-                Dim Eid As New Velsarix_Eid.Eid
-                mycon = mysql.open("", "", "", "", True)
-                If Eid.SaveIDTO(mycon, Customer1.CurrentCustomer, 1) Then
-                    Customer1.LoadPartner(mycon)
-                End If
-                mysql.Close(mycon)
+                Try
+                    Dim Eid As New Velsarix_Eid.Eid
+                    mycon = mysql.open("", "", "", "", True)
+                    If Eid.SaveIDTO(mycon, Customer1.CurrentCustomer, 1) Then
+                        Customer1.LoadPartner(mycon)
+                    End If
+                    mysql.Close(mycon)
+                Catch ex As Exception
+                    If mycon IsNot Nothing AndAlso mycon.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(mycon)
+                    mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+                End Try
             Else
                 MessageBox.Show(IIf(_ML, _TL(1007), "Partner gegevens kunnen alleen geladen worden bij een klant!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK)
             End If
