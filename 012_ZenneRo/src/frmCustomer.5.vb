@@ -135,9 +135,12 @@ Partial Public Class frmCustomer
                     Dim dbconn As ADODB.Connection = mysql.open
                     ' fldsociety is a single column, so a contact belongs to at most one customer.
                     ' Linking it here moves it away from any previous one.
-                    dbconn.Execute("update tblcustomerids set fldsociety = " & Customer1.CurrentCustomer & " where fldcustomerid = " & contact & ";")
-                    Loadcontacts(dbconn)
-                    mysql.Close(dbconn)
+                    Try
+                        dbconn.Execute("update tblcustomerids set fldsociety = " & Customer1.CurrentCustomer & " where fldcustomerid = " & contact & ";")
+                        Loadcontacts(dbconn)
+                    Finally
+                        mysql.Close(dbconn)
+                    End Try
                 End If
             End If
         Catch ex As Exception
@@ -211,6 +214,7 @@ Partial Public Class frmCustomer
                         End If
                         If deleteresa Then
                             Dim dbconn2 As ADODB.Connection = mysql.open
+                            Try
                             ' Both are soft deletes, so the rows stay with flddeleted = 1.
                             ' Reservations are marked first, then the customer.
                             dbconn2.Execute("UPDATE tblreservation set flddeleted = 1 WHERE fldcustomer = " & Customer1.CurrentCustomer & ";")
@@ -226,7 +230,9 @@ Partial Public Class frmCustomer
                             ' reason blank.
                             CM.UpdateGdprTransactions(dbconn2, CurrentUsername, Customer1.CurrentCustomer, "", "Verwijderen klant", "Klantenfiche", InputBox("Reden voor verwijderen?", "Reden"), "Klantenfiche")
                             Emptyfields()
-                            mysql.Close(dbconn2)
+                            Finally
+                                mysql.Close(dbconn2)
+                            End Try
                         End If
                     End If
                 End If
@@ -316,7 +322,15 @@ Partial Public Class frmCustomer
 
     Private Sub LoadPictures()
         Me.Cursor = Cursors.WaitCursor
+        Dim oldControls(pnPictures.Controls.Count - 1) As Control
+        pnPictures.Controls.CopyTo(oldControls, 0)
         pnPictures.Controls.Clear()
+        For Each oldCtl As Control In oldControls
+            If TypeOf oldCtl Is PictureBox AndAlso CType(oldCtl, PictureBox).Image IsNot Nothing Then
+                CType(oldCtl, PictureBox).Image.Dispose()
+            End If
+            oldCtl.Dispose()
+        Next
         CurrentPicture.Image = Nothing
         CurrentPictureID = 0
         If Customer1.CurrentCustomer > 0 Then
@@ -331,7 +345,9 @@ Partial Public Class frmCustomer
                     ' The thumbnail and the full picture share the file name ID.jpg and differ
                     ' only by folder (thumps or pictures).
                     Dim fn As String = IO.Path.Combine(GlobalDir, "cpictures", "thumps", value & ".jpg")
-                    tb.Load(fn)
+                    If System.IO.File.Exists(fn) Then
+                        tb.Load(fn)
+                    End If
                     tb.BorderStyle = BorderStyle.Fixed3D
                     tb.Tag = value
                     ' The handler is attached to MouseEnter, so hovering over a thumbnail, not
