@@ -73,17 +73,18 @@ Partial Public Class frmCustomer
             If s > 1024 * 1024 Then ' if larger than 1mb ? do not load
                 MessageBox.Show(IIf(_ML, _TL(1018), "Bestand is te groot. De maximale grootte van een bestand is 1mb!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Else
-                Dim b As Bitmap = New Bitmap(lfile)
-                Dim tmp = New clPictureHandling
-                tmp.SaveBitmapToCustomer(Customer1.CurrentCustomer, b)
-                ' Disposing releases the lock a Bitmap keeps on its source file.
-                b.Dispose()
+                Using b As Bitmap = New Bitmap(lfile)
+                    Dim tmp = New clPictureHandling
+                    tmp.SaveBitmapToCustomer(Customer1.CurrentCustomer, b)
+                    ' Disposing releases the lock a Bitmap keeps on its source file.
+                End Using
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
     End Sub
     Private Sub StorePictureOnLocation(lfile As String)
+        Dim iid As Long = 0
         Try
 
 
@@ -95,7 +96,7 @@ Partial Public Class frmCustomer
             Dim SQL1 As String = _
                         "insert into tblcpicture (fldid,flddatetime,fldcustomerid,fldindex)values(0,now()," & Customer1.CurrentCustomer & ",0);"
             cn.Execute(SQL1)
-            Dim iid As Long = mysql.GetInsertID(cn)
+            iid = mysql.GetInsertID(cn)
             mysql.Close(cn)
             ' The row is inserted first so its id can name the file: id 57 with ".jpg" gives
             ' ST3(128)\pic57.jpg.
@@ -112,6 +113,12 @@ Partial Public Class frmCustomer
                 MsgBox(lfile & " kon niet verwijderd worden. Bestand is waarschijnlijk geopend.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Waarschuwing")
             End Try
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+            If iid > 0 Then
+                Dim cnd As ADODB.Connection = mysql.open
+                cnd.Execute("delete from tblcpicture where fldid = " & iid & ";")
+                mysql.Close(cnd)
+            End If
         End Try
     End Sub
     Private Sub btPictureWebCam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPictureWebCam.Click
@@ -311,8 +318,8 @@ Partial Public Class frmCustomer
             Dim id As Long = vsPDF.Item(e.Row, "id")
             Dim sField As String = vsPDF.Cols(e.Col).Name
 
-            ' Only the two description columns build an update. The value is escaped the same way
-            ' as on insert.
+            ' Only the description and date columns are saved. Description values are escaped the
+            ' same way as on insert; the date goes as a parameter.
             If sField = "description1" Then
                 Dim tmp As String = vsPDF.Item(e.Row, e.Col)
                 SQL = "update tblfilestorage set flddescription1 = '" & tmp.Replace("\", "\\").Replace("'", "\'") & "' where fldid = " & id & ";"
@@ -320,8 +327,15 @@ Partial Public Class frmCustomer
                 Dim tmp As String = vsPDF.Item(e.Row, e.Col)
                 SQL = "update tblfilestorage set flddescription2 = '" & tmp.Replace("\", "\\").Replace("'", "\'") & "' where fldid = " & id & ";"
             ElseIf sField = "date" Then
-
+                Dim cmd As New ADODB.Command
+                cmd.ActiveConnection = mysql.open
+                cmd.CommandText = "update tblfilestorage set flddatetime = ? where fldid = ?;"
+                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDBDate, ADODB.ParameterDirectionEnum.adParamInput, 0, CDate(vsPDF.Item(e.Row, e.Col)).Date))
+                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 0, id))
+                cmd.Execute()
+                mysql.Close(cmd.ActiveConnection)
             End If
+            If SQL.Length = 0 Then Exit Sub
             Dim cnn As ADODB.Connection
             cnn = mysql.open
             cnn.Execute(SQL)
@@ -349,6 +363,7 @@ Partial Public Class frmCustomer
                 End If
             End If
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
     End Sub
     Private Sub btShowPDF_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btShowPDF.Click
@@ -365,8 +380,8 @@ Partial Public Class frmCustomer
         do_close(True)
     End Sub
     Private Sub DoSaveCustomer()
+        Dim cn As ADODB.Connection = Nothing
         Try
-            Dim cn As ADODB.Connection
             cn = mysql.open
             ' Read before SaveCustomer runs, so the audit label reflects whether the customer had
             ' no id yet (0) at the moment of saving.
@@ -383,6 +398,7 @@ Partial Public Class frmCustomer
             mysql.Close(cn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
     End Sub
     Private Sub btmnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btmnCancel.Click
