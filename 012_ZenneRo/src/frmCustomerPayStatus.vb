@@ -214,7 +214,7 @@ Public Class frmCustomerPayStatus
     ''' <param name="lCustomer"></param>
     ''' <remarks></remarks>
     Public Sub LoadOverview(Optional ByVal lCustomer As Long = 0, Optional ByVal selectdates As Boolean = True)
-        Dim CONNECTION As Connection
+        Dim CONNECTION As Connection = Nothing
         type = 0
         Try
 
@@ -350,13 +350,13 @@ Public Class frmCustomerPayStatus
 
             vs.AutoSizeCols(1)
 
-            vs.Redraw = True
             NewLoad = True
-
-            mysql.Close(CONNECTION)
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            vs.Redraw = True
+            If CONNECTION IsNot Nothing Then mysql.Close(CONNECTION)
         End Try
 
 
@@ -479,7 +479,11 @@ Public Class frmCustomerPayStatus
             cm.SaveRegister(Me.Name, "SortOrder", "0")
             SORT = "ASC"
             vs.SubtotalPosition = SubtotalPositionEnum.BelowData
-            LoadOverview(CurrentCustomer)
+            If type = 1 Then
+                LoadOverviewCustomerList(False)
+            Else
+                LoadOverview(CurrentCustomer)
+            End If
         End If
     End Sub
 
@@ -488,7 +492,11 @@ Public Class frmCustomerPayStatus
             cm.SaveRegister(Me.Name, "SortOrder", "1")
             SORT = "DESC"
             vs.SubtotalPosition = SubtotalPositionEnum.AboveData
-            LoadOverview(CurrentCustomer)
+            If type = 1 Then
+                LoadOverviewCustomerList(False)
+            Else
+                LoadOverview(CurrentCustomer)
+            End If
         End If
     End Sub
 
