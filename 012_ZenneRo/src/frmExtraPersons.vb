@@ -136,9 +136,12 @@ Public Class frmExtraPersons
         CurrentCustomer = lcustomerid
         Dim Msg$ = ""
         Dim step_ As Long = 0
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             ' step_ records how far loading got, and it is passed to Errorhandler.
             step_ = 1I
+            cbNation.Items.Clear()
             For Each _country As clsLibrary.lstCountry In (Country)
                 cbNation.Items.Add(_country)
             Next
@@ -150,8 +153,8 @@ Public Class frmExtraPersons
             End If
             Msg$ &= ";"
             step_ = 3I
-            Dim cn As ADODB.Connection = mysql.open
-            Dim rs As New ADODB.Recordset
+            cn = mysql.open
+            rs = New ADODB.Recordset
             step_ = 4I
             rs.Open(Msg$, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             vs.Redraw = False
@@ -201,6 +204,7 @@ Public Class frmExtraPersons
             Loop
             rs.Close()
             mysql.Close(cn)
+            cn = Nothing
             step_ = 100I
             ' Loading fills the grid through code, so the change flag is reset after the first row
             ' is shown in the panel.
@@ -220,6 +224,8 @@ Public Class frmExtraPersons
             ' Runs on failure too, so the grid is never left with Redraw off.
             vs.AutoSizeCols(1)
             vs.Redraw = True
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
     End Sub
 
@@ -455,7 +461,7 @@ Public Class frmExtraPersons
         End If
     End Sub
 
-    Private Sub optSexM_GotFocus(sender As Object, e As EventArgs) Handles optSexM.GotFocus
+    Private Sub optSexM_LostFocus(sender As Object, e As EventArgs) Handles optSexM.LostFocus
         If vs.Row > 0 Then
             If optSexM.Checked Then
                 ' Stores the translated label when multilingual, which is the same text
@@ -574,9 +580,9 @@ Public Class frmExtraPersons
                         newStr = "" & vs.Item(rows, "fldsex")
                         ' Turns the shown sex label back into the stored code: '1' male, '2'
                         ' female, '0' for "?", empty or anything else.
-                        If newStr = IIf(_ML, _TL(1925), "M") Then 'Male
+                        If newStr = "M" OrElse newStr = IIf(_ML, _TL(1925), "M") Then 'Male
                             strSQL &= ",'1'"
-                        ElseIf newStr = IIf(_ML, _TL(1926), "V") Then 'Female
+                        ElseIf newStr = "V" OrElse newStr = IIf(_ML, _TL(1926), "V") Then 'Female
                             strSQL &= ",'2'"
                         Else 'Unknown
                             strSQL &= ",'0'"
@@ -596,14 +602,23 @@ Public Class frmExtraPersons
                     End If
                 Next
                 Dim CN As ADODB.Connection = mysql.open
-                ' The delete and the single multi-row insert replace every row with fldindex above
-                ' 0. The main guest's row, fldindex 0, is never touched.
-                CN.Execute("delete from tblcustomercontacts where fldcustomerid = " & CurrentCustomer & " and fldindex > 0;")
-                If strSQL.Length > 0 Then
-                    strSQL = "insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1,fldfirstname2,fldadress,fldzipcode,fldcity,fldstate,fldnation,fldbirthdate,fldbirthplace,fldidcard,fldidgiveby,fldsex,fldprofession,fldidtitle,fldnationalnumber,fldchipid,fldidvalidtill,fldcivilstatus)values" & strSQL & ";"
-                    CN.Execute(strSQL)
-                End If
-                mysql.Close(CN)
+                Dim blnTrans As Boolean = False
+                Try
+                    CN.BeginTrans()
+                    blnTrans = True
+                    ' The delete and the single multi-row insert replace every row with fldindex above
+                    ' 0. The main guest's row, fldindex 0, is never touched.
+                    CN.Execute("delete from tblcustomercontacts where fldcustomerid = " & CurrentCustomer & " and fldindex > 0;")
+                    If strSQL.Length > 0 Then
+                        strSQL = "insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1,fldfirstname2,fldadress,fldzipcode,fldcity,fldstate,fldnation,fldbirthdate,fldbirthplace,fldidcard,fldidgiveby,fldsex,fldprofession,fldidtitle,fldnationalnumber,fldchipid,fldidvalidtill,fldcivilstatus)values" & strSQL & ";"
+                        CN.Execute(strSQL)
+                    End If
+                    CN.CommitTrans()
+                    blnTrans = False
+                Finally
+                    If blnTrans Then CN.RollbackTrans()
+                    mysql.Close(CN)
+                End Try
             End If
             blnchanged = False
         Catch ex As Exception
@@ -684,11 +699,14 @@ Public Class frmExtraPersons
                 If ST1(124) Then 'Switch that activates the eID module
                     Dim gID As New Eid
                     Dim vl As ADODB.Connection = mysql.open
-                    If gID.SaveIDTO(vl, CurrentCustomer, vs.Row) Then
-                        LoadContacts(CurrentCustomer, vs.Row)
-                        If vs.Row < vs.Rows.Count - 1 Then vs.Row += 1
-                    End If
-                    mysql.Close(vl)
+                    Try
+                        If gID.SaveIDTO(vl, CurrentCustomer, vs.Row) Then
+                            LoadContacts(CurrentCustomer, vs.Row)
+                            If vs.Row < vs.Rows.Count - 1 Then vs.Row += 1
+                        End If
+                    Finally
+                        mysql.Close(vl)
+                    End Try
                     blnchanged = True
                 Else
                     MessageBox.Show(IIf(_ML, _TL(1933), "Eid module is niet geactiveerd!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -704,11 +722,12 @@ Public Class frmExtraPersons
     ''' ST1(221) is on, or the editor template when ST1(223) is on, or the standard form otherwise.
     ''' </summary>
     Private Sub btfiche_Click(sender As Object, e As EventArgs) Handles btfiche.Click
+        Dim cn As ADODB.Connection = Nothing
         Try
             If cReservationid > 0 Then
                 Dim print As New clPrintPreview
                 Me.Cursor = Cursors.WaitCursor
-                Dim cn As ADODB.Connection = mysql.open
+                cn = mysql.open
                 If Not ST1(221) Then
                     If Not ST1(223) Then
                         print.PrintLogement(cn, cReservationid, vs.Row)
@@ -720,9 +739,13 @@ Public Class frmExtraPersons
                     print.PrintLogementOnTicket(cReservationid, vs.Row)
                 End If
                 mysql.Close(cn)
+                cn = Nothing
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If cn IsNot Nothing Then mysql.Close(cn)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
