@@ -13,9 +13,12 @@ Public Class frmGenetecEvents
         Try
             If MessageBox.Show("Weet u zeker dat u alle events wilt verwijderen?", "Vraag", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 Dim db As Connection = mysql.open("", "", "", "", True)
-                Dim sql As String = "DELETE FROM tbleventlog where fldtype = 1;"
-                db.Execute(sql)
-                mysql.Close(db)
+                Try
+                    Dim sql As String = "DELETE FROM tbleventlog where fldtype = 1;"
+                    db.Execute(sql)
+                Finally
+                    mysql.Close(db)
+                End Try
                 ' lastId keeps its value, so the refetch shows only rows newer than those already
                 ' displayed.
                 Me.txtEvents.Clear()
@@ -44,6 +47,7 @@ Public Class frmGenetecEvents
             Dim sql As String = "select * from tbleventlog where fldtype = 1 and fldid > " & lastId & " ORDER BY fldid;"
             Dim rs As New Recordset
             Dim s = ""
+            Try
             rs.Open(sql, db, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockOptimistic)
             While Not rs.EOF
                 lastId = rs.Fields("fldid").Value
@@ -70,6 +74,8 @@ Public Class frmGenetecEvents
                 End If
                 rs.MoveNext()
             End While
+            Finally
+            If rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
             mysql.Close(db)
             ' Nothing is appended when no rows came back, so quiet timer ticks leave the caret and
             ' scroll position alone.
@@ -78,8 +84,12 @@ Public Class frmGenetecEvents
                 Me.txtEvents.SelectionStart = txtEvents.Text.Length
                 Me.txtEvents.ScrollToCaret()
             End If
+            End Try
         Catch ex As Exception
+            Dim ticking As Boolean = Timer1.Enabled
+            Timer1.Enabled = False
             MessageBox.Show(ex.Message, "Error")
+            Timer1.Enabled = ticking
         End Try
     End Sub
 
