@@ -227,7 +227,7 @@ Public Class frmGuarantee
 
     Private Sub Save(ByVal dbconn As ADODB.Connection)
         Try
-            If CDbl(Cm.GetRegister(Me.Name, "validated", 1)) = 1 Then
+            If CDbl(Cm.GetRegister(Me.Name, "validated", 0)) = 1 Then
                 chkValidated.Checked = True
             Else
                 chkValidated.Checked = False
@@ -276,7 +276,7 @@ Public Class frmGuarantee
         End If
         Translate()
         Dim stringList As String
-        stringList = 0
+        stringList = ""
         For Each paymethod As JalveRix.clsLibrary.lstItem In clGlobal.PayMethodes
             If stringList.Length > 0 Then stringList &= "|"
             stringList &= paymethod.GetDescription
