@@ -130,8 +130,9 @@ Public Class frmImportMail
         Else
             body.Navigate(CurrentMail.GetBodyFile)
             txtMessageID.Text = "ID : " & MailList.Item(cIndex)
-            ' Resets Button5, which the import actions turn red.
+            ' Resets Button5 and Button2, which the import and reply actions turn red.
             Button5.BackColor = Me.BackColor
+            Button2.BackColor = Me.BackColor
             CurrentMailIsHandled = False
         End If
 
@@ -139,6 +140,7 @@ Public Class frmImportMail
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If IsNothing(CurrentMail) Then Exit Sub
         Dim antwordmail As New ValdeNia.frmMail
         antwordmail.AllowAttachements = False
         antwordmail.txtTo.Text = CurrentMail.GetFrom
@@ -290,8 +292,9 @@ Public Class frmImportMail
     End Function
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             Dim Mailfields As List(Of clsLibrary.lstItem) = RunMail(dbconn)
             Dim lcustomerid As Long = cm.CheckExistingCustomer(cm.FindDescriptionInItems(Mailfields, 32), cm.FindDescriptionInItems(Mailfields, 21), cm.FindDescriptionInItems(Mailfields, 22), cm.FindDescriptionInItems(Mailfields, 26), cm.FindDescriptionInItems(Mailfields, 27), cm.FindDescriptionInItems(Mailfields, 23), cm.FindDescriptionInItems(Mailfields, 35), 0, 0)
             Dim memail As String = cm.FindDescriptionInItems(Mailfields, 32)
@@ -418,13 +421,15 @@ Public Class frmImportMail
             CurrentMailIsHandled = True
             mysql.Close(dbconn)
         Catch ex As Exception
+            If dbconn IsNot Nothing AndAlso dbconn.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             Dim Mailfields As List(Of clsLibrary.lstItem) = RunMail(dbconn)
             ' The connection is closed before importcustomer, which does not use it.
             Dim lcustomerid As Long = cm.CheckExistingCustomer(cm.FindDescriptionInItems(Mailfields, 32), cm.FindDescriptionInItems(Mailfields, 21), cm.FindDescriptionInItems(Mailfields, 22), cm.FindDescriptionInItems(Mailfields, 26), cm.FindDescriptionInItems(Mailfields, 27), cm.FindDescriptionInItems(Mailfields, 23), cm.FindDescriptionInItems(Mailfields, 35), 0, 0)
@@ -439,6 +444,7 @@ Public Class frmImportMail
             newCus.MdiParent = clGlobal.MainForm
             newCus.Show()
         Catch ex As Exception
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
