@@ -227,14 +227,15 @@ Public Class frmInOut
 
     Private Sub getInOut()
         Dim mysql As New JalveRix.clMySQL
+        Dim dbconn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
 
         Try
 
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             Dim cm As New JalveRix.clCommon
             Dim j As Integer
             Dim strSQL As String
-            Dim rs As ADODB.Recordset
             Dim guaranty As Double 'borgsom
             Dim calc As Double ' berekening
             Dim invoiced As Double ' gefactureerd
@@ -341,7 +342,7 @@ Public Class frmInOut
                 vsIN(j, "topay") = Math.Round(topay, 2)
 
                 If clGlobal.ST1(270) Then
-                    If rs.Fields("icystatus").Value = 0 Then
+                    If IsDBNull(rs.Fields("icystatus").Value) OrElse rs.Fields("icystatus").Value = 0 Then
                         vsIN(j, "icy") = "uit"
                     Else
                         vsIN(j, "icy") = "aan"
@@ -403,7 +404,7 @@ Public Class frmInOut
                 vsOut(j, "topay") = Math.Round(topay, 2)
 
                 If clGlobal.ST1(270) Then
-                    If rs.Fields("icystatus").Value = 0 Then
+                    If IsDBNull(rs.Fields("icystatus").Value) OrElse rs.Fields("icystatus").Value = 0 Then
                         vsOut(j, "icy") = "uit"
                     Else
                         vsOut(j, "icy") = "aan"
@@ -422,6 +423,8 @@ Public Class frmInOut
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
+            If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+            If dbconn IsNot Nothing AndAlso dbconn.State = ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
             ' Sizing and Redraw are in Finally, so both grids repaint even when loading fails
             ' partway through.
             vsIN.AutoSizeCols(1)
@@ -465,6 +468,7 @@ Public Class frmInOut
         ' written back.
         If e.Col = 1 Then
 
+            Dim dbconn As ADODB.Connection = Nothing
             Try
                 Dim li As lstItem = DirectCast(vsIN.Item(e.Row, "reservation"), lstItem)
 
@@ -479,7 +483,7 @@ Public Class frmInOut
                         ' once.
                         Dim value As String = vsIN(e.Row, e.Col)
 
-                        Dim dbconn = mysql.open("", "", "", "", True)
+                        dbconn = mysql.open("", "", "", "", True)
 
                         If value = "---" Then
                             dbconn.Execute("update tblreservation set fldinout = 0, fldchangedate = now() where fldreservationid = " & resID & ";")
@@ -501,6 +505,8 @@ Public Class frmInOut
                 End If
 
             Catch ex As Exception
+                If dbconn IsNot Nothing AndAlso dbconn.State = ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
+                mysql.Errorhandler(ex.Message, ex.ToString, True)
                 Me.Close()
             End Try
         End If
@@ -536,6 +542,7 @@ Public Class frmInOut
         ' Same as vsIN_AfterEdit, but for the departures grid.
         If e.Col = 1 Then 'column 0 is selector
 
+            Dim dbconn As ADODB.Connection = Nothing
             Try
                 Dim li As lstItem = DirectCast(vsOut.Item(e.Row, "reservation"), lstItem)
 
@@ -546,7 +553,7 @@ Public Class frmInOut
                         Dim cell = Me.vsOut.GetCellRange(e.Row, 1, e.Row, vsOut.Cols.Count - 1)
                         Dim value As String = vsOut(e.Row, e.Col)
 
-                        Dim dbconn = mysql.open("", "", "", "", True)
+                        dbconn = mysql.open("", "", "", "", True)
 
                         If value = "---" Then
                             dbconn.Execute("update tblreservation set fldinout = 0, fldchangedate = now() where fldreservationid = " & resID & ";")
@@ -569,6 +576,8 @@ Public Class frmInOut
 
 
             Catch ex As Exception
+                If dbconn IsNot Nothing AndAlso dbconn.State = ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
+                mysql.Errorhandler(ex.Message, ex.ToString, True)
                 Me.Close()
             End Try
 
