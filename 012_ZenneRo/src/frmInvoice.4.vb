@@ -103,7 +103,7 @@ Partial Public Class frmInvoice
                                 dbconn.Execute(strSQL)
                             End If
                         End With
-                        blnchanged = True
+                        blnchanged = False
                     End If
                 Else
                     ' Without a customer nothing is saved, not even a new header.
