@@ -119,8 +119,9 @@ Public Class frmInvoiceListing
         Application.DoEvents()
         Dim msql As String = ""
         Dim index As Integer = 0
+        Dim lcon As ADODB.Connection = Nothing
         Try
-            Dim lcon As ADODB.Connection = mysql.open()
+            lcon = mysql.open()
             'check version
             Try
                 ' Each load adds fldtvapercent to tblinvoicedetail for the duration of the list
@@ -169,6 +170,7 @@ Public Class frmInvoiceListing
                 Case InvoiceTypeList.exported
 
                 Case InvoiceTypeList.payed
+                    msql = msql & " where fldpayed <> 0 order by fldinvoiceyear,fldinvoicenumber ASC;"
                     btPayement.Visible = False
                     ToolStripSeparator3.Visible = False
                     btSearch.Visible = False
@@ -295,6 +297,7 @@ Public Class frmInvoiceListing
         Catch ex As Exception
             ' index tells the error log which record was being filled when the load failed.
             mysql.Errorhandler(ex.Message, ex.ToString, True, msql & vbLf & "Record : " & CStr(index))
+            If lcon IsNot Nothing Then mysql.Close(lcon)
         Finally
             vs.Redraw = True
             Me.Cursor = Cursors.Default
@@ -396,11 +399,12 @@ Public Class frmInvoiceListing
         If lmail Then
             msg = "Print/mail de geselecteerde facturen?"
         End If
+        Dim lcon As ADODB.Connection = Nothing
         Try
             If MessageBox.Show(IIf(_ML, _TL(1287), msg), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
                 Dim linvoiceindex As Integer = 1
-                Dim lcon As ADODB.Connection = mysql.open()
+                lcon = mysql.open()
                 Dim lpath As String = ""
 
                 For linvoiceindex = 1 To vs.Rows.Count - 1
@@ -518,6 +522,7 @@ Public Class frmInvoiceListing
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+            If lcon IsNot Nothing Then mysql.Close(lcon)
         End Try
     End Sub
     Private Sub btPrintenveloppes_Click(sender As Object, e As EventArgs) Handles btPrintenveloppes.Click
