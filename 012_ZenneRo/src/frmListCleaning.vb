@@ -197,7 +197,7 @@ Public Class frmListCleaning
                         Dim l As Integer = rs2("persons").Value
                         ' The departure test comes first, so a reservation that begins and ends on
                         ' the same day is shown as departing.
-                        If rs2("fldenddate").Value = d And VertrekkersToolStripMenuItem.Checked Then
+                        If rs2("fldenddate").Value = d Then
                             If VertrekkersToolStripMenuItem.Checked Then
                                 If p = l Then
                                     vs(vsrow, vscol) = IIf(_ML, _TL(905), "Vertrekkers") & " : " & p & " P" 'Vertrekkers : 2 P
