@@ -74,9 +74,9 @@ Public Class frmListDocuments
             vs.Redraw = False
             ' Covers whole days from _From to _Till: the lower bound is midnight of _From and the
             ' upper bound is midnight of the day after _From's end date. For a one-day period,
-            ' only times after that day's midnight and before the next midnight match. Customer
+            ' only times from that day's midnight and before the next midnight match. Customer
             ' name comes from the contact with fldindex 0 only.
-            sql = " select fldid, flddatetime,flddocument,fldavailable,fldreservationid,(select fldyear from tblreservation where tblreservation.fldreservationid = tblcustomerletters.fldreservationid) as fldyear,(select fldresnr from tblreservation where tblreservation.fldreservationid = tblcustomerletters.fldreservationid) as fldresnr,fldcustomerid,(select trim(concat(fldname,' ',fldfirstname1)) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tblcustomerletters.fldcustomerid and tblcustomercontacts.fldindex = 0) as name from tblcustomerletters where flddatetime > '" & Format(_From, "yyyy-MM-dd") & "' and flddatetime < '" & Format(_Till.AddDays(1), "yyyy-MM-dd") & "' ORDER BY fldid;"
+            sql = " select fldid, flddatetime,flddocument,fldavailable,fldreservationid,(select fldyear from tblreservation where tblreservation.fldreservationid = tblcustomerletters.fldreservationid) as fldyear,(select fldresnr from tblreservation where tblreservation.fldreservationid = tblcustomerletters.fldreservationid) as fldresnr,fldcustomerid,(select trim(concat(fldname,' ',fldfirstname1)) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tblcustomerletters.fldcustomerid and tblcustomercontacts.fldindex = 0) as name from tblcustomerletters where flddatetime >= '" & Format(_From, "yyyy-MM-dd") & "' and flddatetime < '" & Format(_Till.AddDays(1), "yyyy-MM-dd") & "' ORDER BY fldid;"
             rs = New ADODB.Recordset
             rs.Open(sql, cn)
             ' Row 0 holds the column captions, so data starts at row 1 and the grid needs one
