@@ -50,6 +50,7 @@ Public Class frmListKeys
 
             Dim cnSql = mysql.open("", "", "", "", True)
             Dim rsSql = New Recordset
+            Try
             rsSql.Open(fout, cnSql, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
             ' Row 0 is the fixed header row, so data starts at row 1 and the count needs one
             ' extra.
@@ -85,8 +86,10 @@ Public Class frmListKeys
                 i += 1
                 rsSql.MoveNext()
             Loop
-            rsSql.Close()
-            mysql.Close(cnSql)
+            Finally
+                If (rsSql.State And ObjectStateEnum.adStateOpen) <> 0 Then rsSql.Close()
+                mysql.Close(cnSql)
+            End Try
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, fout, 0, False, False)
