@@ -71,7 +71,8 @@ Public Class frmListMails
     ''' </summary>
     Private Sub LoadMail(ByVal lFrom As Date, ByVal lTo As Date)
         Dim SQL As String
-        Dim RS As ADODB.Recordset
+        Dim RS As ADODB.Recordset = Nothing
+        Dim cn As ADODB.Connection = Nothing
         Dim r As Integer
 
         Try
@@ -81,7 +82,7 @@ Public Class frmListMails
             Else
                 txtPeriod.Text = lFrom & " <-> " & lTo
             End If
-            Dim cn As ADODB.Connection = mysql.open
+            cn = mysql.open
             ' The upper bound is the day after lTo with a strict "<", so mails from any time on
             ' the last day are included. A one-day period asks for ">= that day" and "< the next
             ' day". Rows with flddeleted set are left out, which is what btDelete relies on.
@@ -120,12 +121,12 @@ Public Class frmListMails
                 r = r + 1
                 RS.MoveNext()
             Loop
-            RS.Close()
-            mysql.Close(cn)
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
+            If RS IsNot Nothing AndAlso RS.State <> 0 Then RS.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
             ' This runs in Finally so that Redraw is switched back on even when loading fails, and
             ' the grid does not stay frozen.
             vs.AutoSizeCols(1)
@@ -196,7 +197,7 @@ Public Class frmListMails
 
     Private Sub ViewMail()
         Try
-            If IsNothing(CurrentMail) = False Then
+            If vs.Row > 0 AndAlso IsNothing(CurrentMail) = False Then
                 Dim f As New JalveRix.frmMailMessage
                 f.ShowMail(CurrentMail.GetReceived, CurrentMail.GetID)
                 f.MdiParent = clGlobal.Mainform
