@@ -75,6 +75,7 @@ Public Class frmListMessages
             Try
                 conn = mysql.open()
                 If ccustomerid = 0 Then
+                    btSearch.Visible = True
                     If NewDate Then
                         ' If the date dialog returns False, the query is skipped and the grid
                         ' keeps its rows.
@@ -152,9 +153,7 @@ Public Class frmListMessages
                         Row = Row + 1
                         rs.MoveNext()
                     End While
-                    rs.Close()
                 End If
-                mysql.Close(conn)
                 vs.Redraw = True
                 ' Column widths are set before the row heights so the heights fit the wrapped
                 ' text. The columns are then sized again for the new heights.
@@ -163,8 +162,16 @@ Public Class frmListMessages
                 vs.AutoSizeCols(1)
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString, True)
+            Finally
+                If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then
+                    rs.Close()
+                End If
+                If conn IsNot Nothing Then
+                    mysql.Close(conn)
+                End If
             End Try
         Finally
+            vs.Redraw = True
         End Try
     End Sub
 
@@ -274,11 +281,10 @@ Public Class frmListMessages
 
     ''' <summary>
     ''' This runs on every activation, including the return from this form's own dialogs. It reloads
-    ''' in date-range mode with the stored dates and does not ask for new ones, so ccustomerid goes
-    ''' back to 0.
+    ''' in the current mode, with the stored dates or customer, and does not ask for new dates.
     ''' </summary>
     Private Sub frmListMessages_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
-        LoadMessages(False, 0)
+        LoadMessages(False, ccustomerid)
     End Sub
     Private Sub frmListMessages_ClientSizeChanged(sender As Object, e As System.EventArgs) Handles Me.ClientSizeChanged
         ' The toolbar is merged into the main form's toolstrip depending on the window state.
