@@ -56,9 +56,11 @@ Public Class frmListSendMails
 
     Private Sub LoadSendMails(ByVal lfrom As Date, lTo As Date, Optional adress As String = "")
         Dim s As String = ""
+        Dim conn As Connection = Nothing
+        Dim rs As Recordset = Nothing
         Try
             vs.Redraw = False
-            Dim conn As Connection = mysql.open("", "", "", "", True)
+            conn = mysql.open("", "", "", "", True)
             If adress.Length = 0 Then
                 ' The upper bound is the day after lTo, compared with "<", so mails sent at any
                 ' time on the last day are included. For example, lfrom = lTo = day D gives D
@@ -81,7 +83,7 @@ Public Class frmListSendMails
                 Dim safeAdress As String = adress.Replace("\", "\\").Replace("'", "\'")
                 s = "select fldsendid,flddatetime,fldemail,fldavailable,fldnoattachements from tblsendmails where flddeleted = 0 and fldemail = '" + safeAdress + "' ORDER BY fldsendid;"
             End If
-            Dim rs As New Recordset
+            rs = New Recordset
             rs.Open(s, conn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
             ' Row 0 is the grid's header row, so data rows start at 1 and one extra row is
             ' reserved.
@@ -97,7 +99,6 @@ Public Class frmListSendMails
                 rs.MoveNext()
             End While
             rs.Close()
-            mysql.Close(conn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, s)
         Finally
@@ -105,6 +106,8 @@ Public Class frmListSendMails
             ' otherwise the grid would stay frozen.
             vs.AutoSizeCols(1)
             vs.Redraw = True
+            If rs IsNot Nothing AndAlso (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
     End Sub
 
@@ -159,27 +162,30 @@ Public Class frmListSendMails
 
     Private Sub btDelete_Click(sender As Object, e As System.EventArgs) Handles btDelete.Click
         Dim lMailID As Long
+        Dim conn As Connection = Nothing
         Try
 
             If vs.Row > 0 Then
                 lMailID = vs(vs.Row, "mailid")
 
                 If lMailID > 0 Then
-                    Dim conn As Connection = mysql.open("", "", "", "", True)
+                    conn = mysql.open("", "", "", "", True)
                     ' This is a soft delete: the row stays in tblsendmails, and every load skips
                     ' it through flddeleted = 0.
                     conn.Execute(" update tblsendmails set flddeleted = 1 where fldsendid = " + lMailID.ToString + ";")
                     ' The grid row is removed only after the update has run without an exception.
                     vs.Rows.Remove(vs.Row)
-                    mysql.Close(conn)
                 End If
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
     End Sub
 
     Private Sub btCustomer_Click(sender As Object, e As System.EventArgs) Handles btCustomer.Click
+        Dim conn As Connection = Nothing
         Try
             If vs.Row > 0 Then
                 Dim mailid As String = vs(vs.Row, "email")
@@ -188,7 +194,7 @@ Public Class frmListSendMails
                 Dim email As String = mailid.Replace("\", "\\").Replace("'", "\'")
                 If email.Length > 0 Then
                     Dim lcustomerid As Long = 0
-                    Dim conn As Connection = mysql.open("", "", "", "", True)
+                    conn = mysql.open("", "", "", "", True)
                     Dim s As String = " SELECT fldcustomerid from tblcustomerids where flddeleted = 0 and (fldemail1 = '" + email + "' OR fldemail2 = '" + email + "' OR fldemail3 = '" + email + "');"
                     Dim rs As New Recordset
                     rs.Open(s, conn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
@@ -196,12 +202,12 @@ Public Class frmListSendMails
                     If Not rs.EOF Then lcustomerid = rs.Fields("fldcustomerid").Value
                     rs.Close()
                     If lcustomerid > 0 Then Mainform.showcustomer(conn, lcustomerid)
-                    mysql.Close(conn)
                 End If
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
     End Sub
 
