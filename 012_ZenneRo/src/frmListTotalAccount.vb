@@ -62,7 +62,8 @@ Public Class frmListTotalAccount
 
     Public Sub getOverview(Optional ByVal lInvoice As Boolean = True, Optional ByVal lGroup As Boolean = False, Optional ByVal lCustomerid As Long = 0, Optional ByVal selectdates As Boolean = True)
         Dim i As Integer
-        Dim rc As Recordset
+        Dim rc As Recordset = Nothing
+        Dim Dbc As ADODB.Connection = Nothing
         Try
             Dim sql As String
 
@@ -90,7 +91,7 @@ Public Class frmListTotalAccount
             Else
                 Me.Text += IIf(_ML = True, _TL(1709), "    (Rekeningen)")
             End If
-            Dim Dbc As ADODB.Connection = mysql.open("", "", "", "", True)
+            Dbc = mysql.open("", "", "", "", True)
             ' With a customer, no date filter is used for invoices, and search is hidden so the
             ' list cannot switch back to date mode.
             If lCustomerid = 0 Then
@@ -147,6 +148,8 @@ Public Class frmListTotalAccount
             Dim tvalow As Double
             Dim tvahigh As Double
             Dim tvaprice As Double
+            ' Old subtotal rows are cleared first, or each refresh would stack another set on top.
+            vs.Subtotal(AggregateEnum.Clear)
             ' Row 0 is the header, so data rows start at 1.
             vs.Rows.Count = rc.RecordCount + 1
             i = 1
@@ -173,8 +176,6 @@ Public Class frmListTotalAccount
             rc.Close()
             mysql.Close(Dbc)
             vs.Tree.Column = 1
-            ' Old subtotal rows are cleared first, or each refresh would stack another set on top.
-            vs.Subtotal(AggregateEnum.Clear)
 
             ' Level 0 with group -1 adds one grand total over all rows. Columns 3 to 5 are chosen
             ' by index, so reordering the grid columns changes what is summed.
@@ -191,6 +192,8 @@ Public Class frmListTotalAccount
             vs.AutoSizeCols(1)
 
         Catch ex As Exception
+            If rc IsNot Nothing AndAlso rc.State <> ObjectStateEnum.adStateClosed Then rc.Close()
+            If Dbc IsNot Nothing AndAlso Dbc.State <> ObjectStateEnum.adStateClosed Then mysql.Close(Dbc)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             vs.Redraw = True
