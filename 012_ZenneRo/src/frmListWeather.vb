@@ -2,12 +2,13 @@ Imports JalveRix
 Public Class frmListWeather
     Private Sub LoadWeather(from As Date, till As Date)
         Dim strSql As String = ""
+        Dim lcn As ADODB.Connection = Nothing
         Try
             Cursor = Cursors.WaitCursor
             ' Redraw is turned back on in Finally, so an error while loading does not leave the
             ' grid frozen.
             vs.Redraw = False
-            Dim lcn As ADODB.Connection = mysql.open("", "", "", "", True)
+            lcn = mysql.open("", "", "", "", True)
             ' One row per day with both ends included, plus the fixed header row 0; a 30-day
             ' DateDiff gives 32 rows.
             vs.Rows.Count = DateDiff(DateInterval.Day, from, till) + 2
@@ -35,10 +36,10 @@ Public Class frmListWeather
                 End If
                 rs.Close()
             Next
-            mysql.Close(lcn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strSql, 0, False, False)
         Finally
+            If lcn IsNot Nothing Then mysql.Close(lcn)
             vs.Redraw = True
             vs.AutoSizeCols()
             Cursor = Cursors.Default
@@ -47,6 +48,7 @@ Public Class frmListWeather
 
     Private Sub SaveWeather()
         Dim strSql As String = ""
+        Dim lcn As ADODB.Connection = Nothing
         Try
             Cursor = Cursors.WaitCursor
             Dim cmd As New ADODB.Command
@@ -78,14 +80,14 @@ Public Class frmListWeather
             ' All grid rows are written in one replace statement, built after the loop so the
             ' value list is complete.
             strSql = "replace into tblweather (flddatetime,fldmin,fldmax,fldtype,fldsunrise,fldsunset,fldevaluation,fldmanual,fldupdate)values" & strSql
-            Dim lcn As ADODB.Connection = mysql.open("", "", "", "", True)
+            lcn = mysql.open("", "", "", "", True)
             cmd.ActiveConnection = lcn
             cmd.CommandText = strSql
             cmd.Execute()
-            mysql.Close(lcn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strSql, 0, False, False)
         Finally
+            If lcn IsNot Nothing Then mysql.Close(lcn)
             Cursor = Cursors.Default
         End Try
     End Sub
