@@ -108,6 +108,7 @@ Public Class frmListingAssurance
             End Try
             mysql.Close(mydb)
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True, TmpString, 0, False, False)
         Finally
             vs.Redraw = True
             Me.Cursor = Cursors.Default
