@@ -60,6 +60,8 @@ Public Class frmListingCustomer
     End Sub
 
     Private Sub btSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSearch.Click
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             ' Column visibility follows the Options menu at the time of the search, so these
             ' columns match the fields the query below selects.
@@ -151,11 +153,11 @@ Public Class frmListingCustomer
             sql += keys
             sql += " ORDER BY tblcustomercontacts.fldname, tblcustomercontacts.fldfirstname1,tblcustomercontacts.fldfirstname2,tblcustomercontacts.fldcity;"
 
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             ' The full query text is logged with the GDPR transactions before it runs.
             cm.UpdateGdprTransactions(cn, CurrentUsername, 0, "ALLE", "Klantenlisting", "Werking", "geen", "-", "", "SQL : " & sql)
 
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             rs.Open(sql, cn)
             vs.Redraw = False
             ' Row 0 is the header, so data rows start at 1.
@@ -282,6 +284,8 @@ Public Class frmListingCustomer
             rs.Close()
             mysql.Close(cn)
         Catch ex As Exception
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         Finally
@@ -444,11 +448,12 @@ Public Class frmListingCustomer
         Return result
     End Function
     Private Sub btPrintenveloppes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrintenveloppes.Click
+        Dim cn As ADODB.Connection = Nothing
         Try
             ' Envelopes are only printed when ST2(187) is above zero. Its value is passed to
             ' PrintDocument as a Long.
             If ST2(187) > 0 Then
-                Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+                cn = mysql.open("", "", "", "", True)
                 Dim editor As New ValdeNia.editor
                 Dim cm As New clCommon
                 Dim cid As Long() = getSelectedCustomers()
@@ -468,22 +473,25 @@ Public Class frmListingCustomer
                 MessageBox.Show(IIf(_ML, _TL(1373), "Enveloppe document is niet ingesteld."), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Catch ex As Exception
+            If cn IsNot Nothing Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
     End Sub
 
     Private Sub btPrintLabels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrintLabels.Click
+        Dim cn As ADODB.Connection = Nothing
         Try
             Dim pp As New clPrintPreview
             Dim common As New clCommon
             Dim customerids() As Long = getSelectedCustomers()
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             pp.PrintLabels(cn, customerids)
             ' Labels are logged after PrintLabels returns, on the same connection.
             cm.UpdateGdprTransactions(cn, CurrentUsername, 0, "listing", "afdruk labels", "", "LABELS", "", "", "")
             mysql.Close(cn)
         Catch ex As Exception
+            If cn IsNot Nothing Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
