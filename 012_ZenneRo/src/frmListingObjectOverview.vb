@@ -301,7 +301,7 @@ Public Class frmListingObjectOverview
     Private Sub btCustomer_Click(sender As Object, e As EventArgs) Handles btCustomer.Click
         Try
 
-            If vs.Row > 0 Then
+            If vs.Row > 0 AndAlso TypeOf (vs(vs.Row, "customer")) Is lstItem Then
                 Dim db As ADODB.Connection = mysql.open()
                 Mainform.showcustomer(db, CType(vs(vs.Row, "customer"), lstItem).GetID)
                 mysql.Close(db)
