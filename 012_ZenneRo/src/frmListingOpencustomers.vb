@@ -58,6 +58,8 @@ Public Class frmListingOpencustomers
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Public Sub GetOpenCustomers()
 
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             vs.Redraw = False
@@ -71,15 +73,15 @@ Public Class frmListingOpencustomers
             vs(0, 6) = IIf(clGlobal._ML, clGlobal._TL(1418), "Op ") & DateSerial(Now.Year, 1, 1).AddYears(-1)
             Dim sSQL As String = " Select tblcustomerids.fldcustomerid,(select trim(concat(fldname,' ',fldfirstname1)) from tblcustomercontacts where tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid AND tblcustomercontacts.fldindex = 0) as name,"
             sSQL += " (SELECT sum(fldnights*fldqty*fldprice) from tblinvoice LEFT JOIN tblinvoicedetail ON tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid WHERE tblinvoicedetail.fldcomment = 0 and tblinvoicedetail.fldproductid > 0 AND tblinvoice.fldcustomerid = tblcustomerids.fldcustomerid) as invoiced,"
-            sSQL += " (SELECT SUM(fldsum) from tblinvoicepayment where tblinvoicepayment.fldcustomerid = tblcustomerids.fldcustomerid) as payed"
+            sSQL += " COALESCE((SELECT SUM(fldsum) from tblinvoicepayment where tblinvoicepayment.fldcustomerid = tblcustomerids.fldcustomerid), 0) as payed"
             sSQL += " from(tblcustomerids) "
             sSQL += " where (select sum(fldnights*fldqty*fldprice) from tblinvoice left join tblinvoicedetail on tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid where tblinvoicedetail.fldcomment = 0 and tblinvoicedetail.fldproductid > 0 and tblinvoice.fldcustomerid = tblcustomerids.fldcustomerid)"
             ' Only customers whose total invoiced minus total paid is at least 0.01 are listed.
-            sSQL += " - (select sum(fldsum) from tblinvoicepayment WHERE tblinvoicepayment.fldcustomerid = tblcustomerids.fldcustomerid) >= 0.01;"
+            sSQL += " - COALESCE((select sum(fldsum) from tblinvoicepayment WHERE tblinvoicepayment.fldcustomerid = tblcustomerids.fldcustomerid), 0) >= 0.01;"
 
 
-            Dim cn As ADODB.Connection = mySQL.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
+            cn = mySQL.open("", "", "", "", True)
+            rs = New ADODB.Recordset
             rs.Open(sSQL, cn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly, -1)
             vs.Rows.Count = rs.RecordCount + 1
             Dim x As Integer = 1
@@ -129,6 +131,7 @@ Public Class frmListingOpencustomers
                     If Not IsDBNull(rs2.Fields("payed").Value) Then
                         amountPayed = Math.Round(rs2.Fields("payed").Value, 2)
                     End If
+                    rs2.Close()
 
                     Dim due As Double = amountTotal - amountPayed
 
@@ -147,6 +150,8 @@ Public Class frmListingOpencustomers
             rs.Close()
             mySQL.Close(cn)
         Catch ex As Exception
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State <> ObjectStateEnum.adStateClosed Then mySQL.Close(cn)
             mySQL.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
         Finally
             ' This runs even after an error, so the grid always redraws again and the wait cursor
