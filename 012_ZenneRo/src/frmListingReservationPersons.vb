@@ -108,6 +108,8 @@ Public Class frmListingReservationPersons
     End Sub
     Private Sub GetPersons()
         Dim cmm As clCommon
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -141,14 +143,13 @@ Public Class frmListingReservationPersons
                 Dim Newrow As Integer = 0
                 ' One connection serves every day's query and the object lookups, and is closed
                 ' after the last day.
-                Dim cn As ADODB.Connection = mysql.open()
-                Dim rs As ADODB.Recordset
+                cn = mysql.open()
                 Dim sql As String
                 ' Data rows start below the header and Newrow carries on across days, so the days
                 ' follow one another in the grid.
                 Newrow = 1
                 For x = 1 To days
-                    sql = " select tblreservation.fldreservationid,tblreservation.fldyear,tblreservation.fldresnr, " _
+                    sql = " select tblreservation.fldreservationid,tblreservation.fldcustomer,tblreservation.fldyear,tblreservation.fldresnr, " _
                         & "(select fldshortname from tblcountry where tblcountry.fldcountry = tblcustomerids.fldcountry) as fldcountry," _
                         & "tblcustomerids.fldcarid1 ,tblcustomerids.fldcarid2,tblcustomerids.fldcarid3,tblcustomercontacts.fldname,tblcustomercontacts.fldfirstname1,tblcustomercontacts.fldadress,tblcustomercontacts.fldzipcode,tblcustomercontacts.fldcity,tblcustomercontacts.fldstate," _
                         & "(select fldshortname from tblcountry where tblcountry.fldcountry = tblcustomercontacts.fldnation) as fldnation,tblcustomercontacts.fldbirthdate,tblcustomercontacts.fldbirthplace,tblcustomercontacts.fldidcard,tblcustomercontacts.fldidgiveby,tblcustomercontacts.fldsex "
@@ -160,7 +161,7 @@ Public Class frmListingReservationPersons
                     ' begin and end days.
                     sql &= " WHERE tblreservation.flddeleted = 0 and tblreservation.fldbegindate <= '" & Format(LoopDate, "yyyy-MM-dd") & "' and tblreservation.fldenddate >= '" & Format(LoopDate, "yyyy-MM-dd") & "' "
 
-                    sql += " AND (" & Where & ")"
+                    If Where.Length > 0 Then sql += " AND (" & Where & ")"
                     ' Contacts of one reservation stay together, ordered by their contact index.
                     sql += " ORDER BY tblreservation.fldyear, tblreservation.fldresnr,tblcustomercontacts.fldindex;"
 
@@ -174,6 +175,7 @@ Public Class frmListingReservationPersons
                         vs(Newrow, "date") = LoopDate
                         vs(Newrow, "reservation") = rs.Fields("fldyear").Value & ", " & rs.Fields("fldresnr").Value
                         vs(Newrow, "reservationid") = rs.Fields("fldreservationid").Value
+                        vs(Newrow, "customerid") = rs.Fields("fldcustomer").Value
 
                         ' The object list is looked up once per person row, so a reservation with
                         ' several contacts is queried several times.
@@ -206,11 +208,14 @@ Public Class frmListingReservationPersons
                     LoopDate = LoopDate.AddDays(1)
                 Next
                 mysql.Close(cn)
+                cn = Nothing
             End If
             vs.AutoSizeCols(1)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
+            If rs IsNot Nothing AndAlso rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
             vs.Redraw = True
             Me.Cursor = Cursors.Default
         End Try
