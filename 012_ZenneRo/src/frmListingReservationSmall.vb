@@ -314,8 +314,11 @@ Public Class frmListingReservationSmall
             ' A row index of 0 is the header, so nothing opens unless a data row is current.
             If vs.Row > 0 Then
                 Dim dbconn As ADODB.Connection = mysql.open
-                Call Mainform.showcustomer(dbconn, CType(vs.Item(vs.Row, "customer"), lstItem).GetID())
-                mysql.Close(dbconn)
+                Try
+                    Call Mainform.showcustomer(dbconn, CType(vs.Item(vs.Row, "customer"), lstItem).GetID())
+                Finally
+                    mysql.Close(dbconn)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
@@ -345,10 +348,13 @@ Public Class frmListingReservationSmall
                 Dim sourcefile As String = ""
                 ' The ids looped here are customer ids from getSelectedCustomers. Each call
                 ' receives the sourcefile returned by the previous one.
-                For Each reservation As Long In ar
-                    sourcefile = cmachineditor.PrintDocument(dbconn, ST2(187), reservation, 0, 0, sourcefile)
-                Next
-                mysql.Close(dbconn)
+                Try
+                    For Each reservation As Long In ar
+                        sourcefile = cmachineditor.PrintDocument(dbconn, ST2(187), reservation, 0, 0, sourcefile)
+                    Next
+                Finally
+                    mysql.Close(dbconn)
+                End Try
                 If sourcefile.Length > 0 Then Printdoc.Dispose()
 
             Else
@@ -408,8 +414,11 @@ Public Class frmListingReservationSmall
             Dim dbconn As ADODB.Connection = mysql.open
             ' The full listing gets the same WHERE and ORDER BY text as this list, so both show
             ' the same reservations.
-            frm.ExternalQuery(dbconn, CreateSearchquery, CreateQueryDescription)
-            mysql.Close(dbconn)
+            Try
+                frm.ExternalQuery(dbconn, CreateSearchquery, CreateQueryDescription)
+            Finally
+                mysql.Close(dbconn)
+            End Try
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
@@ -424,20 +433,25 @@ Public Class frmListingReservationSmall
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Dim cmsql As New clMySQL
         Dim dbconn As ADODB.Connection = cmsql.open
-        For i As Integer = 1 To Me.vs.Rows.Count - 1
-            Dim frm As New frmReservation
-            Dim itm As lstItem = CType(vs.Item(i, "reservation"), lstItem)
-            frm.MdiParent = Mainform
-            frm.Show()
-            frm.LoadReservation(dbconn, itm.GetID)
-            ' DoEvents lets the loaded form finish painting before PrintMe, and lets the closed
-            ' form finish closing before the next one opens.
-            Application.DoEvents()
-            frm.PrintMe()
-            frm.Close()
-            Application.DoEvents()
-        Next
-        cmsql.Close(dbconn)
+        Try
+            For i As Integer = 1 To Me.vs.Rows.Count - 1
+                Dim frm As New frmReservation
+                Dim itm As lstItem = CType(vs.Item(i, "reservation"), lstItem)
+                frm.MdiParent = Mainform
+                frm.Show()
+                frm.LoadReservation(dbconn, itm.GetID)
+                ' DoEvents lets the loaded form finish painting before PrintMe, and lets the closed
+                ' form finish closing before the next one opens.
+                Application.DoEvents()
+                frm.PrintMe()
+                frm.Close()
+                Application.DoEvents()
+            Next
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            cmsql.Close(dbconn)
+        End Try
 
     End Sub
 
