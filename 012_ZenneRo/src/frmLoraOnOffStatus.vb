@@ -16,6 +16,7 @@ Public Class frmLoraOnOffStatus
                                  " from tblobjects where flddeleted = 0 and fldloradevice <> '';"
         Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
         Dim rs As New ADODB.Recordset
+        Try
         rs.Open(sql, conn, 0, 1)
         ' Row 0 is the grid header, so data rows start at 1.
         vs.Rows.Count = rs.RecordCount + 1
@@ -26,13 +27,15 @@ Public Class frmLoraOnOffStatus
             vs(i, "onoff") = CBool(rs.Fields("fldloraonoffstatus").Value)
             ' The pulse count becomes meter units. For example, 1500 pulses at 100 per unit shows
             ' 15.
-            vs(i, "value") = rs.Fields("fldvalue").Value / rs.Fields("fldlorapulseperunit").Value
+            vs(i, "value") = If(IsDBNull(rs.Fields("fldvalue").Value), Nothing, rs.Fields("fldvalue").Value / rs.Fields("fldlorapulseperunit").Value)
             vs(i, "datetime") = rs.Fields("flddatetime").Value
             i += 1
             rs.MoveNext()
         End While
-        rs.Close()
-        mysql.Close(conn)
+        Finally
+            If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+            mysql.Close(conn)
+        End Try
     End Sub
     Private Sub btCancel_Click(sender As Object, e As EventArgs) Handles btCancel.Click
         Me.Close()
@@ -68,7 +71,7 @@ Public Class frmLoraOnOffStatus
     ''' </summary>
     Private Sub vs_AfterEdit(sender As Object, e As RowColEventArgs) Handles vs.AfterEdit
         Dim onoff As Boolean = CBool(vs(e.Row, e.Col))
-        Dim l As JalveRix.clsLibrary.lstCountry = vs(e.Row, "object")
+        Dim l As JalveRix.clsLibrary.lstItem = vs(e.Row, "object")
         Dim v As String = "0"
         If onoff = True Then v = "1"
         ' The switch is stored as '1' for on and '0' for off.
