@@ -103,6 +103,8 @@ Public Class frmOverviewAccount
     ''' newdates False keeps the last chosen period and only reruns the query.
     ''' </summary>
     Private Sub getOverview(Optional newdates As Boolean = True)
+        Dim connection As ADODB.Connection = Nothing
+        Dim recordset As ADODB.Recordset = Nothing
         Try
             If newdates Then cm.Selectdates(dtstart, dtend)
             Me.txtDates.Text = dtstart & " - " & dtend
@@ -137,8 +139,8 @@ Public Class frmOverviewAccount
             ' Redraw is turned back on in the Finally block, even when the query fails.
             vs.Redraw = False
             vs.Rows.Count = 1
-            Dim connection As ADODB.Connection = mysql.open()
-            Dim recordset As New ADODB.Recordset
+            connection = mysql.open()
+            recordset = New ADODB.Recordset
             recordset.Open(strsql, connection)
 
             ' One extra row is kept for the fixed header row 0.
@@ -179,6 +181,7 @@ Public Class frmOverviewAccount
             End While
             recordset.Close()
             mysql.Close(connection)
+            connection = Nothing
             'flex tree-showing is activated
             vs.Tree.Column = 1
             ' Removes earlier subtotal rows before the new ones are added.
@@ -197,6 +200,8 @@ Public Class frmOverviewAccount
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
             vs.Redraw = True
+            If recordset IsNot Nothing AndAlso recordset.State = ObjectStateEnum.adStateOpen Then recordset.Close()
+            If connection IsNot Nothing Then mysql.Close(connection)
         End Try
     End Sub
     Private Sub btSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSearch.Click
