@@ -90,6 +90,8 @@ Public Class frmOverviewInvoices
     End Sub
 
     Public Sub GetOverview(Optional ByVal lCustomerid As Long = 0, Optional ByVal lReservationid As Long = 0, Optional ByVal blnselectdates As Boolean = True)
+        Dim M_CONN As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             vs.Redraw = False
             Cursor = Cursors.WaitCursor
@@ -105,7 +107,7 @@ Public Class frmOverviewInvoices
                 End If
             End If
             If blnok Then
-                Dim M_CONN As ADODB.Connection = mysql.open("", "", "", "", True)
+                M_CONN = mysql.open("", "", "", "", True)
 
                 Dim strsql As String = " SELECT tblinvoice.fldinvoiceid,tblinvoice.fldinvoiceyear,tblinvoice.fldinvoicenumber,tblinvoice.fldinvoicedate,tblinvoicedetail.flddescription,tblinvoicedetail.fldnights,tblinvoicedetail.fldqty,tblinvoicedetail.fldprice,tblinvoicedetail.fldtva,tblinvoicedetail.fldproductid,(select tblproducts.fldgroup from tblproducts where tblproducts.fldproductid = tblinvoicedetail.fldproductid)as fldgroup,(select tblproducts.fldaccount from tblproducts where tblproducts.fldproductid = tblinvoicedetail.fldproductid) as fldaccount from tblinvoice LEFT JOIN tblinvoicedetail ON tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid "
                 If cCustomerid = 0 And lReservationid = 0 Then
@@ -139,7 +141,7 @@ Public Class frmOverviewInvoices
                 End If
                 strsql += "ORDER BY tblinvoice.fldinvoiceid,tblinvoicedetail.fldsequence;"
 
-                Dim rs As New ADODB.Recordset
+                rs = New ADODB.Recordset
                 rs.Open(strsql, M_CONN, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
 
                 ' Row 0 is the header, hence one row more than the record count.
@@ -213,6 +215,8 @@ Public Class frmOverviewInvoices
             ' Redraw and cursor are restored even when the query fails.
             vs.Redraw = True
             Cursor = Cursors.Default
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If M_CONN IsNot Nothing AndAlso M_CONN.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(M_CONN)
         End Try
     End Sub
 
