@@ -469,6 +469,7 @@ Public Class frmPayRegistration
                             ' stop.
                             For i As Integer = 1 To vsGuarantee.Rows.Count - 1
                                 Dim bs As Double = vsGuarantee(i, 1)
+                                If bs <= 0 Then Continue For
                                 If bs <= dTotal Then
                                     ' User id -1 is passed for payments made from deposits.
                                     oCom.RegisterPayment(dbconn, lInvoiceid, bs, "Betaling via waarborg", cCustomerid, cReservationId, CType(vsGuarantee(i, 2), lstItem).GetID, Now, -1)
