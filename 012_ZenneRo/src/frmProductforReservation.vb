@@ -72,7 +72,7 @@ Public Class frmProductForReservation
         Try
             'Product toevoegen indien bestaat.
             cProductID = cm.SelectProduct(cn, txtDescription.Text, clGlobal.enTypeProduct.All, False)
-            cm.SaveRegister(Me.Name, "productid", 0)
+            cm.SaveRegister(Me.Name, "productid", cProductID)
             ' Choosing a product replaces any price the user already typed with the product's own
             ' price.
             nmPrice.Value = cm.GetProductPrice(cn, cProductID)
