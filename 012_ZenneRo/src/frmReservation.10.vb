@@ -360,13 +360,17 @@ Partial Public Class frmReservation
 
     Sub SaveRenting()
         Dim swlquery As String = ""
+        Dim dbC As ADODB.Connection = Nothing
+        Dim inTrans As Boolean = False
         Try
             'Haal de kledij op
 
 
 
             If cReservationid > 0 Then
-                Dim dbC As ADODB.Connection = mysql.open
+                dbC = mysql.open
+                dbC.BeginTrans()
+                inTrans = True
                 '***********KLEDIJ************************************
                 swlquery = "delete from tblreservationitems where fldreservationid = " & cReservationid & ";"
                 dbC.Execute(swlquery)
@@ -405,6 +409,8 @@ Partial Public Class frmReservation
                     swlquery = " insert into tblreservationitems (fldreservationid,fldproductid,fldqty,fldsequence)values" & swlquery & ";"
                     dbC.Execute(swlquery)
                 End If
+                dbC.CommitTrans()
+                inTrans = False
                 mysql.Close(dbC)
 
             End If
@@ -412,6 +418,12 @@ Partial Public Class frmReservation
         Catch ex As Exception
             ' The query text is passed on so the error handler can report the statement that
             ' failed.
+            If inTrans Then
+                Try
+                    dbC.RollbackTrans()
+                Catch
+                End Try
+            End If
             mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage, swlquery)
         End Try
     End Sub
