@@ -86,7 +86,7 @@ Partial Public Class frmReservation
             vsOverview(3, "reservation") = vsOverview(1, "reservation") - vsOverview(2, "reservation")
             vsOverview(3, "invoice") = vsOverview(1, "invoice") - vsOverview(2, "invoice")
         Catch ex As Exception
-
+            mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)
         Finally
             mysql.Close(dbconn)
         End Try
@@ -127,8 +127,11 @@ Partial Public Class frmReservation
             If vsInvoices.Row > 0 Then
                 If TypeOf (vsInvoices(vsInvoices.Row, "invoice")) Is JalveRix.clsLibrary.lstItem Then
                     dbconn = mysql.open("", "", "", "", True)
-                    Mainform.showinvoice(dbconn, CType(vsInvoices(vsInvoices.Row, "invoice"), JalveRix.clsLibrary.lstItem).GetID)
-                    mysql.Close(dbconn)
+                    Try
+                        Mainform.showinvoice(dbconn, CType(vsInvoices(vsInvoices.Row, "invoice"), JalveRix.clsLibrary.lstItem).GetID)
+                    Finally
+                        mysql.Close(dbconn)
+                    End Try
                 End If
             End If
         Catch ex As Exception
@@ -216,8 +219,11 @@ Partial Public Class frmReservation
                 Dim CBCustomer As Long = CB.ReadCustomerFromCard(CbCardnumber)
                 Dim dbconn As ADODB.Connection
                 dbconn = mysql.open("", "", "", "", True)
-                Customer1.LoadCustomer(dbconn, CBCustomer)
-                mysql.Close(dbconn)
+                Try
+                    Customer1.LoadCustomer(dbconn, CBCustomer)
+                Finally
+                    mysql.Close(dbconn)
+                End Try
             End If
 
         Catch ex As Exception
