@@ -191,7 +191,7 @@ Partial Public Class frmReservation
                 CalcPayterm(db, cReservationid, CDec(Calculation1.txtTotal.Text), False)
 
             Catch ex As Exception
-
+                mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)
             End Try
             mysql.Close(db)
         End If
@@ -289,11 +289,15 @@ Partial Public Class frmReservation
                         Dim db As ADODB.Connection = mysql.open()
                         strsql = " select fldextra1 from tblcustomerids where fldcustomerid = " & Customer1.CurrentCustomer & ";"
                         Dim rs As New ADODB.Recordset
-                        rs.Open(strsql, db, ADODB.CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
-                        If Not rs.EOF Then
-                            txtExtra1.Text = rs.Fields("fldextra1").Value
-                        End If
-                        mysql.Close(db)
+                        Try
+                            rs.Open(strsql, db, ADODB.CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+                            If Not rs.EOF Then
+                                txtExtra1.Text = rs.Fields("fldextra1").Value
+                            End If
+                        Finally
+                            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+                            mysql.Close(db)
+                        End Try
                     Else
                         txtExtra1.Text = ""
                     End If
@@ -415,12 +419,17 @@ Partial Public Class frmReservation
         Dim rs As ADODB.Recordset
         Dim strsql As String = "SELECT fldlanguage from tblcustomerids where fldcustomerid = " & Customer1.CurrentCustomer
         rs = New ADODB.Recordset
-        rs.Open(strsql, db, ADODB.CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
-        ' The customer's language is passed to the calculation; with no matching row the current
-        ' language stays.
-        If Not rs.EOF Then Calculation1.Language = rs.Fields("fldlanguage").Value
-        rs.Close()
-        mysql.Close(db)
+        Try
+            rs.Open(strsql, db, ADODB.CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            ' The customer's language is passed to the calculation; with no matching row the current
+            ' language stays.
+            If Not rs.EOF Then Calculation1.Language = rs.Fields("fldlanguage").Value
+        Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage, strsql)
+        Finally
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            mysql.Close(db)
+        End Try
     End Sub
 
     Private Sub Customer1_CustomerSaved(ByVal sender As Object, ByVal e As System.EventArgs) Handles Customer1.CustomerSaved
@@ -465,7 +474,7 @@ Partial Public Class frmReservation
 
     Private Sub TestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestToolStripMenuItem.Click
         If cReservationid > 0 Then
-            SaveReservation()
+            If Not SaveReservation() Then Exit Sub
             ' Cancelling the prompt returns an empty string, which fails IsNumeric, so nothing
             ' changes apart from the save just made.
             Dim s As String = InputBox("Aantal dagen", "Verlenging", 1)
