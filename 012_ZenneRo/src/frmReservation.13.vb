@@ -161,6 +161,7 @@ Partial Public Class frmReservation
                         MessageBox.Show("Er zijn geen kaarten gekoppeld", "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                     oRso.Close()
+                    Me.mysql.Close(oRsw)
                 End If
             End If
         Catch ex As Exception
@@ -200,6 +201,7 @@ Partial Public Class frmReservation
                     oRso.MoveNext()
                 Loop
                 oRso.Close()
+                Me.mysql.Close(oRsw)
             End If
         Catch ex As Exception
             Me.mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
