@@ -25,8 +25,8 @@ Partial Public Class frmReservation
 
 #Region "Board Object"
     Private Sub bttGetObject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttGetObject.Click
+        Dim cnn As ADODB.Connection = Nothing
         Try
-            Dim cnn As ADODB.Connection
             Dim lngObjectid As Long
             Dim lstart As Long
             Dim rsobject As ADODB.Recordset
@@ -60,6 +60,7 @@ Partial Public Class frmReservation
                         blnLateDeparture = True
                     End If
                 End If
+                rsobject.Close()
                 If blnLateDeparture Then
                     If MessageBox.Show("Er is een late vertrekker gedetecteerd op het gevonden object." & vbLf & _
                                        "Verder gaan met dit object?", "WAARSCHUWING", MessageBoxButtons.YesNo, _
@@ -104,13 +105,16 @@ Partial Public Class frmReservation
                 ResFollowUp = ResFollowUp & ",(0," & cReservationid & "," & CurrentUser & "," & intTerminal & ",3,'" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "')"
             End If
         Catch ex As Exception
+            If cnn IsNot Nothing AndAlso cnn.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                mysql.Close(cnn)
+            End If
             mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)
         End Try
     End Sub
 
     Private Sub bttLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttLayout.Click
 
-        Dim cnn As ADODB.Connection
+        Dim cnn As ADODB.Connection = Nothing
         Dim cobjectid As Long
         Dim rs As ADODB.Recordset
         Dim SQL As String
@@ -180,6 +184,9 @@ Partial Public Class frmReservation
                 mysql.Close(cnn)
             End If
         Catch ex As Exception
+            If cnn IsNot Nothing AndAlso cnn.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                mysql.Close(cnn)
+            End If
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
     End Sub
@@ -458,12 +465,13 @@ Partial Public Class frmReservation
             Dim cn As ADODB.Connection
             cn = mysql.open
             Dim clPreview As JalveRix.clPrintPreview
-            ' Any print error is dropped without a message, and the connection is still closed in
+            ' Any print error is passed to the error handler, and the connection is still closed in
             ' Finally.
             Try
                 clPreview = New JalveRix.clPrintPreview
                 clPreview.PrintCalculation(cn, cReservationid)
             Catch ex As Exception
+                mysql.Errorhandler(ex.Message, ex.ToString)
             Finally
                 mysql.Close(cn)
             End Try
