@@ -22,13 +22,13 @@ Partial Public Class frmReservation
         Dim t1 As Date
         Dim sQuery As String = ""
         Dim dcost As Decimal = 0
-        Dim recordset As Recordset
+        Dim recordset As Recordset = Nothing
         Dim invoiced As Double
         Dim ceCustomer As JalveRix.clsLibrary.clCustomer
         Dim sProducts As String
         Dim index As Integer
         Dim statusitem As clsLibrary.lstItem
-        Dim rstemp As Recordset
+        Dim rstemp As Recordset = Nothing
         Dim e As Exception
         Dim sTempObjects As String
         Dim e1 As Exception
@@ -258,6 +258,7 @@ Partial Public Class frmReservation
                         rstemp.Close()
                         LoadObjects(dbconn, cLinkedReservationId)
                     Catch e
+                        If rstemp IsNot Nothing AndAlso (rstemp.State And ObjectStateEnum.adStateOpen) <> 0 Then rstemp.Close()
                         mysql.Errorhandler(e.Message, e.ToString, blnErrorMessage, "", 0, False, False)
                     End Try
                     mnbtEnergy.Visible = False
@@ -402,6 +403,7 @@ Partial Public Class frmReservation
             ' loaded data.
             NewReservation(dbconn)
         Finally
+            If recordset IsNot Nothing AndAlso (recordset.State And ObjectStateEnum.adStateOpen) <> 0 Then recordset.Close()
             blnLoadingReservation = False
             'resume drawing
             Me.ResumeLayout()
