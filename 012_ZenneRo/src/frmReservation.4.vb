@@ -50,8 +50,8 @@ Partial Public Class frmReservation
 
         Dim blnReturn As Boolean = False
         Dim INSERTSTRING As String = ""
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "", True)
 
             Dim SQLSTRING As String
@@ -162,7 +162,7 @@ Partial Public Class frmReservation
                             Exit For
                         End If
                     Next
-                    cbReservationStatus_1.SelectedIndex = liteller
+                    If liteller < cbReservationStatus_1.Items.Count Then cbReservationStatus_1.SelectedIndex = liteller
 
 
                 End If
@@ -310,12 +310,15 @@ Partial Public Class frmReservation
 
             End If
 
-            mysql.Close(dbconn)
-
         Catch Ex As Exception
 
             mysql.Errorhandler(Ex.Message, Ex.ToString(), blnErrorMessage, INSERTSTRING, 0, False, False)
         Finally
+            Try
+                If Not IsNothing(dbconn) Then mysql.Close(dbconn)
+            Catch ExClose As Exception
+                mysql.Errorhandler(ExClose.Message, ExClose.ToString(), blnErrorMessage, INSERTSTRING, 0, False, False)
+            End Try
             ' This runs after every attempt: on success, after a failed check and after an error.
             Me.CheckReservation()
         End Try
@@ -404,7 +407,7 @@ Partial Public Class frmReservation
                     Exit For
                 End If
             Next
-            cbReservationStatus_1.SelectedIndex = liteller
+            If liteller < Me.cbReservationStatus_1.Items.Count Then cbReservationStatus_1.SelectedIndex = liteller
 
             Me.cbTO.Items.Clear()
             Me.cbTO.SelectedIndex = -1
