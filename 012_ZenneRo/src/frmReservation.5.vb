@@ -31,10 +31,13 @@ Partial Public Class frmReservation
                     ' which would otherwise run Calculation a second time.
                     If Not blnNoCalc Then
                         blnNoCalc = True
-                        If dtFrom.Value < dtTill.Value AndAlso Calculation1.GetLines > 0 Then
-                            Calculation()
-                        End If
-                        blnNoCalc = False
+                        Try
+                            If dtFrom.Value < dtTill.Value AndAlso Calculation1.GetLines > 0 Then
+                                Calculation()
+                            End If
+                        Finally
+                            blnNoCalc = False
+                        End Try
                     End If
                 End If
                 If cReservationid <> 0 Then dtControle.Value = Now.Date.AddDays(ST2(195))
@@ -70,16 +73,22 @@ Partial Public Class frmReservation
             ' Changing the end date of a stored reservation only updates the night count.
             If cReservationid = 0 Then
                 dbconn = mysql.open("", "", "", "")
-                CheckExistingReservations(dbconn)
-                mysql.Close(dbconn)
+                Try
+                    CheckExistingReservations(dbconn)
+                Finally
+                    mysql.Close(dbconn)
+                End Try
 
                 If Not blnLoadingReservation Then
                     If Not blnNoCalc Then
                         blnNoCalc = True
-                        If dtFrom.Value < dtTill.Value AndAlso Calculation1.GetLines > 0 Then
-                            Calculation()
-                        End If
-                        blnNoCalc = False
+                        Try
+                            If dtFrom.Value < dtTill.Value AndAlso Calculation1.GetLines > 0 Then
+                                Calculation()
+                            End If
+                        Finally
+                            blnNoCalc = False
+                        End Try
                     End If
                 End If
 
@@ -103,11 +112,11 @@ Partial Public Class frmReservation
             ' The reservation number text is read as a year in the first four characters and a
             ' number from the seventh character on. Anything that is not numeric falls back to the
             ' current year or to 0.
-            If txtresnr.Text.Length > 0 Then
+            If txtresnr.Text.Length >= 4 Then
                 If IsNumeric(txtresnr.Text.Substring(0, 4)) Then intyear = CInt(txtresnr.Text.Substring(0, 4))
             End If
             intresnr = 0
-            If txtresnr.Text.Length > 0 Then
+            If txtresnr.Text.Length >= 6 Then
                 If IsNumeric(txtresnr.Text.Substring(6)) Then intresnr = CLng(txtresnr.Text.Substring(6))
             End If
             ' Every lookup skips deleted reservations and reservations with customer 0. Only
@@ -231,9 +240,10 @@ Partial Public Class frmReservation
                             Else
                                 MessageBox.Show(IIf(_ML, _TL(1187), "Reserveringen met openstaande waarborgen kunnen niet verwijderd worden!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             End If
-                            mysql.Close(dbconn)
                         Catch ex As Exception
                             mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)
+                        Finally
+                            If dbconn IsNot Nothing Then mysql.Close(dbconn)
                         End Try
                     End If
                 End If
@@ -406,8 +416,11 @@ Partial Public Class frmReservation
             ' cancelled.
             If cReservationid = 0 Then
                 dbconn = mysql.open("", "", "", "")
-                CheckExistingReservations(dbconn)
-                mysql.Close(dbconn)
+                Try
+                    CheckExistingReservations(dbconn)
+                Finally
+                    mysql.Close(dbconn)
+                End Try
             End If
 
             SetPayDates()
@@ -417,6 +430,9 @@ Partial Public Class frmReservation
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            blnNoCalc = False
+            blnLoadingReservation = False
         End Try
 
     End Sub
