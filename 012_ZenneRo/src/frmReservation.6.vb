@@ -16,7 +16,7 @@ Partial Public Class frmReservation
         If cReservationid > 0 Then
             ' Appends a follow-up record to ResFollowUp only for a reservation that already has an
             ' id.
-            ResFollowUp = ResFollowUp & ",(0," & cReservationid & "," & CurrentUser & "," & intTerminal & ",3,'" & Format(Now, "yyyy-MM-dd hh:mm:ss") & "')"
+            ResFollowUp = ResFollowUp & ",(0," & cReservationid & "," & CurrentUser & "," & intTerminal & ",3,'" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "')"
         End If
     End Sub
     Private Sub SearchObjects()
@@ -271,7 +271,7 @@ FOUND:
 
         Next
         ' bb holds the index of the matching status when the loop ended early.
-        cbReservationStatus_1.SelectedIndex = bb
+        If bb < cbReservationStatus_1.Items.Count Then cbReservationStatus_1.SelectedIndex = bb
 
         ResetMinMax()
 
@@ -343,13 +343,13 @@ FOUND:
         If Not Original Is Nothing Then TariffId = Original.GetID
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
         LoadTariffs(dbconn, TariffId, txtTariffFilter.Text)
-
+        If cbTarif.SelectedIndex >= 0 Then TariffId = 0
 
         mysql.Close(dbconn)
 
-        ' LoadTariffs takes the id by value, so TariffId is still above zero here whenever a
-        ' tariff was selected before. That tariff is then appended again and selected as the last
-        ' item.
+        ' LoadTariffs takes the id by value, so TariffId is cleared above when LoadTariffs
+        ' selected that tariff. A tariff missing from the list is then appended again and
+        ' selected as the last item.
         If TariffId > 0 Then
             cbTarif.Items.Add(Original)
             cbTarif.SelectedIndex = cbTarif.Items.Count - 1
@@ -429,6 +429,7 @@ FOUND:
                 End If
             End If
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage, strsql, 0, False, False)
         End Try
 
     End Sub
