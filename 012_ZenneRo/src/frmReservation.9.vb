@@ -166,8 +166,11 @@ Partial Public Class frmReservation
             'Store customer Info
             If Customer1.CurrentCustomer > 1 Then
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-                Customer1.SaveCustomer(dbconn)
-                mysql.Close(dbconn)
+                Try
+                    Customer1.SaveCustomer(dbconn)
+                Finally
+                    mysql.Close(dbconn)
+                End Try
                 CheckAndSavecustomer = True
             Else
                 Dim save As Boolean = True
@@ -176,8 +179,11 @@ Partial Public Class frmReservation
                 End If
                 If save Then
                     Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-                    Customer1.SaveCustomer(dbconn)
-                    mysql.Close(dbconn)
+                    Try
+                        Customer1.SaveCustomer(dbconn)
+                    Finally
+                        mysql.Close(dbconn)
+                    End Try
                     CheckAndSavecustomer = True
                 End If
             End If
@@ -198,11 +204,14 @@ Partial Public Class frmReservation
             If cReservationid = 0 Then SaveReservation()
             If Not cReservationid = 0 Then
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-                'Calculation bewaren
-                Calculation1.Save(dbconn)
-                ShowGuarantee(dbconn, False)
-                Calculation1.LoadCalc(dbconn, cReservationid, 0)
-                mysql.Close(dbconn)
+                Try
+                    'Calculation bewaren
+                    Calculation1.Save(dbconn)
+                    ShowGuarantee(dbconn, False)
+                    Calculation1.LoadCalc(dbconn, cReservationid, 0)
+                Finally
+                    mysql.Close(dbconn)
+                End Try
             Else
                 MessageBox.Show(IIf(_ML, _TL(1207), "Geen reservering!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -330,15 +339,19 @@ Partial Public Class frmReservation
                 Dim frm As New ZallaLio.frmEnergyForReservation
                 Cursor = Cursors.WaitCursor
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-                ' Lets the wait cursor paint before the possibly slow load.
-                Application.DoEvents()
-                frm.LoadForReservation(dbconn, cReservationid, AutoRead)
-                Cursor = Cursors.Default
-                ' The calculation is reloaded only when the meter dialog is confirmed.
-                If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    Calculation1.LoadCalc(dbconn, cReservationid, 0)
-                End If
-                mysql.Close(dbconn)
+                Try
+                    ' Lets the wait cursor paint before the possibly slow load.
+                    Application.DoEvents()
+                    frm.LoadForReservation(dbconn, cReservationid, AutoRead)
+                    Cursor = Cursors.Default
+                    ' The calculation is reloaded only when the meter dialog is confirmed.
+                    If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        Calculation1.LoadCalc(dbconn, cReservationid, 0)
+                    End If
+                Finally
+                    Cursor = Cursors.Default
+                    mysql.Close(dbconn)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString(), blnErrorMessage, "", 0, False, False)
@@ -348,11 +361,12 @@ Partial Public Class frmReservation
     Private Sub mnbtFiche_Click(sender As System.Object, e As System.EventArgs) Handles mnbtFiche.Click
         'Print 
         Dim sql As String = ""
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             If cReservationid > 0 Then
                 Dim pp As New clPrintPreview
                 Cursor = Cursors.WaitCursor
-                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                dbconn = mysql.open("", "", "", "", True)
                 If Not ST1(221) Then 'do not print system setting
                     If Not ST1(223) Then
                         pp.PrintLogement(dbconn, cReservationid, 0, 0)
@@ -428,6 +442,7 @@ Partial Public Class frmReservation
             mysql.Errorhandler(ex.Message, ex.ToString(), blnErrorMessage, "", 0, False, False)
         Finally
             Me.Cursor = Cursors.Default
+            If dbconn IsNot Nothing AndAlso dbconn.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
         End Try
     End Sub
 End Class
