@@ -25,12 +25,14 @@ Public Class frmReservationInfo
         Label33.Text = _TL(1172)
     End Sub
     Public Sub LoadInfo(ByVal cReservationid As Int64)
+        Dim con As Connection = Nothing
+        Dim rs As Recordset = Nothing
         Try
             ' An id of 0 skips both queries, but the Finally block still resizes and redraws the
             ' grid.
             If cReservationid <> 0 Then
-                Dim con As Connection = mysql.open("", "", "", "", True)
-                Dim rs As New Recordset
+                con = mysql.open("", "", "", "", True)
+                rs = New Recordset
                 Dim i As Int32
                 rs.Open(" SELECT fldmakedate,fldchangedate,(select fldusername from tblusers where tblusers.flduserid = tblreservation.flduserid) as username,fldyear,fldresnr from tblreservation where fldreservationid = " & cReservationid & ";", con, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                 If Not rs.EOF Then
@@ -93,12 +95,15 @@ Public Class frmReservationInfo
                 Loop
                 rs.Close()
                 mysql.Close(con)
+                con = Nothing
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
         Finally
             vsFollowUp.AutoSizeCols(1)
             vsFollowUp.Redraw = True
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If con IsNot Nothing Then mysql.Close(con)
         End Try
     End Sub
 
