@@ -17,11 +17,12 @@ Partial Public Class frmReservation
 #End Region
 
     Private Sub optStatusOut_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optStatusOut.CheckedChanged
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             ' Skipped while a reservation is loading, so opening a reservation already set to out
             ' does not rerun check-out.
             If Not blnLoadingReservation And optStatusOut.Checked Then
-                Dim dbconn As ADODB.Connection = mysql.open
+                dbconn = mysql.open
                 If ST1(108) Then
                     ' The connection is closed before the invoice is created and reopened
                     ' afterwards, so the ticket and guarantee steps run on a new connection.
@@ -81,9 +82,9 @@ Partial Public Class frmReservation
 
                 'Send sms 
                 If ST3(223).Length > 0 And ST3(224).Length > 0 And Customer1.txtmobile1.Text.Length > 0 Then
+                    Dim rssms As New Recordset
                     Try
                         dbconn = mysql.open
-                        Dim rssms As New Recordset
                         rssms.Open("select fldmessage from tblsms where fldlanguage = " & Customer1.cbLanguage.selectedItem.GetID & " and fldaction = 1 order by fldsort;",
                                 dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                         Do Until rssms.EOF
@@ -97,11 +98,14 @@ Partial Public Class frmReservation
                         rssms.Close()
                         mysql.Close(dbconn)
                     Catch ex As Exception
+                        If rssms.State = ObjectStateEnum.adStateOpen Then rssms.Close()
+                        If dbconn IsNot Nothing AndAlso dbconn.State = ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
                         mysql.Errorhandler(ex.Message, ex.ToString)
                     End Try
                 End If
             End If
         Catch ex As Exception
+            If dbconn IsNot Nothing AndAlso dbconn.State = ObjectStateEnum.adStateOpen Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)
         End Try
     End Sub
