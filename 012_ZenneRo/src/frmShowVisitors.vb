@@ -17,8 +17,8 @@ Public Class frmShowVisitors
     Public Sub LoadAllvisitors(ByVal creservationid As Long)
         Dim sql As String = ""
         Dim clib As New clCommon
-        Dim dbconnection As ADODB.Connection
-        Dim rs As ADODB.Recordset
+        Dim dbconnection As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
 
         Try
             ' With id 0 the grid is left unchanged.
@@ -47,12 +47,17 @@ Public Class frmShowVisitors
                         mrow = mrow + 1
                         rs.MoveNext()
                     Loop
-                    rs.Close()
-                    mysql.Close(dbconnection)
                 End With
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql, 0, False, False)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                rs.Close()
+            End If
+            If dbconnection IsNot Nothing Then
+                mysql.Close(dbconnection)
+            End If
         End Try
     End Sub
 
