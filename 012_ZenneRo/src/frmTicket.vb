@@ -115,11 +115,11 @@ Public Class frmTicket
 
                 End If
             Next
+            ' All existing lines are deleted first and then inserted again, so the grid
+            ' becomes the full set of lines for the ticket.
+            dbconn.Execute("delete from tblticketdetail where fldticketid = " & cTicketid & ";")
             If strInsert.Length > 0 Then
                 strInsert = "INSERT INTO tblticketdetail (fldticketid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldtva,fldprice)values" & strInsert & ";"
-                ' All existing lines are deleted first and then inserted again, so the grid
-                ' becomes the full set of lines for the ticket.
-                dbconn.Execute("delete from tblticketdetail where fldticketid = " & cTicketid & ";")
                 cmdDetail.ActiveConnection = dbconn
                 cmdDetail.CommandText = strInsert
                 cmdDetail.CommandType = CommandTypeEnum.adCmdText
@@ -467,6 +467,7 @@ Public Class frmTicket
             For i = vs.Rows.Count - 1 To 1 Step -1
                 If vs.Rows(i).Selected Then vs.Rows.Remove(i)
             Next
+            CalcTotal()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
@@ -508,12 +509,12 @@ Public Class frmTicket
             lngrowid = vs.Rows.Count - 1
             vs(lngrowid, 1) = rs.Fields("fldproductid").Value
             vs(lngrowid, 2) = rs.Fields("flddescription").Value
-            ' New lines start at one night and the given quantity. The line total starts equal to
-            ' the default price.
+            ' New lines start at one night and the given quantity. The line total starts at the
+            ' default price times the quantity.
             vs(lngrowid, 3) = 1
             vs(lngrowid, 4) = DefaultQTY
             vs(lngrowid, 5) = rs.Fields("flddefaultprice").Value
-            vs(lngrowid, 6) = rs.Fields("flddefaultprice").Value
+            vs(lngrowid, 6) = rs.Fields("flddefaultprice").Value * DefaultQTY
 
 
 
@@ -712,14 +713,14 @@ Public Class frmTicket
                             Dim lngMax As Long = 0
                             strSql = "select max(fldticketid) as max from tblticket;"
                             rs.Open(strSql, dbconn)
-                            lngMax = rs.Fields("max").Value
+                            If Not IsDBNull(rs.Fields("max").Value) Then lngMax = rs.Fields("max").Value
                             rs.Close()
                             lngMax += 1
 
                             strSql = "ALTER TABLE tblticket AUTO_INCREMENT = " & lngMax & ";"
                             dbconn.Execute(strSql)
 
-                            Loadticket(dbconn, cTicketid - 1)
+                            If Not Loadticket(dbconn, cTicketid - 1) Then SetNew()
 
 
                         Catch ex As Exception
