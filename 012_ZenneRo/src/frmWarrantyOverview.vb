@@ -61,6 +61,8 @@ Public Class frmWarrantyOverview
 
     End Sub
     Private Sub LoadOverview()
+        Dim mysqlconn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             Dim cMethod As String
             Dim cBalance As Double
@@ -68,9 +70,7 @@ Public Class frmWarrantyOverview
             Dim cqty As Long
             Dim cIn As Boolean
             Dim cdescription As String
-            Dim mysqlconn As ADODB.Connection
             Dim sql As String
-            Dim rs As ADODB.Recordset
 
             If dtfrom = dtTill Then
                 txtPeriod.Text = dtfrom
@@ -92,7 +92,7 @@ Public Class frmWarrantyOverview
             "from tblguarantees " &
             "where flddatetime >= '" & Format(dtfrom, "yyyy-MM-dd") & _
             "' AND flddatetime < '" & Format(dtTill.AddDays(1), "yyyy-MM-dd") & _
-            "' order by fldpayid,fldqty desc,fldproductid;"
+            "' order by fldpayid,fldproductid,fldqty desc;"
 
 
             mysqlconn = mysql.open("", "", "", "", True)
@@ -232,6 +232,8 @@ Public Class frmWarrantyOverview
 
 
         Catch ex As Exception
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If mysqlconn IsNot Nothing AndAlso mysqlconn.State = ADODB.ObjectStateEnum.adStateOpen Then mysql.Close(mysqlconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             vs.AutoSizeCols(1)
