@@ -151,6 +151,7 @@ Public Class frmWarrantyRegistrations
                 Dim common As New JalveRix.clCommon
                 Dim mysqlconn As Connection = mysql.Open
                 Dim rs As New Recordset
+                Try
                 rs.Open(sql, mysqlconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                 ' Row 0 is the header row, so data starts at row 1.
                 vs.Rows.Count = rs.RecordCount + 1
@@ -179,8 +180,10 @@ Public Class frmWarrantyRegistrations
                     i = i + 1
                     rs.MoveNext()
                 Loop
-                rs.Close()
-                mysql.Close(mysqlconn)
+                Finally
+                    If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+                    mysql.Close(mysqlconn)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
