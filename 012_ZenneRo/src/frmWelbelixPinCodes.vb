@@ -21,14 +21,17 @@ Public Class frmWelbelixPinCodes
             ' The LEFT JOIN keeps PIN rows whose object has no match in tblobjects.
             Dim sql = " SELECT fldpin, fldobjectname from tblreservationobjectskoole LEFT JOIN tblobjects ON tblreservationobjectskoole.fldobjectid = tblobjects.fldobjectid WHERE fldreservationid = " & lreservationid & ";"
             Dim rs As New ADODB.Recordset
-            rs.Open(sql, db, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
-            While Not rs.EOF
-                Dim s As String = rs.Fields("fldobjectname").Value & " --> " & rs.Fields("fldpin").Value
-                Me.lstCodes.Items.Add(s)
-                rs.MoveNext()
-            End While
-            rs.Close()
-            mysql.Close(db)
+            Try
+                rs.Open(sql, db, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+                While Not rs.EOF
+                    Dim s As String = rs.Fields("fldobjectname").Value & " --> " & rs.Fields("fldpin").Value
+                    Me.lstCodes.Items.Add(s)
+                    rs.MoveNext()
+                End While
+            Finally
+                If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+                mysql.Close(db)
+            End Try
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
