@@ -80,8 +80,9 @@ Public Class frmgdprregister
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Dim frm As New frmAddGDPRRegistration
-        frm.ShowDialog()
+        Using frm As New frmAddGDPRRegistration
+            frm.ShowDialog()
+        End Using
         ' Reloads however the dialog was closed, so a new entry on the current date appears.
         Loadregistrations()
     End Sub
