@@ -126,7 +126,7 @@ Public Class frmListingPayements
     ''' </summary>
     Private Sub SavePay()
         Dim cnn As ADODB.Connection
-        Dim rs As ADODB.Recordset
+        Dim rs As ADODB.Recordset = Nothing
         Dim strSql As String = ""
         Dim strSqlExecute As String
         Dim intLoop As Integer = 0
@@ -144,6 +144,7 @@ Public Class frmListingPayements
         Dim lTerminal As Long
 
         cnn = MySQL.open("", "", "", "", True)
+        Try
         ' Every visible data row is written back, edited or not. Subtotal rows (IsNode) carry no
         ' payment and are skipped.
         For intLoop = 1 To Me.vs.Rows.Count - 1
@@ -189,9 +190,9 @@ Public Class frmListingPayements
                     ' backslash added for a quote would be doubled too. O'Brien becomes O\'Brien.
                     strSql &= ",'" & strInfo.Replace("\", "\\").Replace("'", "\'") & "'"
                     strSql &= "," & CStr(lMethods)
-                    ' Only the date part is written, so any time of day in flddatetime is lost on
+                    ' The date is written with its time of day, so flddatetime keeps its time on
                     ' save.
-                    strSql &= ",'" & Format(dtDate, "yyyy-MM-dd") & "'"
+                    strSql &= ",'" & Format(dtDate, "yyyy-MM-dd HH:mm:ss") & "'"
                     strSql &= "," & CStr(lUserID)
                     strSql &= "," & CStr(lTerminal)
                     strSql &= "," & CStr(lCustomerID)
@@ -249,14 +250,17 @@ Public Class frmListingPayements
         ' This line is reached only when every queued deletion ran. After an exception the list
         ' keeps its IDs.
         Me.lstPaymentToDelete.Clear()
-        MySQL.Close(cnn)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            MySQL.Close(cnn)
+        End Try
     End Sub
     ''' <summary>
     ''' Rebuilds the grid with the current filters. lGetDates asks for a new date range first.
     ''' </summary>
     Public Sub loadPay(Optional ByVal lGetDates As Boolean = True)
-        Dim cnn As ADODB.Connection
-        Dim rs As ADODB.Recordset
+        Dim cnn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Dim intRecord As Integer
         Dim strSql As String
         Dim strMethods As String
@@ -390,7 +394,7 @@ Public Class frmListingPayements
                     ' pickers treat every loaded row as having a customer.
                     Me.vs.Item(intRecord, "customer") = New clsLibrary.lstItem(rs.Fields("fldcustomerid").Value, "" & rs.Fields("customer").Value, "", 0)
                     ' The invoice is shown as year, "/ " and number.
-                    If Not IsDBNull(rs.Fields("fldinvoiceid").Value) Then Me.vs.Item(intRecord, "invoiceid") = New clsLibrary.lstItem(rs.Fields("fldinvoiceid").Value, rs.Fields("fldinvoiceyear").Value & "/ " & rs.Fields("fldinvoicenumber").Value, "", 0)
+                    If Not IsDBNull(rs.Fields("fldinvoiceid").Value) AndAlso rs.Fields("fldinvoiceid").Value <> 0 Then Me.vs.Item(intRecord, "invoiceid") = New clsLibrary.lstItem(rs.Fields("fldinvoiceid").Value, rs.Fields("fldinvoiceyear").Value & "/ " & rs.Fields("fldinvoicenumber").Value, "", 0)
                     If Not IsDBNull(rs.Fields("fldresnr").Value) Then Me.vs.Item(intRecord, "reservationid") = New clsLibrary.lstItem(rs.Fields("fldreservationid").Value, rs.Fields("fldyear").Value & ", " & rs.Fields("fldresnr").Value, "", 0)
                     If Not IsDBNull(rs.Fields("section").Value) Then Me.vs.Item(intRecord, "section") = rs.Fields("section").Value
                     If Not IsDBNull(rs.Fields("username").Value) Then Me.vs.Item(intRecord, "userid") = New clsLibrary.lstItem(rs.Fields("flduserid").Value, rs.Fields("username").Value, "", 0)
@@ -416,6 +420,8 @@ Public Class frmListingPayements
         Catch ex As Exception
             MySQL.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If cnn IsNot Nothing Then MySQL.Close(cnn)
             Me.vs.Redraw = True
         End Try
     End Sub
@@ -517,7 +523,7 @@ Public Class frmListingPayements
                     ' The customer may only be changed while the payment has neither an invoice
                     ' nor a reservation.
                     If IsNothing(ResID) Then
-                        Dim resCustomer As clsLibrary = Me.vs.Item(e.Row, "reservationid")
+                        Dim resCustomer As clsLibrary.lstItem = Me.vs.Item(e.Row, "reservationid")
                         If IsNothing(resCustomer) Then
 
                             Dim cCustomer As New clCommon
