@@ -184,7 +184,7 @@ Public Class frmListingTouroperator
             Dim i As Integer = 1
             While Not rs.EOF
                 vs.Item(i, "toid") = rs.Fields("cto").Value
-                vs.Item(i, "to") = New lstItem(rs.Fields("fldtoid").Value, rs.Fields("cto").Value)
+                vs.Item(i, "to") = New lstItem(rs.Fields("fldtoid").Value, rs.Fields("cto").Value & "")
                 vs.Item(i, "reservationid") = New lstItem(rs.Fields("fldreservationid").Value, rs.Fields("fldyear").Value & ", " & rs.Fields("fldresnr").Value)
                 vs.Item(i, "begindate") = rs.Fields("fldbegindate").Value
                 vs.Item(i, "enddate") = rs.Fields("fldenddate").Value
