@@ -98,4 +98,22 @@ Public Class CalculationTests
         Assert.Equal(0L, CLng(Scalar("select count(*) from tblinvoice where fldreservationid = " & f.cReservationid)))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub LinesMovedToACustomerFollowItsOwnLines()
+        Dim other = Customer("Peeters")
+        Exec("insert into tblcustomerproducts (fldcustomerid,fldsequence,fldproductid,flddescription,fldqty,fldsum,fldcalc) values (" & other & ",1," & pBike & ",'fiets',1,7,1)")
+        Dim c = Calc()
+        Using New Dialogs(Ans("frmSearchCustomerSimple", Sub(d)
+                                                             Ctl(Of TextBox)(d, "txtName").Text = Tag & " Peeters"
+                                                             Ctl(Of Button)(d, "btSearch").PerformClick()
+                                                             Ctl(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "vsResult").Row = 1
+                                                             Item(d, "btOK").PerformClick()
+                                                         End Sub))
+            Item(c, "TransfererenNaarKlantToolStripMenuItem").PerformClick()
+        End Using
+        ' The bike the customer had keeps 1; the pitch and the persons come after it.
+        Assert.Equal("1,2,3", CStr(Scalar("select group_concat(fldsequence order by fldsequence) from tblcustomerproducts where fldcustomerid = " & other)))
+        f.Close()
+    End Sub
 End Class

@@ -406,5 +406,18 @@ Namespace Desk
             Assert.Equal(0L, f.Customer1.CurrentCustomer)
             f.Close()
         End Sub
+
+        <Fact>
+        Public Sub NewCustomerDoesNotTakeTheInvoiceMailOfTheOneShown()
+            Dim old = NewCustomer(Tag())
+            Exec("update tblcustomerids set fldinvoicemail = 'boekhouding@example.com' where fldcustomerid = " & old)
+            Dim f = LoadedCard(old)
+            Click(f, "mnBTNew")
+            Ctl(Of TextBox)(f.Customer1, "txtname").Text = Tag()
+            Click(f, "mnBtSave")
+            Assert.NotEqual(old, f.Customer1.CurrentCustomer)
+            Assert.Equal("", CStr(Scalar("select fldinvoicemail from tblcustomerids where fldcustomerid = " & f.Customer1.CurrentCustomer)))
+            f.Close()
+        End Sub
     End Class
 End Namespace

@@ -340,5 +340,112 @@ Namespace Desk
             Assert.Equal(0L, CLng(Scalar("select count(*) from tblreservationproducts where fldreservationid = " & res)))
             f.Close()
         End Sub
+
+        ''' <summary>Answers the calendar that btSearch opens with the single day day.</summary>
+        Private Shared Sub PickDay(day As Date)
+            OnShown("frmCalendar", Sub(d)
+                                       Ctl(Of MonthCalendar)(d, "MC").SetDate(day)
+                                       d.DialogResult = DialogResult.OK
+                                   End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub SalesByDescriptionTotalEachGroupOnce()
+            Dim day = DateSerial(2019, 1, 1).AddDays(Now.Ticks Mod 1000), g = 900000 + Now.Ticks Mod 90000
+            Dim id = InvoiceRow(NewCustomer(Tag()))
+            Exec("update tblinvoice set fldinvoicedate = '" & Format(day, "yyyy-MM-dd") & "' where fldinvoiceid = " & id)
+            ' Products of groups g, g+1 and g again, in that id order.
+            For i = 0 To 2
+                Dim p = NewProduct(Tag(), 10)
+                Exec("update tblproducts set fldgroup = " & (g + i Mod 2) & " where fldproductid = " & p)
+                Exec("insert into tblinvoicedetail (fldinvoiceid,fldsequence,fldproductid,flddescription,fldqty,fldnights,fldprice,fldtva) values (" & id & "," & (i + 1) & "," & p & ",'" & Tag() & "',1,1,10,1)")
+            Next
+            Dim f = Open(New ZenneRo.frmOverviewSales)
+            Dim options = CType(Item(f, "ToolStripDropDownButton1"), ToolStripDropDownItem).DropDownItems
+            CType(options("LijstViaProductOmschrijvingToolStripMenuItem"), ToolStripMenuItem).Checked = True
+            CType(options("GroepTotToolStripMenuItem"), ToolStripMenuItem).Checked = False
+            PickDay(day)
+            Click(f, "btSearch")
+            Dim vs = Ctl(Of C1FlexGrid)(f, "vs")
+            Dim totals = Enumerable.Range(1, vs.Rows.Count - 1).Where(Function(r) CStr(vs(r, "group")) = "Totaal voor " & g)
+            Assert.Equal(20.0, CDbl(vs(totals.Single(), "incl")))
+            f.Close()
+        End Sub
+
+        <Fact>
+        Public Sub DepositsOfOneProductAndMethodMakeOneLine()
+            Dim day = DateSerial(2019, 1, 1).AddDays(Now.Ticks Mod 1000), name = Tag(), at = "'" & Format(day, "yyyy-MM-dd") & " 10:00'"
+            Dim a = NewProduct(name, 10), b = NewProduct(Tag(), 10)
+            Exec("insert into tblguarantees (fldreservationid,fldproductid,fldqty,fldprice,fldpayid,flddatetime,flduserid,fldvalidated) values (0," & a & ",3,10,1," & at & ",1,1),(0," & b & ",2,10,1," & at & ",1,1),(0," & a & ",1,10,1," & at & ",1,1)")
+            Dim f = Open(New ZenneRo.frmWarrantyOverview)
+            PickDay(day)
+            Click(f, "btSearch")
+            Dim vs = Ctl(Of C1FlexGrid)(f, "vs")
+            Dim lines = Enumerable.Range(1, vs.Rows.Count - 1).Where(Function(r) CStr(vs(r, "description")) = name AndAlso CStr(vs(r, "transaction")) = "IN")
+            Assert.Equal(4.0, CDbl(vs(lines.Single(), "qty")))
+            f.Close()
+        End Sub
+
+        <Fact>
+        Public Sub UsedUpDepositMethodPaysNothing()
+            Dim cust = NewCustomer(Tag())
+            Dim res = ReservationWithDeposit(cust, 50)
+            Dim method = Exec("insert into tblpaymethods (fldmethod,fldsort) values ('" & Tag() & "',2)")
+            ' Method 1 paid its 50 back; the other method holds 150.
+            Exec("insert into tblguarantees (fldreservationid,fldproductid,fldqty,fldprice,fldpayid,flddatetime,flduserid) values (" & res & ",0,-1,50,1,now(),1),(" & res & ",0,1,150," & method & ",now(),1)")
+            Dim id = NewInvoice(cust)
+            Exec("update tblinvoice set fldreservationid = " & res & " where fldinvoiceid = " & id)
+            PayFromDeposit("80")
+            Assert.True(New ZenneRo.Procedures().PayRegistration(id, cust, res))
+            Exec("delete from tblpaymethods where fldpayid = " & method)
+            Assert.Equal("80.0000", CStr(Scalar("select group_concat(fldsum) from tblinvoicepayment where fldinvoiceid = " & id)))
+            Assert.Equal(70.0, CDbl(Scalar("select sum(fldqty*fldprice) from tblguarantees where fldreservationid = " & res)))
+        End Sub
+
+        ''' <summary>A saved ticket with a line for each price and the ticket screen showing it.</summary>
+        Private Shared Function TicketScreen(ParamArray prices As Double()) As ZenneRo.frmTicket
+            Dim ticket = Exec("insert into tblticket (flddatetime,flduserid,fldpayementid,fldupdatable) values (now(),1,1,1)")
+            For i = 0 To prices.Length - 1
+                Exec("insert into tblticketdetail (fldticketid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldprice) values (" & ticket & "," & (i + 1) & "," & NewProduct(Tag(), prices(i)) & ",'" & Tag() & "',1,1," & Str(prices(i)) & ")")
+            Next
+            Dim t = Open(New ZenneRo.frmTicket)
+            Dim cn = New clMySQL().open()
+            Assert.True(t.Loadticket(cn, ticket))
+            cn.Close()
+            Return t
+        End Function
+
+        <Fact>
+        Public Sub TicketWithAllLinesDeletedIsSavedWithoutLines()
+            Dim t = TicketScreen(4.5)
+            Dim ticket = CLng(Item(t, "lblticketid").Text)
+            Ctl(Of C1FlexGrid)(t, "vs").Rows(1).Selected = True
+            Click(t, "cmdDeleteLine")
+            Click(t, "mnbtSave")
+            Assert.Equal(0L, CLng(Scalar("select count(*) from tblticketdetail where fldticketid = " & ticket)))
+            t.Close()
+        End Sub
+
+        <Fact>
+        Public Sub DeletedTicketLineLeavesTheTotal()
+            Dim t = TicketScreen(4.5, 10)
+            Ctl(Of C1FlexGrid)(t, "vs").Rows(1).Selected = True
+            Click(t, "cmdDeleteLine")
+            Assert.Equal("10,00", Ctl(Of TextBox)(t, "txtTotal").Text)
+            t.Close()
+        End Sub
+
+        <Fact>
+        Public Sub DefaultTicketLineWithoutQuantityCostsNothing()
+            Dim product = Tag()
+            NewProduct(product, 4.5)
+            ST3(157) = CStr(NewProduct(Tag(), 7))
+            Dim f = Open(New ZenneRo.frmTicket)
+            Click(f, "mnbtNew")
+            PickProduct(product)
+            Click(f, "mnbtAdd")
+            Assert.Equal("4,50", Ctl(Of TextBox)(f, "txtTotal").Text)
+            f.Close()
+        End Sub
     End Class
 End Namespace

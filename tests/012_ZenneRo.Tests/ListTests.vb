@@ -347,5 +347,137 @@ Namespace Lists
             CType(Item(g, "btColumn"), ToolStripDropDownItem).DropDownItems.Cast(Of ToolStripMenuItem)().First(Function(m) m.Text = city.Text).PerformClick()
             Assert.True(Ctl(Of C1FlexGrid)(g, "vs").Cols("city").Visible)
         End Sub
+
+        <Fact>
+        Public Sub CleaningListHidesDeparturesThatAreNotChosen()
+            Start()
+            CalFrom = #10/13/2023# : CalTill = #10/13/2023#
+            Dim f = Open(New ZenneRo.frmListCleaning)
+            Press(f, "btSearch")
+            Dim types = CType(Item(f, "ToolStripSplitButton1"), ToolStripDropDownItem).DropDownItems
+            Dim departures = CType(types("VertrekkersToolStripMenuItem"), ToolStripMenuItem)
+            CType(types("BlijversToolStripMenuItem"), ToolStripMenuItem).Checked = True
+            departures.Checked = False
+            Try
+                ' The stay of the 10th ends on the 13th: no stayer, and no departure while departures are off.
+                Dim row = Rows(f).First(Function(r) r.Contains(T & "O | "))
+                Assert.DoesNotContain("Blijvers", row)
+            Finally
+                departures.Checked = True
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub DocumentOfMidnightOnTheFirstDayIsListed()
+            Start()
+            Exec("insert into tblcustomerletters (fldcustomerid,fldreservationid,flddatetime,flddocument,fldavailable) values (" & Cust & "," & Res23 & ",'2023-10-01 00:00:00','" & T & "E',1)")
+            Dim letters = Open(New ZenneRo.frmListDocuments)
+            Press(letters, "btPeriod")
+            Assert.True(Shows(letters, T & "E"))
+        End Sub
+
+        <Fact>
+        Public Sub TotalsPerAccountKeepTheirRowsOnASecondSearch()
+            Start()
+            ' An invoice on a second account, so that a subtotal row lies between the data rows.
+            Dim c = Exec("insert into tblcustomerids (fldcustomerid,fldcreatedate,fldcountry) values (0,now(),1)")
+            Exec("insert into tblcustomercontacts (fldcustomerid,fldindex,fldsex,fldname,fldfirstname1) values (" & c & ",0,1,'" & T & "','Bo')")
+            Dim prod = Exec("insert into tblproducts (flddescription,flddescnl,flddefaultprice,fldgroup,fldtva,fldaccount) values ('" & T & "Q','" & T & "Q',30,'" & T & "',1,700200)")
+            Dim inv = Exec("insert into tblinvoice (fldinvoiceyear,fldcustomerid,fldreservationid,fldinvoicedate,fldinvoicenumber,fldpaydate,fldgroupid,fldref1,fldref2,fldpayref) values (2023," & c & ",0,'2023-10-12'," & (Now.Ticks Mod 100000) & ",'2023-10-12',1,'','','')")
+            Exec("insert into tblinvoicedetail (fldinvoiceid,fldqty,fldsequence,fldproductid,fldcomment,fldtva,fldnights,flddescription,fldaccount,fldprice) values (" & inv & ",1,1," & prod & ",0,1,1,'" & T & "Q',700200,30)")
+            Dim f = Open(New ZenneRo.frmListTotalAccount)
+            Press(f, "btSearch")
+            Dim first = Rows(f)
+            Press(f, "btSearch")
+            Assert.Equal(first, Rows(f))
+        End Sub
+
+        <Fact>
+        Public Sub DebtorWithoutPaymentsIsListed()
+            Start()
+            Dim c = Exec("insert into tblcustomerids (fldcustomerid,fldcreatedate,fldcountry) values (0,now(),1)")
+            Exec("insert into tblcustomercontacts (fldcustomerid,fldindex,fldsex,fldname,fldfirstname1) values (" & c & ",0,1,'" & T & "','Jan')")
+            Dim inv = Exec("insert into tblinvoice (fldinvoiceyear,fldcustomerid,fldreservationid,fldinvoicedate,fldinvoicenumber,fldpaydate,fldgroupid,fldref1,fldref2,fldpayref) values (2023," & c & ",0,'2023-10-11'," & (Now.Ticks Mod 100000) & ",'2023-10-11',1,'','','')")
+            Exec("insert into tblinvoicedetail (fldinvoiceid,fldqty,fldsequence,fldproductid,fldcomment,fldtva,fldnights,flddescription,fldaccount,fldprice) select " & inv & ",1,1,fldproductid,0,1,2,'" & T & "P',700100,20 from tblproducts where flddescription = '" & T & "P'")
+            Dim debtors = Open(New ZenneRo.frmListingOpencustomers)
+            debtors.GetOpenCustomers()
+            Assert.Contains(Rows(debtors), Function(r) r.Contains(T & " Jan") AndAlso r.EndsWith("40"))
+        End Sub
+
+        <Fact>
+        Public Sub PersonListWithoutSectionsListsTheGuestsAndTheirCustomer()
+            Start()
+            Dim f = Open(New ZenneRo.frmListingReservationPersons)
+            For Each s As ToolStripMenuItem In CType(Item(f, "btSections"), ToolStripDropDownItem).DropDownItems
+                s.Checked = False
+            Next
+            Press(f, "btSearch")
+            Dim row = Array.FindIndex(Rows(f), Function(r) r.Contains(T & " | Els | Dorp 1")) + 1
+            Assert.True(row > 0, String.Join(vbLf, Seen))
+            Assert.Equal(Cust, CLng(Ctl(Of C1FlexGrid)(f, "vs")(row, "customerid")))
+        End Sub
+
+        <Fact>
+        Public Sub CustomerMessageListStaysOnTheCustomerWhenActivatedAgain()
+            Start()
+            Dim f = Open(New ZenneRo.frmListMessages)
+            f.LoadMessages(False, Cust)
+            Dim other = Open(New Form)
+            f.Activate()
+            Application.DoEvents()
+            other.Close()
+            Assert.True(Shows(f, T & "M"))
+        End Sub
+
+        <Fact>
+        Public Sub SavedPaymentKeepsItsTimeOfDay()
+            Start()
+            Dim pay = Exec("insert into tblinvoicepayment (fldsum,fldcustomerid,fldinvoiceid,fldreservationid,flddatetime,fldinfo,fldmethod,flduserid) values (12,0,0,0,'2019-03-14 15:30:00','" & T & "',1,1)")
+            CalFrom = #3/14/2019# : CalTill = #3/14/2019#
+            Dim f = Open(New ZenneRo.frmListingPayements)
+            Press(f, "btSearch")
+            Press(f, "btSave")
+            Assert.Equal("2019-03-14 15:30:00", CStr(Scalar("select date_format(flddatetime,'%Y-%m-%d %H:%i:%s') from tblinvoicepayment where fldid = " & pay)))
+        End Sub
+
+        <Fact>
+        Public Sub CustomerOfAPaymentOnAReservationWithoutInvoiceStays()
+            Start()
+            Exec("insert into tblinvoicepayment (fldsum,fldcustomerid,fldinvoiceid,fldreservationid,flddatetime,fldinfo,fldmethod,flduserid) values (13,0,0," & Res23 & ",'2019-03-15 09:00:00','" & T & "',1,1)")
+            CalFrom = #3/15/2019# : CalTill = #3/15/2019#
+            Dim f = Open(New ZenneRo.frmListingPayements)
+            Press(f, "btSearch")
+            Dim vs = Ctl(Of C1FlexGrid)(f, "vs")
+            Dim row = Array.FindIndex(Rows(f), Function(r) r.Contains(T)) + 1
+            Dim click = f.GetType().GetMethod("vs_CellButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Answering(Sub() click.Invoke(f, {vs, New RowColEventArgs(row, vs.Cols("customer").Index)}))
+            Assert.Contains(Seen, Function(s) s.Contains("reservering gekend"))
+        End Sub
+
+        <Fact>
+        Public Sub StaysOfATourOperatorWithoutContactAreListed()
+            Start()
+            Dim tour = Exec("insert into tblcustomerids (fldcustomerid,fldcreatedate,fldcountry,fldtypecustomer) values (0,now(),1,3)")
+            Dim guest = Exec("insert into tblcustomerids (fldcustomerid,fldcreatedate,fldcountry) values (0,now(),1)")
+            Exec("insert into tblcustomercontacts (fldcustomerid,fldindex,fldsex,fldname,fldfirstname1) values (" & guest & ",0,1,'" & T & "','Wim')")
+            Exec("insert into tblreservation (fldcustomer,fldtoid,fldyear,fldresnr,fldbegindate,fldenddate,fldvoicher,fldtype) values (" & guest & "," & tour & ",2023,8,'2023-10-02','2023-10-05','" & T & "V',7)")
+            Dim f = Open(New ZenneRo.frmListingTouroperator)
+            Press(f, "btDates")
+            Assert.True(Shows(f, T & "V"))
+        End Sub
+
+        <Fact>
+        Public Sub MailOfAnEarlierPeriodIsNotViewedFromAnEmptyOne()
+            Start()
+            CalFrom = #10/10/2023# : CalTill = #10/10/2023#
+            Dim f = Open(New ZenneRo.frmListMails)
+            Press(f, "btSearch")
+            Ctl(Of C1FlexGrid)(f, "vs").Row = Array.FindIndex(Rows(f), Function(r) r.Contains(T & "R")) + 1
+            CalFrom = #1/2/2002# : CalTill = #1/2/2002#
+            Press(f, "btSearch")
+            Dim before = Application.OpenForms.OfType(Of frmMailMessage)().Count()
+            Press(f, "btViewmail")
+            Assert.Equal(before, Application.OpenForms.OfType(Of frmMailMessage)().Count())
+        End Sub
     End Class
 End Namespace

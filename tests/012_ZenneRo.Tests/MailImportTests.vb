@@ -94,5 +94,25 @@ Namespace Lists
             Assert.Equal("1 " & Cust, CStr(Scalar("select concat_ws(' ',fldhandled,fldcustomerid) from tblmails where fldmailid = " & id)))
             If Not f.IsDisposed Then f.Close()
         End Sub
+
+        <Fact>
+        Public Sub ReplyWithoutAMailOpensNothing()
+            Start()
+            Exec("update tblmails set fldhandled = 1 where fldhandled = 0")
+            Dim f = Open(New ZenneRo.frmImportMail)
+            Ctl(Of Button)(f, "Button2").PerformClick()
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(m) m.GetType().Name = "frmMail")
+            f.Close()
+        End Sub
+
+        <Fact>
+        Public Sub ArrivalWithoutEnergySettingsIsListedAsOff()
+            Start()
+            ' The arrival's object has no tblenergysettings row.
+            ST1(270) = True
+            Dim f = Open(New ZenneRo.frmInOut)
+            Assert.Contains(Rows(f, "vsIN"), Function(r) r.Contains(T & " Els") AndAlso r.Contains(" | uit"))
+            f.Close()
+        End Sub
     End Class
 End Namespace

@@ -500,4 +500,79 @@ Public Class ReservationTests
         End Using
         ST3(223) = "" : ST3(224) = ""
     End Sub
+
+    <Fact>
+    Public Sub RentalLinesStayWhenTheirSaveFails()
+        ' The park has the rental module, which shows the card's rental tab.
+        ST1(ZenneRo.enStatusAddon.RENTING) = True
+        Dim id = Booking(cust, 10, 13, o1)
+        Exec("insert into tblreservationitems (fldreservationid,fldproductid,fldqty,fldsequence) values (" & id & "," & pPitch & ",1,1),(" & id & "," & pPers & ",2,2)")
+        Using New Dialogs()
+            Dim f = Main.ShowReservation(id)
+            Item(f, "btrentrefresh").PerformClick()
+            ' The second quantity typed as a word.
+            Ctl(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "vsRent")(2, "qty") = "twee"
+            Item(f, "btSaveRent").PerformClick()
+            f.Close()
+        End Using
+        Assert.Equal("1.0000/2.0000", CStr(Scalar("select group_concat(fldqty order by fldsequence separator '/') from tblreservationitems where fldreservationid = " & id)))
+    End Sub
+
+    <Fact>
+    Public Sub EarlierReservationIsShownWhenTheDefaultStatusIsNotOffered()
+        ' The default status is a custom status the park does not use; a new card warns of the
+        ' customer's reservations of that year.
+        ST2(196) = ResStatus.special01 : ST1(160) = True
+        Try
+            Dim id = Booking(cust, 10, 13, o1)
+            Using New Dialogs(Ans("MessageBoxForm", Sub(d) d.DialogResult = DialogResult.Yes))
+                Dim f = Main.ShowReservation(0)
+                Dim cn = New clMySQL().open()
+                Ctl(Of ZenneRo.Customer)(f, "Customer1").LoadCustomer(cn, cust)
+                cn.Close()
+                f.dtFrom.Value = New Date(2030, 6, 20)
+                Dim shown = Main.MdiChildren.OfType(Of ZenneRo.frmReservation)().FirstOrDefault(Function(x) x.cReservationid = id)
+                Assert.NotNull(shown)
+                Assert.Equal(1, shown.lstObjects.Items.Count)
+                shown.Close() : f.Close()
+            End Using
+        Finally
+            ST2(196) = 0 : ST1(160) = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewCardDropsTheAdvanceWhenTheDefaultStatusIsNotOffered()
+        ST2(196) = ResStatus.special01
+        Try
+            Using New Dialogs()
+                Dim id = Booking(cust, 10, 13, o1)
+                Exec("update tblreservation set fldpayterm = 45 where fldreservationid = " & id)
+                Dim f = Main.ShowReservation(id)
+                CType(Item(f, "mnbtNew"), ToolStripSplitButton).PerformButtonClick()
+                Assert.Equal(0L, f.cReservationid)
+                Assert.Equal(0D, CDec(Ctl(Of C1.Win.C1Input.C1NumericEdit)(f, "nmPay1").Value))
+                f.Close()
+            End Using
+        Finally
+            ST2(196) = 0
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExtensionWaitsUntilTheCardIsSaved()
+        Dim id = Booking(cust, 10, 13, o1)
+        Using New Dialogs(Ans("Form", Sub(d)
+                                          d.Controls.OfType(Of TextBox)().First().Text = "3"
+                                          d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                      End Sub))
+            Dim f = Main.ShowReservation(id)
+            ' The object is taken off the card, so the card can't be saved.
+            f.lstObjects.SelectedIndex = 0
+            Item(f, "bttDeleteObject").PerformClick()
+            Item(f, "TestToolStripMenuItem").PerformClick()
+            Assert.Equal(id, f.cReservationid)
+            f.Close()
+        End Using
+    End Sub
 End Class
