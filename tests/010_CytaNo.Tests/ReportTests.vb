@@ -24,6 +24,23 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub NisFileCountsAStayInTwoInvoiceGroupsOnce()
+        Dim g = Exec("insert into tblinvoicegroup (fldgroup) values ('CytaNoTest')")
+        Dim o = Exec("insert into tblobjects (fldobjectname,fldnis,fldgroupid) values ('CytaNoTest 3',1," & g & ")")
+        Exec("insert into tblreservationobjects (fldreservationid,fldobjectid) select fldreservationid," & o & " from tblreservation where fldextratext = 'CytaNoTest' and fldbegindate = '2012-05-02'")
+        Try
+            Dim file = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), clGlobal.ST3(116), "NIS_2012_5.csv")
+            If IO.File.Exists(file) Then IO.File.Delete(file)
+            Nis(True)
+            Assert.Equal("BE;1;05/05/2012;3;4;2" & vbCrLf, IO.File.ReadAllText(file))
+        Finally
+            Exec("delete from tblreservationobjects where fldobjectid = " & o)
+            Exec("delete from tblobjects where fldobjectid = " & o)
+            Exec("delete from tblinvoicegroup where fldid = " & g)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NisFormIsPrintedInThePreview()
         Assert.Empty(Nis(False))
         Dim pv = CType(clGlobal.Mainform, Form).MdiChildren.OfType(Of frmPreview)().Single()
@@ -59,6 +76,38 @@ Public Class ReportTests
         Assert.Empty(Boxes(Sub() c.lstC.SelectedItem = be))
         Assert.Equal("BE", c.vs(1, 0))
         Assert.Equal({3L, 1L}, {CLng(c.vs(1, Col(c.vs, "2011"))), CLng(c.vs(1, Col(c.vs, "2012")))})
+    End Sub
+
+    <Fact>
+    Public Sub AverageAgePerPostcodeLeavesOutOtherCountries()
+        Dim nl = Scalar("select ifnull(max(fldcountry),0) from tblcountry where fldiso = 'NL'")
+        Dim c = Exec("insert into tblcustomerids (fldcustomerid,fldcreatedate,fldcountry) values (0,'2011-01-01'," & nl & ")")
+        Exec("insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1,fldzipcode,fldbirthdate) values (" & c & ",0,'CytaNoTest Dekker','','8500','2001-06-01')")
+        Dim r = Exec("insert into tblreservation (fldcustomer,fldtype,fldyear,fldbegindate,fldenddate,fldmakedate,fldadults,fldextratext) values (" & c & ",1,2011,'2011-06-01','2011-06-03','2011-01-05',2,'CytaNoTest')")
+        Try
+            Dim f = Open(Of frmGeoGraph)()
+            OnDialog("frmGeoGraphSearch", Sub(d)
+                                              Dim s = CType(d, frmGeoGraphSearch)
+                                              s.dtBegindate.Value = #1/1/2011# : s.dtEndDate.Value = #12/31/2011#
+                                              For i = 0 To s.lstcountry.Items.Count - 1
+                                                  s.lstcountry.SetItemChecked(i, CType(s.lstcountry.Items(i), clsLibrary.lstCountry).GetISO = "BE")
+                                              Next
+                                              For i = 0 To s.lstCriteria.Items.Count - 1
+                                                  s.lstCriteria.SetItemChecked(i, False)
+                                              Next
+                                              s.chkAverageAge.Checked = True
+                                              s.RadioButton1.Checked = True
+                                              s.btok.PerformClick()
+                                          End Sub)
+            Assert.Empty(Boxes(Sub() f.btSearch.PerformClick()))
+            Dim row = Enumerable.Range(1, f.vs.Rows.Count - 1).First(Function(x) Not f.vs.Rows(x).IsNode AndAlso CStr(f.vs(x, "zipcode")) = "8xxx")
+            ' Only the Belgian customer of 8xxx, born on 1 June 1971.
+            Assert.Equal(CDbl(Scalar("select datediff(now(),'1971-06-01')/365")), CDbl(f.vs(row, "AverageAge")), 3)
+        Finally
+            Exec("delete from tblreservation where fldreservationid = " & r)
+            Exec("delete from tblcustomercontacts where fldcustomerid = " & c)
+            Exec("delete from tblcustomerids where fldcustomerid = " & c)
+        End Try
     End Sub
 End Class
 

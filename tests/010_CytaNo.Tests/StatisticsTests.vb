@@ -44,6 +44,45 @@ Public Class StatisticsTests
     End Sub
 
     <Fact>
+    Public Sub TourOperatorObjectsPerNightAddUpOverlappingStays()
+        Dim f = Open(Of frmSTouroperator)()
+        Dim cust = Scalar("select fldcustomerid from tblcustomercontacts where fldname = 'CytaNoTest Baert'")
+        Dim t = Scalar("select fldcustomerid from tblcustomercontacts where fldname = 'CytaNoTest Reizen'")
+        Dim id = Exec("insert into tblreservation (fldcustomer,fldtype,fldyear,fldbegindate,fldenddate,fldmakedate,fldadults,fldtoid,fldextratext) values (" & cust & ",1,2011,'2011-08-03','2011-08-05','2011-05-01',2," & t & ",'CytaNoTest')")
+        Exec("insert into tblreservationobjects (fldreservationid,fldobjectid) select " & id & ",fldobjectid from tblobjects where fldobjectname = 'CytaNoTest 2'")
+        Try
+            Only(f.btColumn, "2011")
+            Only(f.mnTO, "CytaNoTest Reizen")
+            Assert.Empty(Boxes(Sub() f.MaandToolStripMenuItem7.PerformClick()))
+            ' August: 7 nights of one object plus 2 nights of another.
+            Assert.Equal(9.0, f.VS(8, Col(f.VS, "CytaNoTest Reizen")))
+        Finally
+            Exec("delete from tblreservationobjects where fldreservationid = " & id)
+            Exec("delete from tblreservation where fldreservationid = " & id)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PersonCountFollowsACheckedTariff()
+        Dim id = Exec("insert into tbltariffnames (fldtarifftype,fldtariffname) values (1,'CytaNoTest')")
+        Try
+            Dim f = Open(Of frmCountPersons)()
+            f.mv.SelectionRange = New SelectionRange(#3/10/2011#, #3/10/2011#)
+            f.chkDEP.Checked = False
+            f.chkDEP.Checked = True
+            Assert.Equal(3L, CLng(f.vs(1, "total")))
+            ' The March stay has no tariff, so checking one leaves nobody to count.
+            Assert.Empty(Boxes(Sub()
+                                   f.lstTarieven.SetItemChecked(f.lstTarieven.Items.Cast(Of JalveRix.clsLibrary.lstItem)().ToList().FindIndex(Function(x) x.GetID = id), True)
+                                   Application.DoEvents()
+                               End Sub))
+            Assert.Equal(0L, CLng(f.vs(1, "total")))
+        Finally
+            Exec("delete from tbltariffnames where fldtariffid = " & id)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WeatherOverAChosenPeriod()
         Dim f = Open(Of frmSWeather)()
         OnDialog("frmCalendar", Sub(d)
