@@ -141,13 +141,14 @@ Public Class frmProducts
             ' nothing before that.
             initialSeriesStuff = PublicChart.SeriesStuff.Create(4)
         End If
+        If s >= initialSeriesStuff.Length Then initialSeriesStuff = initialSeriesStuff.Concat(PublicChart.SeriesStuff.Create(s + 1 - initialSeriesStuff.Length)).ToArray()
         ' update the series
         Dim csd As C1.Win.C1Chart.ChartDataSeries = ch.ChartGroups(0).ChartData(s)
         initialSeriesStuff(s).NextStuff(csd)
     End Sub
 
     Private Sub ResetSeries(ByVal s As Integer)
-        If initialSeriesStuff Is Nothing Then
+        If initialSeriesStuff Is Nothing OrElse s >= initialSeriesStuff.Length Then
             Exit Sub
         End If
         ' update the series

@@ -125,16 +125,17 @@ Public Class frmSCustomer
 
     Private Sub CycleSeries(ByVal s As Integer)
         If initialSeriesStuff Is Nothing Then
-            ' Style slots exist for four series only (indexes 0 to 3). They are created on the
-            ' first left click.
+            ' Style slots for four series are created on the first left click, and more for a
+            ' later series.
             initialSeriesStuff = PublicChart.SeriesStuff.Create(4)
         End If
+        If s >= initialSeriesStuff.Length Then initialSeriesStuff = initialSeriesStuff.Concat(PublicChart.SeriesStuff.Create(s + 1 - initialSeriesStuff.Length)).ToArray()
         Dim cds As ChartDataSeries = ch.ChartGroups(0).ChartData(s)
         initialSeriesStuff(s).NextStuff(cds)
     End Sub
 
     Private Sub ResetSeries(ByVal s As Integer)
-        If initialSeriesStuff Is Nothing Then
+        If initialSeriesStuff Is Nothing OrElse s >= initialSeriesStuff.Length Then
             ' Nothing has been cycled yet, so there is no saved style to restore.
             Return
         End If

@@ -130,13 +130,14 @@ Public Class frmSOccupation
         If initialSeriesStuff Is Nothing Then
             initialSeriesStuff = PublicChart.SeriesStuff.Create(4)
         End If
+        If s >= initialSeriesStuff.Length Then initialSeriesStuff = initialSeriesStuff.Concat(PublicChart.SeriesStuff.Create(s + 1 - initialSeriesStuff.Length)).ToArray()
 
         Dim csd As ChartDataSeries = ch.ChartGroups(0).ChartData(s)
         initialSeriesStuff(s).NextStuff(csd)
     End Sub
 
     Private Sub ResetSeries(ByVal s As Integer)
-        If initialSeriesStuff Is Nothing Then
+        If initialSeriesStuff Is Nothing OrElse s >= initialSeriesStuff.Length Then
             ' nothing to do.
         Else
             Dim csd As ChartDataSeries = ch.ChartGroups(0).ChartData(s)

@@ -116,11 +116,12 @@ Public Class frmStatistiek
         If initialSeriesStuff Is Nothing Then
             initialSeriesStuff = PublicChart.SeriesStuff.Create(4)
         End If
+        If s >= initialSeriesStuff.Length Then initialSeriesStuff = initialSeriesStuff.Concat(PublicChart.SeriesStuff.Create(s + 1 - initialSeriesStuff.Length)).ToArray()
         Dim series As C1.Win.C1Chart.ChartDataSeries = ch.ChartGroups(0).ChartData(s)
         initialSeriesStuff(s).NextStuff(series)
     End Sub
     Private Sub ResetSeries(ByVal s As Integer)
-        If initialSeriesStuff Is Nothing Then Return
+        If initialSeriesStuff Is Nothing OrElse s >= initialSeriesStuff.Length Then Return
         Dim series As C1.Win.C1Chart.ChartDataSeries = ch.ChartGroups(0).ChartData(s)
         initialSeriesStuff(s).GetStuff(series)
     End Sub
