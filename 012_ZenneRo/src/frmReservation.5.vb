@@ -29,16 +29,7 @@ Partial Public Class frmReservation
 
                     ' blnNoCalc stops re-entry. Setting dtTill here fires dtTill_ValueChanged,
                     ' which would otherwise run Calculation a second time.
-                    If Not blnNoCalc Then
-                        blnNoCalc = True
-                        Try
-                            If dtFrom.Value < dtTill.Value AndAlso Calculation1.GetLines > 0 Then
-                                Calculation()
-                            End If
-                        Finally
-                            blnNoCalc = False
-                        End Try
-                    End If
+                    CalculateOnce()
                 End If
                 If cReservationid <> 0 Then dtControle.Value = Now.Date.AddDays(ST2(195))
             End If
@@ -64,6 +55,23 @@ Partial Public Class frmReservation
     End Sub
 
 
+    ''' <summary>
+    ''' Recalculates once for a date change; blnNoCalc stops re-entry and is released even when
+    ''' the calculation throws.
+    ''' </summary>
+    Private Sub CalculateOnce()
+        If Not blnNoCalc Then
+            blnNoCalc = True
+            Try
+                If dtFrom.Value < dtTill.Value AndAlso Calculation1.GetLines > 0 Then
+                    Calculation()
+                End If
+            Finally
+                blnNoCalc = False
+            End Try
+        End If
+    End Sub
+
     Private Sub dtTill_ValueChanged(sender As Object, e As EventArgs) Handles dtTill.ValueChanged
         Try
             Dim dbconn As ADODB.Connection
@@ -80,16 +88,7 @@ Partial Public Class frmReservation
                 End Try
 
                 If Not blnLoadingReservation Then
-                    If Not blnNoCalc Then
-                        blnNoCalc = True
-                        Try
-                            If dtFrom.Value < dtTill.Value AndAlso Calculation1.GetLines > 0 Then
-                                Calculation()
-                            End If
-                        Finally
-                            blnNoCalc = False
-                        End Try
-                    End If
+                    CalculateOnce()
                 End If
 
             End If
