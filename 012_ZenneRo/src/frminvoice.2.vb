@@ -200,9 +200,13 @@ Partial Public Class frmInvoice
                     .SetData(lrow, 3, rs.Fields("flddescription").Value)
                     .SetData(lrow, 4, "1")
                     .SetData(lrow, 5, "1")
-                    .SetData(lrow, 6, (rs.Fields("flddefaultprice").Value))
-                    .SetData(lrow, 7, (rs.Fields("flddefaultprice").Value))
-                    .SetData(lrow, 8, TVA(CInt(rs.Fields("fldtva").Value)))
+                    .SetData(lrow, 6, CM.ViewPrice(rs.Fields("flddefaultprice").Value, rs.Fields("fldtva").Value))
+                    .SetData(lrow, 7, CM.ViewPrice(rs.Fields("flddefaultprice").Value, rs.Fields("fldtva").Value))
+                    If chkContractant.Checked = False Then
+                        .SetData(lrow, 8, TVA(CInt(rs.Fields("fldtva").Value)))
+                    Else
+                        .SetData(lrow, 8, TVA(1))
+                    End If
                     calcTotal()
                 End With
             Else
@@ -211,11 +215,11 @@ Partial Public Class frmInvoice
                     ' empty description, quantity, price and rate.
                     .SetData(lrow, 1, "0")
                     .SetData(lrow, 3, "")
-                    .SetData(lrow, 4, "")
-                    .SetData(lrow, 5, "")
-                    .SetData(lrow, 6, "")
-                    .SetData(lrow, 7, "")
-                    .SetData(lrow, 8, "")
+                    .SetData(lrow, 4, Nothing)
+                    .SetData(lrow, 5, Nothing)
+                    .SetData(lrow, 6, Nothing)
+                    .SetData(lrow, 7, Nothing)
+                    .SetData(lrow, 8, Nothing)
                 End With
             End If
         Catch ex As Exception
