@@ -211,7 +211,7 @@ Public Class frmlistingReservation
         sql &= "(select fldshortname from tblcountry where tblcountry.fldcountry = tblcustomercontacts.fldnation) as fldnation,"
         sql &= " tblcustomerids.fldphone1, tblcustomerids.fldfax1,tblcustomerids.fldmobile1,tblcustomerids.fldemail1,tblcustomerids.fldlanguage,tblcustomercontacts.fldbirthdate,"
         sql &= "tblcustomercontacts.fldbirthplace,tblcustomercontacts.fldidcard,tblcustomercontacts.fldidgiveby,"
-        sql &= "(select sum(fldinvoiceid) from tblinvoice where tblinvoice.fldreservationid = tblreservation.fldreservationid ) as invoices,"
+        sql &= "(select group_concat(fldinvoiceid separator ',') from tblinvoice where tblinvoice.fldreservationid = tblreservation.fldreservationid ) as invoices,"
         sql &= "(select sum(fldnights*fldqty*fldprice) from tblinvoice LEFT JOIN tblinvoicedetail ON tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid where tblinvoice.fldreservationid = tblreservation.fldreservationid) as ftotal,"
         ' When fldtype is 8, the objects, objectsort and objectsize columns come from the linked
         ' reservation (fldlinkedreservationid) instead of the row's own reservation. objects is a
@@ -334,7 +334,7 @@ Public Class frmlistingReservation
                     fpayed = rs.Fields.Item("fpayed").Value
                     gepayed += rs.Fields.Item("fpayed").Value
                 End If
-                vs.Item(i, "fpayed") = rs.Fields.Item("fpayed").Value
+                vs.Item(i, "fpayed") = fpayed
 
                 Dim funpayed As Double = ftotal - fpayed
                 vs.Item(i, "funpayed") = funpayed
@@ -398,6 +398,7 @@ Public Class frmlistingReservation
                     Dim l As String = ""
                     For Each s As lstItem In SelectedSections
                         If l.Length > 0 Then l &= "/"
+                        l &= s.ToString
                     Next
                     Text += IIf(_ML, _TL(1524), " [Secties : ") & l & "]"
                 End If
