@@ -26,8 +26,8 @@ Public Class frmlistingtickets
 
     End Sub
     Private Sub Loadlist(ByVal dbconn As ADODB.Connection, ByVal lfrom As Date, ByVal ltill As Date)
+        Dim rs As ADODB.Recordset = Nothing
         Try
-            Dim rs As ADODB.Recordset
             Dim strsql As String = " select fldticketid,flddatetime,(select fldusername from tblusers where flduserid=tblticket.flduserid) as flduser,"
             ' A bill with no detail lines shows a total of 0 rather than NULL.
             strsql &= "ifnull((select sum(fldqty*fldprice) from tblticketdetail where fldticketid = tblticket.fldticketid),0)as fldtotal,"
@@ -63,6 +63,7 @@ Public Class frmlistingtickets
             vs.AutoSizeCols(1)
             vs.AutoSizeRows()
             vs.Redraw = True
+            If rs IsNot Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         End Try
 
     End Sub
@@ -71,6 +72,7 @@ Public Class frmlistingtickets
         Dim dbconn As ADODB.Connection
         dbconn = mysql.open("", "", "", "", True)
         Call Loadlist(dbconn, dtfrom, dttill)
+        mysql.Close(dbconn)
     End Sub
 
     Private Sub btPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrint.Click
