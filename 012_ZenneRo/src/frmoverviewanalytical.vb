@@ -138,6 +138,8 @@ Public Class frmOverviewAnalytical
 
 #Region "Show Overview"
     Private Sub getOverview(Optional ByVal selectdates As Boolean = True)
+        Dim connection As ADODB.Connection = Nothing
+        Dim recs As ADODB.Recordset = Nothing
         Try
             If selectdates = True Then
                 cm.Selectdates(dtstart, dtend)
@@ -196,9 +198,8 @@ Public Class frmOverviewAnalytical
             vs.Redraw = False
             ' Clears earlier data and subtotal rows, keeping only the header row.
             vs.Rows.Count = 1
-            Dim connection As ADODB.Connection
             connection = mysql.open("", "", "", "", True)
-            Dim recs As New ADODB.Recordset
+            recs = New ADODB.Recordset
             recs.Open(query, connection, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
             vs.Rows.Count = recs.RecordCount + 1
@@ -297,6 +298,8 @@ Public Class frmOverviewAnalytical
         Finally
             ' Redraw is restored in Finally so the grid is not left frozen after an error.
             vs.Redraw = True
+            If recs IsNot Nothing AndAlso recs.State <> ADODB.ObjectStateEnum.adStateClosed Then recs.Close()
+            If connection IsNot Nothing AndAlso connection.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(connection)
         End Try
     End Sub
     
@@ -339,8 +342,11 @@ Public Class frmOverviewAnalytical
                     If IsNothing(item) = False Then
                         Dim connection As ADODB.Connection
                         connection = mysql.open("", "", "", "", True)
-                        JalveRix.clGlobal.Mainform.ShowInvoice(connection, item.GetID())
-                        mysql.Close(connection)
+                        Try
+                            JalveRix.clGlobal.Mainform.ShowInvoice(connection, item.GetID())
+                        Finally
+                            mysql.Close(connection)
+                        End Try
                     End If
                 End If
             End If
