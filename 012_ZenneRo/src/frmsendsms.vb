@@ -20,6 +20,7 @@ Public Class frmsendsms
     For Each num As String In arNumbs
       ' Strips separators only, e.g. "0470 12.34/56" becomes "0470123456".
       Dim strnumber As String = num.Replace(".", "").Replace(" ", "").Replace("/", "").Replace("\", "").Replace(",", "")
+      If strnumber.Length = 0 Then Continue For
       lblstatus.Text = "verzenden naar " & strnumber
       ' Forces a repaint, since the loop blocks the UI thread.
       lblstatus.Refresh()
