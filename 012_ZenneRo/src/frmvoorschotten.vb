@@ -24,6 +24,8 @@ Public Class frmvoorschotten
             productid = cm.SelectProduct(cn, txtProduct.Text, clGlobal.enTypeProduct.ALL, False)
 
         Catch ex As Exception
+            productid = 0
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             mysql.Close(cn)
         End Try
@@ -44,8 +46,9 @@ Public Class frmvoorschotten
             MsgBox("Voorschot product selecteren", MsgBoxStyle.Critical, "WAARSCHUWING")
             Exit Sub
         End If
+        Dim cn As ADODB.Connection = Nothing
         Try
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             Dim year As Integer = CInt(cbYear.Text)
             ' Only reservations with a customer are processed; the customer is needed to find last
             ' year's contract.
@@ -107,10 +110,12 @@ Public Class frmvoorschotten
             rs.Close()
             'close connectie met db
             mysql.Close(cn)
+            cn = Nothing
             MsgBox("De voorschotten werden verwerkt!", MsgBoxStyle.Information, "Melding")
             Me.Close()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strSQL, 0, False, False)
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
     End Sub
 End Class
