@@ -58,10 +58,10 @@ Public Class frmCATCassys
             txtamount.Text = amount
             txtstatus.Text = strBoodschap & vbCrLf
 
+            Dim connection As ADODB.Connection = Nothing
+            Dim rs As ADODB.Recordset = Nothing
             Try
                 'lees paramstrings van database
-                Dim connection As ADODB.Connection
-                Dim rs As ADODB.Recordset
                 connection = mysql.open("", "", "", "", True)
                 rs = New ADODB.Recordset
                 ' Settings tags 33 to 39 are read for this terminal. A missing row leaves that
@@ -119,6 +119,8 @@ Public Class frmCATCassys
             Catch ex As Exception
                 ' This failure only warns and keeps the form open, with the CAT settings left
                 ' empty.
+                If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+                If connection IsNot Nothing AndAlso connection.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(connection)
                 MsgBox("Cassys database is niet bereikbaar" & vbCrLf & ex.Message)
             End Try
 
