@@ -150,10 +150,10 @@ Partial Public Class frmInterface
                     fase = 2010
                     ' Progress bars are updated before the counters are reset, so the tick that
                     ' fires a job shows 0.
-                    ProgressBarReservation.Value = ReservationCheck
-                    ProgressBarRequest.Value = RequestCheck
+                    ProgressBarReservation.Value = Math.Max(0, ReservationCheck)
+                    ProgressBarRequest.Value = Math.Max(0, RequestCheck)
                     fase = 2020
-                    If ReservationCheck = 0 Then
+                    If ReservationCheck <= 0 Then
                         ' With the reset to 61 and a decrement on every tick, SendReservations
                         ' runs once every 61 ticks.
                         ReservationCheck = 61
