@@ -5,8 +5,9 @@ Partial Public Class frmInterface
 	Private Sub SendReservations()
 		Dim sql As String = ""
 		SetMessage(True, "Versturen reserveringen")
+		Dim cn As ADODB.Connection = Nothing
 		Try
-			Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+			cn = mysql.open("", "", "", "", True)
 			Dim IsSomethingSended As Boolean = False
 
 			Dim setup As New JalveRix.clSetup
@@ -106,8 +107,8 @@ Partial Public Class frmInterface
 
 						rs.MoveNext()
 					End While
-					rs.Close()
 				End If
+				rs.Close()
 
 				'Toevoegen geblokkeerde objecten
 				SetMessage(True, "Versturen van geblokkeerde objecten")
@@ -128,19 +129,21 @@ Partial Public Class frmInterface
 				' The local connection is closed before the external call; a fresh one is opened
 				' for the update.
 				mysql.Close(cn)
+				cn = Nothing
 				' Blocked periods and the expiry delete are only sent when a reset happened or a
 				' reservation changed.
 				If IsSomethingSended = True Then
 					If web.ExecuteExternal(sqllijst, True) = True Then
 						Dim cn2 As ADODB.Connection = mysql.open("", "", "", "", True)
-
-						'Eventuele lastdatereceived aanpassen
-						If Not maxlastchangedate = lastdatereceived Then
-							sql = "UPDATE tblsettings3 set fldvalue = '" & maxlastchangedate & "' WHERE fldterminal = 0 AND fldid = 112;"
-							cn2.Execute(sql)
-						End If
-
-						mysql.Close(cn2)
+						Try
+							'Eventuele lastdatereceived aanpassen
+							If Not maxlastchangedate = lastdatereceived Then
+								sql = "UPDATE tblsettings3 set fldvalue = '" & maxlastchangedate & "' WHERE fldterminal = 0 AND fldid = 112;"
+								cn2.Execute(sql)
+							End If
+						Finally
+							mysql.Close(cn2)
+						End Try
 
 						SetMessage(False, "Querys succesful sended")
 					Else
@@ -153,6 +156,7 @@ Partial Public Class frmInterface
 		Catch ex As Exception
 			mysql.Errorhandler(ex.Message, ex.ToString, False, sql, 0, False, False)
 		Finally
+			If cn IsNot Nothing Then mysql.Close(cn)
 		End Try
 	End Sub
 
