@@ -106,19 +106,19 @@ Partial Public Class frmInterface
             End If
             ' An empty URL leaves the existing URL for that language unchanged.
             If clGlobal.ST3(148).Length > 0 Then
-                outputstring &= "update tblclients set fldurlnl = '" & clGlobal.ST3(148).Replace("\", "\\") & "' where fldclientid = " & WebClientID & ";"
+                outputstring &= "update tblclients set fldurlnl = '" & clGlobal.ST3(148).Replace("\", "\\").Replace("'", "\'") & "' where fldclientid = " & WebClientID & ";"
             End If
             If clGlobal.ST3(149).Length > 0 Then
-                outputstring &= "update tblclients set fldurlfr = '" & clGlobal.ST3(149).Replace("\", "\\") & "' where fldclientid = " & WebClientID & ";"
+                outputstring &= "update tblclients set fldurlfr = '" & clGlobal.ST3(149).Replace("\", "\\").Replace("'", "\'") & "' where fldclientid = " & WebClientID & ";"
             End If
             If clGlobal.ST3(150).Length > 0 Then
-                outputstring &= "update tblclients set fldurleng = '" & clGlobal.ST3(150).Replace("\", "\\") & "' where fldclientid = " & WebClientID & ";"
+                outputstring &= "update tblclients set fldurleng = '" & clGlobal.ST3(150).Replace("\", "\\").Replace("'", "\'") & "' where fldclientid = " & WebClientID & ";"
             End If
             ' Always written, even when the setting is 0.
             outputstring &= "update tblclients set fldagebaby = " & clGlobal.ST2(192) & " where fldclientid = " & WebClientID & ";"
 
             If clGlobal.ST3(151).Length > 0 Then
-                outputstring &= "update tblclients set fldurlde = '" & clGlobal.ST3(151).Replace("\", "\\") & "' where fldclientid = " & WebClientID & ";"
+                outputstring &= "update tblclients set fldurlde = '" & clGlobal.ST3(151).Replace("\", "\\").Replace("'", "\'") & "' where fldclientid = " & WebClientID & ";"
             End If
             ' Objects are copied only for the layout chosen in ST2(231). A value of 0 or less
             ' sends none.
@@ -304,7 +304,7 @@ Partial Public Class frmInterface
                                    & "'" & Format(CDate(rs3.Fields("fldfrom").Value), "yyyy-MM-dd") & "'," _
                                    & "'" & Format(CDate(rs3.Fields("fldtill").Value), "yyyy-MM-dd") & "');"
                         Dim fromdate As Date = rs3.Fields("fldfrom").Value
-                        For k As Integer = 0 To DateDiff(DateInterval.Day, fromdate, rs3.Fields("fldtill").Value) Step 2
+                        For k As Integer = 0 To DateDiff(DateInterval.Day, fromdate, rs3.Fields("fldtill").Value)
                             Dim DateAdd As Date = fromdate.AddDays(k)
                             Dim rs4 As New ADODB.Recordset
                             rs4.Open("select * from tbltariffarrdep where fldtariffid = " & tariffid & " and flddate = '" & Format(DateAdd, "yyyy-MM-dd") & "';", dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
