@@ -116,6 +116,12 @@ Partial Public Class frmInterface
                     email = New Chilkat.Email
 
                     success = email.LoadEml(foundFile)
+                    If (success <> True) Then
+                        SetMessage(False, "Fout bij laden van e-mail!")
+                        email.Dispose()
+                        mailman.Dispose()
+                        Exit Sub
+                    End If
 
 
                     ' ----------------------------------------------------------------
@@ -161,6 +167,7 @@ Partial Public Class frmInterface
                             Dim adotmp As ADODB.Recordset
                             mcConn = mysql.open("", "", "", "", True)
                             adotmp = New ADODB.Recordset
+                            Try
                             ' The filter is only there to open an updatable recordset for AddNew.
                             ' The 3, 3 arguments are adOpenStatic and adLockOptimistic.
                             adotmp.Open(" SELECT * from tblsendmails where fldsendid = 0;", mcConn, 3, 3)
@@ -189,7 +196,10 @@ Partial Public Class frmInterface
                                 adotmp.Fields("fldNoAttachements").Value = 0
                             End If
                             adotmp.Update()
-                            mysql.Close(mcConn)
+                            Finally
+                                mysql.Close(mcConn)
+                                If adotmp.State <> 0 Then adotmp.Close()
+                            End Try
                         End If
                     End If
                     ' ----------------------------------------------------------------
@@ -198,9 +208,9 @@ Partial Public Class frmInterface
                     ' has a Dispose method after using it!
                     ' ----------------------------------------------------------------
                     email.Dispose()
-                    ' This runs after both a successful and a failed send, so each queued file is
-                    ' attempted once per call.
-                    My.Computer.FileSystem.DeleteFile(foundFile)
+                    ' The queued file is deleted only after a successful send, so a failed one is
+                    ' attempted again on a later call.
+                    If success Then My.Computer.FileSystem.DeleteFile(foundFile)
                     mailman.Dispose()
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -239,12 +249,12 @@ Partial Public Class frmInterface
                 ' Send errors are handled here, so the outer catch only sees setup errors.
                 Try
                     SmptClient.Send(Message)
+                    SetMessage(False, "Versturen van de test mail is gelukt")
                 Catch ex As Exception
                     cm.CreateWarning("Fout bij versturen mail" & vbLf & ST3(105) & vbNewLine & ex.Message, 0, 0, Nothing, False)
                 End Try
                 Message.Dispose()
             End If
-            SetMessage(False, "Versturen van de test mail is gelukt")
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, False, "webinterface, error sending mail", 0, False, False)
             SetMessage(False, "Fout bij versturen van de test mail")
@@ -293,7 +303,7 @@ Partial Public Class frmInterface
             requestStream.Write(boundaryBytes, 0, boundaryBytes.Length)
             Dim formItem As String
             'fileparametername should be "myfile" (test form on module site ...
-            formItem = "Content-Disposition: form-data; name=""{0}""; filename=""{1}""" & Environment.NewLine & "Content-Type: {3};"
+            formItem = "Content-Disposition: form-data; name=""{0}""; filename=""{1}""" & Environment.NewLine & "Content-Type: {3}{2}{2}"
             formItem = String.Format(formItem, fileParameterName, filePath, Environment.NewLine, contentType)
 
             MsgBox(formItem)
