@@ -116,12 +116,12 @@ Public Class frmvideo
 
         ' The capture window copies the current frame to the Windows clipboard and the bitmap is
         ' read back from there, so this replaces whatever the clipboard held.
-        SendMessage(hWnd, WM_CAP_EDIT_COPY, 0, 0)
+        ' With no connected driver the copy fails, nothing is read from the clipboard and
+        ' blnPhotook keeps its previous value.
+        If SendMessage(hWnd, WM_CAP_EDIT_COPY, 0, 0) = 0 Then Exit Sub
 
         Dim data As IDataObject = Clipboard.GetDataObject
 
-        ' With no connected driver nothing is copied, so no bitmap is present and blnPhotook keeps
-        ' its previous value.
         If data.GetDataPresent(GetType(System.Drawing.Bitmap)) Then
             bmp = CType(data.GetData(GetType(System.Drawing.Bitmap)), Image)
             PhotoPictureBox.Image = bmp
