@@ -30,8 +30,12 @@ Partial Public Class Local
             bericht.BodyEncoding = System.Text.Encoding.UTF8
             bericht.DeliveryNotificationOptions = DeliveryNotificationOptions.None
             ' Send blocks until the server accepts, and any SMTP failure propagates to the caller.
-            client.Send(bericht)
-            bericht.Dispose()
+            Try
+                client.Send(bericht)
+            Finally
+                bericht.Dispose()
+                client.Dispose()
+            End Try
         Else
             ' IIf evaluates both branches, so _TL(635) and _TL(17) are read even when _ML is
             ' False.
