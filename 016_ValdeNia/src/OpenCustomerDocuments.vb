@@ -20,6 +20,7 @@ Public Class OpenCustomerDocuments
     ''' </summary>
     Public Sub LoadDocuments(ByVal dbconn As ADODB.Connection, ByVal lCustomerid As Long)
         Cursor = Cursors.WaitCursor
+        Dim myRecordset As New ADODB.Recordset
         Try
 
             Dim pcSQLstring As String = " select fldid, flddatetime," & _
@@ -30,7 +31,6 @@ Public Class OpenCustomerDocuments
                                         " where fldcustomerid = " & lCustomerid & _
                                         " order by fldid desc;"
 
-            Dim myRecordset As New ADODB.Recordset
             myRecordset.Open(pcSQLstring, dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             vs.Rows.Count = myRecordset.RecordCount + 1
             vs.Redraw = False
@@ -54,6 +54,8 @@ Public Class OpenCustomerDocuments
             vs.Redraw = True
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
+        Finally
+            If myRecordset.State <> ADODB.ObjectStateEnum.adStateClosed Then myRecordset.Close()
         End Try
         ' Also runs after the Catch, so the wait cursor is cleared when loading fails.
         Cursor = Cursors.Default
