@@ -30,14 +30,16 @@ Public Class frmDefault
     End Sub
 
     Private Sub DoLoaddocuments()
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             ' Uses the language passed to Getdocuments, not the combo selection. Any exception
-            ' here, including no category being selected, is caught without a message.
+            ' here, including no category being selected, is caught and reported.
             LoadDocuments(dbconn, currentlanguage, CType(cbCategorie.SelectedItem, clsLibrary.lstItem).GetID)
-            mysql.Close(dbconn)
         Catch ex As Exception
-
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 
