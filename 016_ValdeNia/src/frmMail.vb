@@ -32,6 +32,7 @@ SendNow:
                 If chkSendInvoiceAsAttachment.Checked = True Then
 
                     Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
+                    Try
 
                     Dim lastfactuur As Long = 0
                     sqlQuery = "select max(fldinvoiceid) from tblinvoice where fldreservationid = " & cReservation & ";"
@@ -48,7 +49,9 @@ SendNow:
                         eom_template = pv.PrintTemplate(conn, ClGlobal.TemplateType.Invoice, lastfactuur, True, ClGlobal.InvoiceDestination.mailinvoice, False)
                     End If
 
-                    mysql.Close(conn)
+                    Finally
+                        mysql.Close(conn)
+                    End Try
                 End If
 
 
@@ -90,13 +93,14 @@ SendNow:
                 ' Leaving here still runs the Finally block, but no .eml is saved and no queue row
                 ' is written.
                 If mailbody = Nothing Then
-
+                    cm.CreateWarning("Mail kon niet opgeslagen worden", 0, 0, Nothing, False)
                     Exit Sub
                 End If
 
                 success = mailMsg.SetFromMimeText(mailbody)
                 If success <> True Then
                     Console.WriteLine(mailMsg.LastErrorText)
+                    cm.CreateWarning("Mail kon niet opgeslagen worden", 0, 0, Nothing, False)
                     Exit Sub
                 End If
 
