@@ -27,12 +27,13 @@ Public Class frmMailing
     Private Sub DoMailing(Optional ByVal AddPDF As Boolean = True)
 
         Dim sSQL As String = ""
+        Dim Conxx As ADODB.Connection = Nothing
 
         Try
 
             cm.SetPBMain("", 100)
 
-            Dim Conxx As ADODB.Connection = Mysql.open()
+            Conxx = Mysql.open()
 
             Dim i As Integer = 0
             Dim iProgress As Integer
@@ -136,6 +137,7 @@ Public Class frmMailing
         Catch ex As Exception
             ' An error on any row ends the run, and rows after it are not processed.
             Mysql.Errorhandler(ex.Message, ex.ToString, True, sSQL)
+            If Conxx IsNot Nothing Then Mysql.Close(Conxx)
         Finally
             cm.ResetPBMain()
         End Try
@@ -248,9 +250,10 @@ Public Class frmMailing
 
             Dim success As Boolean = ChilkatMail.SetFromMimeText(mailinghtm)
 
-            ' A parse failure is only written to the console and is not reported to the caller.
+            ' A parse failure is written to the console and passed to the error handler.
             If (success <> True) Then
                 Console.WriteLine(ChilkatMail.LastErrorText)
+                Mysql.Errorhandler(ChilkatMail.LastErrorText, ChilkatMail.LastErrorText, True, lTo & vbLf & lSubject)
                 Exit Sub
             End If
 
@@ -300,6 +303,8 @@ Public Class frmMailing
 
     Private Sub btSelectCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSelectCustomer.Click
 
+        Dim Conxx As ADODB.Connection = Nothing
+
         Try
 
             ' Rows are appended, not replaced, so selecting the same customers twice lists them
@@ -307,7 +312,7 @@ Public Class frmMailing
             Dim lCustomerIDs() As Long = cm.getCustomerIDs(clGlobal.enCustomerType.Common)
             Cursor = Cursors.WaitCursor
 
-            Dim Conxx As ADODB.Connection = Mysql.open()
+            Conxx = Mysql.open()
 
             vsCustomer.Redraw = False
 
@@ -349,6 +354,8 @@ Public Class frmMailing
 
         Catch ex As Exception
             Mysql.Errorhandler(ex.Message, ex.ToString)
+            vsCustomer.Redraw = True
+            If Conxx IsNot Nothing Then Mysql.Close(Conxx)
         End Try
 
         Me.Cursor = Cursors.Default
@@ -365,11 +372,12 @@ Public Class frmMailing
     End Sub
 
     Private Sub SetReservations(ByVal lArray As System.Array)
+        Dim Conxx As ADODB.Connection = Nothing
         Try
 
             Cursor = Cursors.WaitCursor
 
-            Dim Conxx As ADODB.Connection = Mysql.open()
+            Conxx = Mysql.open()
 
             vsCustomer.Redraw = False
 
@@ -400,6 +408,8 @@ Public Class frmMailing
 
         Catch ex As Exception
             Mysql.Errorhandler(ex.Message, ex.ToString)
+            vsCustomer.Redraw = True
+            If Conxx IsNot Nothing Then Mysql.Close(Conxx)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -474,12 +484,14 @@ Public Class frmMailing
 
         Dim sSQL As String = ""
 
+        Dim Conxx As ADODB.Connection = Nothing
+
         Try
 
 
             Cursor = Cursors.WaitCursor
 
-            Dim Conxx As ADODB.Connection = Mysql.open()
+            Conxx = Mysql.open()
 
             vsCustomer.Redraw = False
 
@@ -507,6 +519,8 @@ Public Class frmMailing
 
         Catch ex As Exception
             Mysql.Errorhandler(ex.Message, ex.ToString)
+            vsCustomer.Redraw = True
+            If Conxx IsNot Nothing Then Mysql.Close(Conxx)
         End Try
 
         Me.Cursor = Cursors.Default
