@@ -71,8 +71,11 @@ Partial Public Class frmMain
                         ' Setup and Merge documents are stored in the database, so a connection is
                         ' opened only for this save.
                         Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
-                        FileSave(c)
-                        mysql.Close(c)
+                        Try
+                            FileSave(c)
+                        Finally
+                            mysql.Close(c)
+                        End Try
                     End If
                 ElseIf answer = System.Windows.Forms.DialogResult.Cancel Then
                     e.Cancel = True
@@ -80,18 +83,21 @@ Partial Public Class frmMain
             ElseIf blnDirty Then
                 Dim answer As DialogResult = MessageBox.Show("wijzigingen bewaren?", "Waarschuwing", MessageBoxButtons.YesNoCancel)
                 If answer = System.Windows.Forms.DialogResult.Yes Then
-                    ' Closing is cancelled before saving, so the form stays open after a Yes
-                    ' answer here.
-                    e.Cancel = True
+                    ' The document is saved and the form then closes after a Yes answer here.
                     Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
-                    FileSave(c)
-                    mysql.Close(c)
+                    Try
+                        FileSave(c)
+                    Finally
+                        mysql.Close(c)
+                    End Try
+                ElseIf answer = System.Windows.Forms.DialogResult.Cancel Then
+                    e.Cancel = True
                 End If
 
             End If
         Catch ex As Exception
-            ' An error is reported but does not itself cancel closing; the form still closes
-            ' unless e.Cancel was set before the failure.
+            ' An error is reported and closing is cancelled so the unsaved document is kept.
+            e.Cancel = True
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
@@ -128,8 +134,11 @@ Partial Public Class frmMain
             ' of opening a file.
             If cmda = "" Then
                 Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
-                FileNew(c)
-                mysql.Close(c)
+                Try
+                    FileNew(c)
+                Finally
+                    mysql.Close(c)
+                End Try
             Else
                 ' Replace removes every quote in the argument, not only the surrounding pair.
                 If cmda.StartsWith("""") Then cmda = cmda.Replace("""", "")
@@ -192,8 +201,11 @@ Partial Public Class frmMain
         Try
             ' Each database action opens its own connection and closes it afterwards.
             Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
-            FileOpen(c)
-            mysql.Close(c)
+            Try
+                FileOpen(c)
+            Finally
+                mysql.Close(c)
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
@@ -202,8 +214,11 @@ Partial Public Class frmMain
     Private Sub mnuFile_New_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditorFile_New.Click
         Try
             Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
-            FileNew(c)
-            mysql.Close(c)
+            Try
+                FileNew(c)
+            Finally
+                mysql.Close(c)
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
@@ -212,8 +227,11 @@ Partial Public Class frmMain
     Private Sub mnuFile_Save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFile_Save.Click
         Try
             Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
-            FileSave(c)
-            mysql.Close(c)
+            Try
+                FileSave(c)
+            Finally
+                mysql.Close(c)
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
@@ -233,8 +251,11 @@ Partial Public Class frmMain
                     previousDocument = Currentdocument
                     Currentdocument = Nothing
                     c = mysql.open("", "", "", "", True)
-                    FileSave(c)
-                    mysql.Close(c)
+                    Try
+                        FileSave(c)
+                    Finally
+                        mysql.Close(c)
+                    End Try
                     If Currentdocument Is Nothing Then Currentdocument = previousDocument
                 ' Select Case does not fall through, so a Merge document does nothing here and
                 ' only MergeAll shows the message.
