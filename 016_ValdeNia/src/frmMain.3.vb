@@ -84,10 +84,9 @@ Partial Public Class frmMain
                         st = Nothing
                         blnSuccess = 8
                         rs.Fields("fldversion").Value = Me.Currentdocument.getVersion
-                        ' Backslashes are doubled before quotes are escaped. Doing it in the other
-                        ' order would double the backslash added for each quote: O'Brien must
-                        ' become O\'Brien, not O\\'Brien.
-                        rs.Fields("fldhtml").Value = sLetter.Replace("\", "\\").Replace("'", "\'")
+                        ' The recordset field takes the HTML as it is; no SQL escaping is needed
+                        ' here.
+                        rs.Fields("fldhtml").Value = sLetter
                         rs.Update()
                     End If
 
@@ -346,6 +345,7 @@ Partial Public Class frmMain
                     End If
                 Else
                     Me.FileSave(dbconn)
+                    If FileHandler1.DocumentDirty Then Return
                 End If
             ElseIf dsave = Windows.Forms.DialogResult.Cancel Then
                 Return
