@@ -409,7 +409,7 @@ Partial Public Class frmMain
                     If Not rs.EOF Then
                         TextControl1.Tables.GetItem.Rows.Add(TXTextControl.TableAddPosition.After, 1)
                         row += 1
-                        Dim strDescr As String = rs.Fields("flddescription").Value
+                        Dim strDescr As String = Convert.ToString(rs.Fields("flddescription").Value)
                         ' The description goes in the third-last column and the price in the
                         ' second-last. The last column is not touched here.
                         TextControl1.Tables.GetItem.Cells.GetItem(row, nrcolumns - 3).Text = strDescr
@@ -421,7 +421,7 @@ Partial Public Class frmMain
                         End If
                         TextControl1.Tables.GetItem.Cells.GetItem(row, nrcolumns - 1).Text = cl.GetCurformat(dPrice)
 
-                        Dim ExDesc As String = rs.Fields("fldextradescription").Value
+                        Dim ExDesc As String = Convert.ToString(rs.Fields("fldextradescription").Value)
                         Dim PicFile As String = cl.getProductPicture(ProductID)
                         If ExDesc.Length > 0 Or PicFile.Length > 0 Then
                             Dim startposition As Long
