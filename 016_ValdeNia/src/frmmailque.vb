@@ -15,6 +15,7 @@ Public Class frmmailque
     Dim c_reservationid As Long = 0
     Dim current_mail_que As Long = 0
     Dim blnclose As Boolean = False
+    Dim blnsaved As Boolean = False
     Private Sub frmmailque_Activated(sender As Object, e As EventArgs) Handles Me.Activated
 
     End Sub
@@ -42,7 +43,8 @@ Public Class frmmailque
                 MessageBox.Show("Er zijn geen mails in de que", "WAARSSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
-
+            blnclose = True
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             mysql.Close(cn)
         End Try
@@ -152,7 +154,7 @@ Public Class frmmailque
         ' Only the To field is required; CC and BCC are added when not empty.
         If txtTo.Text.Length > 0 Then
             SendMail()
-            Delete_mail_from_que()
+            If blnsaved Then Delete_mail_from_que()
         Else
             MsgBox(IIf(JalveRix.clGlobal._ML, JalveRix.clGlobal._TL(498), "Email adres onbekend!"), MsgBoxStyle.Information, IIf(JalveRix.clGlobal._ML, JalveRix.clGlobal._TL(17), "Waarschuwing"))
         End If
@@ -163,6 +165,7 @@ Public Class frmmailque
     ''' </summary>
     Private Sub SendMail()
         Me.Cursor = Cursors.WaitCursor
+        blnsaved = False
         Dim sSQL As String = ""
         ' A per-send name, so the attachment does not carry the fixed name document.pdf.
         Dim delpdf_name As String = "d_" & Format(Now, "yyyyMMddhhmmss") & ".pdf"
@@ -173,6 +176,7 @@ Public Class frmmailque
                 'get a invoice id if available
                 Dim cn2 As ADODB.Connection
                 cn2 = mysql.open("", "", "", "", True)
+                Try
                 Dim invoiceid As Long = 0
                 ' The highest invoice id is taken as the latest one; with no invoice the result is
                 ' NULL, which the next check leaves at 0.
@@ -182,11 +186,14 @@ Public Class frmmailque
                 dbRecordset.Open(sSQL, cn2, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If Not IsDBNull(dbRecordset.Fields(0).Value) Then invoiceid = dbRecordset.Fields(0).Value
+                dbRecordset.Close()
                 If invoiceid > 0 Then
                     Dim lp As New clPrintPreview
                     invoicename = lp.PrintTemplate(cn2, JalveRix.clGlobal.TemplateType.invoice, invoiceid, True, clGlobal.InvoiceDestination.mailinvoice, False)
                 End If
-                mysql.Close(cn2)
+                Finally
+                    mysql.Close(cn2)
+                End Try
             End If
 
             'save the file as an htm file, the images are saved beside it
@@ -269,6 +276,7 @@ Public Class frmmailque
                 Dim fnamei As String = IO.Path.Combine(clGlobal.PRESYSFOLDER, "outbox", System.IO.Path.GetFileNameWithoutExtension(fname)) & ".txt"
                 System.IO.File.WriteAllText(fnamei, clGlobal.Server & ";" & clGlobal.Database & ";" & clGlobal.UID & ";" & clGlobal.PWD)
             End If
+            blnsaved = True
             ' The invoice PDF is generated for each send and removed once it is in the saved .eml.
             If invoicename.Length > 0 Then
                 If My.Computer.FileSystem.FileExists(invoicename) Then
@@ -283,8 +291,8 @@ Public Class frmmailque
             ' exit or error.
             If My.Computer.FileSystem.FileExists(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf")) Then My.Computer.FileSystem.DeleteFile(IO.Path.Combine(clGlobal.GlobalDir, "maildocuments", "document.pdf"))
             If My.Computer.FileSystem.FileExists(tdocname) Then My.Computer.FileSystem.DeleteFile(tdocname)
+            Me.Cursor = Cursors.Default
         End Try
-        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
@@ -326,7 +334,7 @@ Public Class frmmailque
                     Me.Close()
                 End If
             Catch ex As Exception
-
+                mysql.Errorhandler(ex.Message, ex.ToString, True, "", current_mail_que, False, False)
             Finally
                 mysql.Close(cn)
             End Try
