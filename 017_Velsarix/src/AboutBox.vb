@@ -5,9 +5,6 @@ Public NotInheritable Class AboutBox
 
     Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' translation 
-        Translate()
-
         ' Set the title of the form.
         Dim applicationTitle As String
         ' An empty Title falls back to the assembly name without extension.
@@ -23,6 +20,9 @@ Public NotInheritable Class AboutBox
         Me.LabelCopyright.Text = My.Application.Info.Copyright
         Me.LabelCompanyName.Text = My.Application.Info.CompanyName
         Me.TextBoxDescription.Text = My.Application.Info.Description
+
+        ' translation 
+        Translate()
     End Sub
 
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
@@ -35,7 +35,7 @@ Public NotInheritable Class AboutBox
             ' When _ML is False the designer captions stay.
             If _ML = True Then
                 Text = _TL(5) ' About
-                LabelVersion.Text = _TL(2) ' Version
+                LabelVersion.Text = String.Format("{0} {1}", _TL(2), My.Application.Info.Version.ToString) ' Version
                 LabelCopyright.Text = _TL(3) ' Copyright
                 TextBoxDescription.Text = _TL(4)
             End If
