@@ -51,8 +51,9 @@ Public Class frmWeather
 
             'check if current date is in table tblwather
             Dim connection = mysql.open("", "", "", "", True)
-            SQL = "select * from tblweather where flddatetime = '" & Format(Now.Date, "yyyy-MM-dd") & "';"
             Dim Rs As Recordset = New Recordset
+            Try
+            SQL = "select * from tblweather where flddatetime = '" & Format(Now.Date, "yyyy-MM-dd") & "';"
             Rs.Open(SQL, connection, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly, -1)
             If Rs.RecordCount = 0 Then
                 SQL = "insert into tblweather (flddatetime,fldmin,fldmax,fldtype,fldsunrise,fldsunset,fldevaluation,fldmanual,fldupdate)" & _
@@ -67,8 +68,10 @@ Public Class frmWeather
                 Next
                 Cmd.Execute()
             End If
-            Rs.Close()
-            mysql.Close(connection)
+            Finally
+                If Rs.State = ObjectStateEnum.adStateOpen Then Rs.Close()
+                mysql.Close(connection)
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, False, SQL, 0, False, False)
         End Try
