@@ -30,18 +30,22 @@ Public Class frmBrowser
         Dim str As String
         str = txtAdress.Text
 
+        Dim url As System.Uri = Nothing
         If str <> "" And str <> "http://" And str.StartsWith("http://") Or str.StartsWith("https://") Or str.StartsWith("ftp://") Then
-            Dim url As System.Uri
-            ' The text must parse as an absolute URI here, or New Uri throws.
-            url = New System.Uri(str)
-            WebBrowser1.Navigate(url)
-        Else
+            ' The text must parse as an absolute URI here, or no navigation happens.
+            If System.Uri.TryCreate(str, System.UriKind.Absolute, url) Then
+                WebBrowser1.Navigate(url)
+            End If
+        ElseIf str <> "http://" Then
             txtAdress.Text = "http://" + txtAdress.Text
+            If System.Uri.TryCreate(txtAdress.Text, System.UriKind.Absolute, url) Then
+                WebBrowser1.Navigate(url)
+            End If
         End If
 
     End Sub
 
-    Private Sub WebBrowser1_CanGoBackChanged(sender As Object, e As System.EventArgs)
+    Private Sub WebBrowser1_CanGoBackChanged(sender As Object, e As System.EventArgs) Handles WebBrowser1.CanGoBackChanged
         If WebBrowser1.CanGoBack = False Then
             btBack.Enabled = False
         Else
@@ -50,7 +54,7 @@ Public Class frmBrowser
 
     End Sub
 
-    Private Sub WebBrowser1_CanGoForwardChanged(sender As Object, e As System.EventArgs)
+    Private Sub WebBrowser1_CanGoForwardChanged(sender As Object, e As System.EventArgs) Handles WebBrowser1.CanGoForwardChanged
         If WebBrowser1.CanGoForward = False Then
             btforward.Enabled = False
         Else
@@ -60,7 +64,7 @@ Public Class frmBrowser
 
     End Sub
 
-    Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
+    Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Dim str As String
         str = WebBrowser1.Url.ToString
         txtAdress.Text = str
@@ -68,7 +72,7 @@ Public Class frmBrowser
 
     End Sub
 
-    Private Sub WebBrowser1_DocumentTitleChanged(sender As Object, e As System.EventArgs)
+    Private Sub WebBrowser1_DocumentTitleChanged(sender As Object, e As System.EventArgs) Handles WebBrowser1.DocumentTitleChanged
         Dim doc As String
         doc = WebBrowser1.DocumentTitle
         Me.Text = "Presys webbrowser - " + doc
@@ -76,7 +80,7 @@ Public Class frmBrowser
 
     End Sub
 
-    Private Sub WebBrowser1_Navigated(sender As Object, e As System.Windows.Forms.WebBrowserNavigatedEventArgs)
+    Private Sub WebBrowser1_Navigated(sender As Object, e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles WebBrowser1.Navigated
         Dim str As String
         str = WebBrowser1.Url.ToString
         txtAdress.Text = str
