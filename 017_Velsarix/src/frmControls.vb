@@ -18,22 +18,25 @@ Public Class frmcontrols
               System.Net.WebRequest.Create(CmdArgs)
 
 
-            Dim Resp As System.Net.WebResponse = _
+            Using Resp As System.Net.WebResponse = _
               Req.GetResponse()
 
 
-            Dim Stream As Stream = _
+            Using Stream As Stream = _
             Resp.GetResponseStream()
 
             ' The body is always decoded as UTF-8, whatever charset the server declares.
             Dim Enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
 
-            Dim SR As StreamReader = _
+            Using SR As StreamReader = _
               New StreamReader(Stream, Enc)
 
 
             result = CStr(SR.ReadToEnd())
             MsgBox(result)
+            End Using
+            End Using
+            End Using
 
         Catch Excep As Exception
             ' Write the exception's stack trace to the console
