@@ -20,6 +20,7 @@ Public Class frmIncomingCall
         If lcustomerid <> 0 Then
             Dim cCommon As New clCommon
             Dim oConn As ADODB.Connection = Nothing
+            Dim cRst As ADODB.Recordset = Nothing
 
             Try
                 oConn = mysql.open("", "", "", "", True)
@@ -31,7 +32,7 @@ Public Class frmIncomingCall
                 'Kijk of klant reserveringen heeft
                 Dim Rsql As String = " select count(fldreservationid) as qty from tblreservation where fldcustomer = " &
                     lcustomerid & ";"
-                Dim cRst As New ADODB.Recordset
+                cRst = New ADODB.Recordset
                 ' lcustomerid is a Long, so only digits are concatenated into this query.
                 cRst.Open(Rsql, oConn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
                 Dim qty As Object = cRst.Fields("qty").Value
@@ -42,10 +43,12 @@ Public Class frmIncomingCall
                     Button2.Enabled = True
                 End If
 
-                mysql.Close(oConn)
-
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+
+            Finally
+                If cRst IsNot Nothing AndAlso cRst.State <> ADODB.ObjectStateEnum.adStateClosed Then cRst.Close()
+                If oConn IsNot Nothing Then mysql.Close(oConn)
 
             End Try
 
