@@ -159,6 +159,11 @@ Public Class frmLayout
             Dim layoutitem As clsLibrary.cllayout = cbLayouts.SelectedItem
             If Not IsNothing(layoutitem) Then
 
+                While PictureBox1.Controls.Count > 0
+                    Dim oldfont As Font = PictureBox1.Controls(0).Font
+                    PictureBox1.Controls(0).Dispose()
+                    If oldfont IsNot FontDialog1.Font Then oldfont.Dispose()
+                End While
                 PictureBox1.Controls.Clear()
                 Dim stp = New clSetup
                 PictureBox1.Load(IO.Path.Combine(clGlobal.GlobalDir, "layouts", stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion)))
@@ -244,7 +249,7 @@ Public Class frmLayout
                     ' Each style column receives the masked bit value, not 0 or 1. Style 6, for
                     ' example, writes italic 2 and underline 4. The loader treats any non-zero
                     ' value as set.
-                    dbconn.Execute(" update tblobjects set fldfontname = '" & Replace(Replace(lfontname, "\", "\\"), "'", "\'") & "',fldfontsize = " & lfontsize & ",fldfontbold = " & (1 And lStyle) & ",fldfontitalic = " & (2 And lStyle) & ",fldfontunderline = " & (4 And lStyle) & ",fldfontstrikethru = " & (8 And lStyle) & ",fldleft = " & lLocation.X & ",fldtop = " & lLocation.Y & ",fldlayoutid= 1 where fldobjectid = " & objectid & ";")
+                    dbconn.Execute(" update tblobjects set fldfontname = '" & Replace(Replace(lfontname, "\", "\\"), "'", "\'") & "',fldfontsize = " & lfontsize & ",fldfontbold = " & (1 And lStyle) & ",fldfontitalic = " & (2 And lStyle) & ",fldfontunderline = " & (4 And lStyle) & ",fldfontstrikethru = " & (8 And lStyle) & ",fldleft = " & lLocation.X & ",fldtop = " & lLocation.Y & ",fldlayoutid= " & CurrentLayoutID & " where fldobjectid = " & objectid & ";")
                 End If
 
             End If
@@ -280,6 +285,7 @@ Public Class frmLayout
                 ' Grows the array when a label's child index lies beyond its end, for instance for
                 ' objects added in edit mode after the layout was loaded.
                 If objectindex >= LoadedObjectItems.Length Then ReDim Preserve LoadedObjectItems(objectindex)
+                If objectindex >= ResValue.Length Then ReDim Preserve ResValue(objectindex)
                 LoadedObjectItems(objectindex) = New clsLibrary.layoutObject(objectid, objectname)
                 lblObject.Visible = True
 
@@ -296,7 +302,6 @@ Public Class frmLayout
                 DirectCast(sender, Label).ForeColor = Color.Red
                 Dim objectid As Long = DirectCast(sender, Label).Tag
                 Dim objectindex As Integer = findObjectindex(objectid)
-                If objectindex < 0 Then objectindex = objectindex * -1
                 If objectindex > -1 Then
                     If Not IsNothing(ResValue(objectindex)) Then
                         Dim resitem As clLibrary.OBJRES = ResValue(objectindex)
@@ -381,7 +386,9 @@ Public Class frmLayout
                 dbconn = mysql.open("", "", "", "", True)
                 dbconn.Execute(" update tblobjects set fldlayoutid = 0 where fldobjectid = " & DirectCast(sender, Label).Tag & ";")
                 mysql.Close(dbconn)
+                Dim removeindex As Integer = PictureBox1.Controls.GetChildIndex(DirectCast(sender, Label))
                 PictureBox1.Controls.Remove(sender)
+                RemoveObjectSlot(removeindex)
             End If
 
         ElseIf Mode = clGlobal.Layoutmode.normal Then
@@ -634,7 +641,6 @@ Public Class frmLayout
                     errornumber = 15000
                     controlindex = findObjectindex(objectid)
                     errornumber = 15001
-                    If controlindex < 0 Then controlindex = controlindex * -1
                     errornumber = 15002
                     If controlindex > -1 Then
                         errornumber = 15003
@@ -795,7 +801,8 @@ Public Class frmLayout
     ''' given object id.
     ''' </summary>
     Private Function findObjectindex(ByVal objectid As Integer) As Integer
-        For objectindex As Integer = 0 To LoadedObjectItems.Length
+        findObjectindex = -1
+        For objectindex As Integer = 0 To LoadedObjectItems.Length - 1
             Dim ObjectX As clsLibrary.layoutObject = LoadedObjectItems(objectindex)
             If ObjectX.getObjectId = objectid Then
                 findObjectindex = objectindex
@@ -803,6 +810,16 @@ Public Class frmLayout
             End If
         Next
     End Function
+    ''' <summary>
+    ''' Removes the given slot from LoadedObjectItems and ResValue, so both stay in step with the
+    ''' label child indices after a label is removed.
+    ''' </summary>
+    Private Sub RemoveObjectSlot(ByVal index As Integer)
+        Array.Copy(LoadedObjectItems, index + 1, LoadedObjectItems, index, LoadedObjectItems.Length - index - 1)
+        ReDim Preserve LoadedObjectItems(LoadedObjectItems.Length - 2)
+        Array.Copy(ResValue, index + 1, ResValue, index, ResValue.Length - index - 1)
+        ReDim Preserve ResValue(ResValue.Length - 2)
+    End Sub
     Private Sub MC_DateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MC.DateChanged
         ' Only show mode reacts here. blnSetPeriod suppresses the reload while code moves the
         ' selection itself.
@@ -866,6 +883,8 @@ Public Class frmLayout
                 Else
                     gr.DrawString(object_name, fuente, brush, (puntoInicial))
                 End If
+                fuente.Dispose()
+                brush.Dispose()
                 objectindex += 1
             End While
 
@@ -881,7 +900,7 @@ Public Class frmLayout
                             img.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
                         End If
                     Else
-                        Dim filepath = CM.GetDownloadDir() + "\layout-" + Format(Now(), "YYYYmmddhhmmss") + ".png"
+                        Dim filepath = CM.GetDownloadDir() + "\layout-" + Format(Now(), "yyyyMMddHHmmss") + ".png"
                         img.Save(filepath, System.Drawing.Imaging.ImageFormat.Png)
                         mainform.mVirtualUI.DownloadFile(filepath, "layout.png")
                     End If
@@ -897,7 +916,7 @@ Public Class frmLayout
                     If Not VIRTUAL Then
                         My.Computer.Clipboard.SetImage(img)
                     Else
-                        Dim filepath = CM.GetDownloadDir() + "\layout-" + Format(Now(), "YYYYmmddhhmmss") + ".jpg"
+                        Dim filepath = CM.GetDownloadDir() + "\layout-" + Format(Now(), "yyyyMMddHHmmss") + ".jpg"
                         img.Save(filepath, System.Drawing.Imaging.ImageFormat.Jpeg)
                         mainform.mVirtualUI.DownloadFile(filepath, "layout.jpg")
                     End If
@@ -913,14 +932,17 @@ Public Class frmLayout
                         If Not VIRTUAL Then
                             My.Computer.Clipboard.SetImage(target)
                         Else
-                            Dim filepath = CM.GetDownloadDir() + "\layout-" + Format(Now(), "YYYYmmddhhmmss") + ".jpg"
+                            Dim filepath = CM.GetDownloadDir() + "\layout-" + Format(Now(), "yyyyMMddHHmmss") + ".jpg"
                             target.Save(filepath, System.Drawing.Imaging.ImageFormat.Jpeg)
                             mainform.mVirtualUI.DownloadFile(filepath, "layout.jpg")
                         End If
                     End Using
+                    If VIRTUAL Then target.Dispose()
 
             End Select
             gr.Dispose()
+            ' Print, preview and the clipboard keep the image they are handed.
+            If Not (Action = clGlobal.PrintHandling.Print OrElse Action = clGlobal.PrintHandling.preview OrElse (Action = clGlobal.PrintHandling.clipboard AndAlso Not VIRTUAL)) Then img.Dispose()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
