@@ -134,8 +134,11 @@ Partial Public Class frmMain
                 lInoiceID = PR.SelectInvoice()
                 If Not lInoiceID = 0 Then
                     dbconnection = mysql.open()
-                    Mainform.ShowInvoice(dbconnection, lInoiceID)
-                    mysql.close(dbconnection)
+                    Try
+                        Mainform.ShowInvoice(dbconnection, lInoiceID)
+                    Finally
+                        mysql.close(dbconnection)
+                    End Try
                 End If
             End If
         Catch ex As System.Exception
@@ -216,9 +219,12 @@ Partial Public Class frmMain
             Cursor = Cursors.WaitCursor
             dbconn = mysql.open
 
-            frmenergy.LoadValues(dbconn)
-            mysql.Close(dbconn)
-            Cursor = Cursors.Default
+            Try
+                frmenergy.LoadValues(dbconn)
+            Finally
+                mysql.Close(dbconn)
+                Cursor = Cursors.Default
+            End Try
             frmenergy.Show()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
@@ -231,12 +237,15 @@ Partial Public Class frmMain
             frmenergyforall.MdiParent = Me
             Cursor = Cursors.WaitCursor
             dbconn = mysql.open
-            frmenergyforall.Show()
-            ' Unlike frmEnergy, this form is shown before its values load. "255" is the default
-            ' when the register key is not set.
-            frmenergyforall.LoadForAll(dbconn, CM.GetRegister("energy", "forreservation", "255"))
-            mysql.Close(dbconn)
-            Cursor = Cursors.Default
+            Try
+                frmenergyforall.Show()
+                ' Unlike frmEnergy, this form is shown before its values load. "255" is the default
+                ' when the register key is not set.
+                frmenergyforall.LoadForAll(dbconn, CM.GetRegister("energy", "forreservation", "255"))
+            Finally
+                mysql.Close(dbconn)
+                Cursor = Cursors.Default
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
@@ -351,8 +360,11 @@ Partial Public Class frmMain
 
 
             dbconnection = mysql.open()
-            PrintPreview.PrintLabels(dbconnection, arrLong)
-            mysql.Close(dbconnection)
+            Try
+                PrintPreview.PrintLabels(dbconnection, arrLong)
+            Finally
+                mysql.Close(dbconnection)
+            End Try
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
@@ -401,9 +413,12 @@ Partial Public Class frmMain
                 dbconnection = mysql.open()
                 ' Customer 0 prints the document without an address. The returned filename is kept
                 ' so that Printdoc is disposed only when a name came back.
-                filename = letter.PrintDocument(dbconnection, CLng(ST2(187)), 0, , , filename)
-                Application.DoEvents()
-                mysql.Close(dbconnection)
+                Try
+                    filename = letter.PrintDocument(dbconnection, CLng(ST2(187)), 0, , , filename)
+                    Application.DoEvents()
+                Finally
+                    mysql.Close(dbconnection)
+                End Try
                 If filename.Length > 0 Then
                     Printdoc.Dispose()
                 End If
@@ -435,12 +450,15 @@ Partial Public Class frmMain
                 ' One document per selected customer, all on one connection. Each returned
                 ' filename is passed into the next call. An empty selection prints nothing and
                 ' leaves filename empty, so Printdoc is not disposed.
-                For Each lCustomer In arrLong
-                    filename = letter.PrintDocument(dbconnection, CLng(ST2(187)), lCustomer, , , filename)
-                    ' Keeps the window responsive between documents in a long run.
-                    Application.DoEvents()
-                Next
-                mysql.Close(dbconnection)
+                Try
+                    For Each lCustomer In arrLong
+                        filename = letter.PrintDocument(dbconnection, CLng(ST2(187)), lCustomer, , , filename)
+                        ' Keeps the window responsive between documents in a long run.
+                        Application.DoEvents()
+                    Next
+                Finally
+                    mysql.Close(dbconnection)
+                End Try
                 If filename.Length > 0 Then
                     Printdoc.Dispose()
                 End If
@@ -470,8 +488,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Runs as a background loop. Each pass sleeps about one second, and every 301st pass rebuilds
-    ''' the camera allow list. The loop stops only when an exception escapes the inner Try, for
-    ''' example from mysql.open.
+    ''' the camera allow list. The loop stops only when an exception escapes the inner Try.
     ''' </summary>
     Private Sub HandlePlateRecognition()
         Dim strL As Boolean = True
@@ -491,9 +508,9 @@ Partial Public Class frmMain
                 Threading.Thread.Sleep(995)
                 If iI > 300 Then
                     iI = 0
-                    Dim dbconnection As ADODB.Connection
-                    dbconnection = mysql.open
+                    Dim dbconnection As ADODB.Connection = Nothing
                     Try
+                        dbconnection = mysql.open
                         ' fields: plate
                         Dim strsql As String
                         ' Collects the plates of customers whose reservation is current, from all
@@ -538,16 +555,16 @@ Partial Public Class frmMain
                         strmessage += "</bw_list>"
 
                         ' Posts only when the list differs from the last one built. strprevious is
-                        ' set even when a post fails, so a failed post is not retried until the
-                        ' list changes.
+                        ' set only when every post succeeds, so a failed post is retried on the
+                        ' next refresh.
+                        Dim bPosted As Boolean = True
                         If Not strprevious = strmessage Then
                             Dim strMonitor, strReader As String()
 
                             ' ST3(249) and ST3(250) are semicolon-separated entries. Field 0 is
                             ' the name shown in status messages, field 1 the host, field 3 the
-                            ' login and field 4 the password. An entry with a host needs at least
-                            ' five fields, otherwise reading field 3 throws and lands in the
-                            ' database-error message.
+                            ' login and field 4 the password. Fields 3 and 4 may be left out
+                            ' when the camera needs no login.
                             strMonitor = Split(ST3(249), ";")
                             strReader = Split(ST3(250), ";")
                             If strMonitor.Length > 1 Then
@@ -558,10 +575,10 @@ Partial Public Class frmMain
                                     hMonitor = New Chilkat.Http()
                                     bMonitor = hMonitor.UnlockComponent("CHILKAT_UNLOCK_CODE")
                                     hMonitor.SetRequestHeader("Content-Type", "text/xml")
-                                    If Not strMonitor(3) = "" Then
+                                    If strMonitor.Length > 3 AndAlso Not strMonitor(3) = "" Then
                                         hMonitor.Login = strMonitor(3)
                                     End If
-                                    If Not strMonitor(4) = "" Then
+                                    If strMonitor.Length > 4 AndAlso Not strMonitor(4) = "" Then
                                         hMonitor.Password = strMonitor(4)
                                     End If
                                     ' The path on the camera is fixed; only the host part comes
@@ -575,6 +592,7 @@ Partial Public Class frmMain
                                     If Not hMonitor.LastMethodSuccess Then
 
                                         lstStatusMessages.Add(Now() & " : " & hMonitor.LastErrorText & "(" & strMonitor(0) & ")")
+                                        bPosted = False
                                     End If
                                     hMonitor = Nothing
                                 End If
@@ -589,10 +607,10 @@ Partial Public Class frmMain
                                     hReader = New Chilkat.Http()
                                     bReader = hReader.UnlockComponent("CHILKAT_UNLOCK_CODE")
                                     hReader.SetRequestHeader("Content-Type", "text/xml")
-                                    If Not strReader(3) = "" Then
+                                    If strReader.Length > 3 AndAlso Not strReader(3) = "" Then
                                         hReader.Login = strReader(3)
                                     End If
-                                    If Not strReader(4) = "" Then
+                                    If strReader.Length > 4 AndAlso Not strReader(4) = "" Then
                                         hReader.Password = strReader(4)
                                     End If
                                     strURL = "http://" & strReader(1) & "/local/fflprapp/allow_list.cgi"
@@ -601,12 +619,15 @@ Partial Public Class frmMain
                                     If Not hReader.LastMethodSuccess Then
 
                                         lstStatusMessages.Add(Now() & " : " & hReader.LastErrorText & "(" & strReader(0) & ")")
+                                        bPosted = False
                                     End If
                                     hReader = Nothing
                                 End If
                             End If
                         End If
-                        strprevious = strmessage
+                        If bPosted Then
+                            strprevious = strmessage
+                        End If
 
                     Catch ex As Exception
                         ' Any failure in the query or in building or posting the list is reported
@@ -614,7 +635,9 @@ Partial Public Class frmMain
                         lstStatusMessages.Add(Now() & " : fout database nummerplaat herkenning")
 
                     Finally
-                        mysql.Close(dbconnection)
+                        If dbconnection IsNot Nothing Then
+                            mysql.Close(dbconnection)
+                        End If
                     End Try
                 End If
 
