@@ -80,17 +80,20 @@ Partial Public Class frmMain
             Dim sVoucher As String = InputBox(IIf(_ML, _TL(254), "Voicher:"), "Voicherid", "")
             If sVoucher.Length > 0 Then
                 Dim dbConnL As ADODB.Connection = mysql.open("", "", "", "", True)
+                Dim _reservationID As Long = 0
+                Try
 
                 ' Bookings without a customer (fldcustomer = 0) are never found by voucher.
                 Dim sSQLv As String = " SELECT fldreservationid from tblreservation where flddeleted = 0 and fldvoicher = '" & sVoucher.Replace("\", "\\").Replace("'", "\'") & "' and fldcustomer <> 0 ;"
-                Dim _reservationID As Long = 0
                 Dim rsv As ADODB.Recordset
                 rsv = New Recordset
                 rsv.Open(sSQLv, dbConnL, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                 ' If several bookings share the voucher, only the first row returned is used.
                 If Not rsv.EOF Then _reservationID = rsv.Fields("fldreservationid").Value
                 rsv.Close()
-                mysql.Close(dbConnL)
+                Finally
+                    mysql.Close(dbConnL)
+                End Try
                 If _reservationID > 0 Then
                     ShowReservation(_reservationID)
                 Else
@@ -122,6 +125,7 @@ Partial Public Class frmMain
             If CM.Selectdates(dFromL, dTillL) Then
                 Dim dbconnl As ADODB.Connection = mysql.open("", "", "", "", True)
                 Dim rs As ADODB.Recordset = New Recordset
+                Try
                 ' Sorting by begin date then ID prints sheets in arrival order, with a stable
                 ' order within a day.
                 rs.Open(" SELECT fldreservationid,fldcustomer from tblreservation where flddeleted = 0 and fldcustomer <> 0 and fldbegindate >= '" & Format(dFromL, "yyyy-MM-dd") & "' and fldbegindate <='" & Format(dTillL, "yyyy-MM-dd") & "' ORDER BY fldbegindate,fldreservationid;", dbconnl, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
@@ -141,8 +145,10 @@ Partial Public Class frmMain
                     End If
                     rs.MoveNext()
                 End While
-                rs.Close()
-                mysql.Close(dbconnl)
+                Finally
+                    If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+                    mysql.Close(dbconnl)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -302,8 +308,11 @@ Partial Public Class frmMain
             frmRes.Show()
             If lReservationid > 0 Then
                 Dim dbconnl As ADODB.Connection = mysql.open("", "", "", "", True)
-                frmRes.LoadReservation(dbconnl, lReservationid)
-                mysql.Close(dbconnl)
+                Try
+                    frmRes.LoadReservation(dbconnl, lReservationid)
+                Finally
+                    mysql.Close(dbconnl)
+                End Try
             End If
         Catch ex As Exception
             ' Unlike the other handlers, this passes False and a fixed text to the error handler.
@@ -332,12 +341,15 @@ Partial Public Class frmMain
             ' opens from the collapsed width set on close, so hovering over an open panel does not
             ' query again.
             If Not pnMessage.Width = 200 Then
+                Dim iWidth As Integer = pnMessage.Width
                 pnMessage.Width = 200
                 Cursor = Cursors.WaitCursor
                 ' Layout is suspended while all sections are filled, so the panel is laid out
                 ' once.
                 pnMessage.SuspendLayout()
-                Dim dbconnl As ADODB.Connection = mysql.open("", "", "", "", True)
+                Dim dbconnl As ADODB.Connection = Nothing
+                Try
+                dbconnl = mysql.open("", "", "", "", True)
                 GetReservationsToCheck(dbconnl)
                 ' Settings MBR5 to MBR8 switch the optional sections on or off. GetArrDep runs
                 ' once with True and once with False.
@@ -345,9 +357,14 @@ Partial Public Class frmMain
                 If My.Settings.MBR8 Then GetArrDep(dbconnl, False)
                 If My.Settings.MBR5 Then getOptionalReservations(dbconnl)
                 If My.Settings.MBR6 Then getReservationPayterm(dbconnl)
-                pnMessage.ResumeLayout()
-                Cursor = Cursors.Default
-                mysql.Close(dbconnl)
+                Catch
+                    pnMessage.Width = iWidth
+                    Throw
+                Finally
+                    pnMessage.ResumeLayout()
+                    Cursor = Cursors.Default
+                    If dbconnl IsNot Nothing Then mysql.Close(dbconnl)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
