@@ -20,7 +20,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Four optional blocks each append to one list, which is cleared only once here, so a
     ''' reservation matching several blocks is listed once per block. The text colour is the only
-    ''' sign of which block added a row. There is no Try, so a failed query goes to the caller and
+    ''' sign of which block added a row. A failed query goes to the caller and
     ''' leaves the list partly filled.
     ''' </summary>
     Private Sub GetReservationsToCheck(ByVal dbconn As ADODB.Connection)
@@ -28,9 +28,10 @@ Partial Public Class frmMain
         ' Layout is suspended while up to four result sets are added, and resumed once at the end.
         lstReservationToCheck.SuspendLayout()
 
-        Dim rs As ADODB.Recordset
+        Dim rs As ADODB.Recordset = Nothing
         Dim sql As String
 
+        Try
         lstReservationToCheck.Items.Clear()
         If My.Settings.MBR1 Then
 
@@ -109,7 +110,10 @@ Partial Public Class frmMain
             rs.Close()
         End If
 
-        lstReservationToCheck.ResumeLayout()
+        Finally
+            lstReservationToCheck.ResumeLayout()
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+        End Try
     End Sub
 
 
@@ -313,9 +317,10 @@ Partial Public Class frmMain
         If e.Index < 0 Then Exit Sub
 
         ' The brush colour comes from the item, so every list item must expose _Color and _font.
-        Dim myBrush As New System.Drawing.SolidBrush(CType(sender.items(e.Index)._Color, System.Drawing.Color))
+        Using myBrush As New System.Drawing.SolidBrush(CType(sender.items(e.Index)._Color, System.Drawing.Color))
 
         e.Graphics.DrawString(sender.items(e.Index).ToString(), CType(sender.items(e.Index)._font, System.Drawing.Font), myBrush, e.Bounds.Left, e.Bounds.Top)
+        End Using
     End Sub
 
 #End Region
