@@ -161,6 +161,7 @@ Partial Public Class frmMain
                 ' chosen day is the 14th, ticket times up to 23:59:59 on the 14th are included.
                 Dim dtmEndDay As Date = dtmDay.AddDays(1)
                 Dim dbPlanning As ADODB.Connection = mysql.open()
+                Try
                 Dim blnRecords As Boolean = False
                 Dim rs As New ADODB.Recordset
 
@@ -322,9 +323,12 @@ Partial Public Class frmMain
                 Else
                     MessageBox.Show(IIf(_ML, _TL(259), "Er zijn geen rekeningen om te exporteren naar een factuur voor de algemene klant!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 End If
-                ' Reached on both branches, so the connection opened after the date was chosen is
-                ' always closed here.
+                Finally
+                ' Reached on both branches and on an error, so the connection opened after the date
+                ' was chosen is always closed here, and the cursor is reset.
                 mysql.Close(dbPlanning)
+                Me.Cursor = Cursors.Default
+                End Try
             End If
         Else
             MessageBox.Show(IIf(_ML, _TL(260), "Er is geen algemene klant gekend!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
