@@ -142,6 +142,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function InvoiceForCompany(ByVal dbconn As Connection, ByVal lsociety As Long) As String
         Dim sResult As String = ""
+        Dim rs1 As Recordset = Nothing
+        Dim rs_art As Recordset = Nothing
         Try
             Dim svat As Boolean = False
             Dim rs As New Recordset
@@ -166,8 +168,6 @@ Partial Public Class frmMain
                 sResult = IIf(_ML, _TL(261), "Niets om aan te rekenen!")
             Else
 
-                Dim rs1 As Recordset
-                Dim rs_art As Recordset
                 Dim sNote As String
                 Dim sArticlenr As String
 
@@ -178,7 +178,7 @@ Partial Public Class frmMain
                 rs1 = New Recordset
                 ' Only reservations that still have product rows are picked, and those rows are
                 ' deleted once billed. A reservation therefore lands on exactly one invoice.
-                sSQL = " select tblreservation.fldreservationid,tblreservation.fldbegindate,tblreservation.fldenddate,tblreservation.fldyear,tblreservation.fldresnr,(select trim(concat(fldname,' ',fldfirstname1)) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tblreservation.fldcustomer and tblcustomercontacts.fldindex = 0) as customer from tblreservation where tblreservation.flddeleted = 0 and fldenddate <= curdate() and tblreservation.fldreservationid in (select fldreservationid from tblreservationproducts) and tblreservation.fldcustomer IN (Select fldcustomerid from tblcustomerids WHERE fldsociety = " & lsociety & ") ORDER BY tblreservation.fldbegindate, tblreservation.fldenddate;"
+                sSQL = " select tblreservation.fldreservationid,tblreservation.fldbegindate,tblreservation.fldenddate,tblreservation.fldyear,tblreservation.fldresnr,(select trim(concat(fldname,' ',fldfirstname1)) from tblcustomercontacts where tblcustomercontacts.fldcustomerid = tblreservation.fldcustomer and tblcustomercontacts.fldindex = 0) as customer from tblreservation where tblreservation.flddeleted = 0 and fldenddate <= curdate() and tblreservation.fldreservationid in (select fldreservationid from tblreservationproducts) and tblreservation.fldcustomer IN (Select fldcustomerid from tblcustomerids WHERE flddeleted = 0 and fldsociety = " & lsociety & ") ORDER BY tblreservation.fldbegindate, tblreservation.fldenddate;"
                 rs1.Open(sSQL, dbconn)
                 Do While rs1.EOF = False
                     t = t + 1
@@ -225,6 +225,8 @@ Partial Public Class frmMain
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
+            If rs_art IsNot Nothing AndAlso rs_art.State = ObjectStateEnum.adStateOpen Then rs_art.Close()
+            If rs1 IsNot Nothing AndAlso rs1.State = ObjectStateEnum.adStateOpen Then rs1.Close()
         End Try
 
         Return (sResult)
