@@ -51,8 +51,11 @@ Partial Public Class frmMain
             Dim conn As ADODB.Connection
 
             conn = mysql.open(True)
-            conn.Execute(" UPDATE tblreservation SET fldStatus = " & 6 & " WHERE fldEndDate <= '" & VB.Format(Now.Date, "yyyy-MM-dd") & "' AND tblreservation.fldcustomer <> 0;")
-            mysql.Close(conn)
+            Try
+                conn.Execute(" UPDATE tblreservation SET fldStatus = " & 6 & " WHERE fldEndDate <= '" & VB.Format(Now.Date, "yyyy-MM-dd") & "' AND tblreservation.fldcustomer <> 0;")
+            Finally
+                mysql.Close(conn)
+            End Try
 
 
         Catch ex As Exception
@@ -86,7 +89,7 @@ Partial Public Class frmMain
             Dim conn As ADODB.Connection
 
             conn = mysql.open(True)
-            conn.Execute("delete from tblcustomerhistory where flddeleted = 0;")
+            conn.Execute("delete from tblcustomerhistory where flddeleted <> 0;")
             conn.Execute("delete from tblcustomerhistory where tblcustomerhistory.fldcustomerid IN (select tblcustomerids.fldcustomerid from tblcustomerids where tblcustomerids.flddeleted <> 0);")
             conn.Execute("delete from tblcustomerlinked where tblcustomerlinked.fldcustomerid IN (select tblcustomerids.fldcustomerid from tblcustomerids where tblcustomerids.flddeleted <> 0);")
             conn.Execute("delete from tblcustomerletters where tblcustomerletters.fldcustomerid IN (select tblcustomerids.fldcustomerid from tblcustomerids where tblcustomerids.flddeleted <> 0);")
@@ -151,6 +154,7 @@ Partial Public Class frmMain
                 Dim conn As ADODB.Connection
 
                 conn = mysql.open(True)
+                Try
                 conn.Execute("delete from tblreservationfollowup where fldreservationid in (select fldreservationid from tblreservation where fldstatus = " & 6 & ");")
                 conn.Execute("delete from tblreservationitems where fldreservationid in (select fldreservationid from tblreservation where fldstatus = " & 6 & ");")
                 conn.Execute("delete from tblreservationobjectcomment where fldreservationid in (select fldreservationid from tblreservation where fldstatus = " & 6 & ");")
@@ -162,7 +166,9 @@ Partial Public Class frmMain
                 conn.Execute("update tblinvoice set fldreservationid = 0 where fldreservationid in (select fldreservationid from tblreservation where fldstatus = " & 6 & ");")
                 conn.Execute("update tblticket set fldreservationid = 0 where fldreservationid in (select fldreservationid from tblreservation where fldstatus = " & 6 & ");")
                 conn.Execute("delete from tblreservation where fldstatus = " & 6 & ";")
-                mysql.Close(conn)
+                Finally
+                    mysql.Close(conn)
+                End Try
                 VB.MsgBox(VB.IIf(_ML = True, _TL(266), "De afgewerkte reserveringen werden uit het systeem verwijderd!"), MsgBoxStyle.Information, VB.IIf(_ML = True, _TL(17), "Waarschuwing"))
 
             End If
@@ -189,6 +195,7 @@ Partial Public Class frmMain
                 Dim rs As New ADODB.Recordset
                 Dim conn As ADODB.Connection
                 conn = mysql.open(True)
+                Try
                 rs.Open(sSql, conn)
                 sLast = "10"
                 Do While Not rs.EOF = True
@@ -219,8 +226,10 @@ Partial Public Class frmMain
 
                     rs.MoveNext()
                 Loop
-                rs.Close()
-                mysql.Close(conn)
+                Finally
+                    If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+                    mysql.Close(conn)
+                End Try
                 VB.MsgBox("ok")
             Else
                 VB.MsgBox("geen jaartal")
@@ -241,11 +250,12 @@ Partial Public Class frmMain
                 Dim conn As ADODB.Connection
 
                 conn = mysql.open(True)
+                Try
                 lID = 0
                 Dim rs As New ADODB.Recordset
 
                 rs.Open(" SELECT MAX(fldInvoiceID) as LastID FROM tblinvoice ;", conn)
-                If rs.EOF = False Then
+                If rs.EOF = False AndAlso Not VB.IsDBNull(rs.Fields("lastid").Value) Then
                     lID = CLng(rs.Fields("lastid").Value)
                 End If
                 rs.Close()
@@ -275,7 +285,9 @@ Partial Public Class frmMain
                     VB.MsgBox(VB.IIf(_ML = True, _TL(268), "De factuur kan niet verwijderd worden. Deze factuur werd reeds geëxporteerd"), MsgBoxStyle.Critical, VB.IIf(_ML = True, _TL(3044), "Laatste factuur verwijderen!"))
                 End If
 
-                mysql.Close(conn)
+                Finally
+                    mysql.Close(conn)
+                End Try
 
             End If
 
