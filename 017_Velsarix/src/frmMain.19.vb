@@ -65,10 +65,10 @@ Partial Public Class frmMain
     Private Sub DatabaseDumpmysqldumpexeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim strShell As String
         Try
-            strShell = " -h" & JalveRix.clGlobal.Server & " -u" & UID & " -p" & PWD & " " & Database & " > " & My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\" & Format(Now, "yyyyMMddhhmmss") & ".sql"
+            strShell = " -h" & JalveRix.clGlobal.Server & " -u" & UID & " -p" & PWD & " " & Database & " > " & My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\" & Format(Now, "yyyyMMddHHmmss") & ".sql"
             ' The command runs through cmd /c so that the ">" redirection into the .sql file is
             ' handled by the shell.
-            strShell = "cmd /c " & Application.StartupPath & "\mysqldump.exe" & strShell
+            strShell = "cmd /c """"" & Application.StartupPath & "\mysqldump.exe""" & strShell & """"
             ' Shell returns at once without waiting. The message box below appears while mysqldump
             ' may still be running.
             Shell(strShell, AppWinStyle.MinimizedNoFocus)
@@ -133,7 +133,7 @@ Partial Public Class frmMain
                     ' Wait is True, so this background thread blocks until sja.exe exits. The
                     ' Finally below therefore deletes sync.xml only after the sync tool has
                     ' finished reading it.
-                    Shell("cmd /c " & Application.StartupPath & "\sja.exe" & cmd, AppWinStyle.NormalFocus, True)
+                    Shell("cmd /c """"" & Application.StartupPath & "\sja.exe""" & cmd & """", AppWinStyle.NormalFocus, True)
                 End If
 
             Catch ex As Exception
@@ -143,7 +143,13 @@ Partial Public Class frmMain
             ' This runs whether the save, the database creation or the sync succeeded or threw.
             ' The copy holding the filled-in connection details is removed in every case that
             ' reaches here.
-            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\sync.xml")
+            Try
+                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\sync.xml") Then
+                    My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\sync.xml")
+                End If
+            Catch ex As Exception
+                mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+            End Try
         End Try
 
     End Sub
@@ -180,10 +186,11 @@ Partial Public Class frmMain
                 ' Only rows whose end date is before today and that are not flagged deleted are
                 ' changed. Rows ending today keep their status.
                 conn.Execute("update tblreservation set fldstatus = " & 6 & " WHERE fldenddate < '" & Format(Now.Date, "yyyy-MM-dd") & "' and flddeleted = 0;")
-                mysql.Close(conn)
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
     End Sub
 #End Region
@@ -195,9 +202,10 @@ Partial Public Class frmMain
             ' Runs the invoice calculation on one connection, which is closed afterwards. The mode
             ' argument 5 is what separates this menu item from the one that passes 6.
             AutomateInvoice(conn, 5)
-            mysql.Close(conn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
 
     End Sub
@@ -235,9 +243,10 @@ Partial Public Class frmMain
             ' tables.
             conn.Execute("delete from tblmails where flddeleted = 1;")
             conn.Execute("delete from tblsendmails where flddeleted = 1;")
-            mysql.Close(conn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
     End Sub
 
@@ -333,8 +342,6 @@ Partial Public Class frmMain
                     End If
                     rs.MoveNext()
                 Loop
-                rs.Close()
-                mysql.Close(cn)
                 mailMan.Dispose()
                 MessageBox.Show(IIf(_ML, _TL(272), "De bijlages van de verzonden e-mails werden verwijderd!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -343,6 +350,11 @@ Partial Public Class frmMain
         Finally
             ' Hides the progress bar on success, on cancel of the question, and after an error.
             Me.pbMain.Visible = False
+            If objStream IsNot Nothing AndAlso objStream.State <> ObjectStateEnum.adStateClosed Then objStream.Close()
+            If Pstream IsNot Nothing AndAlso Pstream.State <> ObjectStateEnum.adStateClosed Then Pstream.Close()
+            If rstxt IsNot Nothing AndAlso rstxt.State <> ObjectStateEnum.adStateClosed Then rstxt.Close()
+            If rs IsNot Nothing AndAlso rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
     End Sub
 #End Region
@@ -353,9 +365,10 @@ Partial Public Class frmMain
             conn = mysql.open("", "", "", "", True)
             ' Same calculation as BerekeningFactuur, but called with mode 6.
             AutomateInvoice(conn, 6)
-            mysql.Close(conn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
 
     End Sub
@@ -382,9 +395,10 @@ Partial Public Class frmMain
             ' Only validated guarantees are deleted. Unvalidated ones are kept.
             sql = " DELETE from tblguarantees where fldvalidated = 1;"
             conn.Execute(sql)
-            mysql.Close(conn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql, 0, False, False)
+        Finally
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
     End Sub
 #End Region
