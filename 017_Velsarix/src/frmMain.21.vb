@@ -61,13 +61,13 @@ Partial Public Class frmMain
                 ' than one match makes the statement fail, and the Catch ignores that.
                 sql = "update tblkeys set fldcustomerid = (select fldcustomerid from tblbckkeys where tblbckkeys.fldkey = tblkeys.fldkey) where tblkeys.fldcustomerid = 0;"
                 con.Execute(sql)
-                mysql.Close(con)
             Catch ex As Exception
 
             Finally
                 ' Reset in Finally, so a failing update waits another full cycle instead of
                 ' retrying on every tick.
                 statustimer = 0
+                mysql.Close(con)
             End Try
         End If
 
@@ -110,6 +110,8 @@ Partial Public Class frmMain
 
         If JalveRix.clGlobal.ST1(232) = True Then
             If lNumber.Length <> 0 Then
+                Dim rs As ADODB.Recordset = Nothing
+                Dim con As ADODB.Connection = Nothing
                 Try
                     Dim _3cxext As String
                     Dim _3cxpin As String
@@ -126,8 +128,8 @@ Partial Public Class frmMain
                     ' Settings are looked up per computer name. Backslash and quote are escaped
                     ' before being placed in the MySQL string literal.
                     lsql = "select fld3cxextention,fldpin,fld3cxserver from tblterminals where fldcomputername = '" & My.Computer.Name.Replace("\", "\\").Replace("'", "\'") & "';"
-                    Dim rs As New ADODB.Recordset
-                    Dim con = mysql.open("", "", "", "", True)
+                    rs = New ADODB.Recordset
+                    con = mysql.open("", "", "", "", True)
                     rs.Open(lsql, con, 0, 1)
                     ' With no row, all three values stay "" and the message below is shown. A NULL
                     ' column cannot be assigned to a String, so it lands in the Catch.
@@ -139,6 +141,7 @@ Partial Public Class frmMain
                     End If
                     rs.Close()
                     mysql.Close(con)
+                    con = Nothing
                     If _3cxext.Length > 0 And _3cxpin.Length > 0 And _3cxserver.Length > 0 Then
                         ' The call is placed from this computer's extension to the normalised
                         ' number.
@@ -154,6 +157,8 @@ Partial Public Class frmMain
                         MessageBox.Show("Geen 3cx server of extentie ingesteld voor deze computer", "3cx Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 Catch ex As Exception
+                    If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
+                    If con IsNot Nothing Then mysql.Close(con)
                     mysql.Errorhandler(ex.Message, ex.ToString, True, lsql)
                 End Try
 
@@ -342,7 +347,7 @@ Partial Public Class frmMain
                         MessageBox.Show("Er werd geen resevering gevonden met de ingegeven request!", IIf(JalveRix.clGlobal._ML = True, JalveRix.clGlobal._TL(17), "Waarschuwing"))
                     End If
                 Catch ex As Exception
-
+                    mysql.Errorhandler(ex.Message, ex.ToString, True, lsql)
                 Finally
                     mysql.Close(con)
                 End Try
