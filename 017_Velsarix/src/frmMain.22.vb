@@ -17,8 +17,9 @@ Partial Public Class frmMain
     ''' tick does not read it again.
     ''' </summary>
     Private Sub GettimeRegistrations()
+        Dim objCon As Connection = Nothing
+        Dim inTrans As Boolean = False
         Try
-            Dim objCon As Connection
             Dim sql As String
             Dim rec As Recordset
             Dim Line As String
@@ -32,6 +33,8 @@ Partial Public Class frmMain
                 For Each file In My.Computer.FileSystem.GetFiles("c:\time recorder", FileIO.SearchOption.SearchTopLevelOnly, "*.txt")
 
                     FileName = My.Computer.FileSystem.GetName(file)
+                    objCon.BeginTrans()
+                    inTrans = True
                     Dim NewFileName = Format(Now(), "yyyyMMdd") & ".txt"
                     Line = ""
                     sql = CM.GetFileContents(file, Line, False)
@@ -146,6 +149,8 @@ Partial Public Class frmMain
                             End Select
                         End If
                     Next
+                    objCon.CommitTrans()
+                    inTrans = False
 
                     ' Assumes a four-character ".txt" extension. clock.txt becomes clock.bak,
                     ' or clock(1).bak, clock(2).bak and so on if that name is taken.
@@ -167,6 +172,13 @@ Partial Public Class frmMain
                 tmrTimeRecorder.Enabled = False
             End If
         Catch ex As Exception
+            If objCon IsNot Nothing Then
+                Try
+                    If inTrans Then objCon.RollbackTrans()
+                Catch
+                End Try
+                mysql.Close(objCon)
+            End If
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
     End Sub
@@ -294,28 +306,33 @@ Partial Public Class frmMain
     ''' run. Each message body is fetched separately, so the first query carries ids only.
     ''' </summary>
     Private Sub VerzondenEmailNaarDiskLocatieVersturenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VerzondenEmailNaarDiskLocatieVersturenToolStripMenuItem.Click
+        Dim objCon As Connection = Nothing
+        Dim rec As Recordset = Nothing
         Try
             pbMain.Visible = True
             If MessageBox.Show("Verzonden e-mails naar disk locatie versturen?", "Waarschuwing", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 Dim location As String = clGlobal.ST3(128)
 
-                location &= "\senditems"
-
                 Dim ok As Boolean = True
                 If location.Length = 0 Then
                     MessageBox.Show("Disk locatie is niet gekend. Deze kan ingegeven worden in de algemene instellingen (documenten)", "Waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                    ok = False
                 End If
-                If Not My.Computer.FileSystem.DirectoryExists(location) Then
+
+                location &= "\senditems"
+
+                If ok AndAlso Not My.Computer.FileSystem.DirectoryExists(location) Then
                     Try
                         My.Computer.FileSystem.CreateDirectory(location)
                         ok = True
                     Catch ex As Exception
                         MessageBox.Show("De locatie voor verzonden e-mail kon niet worden gemaakt." & vbLf & "controleer de beschikbaarheid van de locatie alsook lees/schrijf rechten.", "Waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        ok = False
                     End Try
                 End If
                 If ok Then
-                    Dim objCon As Connection = mysql.open
-                    Dim rec As New Recordset
+                    objCon = mysql.open
+                    rec = New Recordset
                     rec.Open(" SELECT fldsendid from tblsendmails where not isnull(fldmessage) limit 32000; ", objCon, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockOptimistic)
 
                     pbMain.Maximum = rec.RecordCount + 1
@@ -347,11 +364,17 @@ Partial Public Class frmMain
                     Loop
                     rec.Close()
                     mysql.Close(objCon)
+                    objCon = Nothing
                 End If
             End If
 
             MessageBox.Show("Bestanden werden op disk bewaard", "Boodschap", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         Catch ex As Exception
+            Try
+                If rec IsNot Nothing AndAlso rec.State <> ObjectStateEnum.adStateClosed Then rec.Close()
+                If objCon IsNot Nothing Then mysql.Close(objCon)
+            Catch
+            End Try
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
         ' Runs after the Try on every path, so the progress bar is always hidden again.
@@ -384,7 +407,7 @@ Partial Public Class frmMain
             ' and never clears it.
             If CM.SelectDate(EndDate, "Einddatum afsluiting") Then
                 Dim objCon As Connection = mysql.open
-                Dim sql As String = "update tblinvoice set fldnochange = 1 where fldinvoicedate <= '" & Format(EndDate.AddDays(1), "yyyy-MM-dd") & "';"
+                Dim sql As String = "update tblinvoice set fldnochange = 1 where fldinvoicedate < '" & Format(EndDate.AddDays(1), "yyyy-MM-dd") & "';"
                 objCon.Execute(sql)
                 mysql.Close(objCon)
             End If
