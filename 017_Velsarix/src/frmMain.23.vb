@@ -90,12 +90,13 @@ Partial Public Class frmMain
             ' A card id of 0 is treated as "no card presented", and nothing is looked up.
             Dim k As Long = clGlobal.CATCONNECTION.getcardid
             If k <> 0 Then
+                Dim CN As ADODB.Connection = Nothing
+                Dim RS As New ADODB.Recordset
                 Try
                     Dim CUSTOMERID As Long = 0
-                    Dim CN As ADODB.Connection = mysql.open("", "", "", "", True)
+                    CN = mysql.open("", "", "", "", True)
                     ' The key is compared as a quoted string because fldkey is matched as text.
                     Dim SQL As String = "select fldcustomerid from tblkeys where fldkey = '" & k & "';"
-                    Dim RS As New ADODB.Recordset
                     RS.Open(SQL, CN, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
                     ' When no key row is found, CUSTOMERID stays 0 and is still passed to
                     ' getLastReservationfromCustomer.
@@ -107,9 +108,11 @@ Partial Public Class frmMain
                     RS.Close()
                     Dim x As Long = CM.getLastReservationfromCustomer(CUSTOMERID)
                     ShowReservation(x)
-                    mysql.Close(CN)
                 Catch ex As Exception
                     mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
+                Finally
+                    If (RS.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then RS.Close()
+                    If CN IsNot Nothing Then mysql.Close(CN)
                 End Try
                 
             End If
@@ -130,6 +133,7 @@ Partial Public Class frmMain
                 MsgBox("Web interface is niet geactiveerd!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Waarschuwing")
             End If
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
         
@@ -145,6 +149,7 @@ Partial Public Class frmMain
                 MsgBox("Web interface is niet geactiveerd!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Waarschuwing")
             End If
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
         
@@ -160,6 +165,7 @@ Partial Public Class frmMain
                 MsgBox("Web interface is niet geactiveerd!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Waarschuwing")
             End If
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
         
@@ -175,6 +181,7 @@ Partial Public Class frmMain
                 MsgBox("Web interface is niet geactiveerd!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Waarschuwing")
             End If
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
 
         End Try
         
@@ -261,11 +268,10 @@ Partial Public Class frmMain
             Dim SQL As String
             If LastYear < Now.Year - 3 Then ' laatste jaar
                 LastYear = InputBox("Jaar:", "Facturen verwijderen tot", LastYear)
-                ' A non-numeric answer, or a year not below the current one, ends the method
-                ' silently.
+                ' A non-numeric answer ends the method silently.
                 If IsNumeric(LastYear) Then
                     yr = CInt(LastYear)
-                    If yr < Now().Year Then
+                    If yr < Now().Year - 3 Then
                         ' The No button is the default, so pressing Enter cancels this
                         ' irreversible delete.
                         If MessageBox.Show("Weet U zeker dat U de facturen wilt verwijderen tot en met " & LastYear & "?" & ControlChars.Lf & "Deze bewerking is onomkeerbaar!", "WAARSCHUWING", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
@@ -273,6 +279,7 @@ Partial Public Class frmMain
                             ' the deletes already run stay applied and the error handler takes
                             ' over.
                             CN = mysql.open("", "", "", "", True)
+                            Try
                             ' The three child tables are emptied first because each one finds its
                             ' rows through a subquery on tblinvoice. If tblinvoice were deleted
                             ' first, those subqueries would match nothing and the child rows would
@@ -287,9 +294,13 @@ Partial Public Class frmMain
                             ' still see the invoices.
                             SQL = "delete from tblinvoice where fldinvoiceyear <= " & yr & ";"
                             CN.Execute(SQL)
+                            Finally
                             mysql.Close(CN)
+                            End Try
                             MessageBox.Show("Bewerking ok", "Melding", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
+                    Else
+                        MessageBox.Show("Facturen van de laatste 3 jaar kunnen niet verwijderd worden.", "Melding", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 End If
             Else
@@ -319,6 +330,7 @@ Partial Public Class frmMain
                 If yr < Now().Year Then
                     If MessageBox.Show("Weet U zeker dat U de reserveringen wilt verwijderen tot en met " & LastYear & "?" & ControlChars.Lf & "Deze bewerking is onomkeerbaar!", "WAARSCHUWING", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                         CN = mysql.open("", "", "", "", True)
+                        Try
                         ' This subquery is rebuilt inside every statement below, so it must keep
                         ' matching until the end. That is why tblreservation is deleted last.
                         sqlwhere = "(select fldreservationid from tblreservation where fldyear <= " & yr & ")"
@@ -367,7 +379,9 @@ Partial Public Class frmMain
                         ' subquery.
                         SQL = "delete from tblreservation where fldyear <= " & yr & ";"
                         CN.Execute(SQL)
+                        Finally
                         mysql.Close(CN)
+                        End Try
                         MessageBox.Show("Bewerking ok", "Melding", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 End If
