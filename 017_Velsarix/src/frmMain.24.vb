@@ -51,6 +51,7 @@ Partial Public Class frmMain
                             ' the invoice id.
                             fact = rs.Fields("fldreservationid").Value
                             'reservation
+                            If fact <> 0 Then
                             sqlv = "delete from tblagenda where fldreservationid = " & fact & ";"
                             cn.Execute(sqlv)
                             sqlv = "delete from tblfeedqty where fldreservationid = " & fact & ";"
@@ -86,6 +87,7 @@ Partial Public Class frmMain
                             ' Tickets are detached rather than deleted.
                             sqlv = "update tblticket set fldreservationid = 0 where fldreservationid = " & fact & ";"
                             cn.Execute(sqlv)
+                            End If
 
                             ' From here on fact holds the invoice id, which the renumbering below
                             ' depends on.
@@ -164,7 +166,7 @@ Partial Public Class frmMain
                     ' Only the open remainder is registered. With a total of 150 and 100 already
                     ' paid, a payment of 50 is made. Fully paid or overpaid invoices are skipped,
                     ' so running this twice adds nothing.
-                    If rs.Fields("total").Value > dbl Then
+                    If Not IsDBNull(rs.Fields("total").Value) AndAlso rs.Fields("total").Value > dbl Then
                         ' The payment is dated on the invoice date, not today.
                         CM.RegisterPayment(cn, rs.Fields("fldinvoiceid").Value, (rs.Fields("total").Value - dbl), "", rs.Fields("fldcustomerid").Value, rs.Fields("fldreservationid").Value, 1, rs.Fields("fldinvoicedate").Value, -1)
                     End If
@@ -352,8 +354,8 @@ Partial Public Class frmMain
             bln = True
         End If
         If tolm.StatusOpen(2, bln, "") Then
-            Zone1ToolStripMenuItem.Checked = tolm.GetStatus(True, 2, "")
-            If Zone1ToolStripMenuItem.Checked Then
+            Zone2ToolStripMenuItem.Checked = tolm.GetStatus(True, 2, "")
+            If Zone2ToolStripMenuItem.Checked Then
                 MessageBox.Show("Het commando 'slagboom altijd open' voor zone 2 werd doorgestuurd.", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("Het commando 'slagboom altijd open' voor zone 2 werd geannuleerd.'", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -386,8 +388,8 @@ Partial Public Class frmMain
             bln = True
         End If
         If tolm.StatusClose(0, bln, "") Then
-            AllesToolStripMenuItem.Checked = tolm.GetStatus(False, 0, "")
-            If AllesToolStripMenuItem.Checked Then
+            AllesToolStripMenuItem1.Checked = tolm.GetStatus(False, 0, "")
+            If AllesToolStripMenuItem1.Checked Then
                 MessageBox.Show("Het commando 'Alle zones altijd dicht' werd doorgestuurd.", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("Het commando 'Alle zones altijd dict' werd geannuleerd.", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -402,8 +404,8 @@ Partial Public Class frmMain
             bln = True
         End If
         If tolm.StatusClose(1, bln, "") Then
-            Zone1ToolStripMenuItem.Checked = tolm.GetStatus(False, 1, "")
-            If Zone1ToolStripMenuItem.Checked Then
+            Zone1ToolStripMenuItem1.Checked = tolm.GetStatus(False, 1, "")
+            If Zone1ToolStripMenuItem1.Checked Then
                 MessageBox.Show("Het commando 'slagboom altijd dicht' voor zone 1 werd doorgestuurd.", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("Het commando 'slagboom altijd dicht' voor zone 1 werd geannuleerd.'", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -418,8 +420,8 @@ Partial Public Class frmMain
             bln = True
         End If
         If tolm.StatusClose(2, bln, "") Then
-            Zone1ToolStripMenuItem.Checked = tolm.GetStatus(False, 2, "")
-            If Zone1ToolStripMenuItem.Checked Then
+            Zone2ToolStripMenuItem1.Checked = tolm.GetStatus(False, 2, "")
+            If Zone2ToolStripMenuItem1.Checked Then
                 MessageBox.Show("Het commando 'slagboom altijd dicht' voor zone 2 werd doorgestuurd.", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("Het commando 'slagboom altijd dicht' voor zone 2 werd geannuleerd.'", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information)
