@@ -13,7 +13,7 @@ Partial Public Class frmMain
     Private Sub ALLEReserveringenMetDeStatusvoorbehoudVerwijderenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ALLEReserveringenMetDeStatusvoorbehoudVerwijderenToolStripMenuItem.Click
         ' Button2 makes No the default answer, so pressing Enter cancels.
         If MessageBox.Show("Weet U zeker dat U deze bewerking wilt uitvoeren?" & vbNewLine & "Ook reserveringen onder voorbehoud na de controledatum zullen verwijderd worden!", "WAARSCHUWING", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
-            Dim dbconn As ADODB.Connection
+            Dim dbconn As ADODB.Connection = Nothing
             Try
                 dbconn = mysql.open
 
@@ -28,6 +28,7 @@ Partial Public Class frmMain
                 mysql.Close(dbconn)
 
             Catch ERR As Exception
+                If dbconn IsNot Nothing Then mysql.Close(dbconn)
                 mysql.Errorhandler(ERR.Message, ERR.ToString)
                 Exit Sub
             End Try
@@ -62,7 +63,7 @@ Partial Public Class frmMain
                 Me.btNewReservationsFromWebsite.Visible = False
             End If
         Catch ex As Exception
-
+            mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
     End Sub
 
@@ -114,6 +115,7 @@ Partial Public Class frmMain
         sDestinationPath = IO.Path.Combine(sDestinationPath, "tempfile.dump")
         sPath = "..."
         totaltime = "..."
+        Try
         client = New System.Net.WebClient()
         sw = New Stopwatch
         sw.Start()
@@ -126,14 +128,19 @@ Partial Public Class frmMain
         ' 2,000 ms gives 5,000,000 / 2,000 / 1,000 = 2.5.
         spd = Math.Round(info.Length / sw.Elapsed.TotalMilliseconds / 1000, 2)
         Me.Cursor = Cursors.Default
-        sMessage = "Resultaten :" & vbLf & "download : " & sw.Elapsed.Minutes & "m " & sw.Elapsed.Seconds & "," & sw.Elapsed.Milliseconds & "s" & vbCrLf &
+        sMessage = "Resultaten :" & vbLf & "download : " & sw.Elapsed.Minutes & "m " & sw.Elapsed.Seconds & "," & sw.Elapsed.Milliseconds.ToString("000") & "s" & vbCrLf &
             "Bestand grootte : " & info.Length & "bytes" & vbCrLf &
-            "Snelheid : " & spd & "mbps"
+            "Snelheid : " & spd & "MB/s"
 
         MessageBox.Show(sMessage, "Info", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         Me.lblStatus.Text = ""
         ' The downloaded file is removed only after the result box has been closed.
         If My.Computer.FileSystem.FileExists(sDestinationPath) Then My.Computer.FileSystem.DeleteFile(sDestinationPath)
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Me.lblStatus.Text = ""
+            mysql.Errorhandler(ex.Message, ex.ToString)
+        End Try
     End Sub
 
     Private Sub QuickAssistToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuickAssistToolStripMenuItem.Click
@@ -167,6 +174,7 @@ Partial Public Class frmMain
                             ' Every rescaled picture is stored as JPEG, whatever its original
                             ' format.
                             resizedimage.Save(tmpstream, ImageFormat.Jpeg)
+                            resizedimage.Dispose()
                             resizedimage = Nothing
                             ' The rescaled picture replaces the old one by deleting the row and
                             ' inserting a new one under the same key. The select that follows is
@@ -185,6 +193,7 @@ Partial Public Class frmMain
                             rdstorepic = Nothing
                             tmpstream = Nothing
                         End If
+                        pic.Dispose()
                         mstream = Nothing
                         pic = Nothing
                     End If
@@ -196,6 +205,8 @@ Partial Public Class frmMain
             rds.Close()
         Catch err As Exception
             MsgBox(err.Message)
+            mysql.Close(dbconn)
+            Exit Sub
         End Try
 
         mysql.Close(dbconn)
@@ -203,10 +214,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub TellingAktieveObjectenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TellingAktieveObjectenToolStripMenuItem.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             Dim nr As Integer = 0
 
-            Dim dbconn As ADODB.Connection
             Dim rs As ADODB.Recordset
             Dim sql As String
             dbconn = mysql.open
@@ -223,7 +234,8 @@ Partial Public Class frmMain
 
             MessageBox.Show("Er zijn " & nr & " actieve objecten in gebruik.", "MELDING", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         Catch ex As Exception
-
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
+            mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
     End Sub
 
@@ -387,8 +399,8 @@ Partial Public Class frmMain
             line = "insert into tblreservationproducts (fldreservationid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldsum,fldcalc,fldto,fldextra)values ("
             ' The new sequence is max(fldsequence) + 1 for this reservation, wrapped in a derived
             ' table so MySQL will read the table being inserted into. If the reservation has no
-            ' product lines yet, max() is NULL and so is the new sequence.
-            line &= reservationid & ",(select fldsequence from (select (max(fldsequence) + 1)as fldsequence from tblreservationproducts where fldreservationid = " & reservationid & ")as fldsequence),"
+            ' product lines yet, max() is NULL and the new sequence starts at 1.
+            line &= reservationid & ",(select fldsequence from (select (ifnull(max(fldsequence),0) + 1)as fldsequence from tblreservationproducts where fldreservationid = " & reservationid & ")as fldsequence),"
             ' The advance goes on the reservation with quantity -1 and fldsum = amount.
             ' Backslashes and single quotes in the description are doubled because MySQL treats
             ' both as special inside a quoted literal.
