@@ -37,7 +37,7 @@ Partial Public Class frmMain
             Dim myAccount As Object = ""
             Dim cn As Connection = mysql.open("", "", "", "", True)
             Dim idrow As Integer = 0
-            Dim reader As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(tactoFile)
+            Using reader As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(tactoFile)
             Dim s As String = ""
             ' skip starts False, so the first line read is never parsed; it becomes True only at
             ' the end of the first pass. A type 1 account record on that first line would
@@ -65,6 +65,7 @@ Partial Public Class frmMain
                         ' 000000000125500 gives 125500 / 1000 = 125.5. CInt limits the raw value
                         ' to Int32, so an amount above 2,147,483.647 throws OverflowException.
                         Dim tabv As Decimal = CInt(bedrag) / 1000
+                        If (codeheffing = "1") Then tabv = -tabv
                         ' The execution date is DDMMYY. It becomes DateSerial(2000 + YY, MM, DD)
                         ' below and is the booking date of every row written for this line.
                         Dim DatumUitvoering = s.Substring(47, 6)
@@ -455,6 +456,7 @@ Partial Public Class frmMain
                 skip = True
 
             Loop While (Not s Is Nothing)
+            End Using
             mysql.Close(cn)
         End If
     End Sub
