@@ -58,6 +58,7 @@ Partial Public Class frmMain
 
         Dim tempcommanPayement As New Recordset
         tempcommanPayement.Open(tempSQL, dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+        Try
         ' With no reservation row, nothing is sent, but the recordset is still closed.
         If tempcommanPayement.EOF = False Then
             Dim startdate As Date = tempcommanPayement.Fields("fldbegindate").Value
@@ -72,7 +73,7 @@ Partial Public Class frmMain
             If saldo <= 0 Then
                 ' The stay must begin after today; a stay starting today gets no letter. Letter id
                 ' 0 means none is configured.
-                If tempcommanPayement.Fields("flddoccomplete").Value > 0 And startdate > Now.Date And tempcommanPayement.Fields("fldemail1").Value <> "" Then
+                If tempcommanPayement.Fields("flddoccomplete").Value > 0 And startdate > Now.Date And Convert.ToString(tempcommanPayement.Fields("fldemail1").Value) <> "" Then
                     Dim eddy As New ValdeNia.editor
                     eddy.Maildocument(dbconn, tempcommanPayement.Fields("flddoccomplete").Value, IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "mail", "output"), tempcommanPayement.Fields("fldcustomer").Value, reservationid, invoiceid, "", tempcommanPayement.Fields("flddocumentcompletename").Value, tempcommanPayement.Fields("fldemail1").Value, True, "", Nothing, True, "")
                     crated = False
@@ -81,13 +82,15 @@ Partial Public Class frmMain
 
             ' The ordinary letter is also sent for a fully paid booking whose tariff has no
             ' complete letter in the guest's language.
-            If tempcommanPayement.Fields("flddoc").Value > 0 And startdate > Now.Date And tempcommanPayement.Fields("fldemail1").Value <> "" And crated = True Then
+            If tempcommanPayement.Fields("flddoc").Value > 0 And startdate > Now.Date And Convert.ToString(tempcommanPayement.Fields("fldemail1").Value) <> "" And crated = True Then
                 Dim eddy As New ValdeNia.editor
                 eddy.Maildocument(dbconn, tempcommanPayement.Fields("flddoc").Value, IO.Path.Combine(JalveRix.clGlobal.GlobalDir, "mail", "output"), tempcommanPayement.Fields("fldcustomer").Value, reservationid, invoiceid, "", tempcommanPayement.Fields("flddocumentname").Value, tempcommanPayement.Fields("fldemail1").Value, True, "", Nothing, True, "")
             End If
 
         End If
-        tempcommanPayement.Close()
+        Finally
+            tempcommanPayement.Close()
+        End Try
 
     End Sub
 
