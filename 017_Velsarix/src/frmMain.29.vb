@@ -83,7 +83,7 @@ Partial Public Class frmMain
                                                 message = Trim(Mid(data(6), i1 + search1.Length + 1, i2 - i1 - search1.Length))
                                             End If
                                             If message.Length = 0 Then
-                                                If i1 > 0 Then
+                                                If i1 > -1 Then
                                                     message = data(6).Substring(i1 + search1.Length)
                                                 End If
                                             End If
@@ -109,7 +109,7 @@ Partial Public Class frmMain
                                             Dim invoice As Object = 0 'invoiceid
 
 
-                                            Dim syear As String = message.Substring(0, 4)
+                                            Dim syear As String = message.Substring(0, Math.Min(4, message.Length))
 
                                             Dim i3 As Object = 0
                                             If (IsNumeric(syear)) Then
@@ -164,7 +164,7 @@ Partial Public Class frmMain
                                                 s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                                                     " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                                                                data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                                                             "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',last_insert_id());"
+                                                             "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',last_insert_id());"
                                                 mydbpool.Execute(s1)
                                                 'send paydocument
                                                 Dim rs1 As New ADODB.Recordset
@@ -179,7 +179,7 @@ Partial Public Class frmMain
 
                                             Else
 
-                                                If message.StartsWith(9) Then
+                                                If message.StartsWith(9) AndAlso message.Length >= 10 Then
                                                     Dim reservation As Integer = 0
                                                     syear = message.Substring(1, 4)
                                                     If IsNumeric(syear) Then
@@ -202,7 +202,7 @@ Partial Public Class frmMain
                                                         s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                 " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                            data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                         "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',last_insert_id());"
+                         "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',last_insert_id());"
                                                         mydbpool.Execute(s1)
                                                         'send paydocument
                                                         SendPaymentDocument(mydbpool, reservation, 0)
@@ -232,7 +232,7 @@ Done:
                                                             s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                         " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                                    data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                                 "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',last_insert_id());"
+                                 "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',last_insert_id());"
                                                             mydbpool.Execute(s1)
                                                             'send paydocument
                                                             Dim rs1 As New ADODB.Recordset
@@ -253,7 +253,7 @@ Done:
                                                                 s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                 " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                            data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                         "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',last_insert_id());"
+                         "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',last_insert_id());"
                                                                 mydbpool.Execute(s1)
                                                                 'send paydocument
                                                                 SendPaymentDocument(mydbpool, paymentForm.cReservationID, 0)
@@ -266,7 +266,7 @@ Done:
                                                                     s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                     " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                                data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                             "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',last_insert_id());"
+                             "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',last_insert_id());"
                                                                     mydbpool.Execute(s1)
 
                                                                 Else
@@ -275,7 +275,7 @@ Done:
                                                                     s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                 " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                            data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                         "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',0);"
+                         "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',0);"
                                                                     mydbpool.Execute(s1)
                                                                 End If
                                                             End If
@@ -285,7 +285,7 @@ Done:
                                                         s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                 " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                            data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                         "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',0);"
+                         "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',0);"
                                                         mydbpool.Execute(s1)
                                                     End If
 
@@ -303,7 +303,7 @@ Done:
                                         s1 = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid) " & _
                 " values ('" & data(7).Replace("\", "\\").Replace("'", "\'") & "','" & data(0).Replace("\", "\\").Replace("'", "\'") & "','" & jjjjmmdd & "'," & _
                            data(3).Replace(",", ".") & ",'" & data(5).Replace("\", "\\").Replace("'", "\'") & _
-                         "','" & data(6).Replace("\", "\\").Replace("'", "\\") & "',-255);"
+                         "','" & data(6).Replace("\", "\\").Replace("'", "\'") & "',-255);"
                                         mydbpool.Execute(s1)
                                     End If
 
@@ -318,11 +318,13 @@ Done:
                 reader.Close()
                 MessageBox.Show("Import van de betalingen is beëindigd", "Melding", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
+                reader.Close()
                 MessageBox.Show(ex.Message, "waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
 
             mysql.Close(mydbpool)
         End If
+        paymentForm.Dispose()
 
     End Sub
 
