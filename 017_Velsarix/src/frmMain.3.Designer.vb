@@ -306,7 +306,7 @@ Partial Class frmMain
         Me.mnuconnections.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.mnuconnections.ImageTransparentColor = System.Drawing.Color.Black
         Me.mnuconnections.Name = "mnuconnections"
-        Me.mnuconnections.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.F1), System.Windows.Forms.Keys)
+        Me.mnuconnections.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.F1), System.Windows.Forms.Keys)
         Me.mnuconnections.Size = New System.Drawing.Size(410, 38)
         Me.mnuconnections.Text = "Connecties"
         '
