@@ -52,14 +52,14 @@ Partial Public Class frmMain
     End Class
 
     Private Sub SleutelskaartenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SleutelskaartenToolStripMenuItem1.Click
-        ' Errors while opening the window are caught and dropped, so a failed click shows nothing.
+        ' Errors while opening the window are caught and shown to the user in a message box.
         Try
             Dim _Form As New ZenneRo.frmListKeys
             ' MdiParent is set before Show so the child opens inside the main window.
             _Form.MdiParent = JalveRix.clGlobal.Mainform
             _Form.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
 
@@ -71,7 +71,7 @@ Partial Public Class frmMain
             _Form.MdiParent = JalveRix.clGlobal.Mainform
             _Form.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
