@@ -149,8 +149,9 @@ Partial Public Class frmMain
                     Else
                         Dim mycn As Connection
                         mycn = mysql.open()
-                        Dim autheid = CM.GetRegister("Common", "AutologonName", "")
                         Dim myrs As New Recordset
+                        Try
+                        Dim autheid = CM.GetRegister("Common", "AutologonName", "")
                         mylogmessage = " SELECT flduserid,fldfunction,fldlanguage,fldusername from tblusers where fldusername = ?;"
                         Dim mycmd As New ADODB.Command
                         mycmd.ActiveConnection = mycn
@@ -176,8 +177,10 @@ Partial Public Class frmMain
                             CurrentUserFunction = UserFunction.uf_LightUser
                             UserLogon()
                         End If
-                        myrs.Close()
-                        mysql.Close(mycn)
+                        Finally
+                            If myrs.State = ObjectStateEnum.adStateOpen Then myrs.Close()
+                            mysql.Close(mycn)
+                        End Try
                     End If
                 Else
 
@@ -223,16 +226,17 @@ Partial Public Class frmMain
 
                     mysql.Close(tempcn)
 
-                    ' The export runs only when the current month is past the stored month. For
+                    ' The export runs only when the current year is past the stored year or the
+                    ' current month is past the stored month. For
                     ' example, with a stored year of 2009 and month 3, a start in May exports
-                    ' month 3 of 2009 and then stores 2009 and 4. A stored month of 12 never
-                    ' passes this test.
-                    If Now().Month > calm Then
+                    ' month 3 of 2009 and then stores 2009 and 4. A stored month of 12 is
+                    ' exported in a later year and then stores month 1 of the next year.
+                    If Now().Year > calc OrElse Now().Month > calm Then
                         Dim age As Integer = calm + 1
                         Dim ageyear As Integer = calc
-                        If calm = 13 Then
+                        If age = 13 Then
                             ageyear += 1
-                            calm = 1
+                            age = 1
                         End If
                         ' Without a barometer id nothing is exported or stored, so the warning
                         ' comes back at every start until the id is set.
@@ -251,13 +255,16 @@ Partial Public Class frmMain
                             myocp.CreateXML(jaar, maand)
 
                             tempcn = mysql.open()
+                            Try
                             ' Year and month are written together, and only after CreateXML
                             ' returns. If the export throws, the old values stay and the export is
                             ' tried again at the next start.
                             mylogmessage = "replace into tblsettings2 (fldterminal,fldid,fldvalue)" & _
                                            "values(0," & 197 & "," & ageyear & "),(0," & 198 & "," & age & ");"
                             tempcn.Execute(mylogmessage)
-                            mysql.Close(tempcn)
+                            Finally
+                                mysql.Close(tempcn)
+                            End Try
                         Else
                             ' With _ML set the translated texts are shown, otherwise the Dutch
                             ' defaults.
