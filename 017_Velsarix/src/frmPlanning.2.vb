@@ -56,13 +56,17 @@ Partial Public Class frmPlanning
 
         ' Errors from the faulty-reservation check are swallowed, so closing the form is never
         ' blocked by them.
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection
             dbconn = mysql.Open
             Dim common As New clCommon
             common.search_wrong_reservations(dbconn)
             mysql.Close(dbconn)
         Catch ex As Exception
+            Try
+                If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
+            Catch
+            End Try
 
         End Try
 
@@ -70,7 +74,7 @@ Partial Public Class frmPlanning
  
     Private Sub frmPlanning_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim stSQL As String = ""
-        Dim dbconn As ADODB.Connection
+        Dim dbconn As ADODB.Connection = Nothing
         Dim lngheight As Long
         Dim lngwidth As Long
         Dim lngTop As Long
@@ -256,6 +260,10 @@ Partial Public Class frmPlanning
         Finally
             ' The timer follows ST1(263) even when loading failed.
             tmrrefresh.Enabled = ST1(263)
+            Try
+                If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
+            Catch
+            End Try
         End Try
     End Sub
 
