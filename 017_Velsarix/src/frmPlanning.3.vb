@@ -235,6 +235,7 @@ Partial Public Class frmPlanning
         Finally
             ' The connection is always closed, including when loading fails.
             mysql.Close(mysqls)
+            vsPlanning.Redraw = True
         End Try
     End Sub
 
