@@ -15,13 +15,13 @@ Partial Public Class frmPlanning
     Private Sub AddChangesToPlanning()
         Dim ExtraSql As String = ""
         Dim Stape As Integer = 0
+        Dim cn As ADODB.Connection = Nothing
+        Dim d As ADODB.Recordset = Nothing
         Try
             Dim obj As clsLibrary.lstItem
             Dim Cols As Integer
             Dim Sectionid As Integer
-            Dim cn As ADODB.Connection
             Dim GridReservationID As Long
-            Dim d As ADODB.Recordset
             Dim res As clLibrary.OBJRES
 
             Stape = 1
@@ -88,7 +88,9 @@ Partial Public Class frmPlanning
                     d.MoveNext()
                 End While
                 d.Close()
+                d = Nothing
                 mysql.Close(cn)
+                cn = Nothing
                 Stape = 100
             End If
         Catch ex As Exception
@@ -96,6 +98,8 @@ Partial Public Class frmPlanning
             mysql.Errorhandler(ex.Message, ex.ToString, False, ExtraSql, Stape)
         Finally
             vsPlanning.Redraw = True
+            If Not IsNothing(d) AndAlso d.State <> ADODB.ObjectStateEnum.adStateClosed Then d.Close()
+            If Not IsNothing(cn) Then mysql.Close(cn)
         End Try
     End Sub
 
@@ -129,8 +133,11 @@ Partial Public Class frmPlanning
                                     ' This opens a database connection on every hover over a tour
                                     ' operator reservation.
                                     cn = mysql.open
-                                    msg &= "<br> " & IIf(clGlobal._ML, clGlobal._TL(331), "Touroperator :") & " " & cm.GetCustomerName(cn, obj.getTO())
-                                    mysql.Close(cn)
+                                    Try
+                                        msg &= "<br> " & IIf(clGlobal._ML, clGlobal._TL(331), "Touroperator :") & " " & cm.GetCustomerName(cn, obj.getTO())
+                                    Finally
+                                        mysql.Close(cn)
+                                    End Try
                                 End If
                                 If obj.GetFixed Then
                                     msg &= "<br> " & IIf(clGlobal._ML, clGlobal._TL(332), "Object kan niet verplaatst worden!")
@@ -145,7 +152,8 @@ Partial Public Class frmPlanning
                             ScreenMenu = True
                         End If
                     Catch ex As Exception
-                        ToolTip1.Active = False
+                        C1SuperTooltip1.Active = False
+                        mysql.Errorhandler(ex.Message, ex.ToString, False)
                     End Try
                 Else
                     If blnTooltip Then
@@ -268,12 +276,16 @@ Partial Public Class frmPlanning
             ' previous crosshair before the new one is drawn.
             vsPlanning.Refresh()
             blankPen = New Pen(Color.Black, 1)
+            myGraphics = Nothing
             Try
                 myGraphics = vsPlanning.CreateGraphics
                 myGraphics.DrawLine(blankPen, e.X, 0, e.X, vsPlanning.Height)
                 myGraphics.DrawLine(blankPen, 0, e.Y, vsPlanning.Width, e.Y)
             Catch ex As Exception
                 mysql.Errorhandler(ex.Message, ex.ToString)
+            Finally
+                If Not IsNothing(myGraphics) Then myGraphics.Dispose()
+                blankPen.Dispose()
             End Try
         End If
     End Sub
