@@ -38,15 +38,18 @@ Partial Public Class frmPlanning
                 ' True.
                 Dim dtFrom As DateTime = Now
                 Dim dtTill As DateTime = Now
-                If cm.Selectdates(dtFrom, dtTill) = True Then
+                If Not IsNothing(obj) AndAlso cm.Selectdates(dtFrom, dtTill) = True Then
                     Dim obr As Object
                     obr = New lstItem(obj.GetReservationid, obj.getResnr)
 
                     Dim tformrenew As New frmRenewreservations
                     Dim statusfinance As String = ""
                     Dim con As ADODB.Connection = mysql.Open()
-                    Dim sReservations As String = tformrenew.do_renewreservation(con, obr, dtFrom, dtTill, statusfinance, True)
-                    mysql.Close(con)
+                    Try
+                        Dim sReservations As String = tformrenew.do_renewreservation(con, obr, dtFrom, dtTill, statusfinance, True)
+                    Finally
+                        mysql.Close(con)
+                    End Try
 
                     AddChangesToPlanning()
                 End If
@@ -88,6 +91,7 @@ Partial Public Class frmPlanning
                         'Check free with new startdate
 
                         Dim con As ADODB.Connection = mysql.Open()
+                        Try
                         ' Passing 0L excludes no reservation, so any booking on the target within
                         ' these dates makes it count as taken.
                         If cm.CheckObjectFree(con, lObjectID, MemReservation.GetBegindate(), MemReservation.GetEndDate(), 0L) Then
@@ -121,6 +125,7 @@ Partial Public Class frmPlanning
                             sSql = "SELECT fldreservationid,fldbegindate,fldenddate,fldpreventobject from tblreservation where tblreservation.flddeleted = 0 and tblreservation.fldbegindate <= '" & Format(MemReservation.GetEndDate, "yyyy-MM-dd") & "' AND tblreservation.fldenddate >= '" & Format(MemReservation.GetBegindate, "yyyy-MM-dd") & "' and tblreservation.fldreservationid IN (select tblreservationobjects.fldreservationid from tblreservationobjects where tblreservationobjects.fldobjectid = " & lObjectID & ");"
                             Dim rso As New ADODB.Recordset
                             rso.Open(sSql, con, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+                            Try
                             Do While Not rso.EOF
                                 ' A booking with fldpreventobject = 1 blocks the whole swap.
                                 ' Nothing is written and no message is shown.
@@ -173,9 +178,13 @@ Partial Public Class frmPlanning
                                     rso.MoveNext()
                                 Loop
                             End If
-                            rso.Close()
+                            Finally
+                                rso.Close()
+                            End Try
                         End If
-                        mysql.Close(con)
+                        Finally
+                            mysql.Close(con)
+                        End Try
                         AddChangesToPlanning()
                     Else
                         MessageBox.Show("Verplaatsen naar hetzelfde object is niet mogelijk." & vbLf & "Verplaatsen wordt geannuleerd", "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
