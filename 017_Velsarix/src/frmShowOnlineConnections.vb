@@ -7,10 +7,10 @@ Public Class frmShowOnlineConnections
         Me.Close()
     End Sub
     Private Sub getconnections()
+        Dim rsTemp As ADODB.Recordset = Nothing
+        Dim dbTemp As ADODB.Connection = Nothing
         Try
             Dim sql As String
-            Dim rsTemp As ADODB.Recordset
-            Dim dbTemp As ADODB.Connection
 
             ' Only sessions of the current virtual account are listed, oldest start first.
             sql = "select * from tblconnections where fldaccountid = " & clGlobal.VirtualAccountID & " order by fldstart;"
@@ -30,10 +30,15 @@ Public Class frmShowOnlineConnections
                 i += 1
                 rsTemp.MoveNext()
             End While
-            rsTemp.Close()
-            mysql.Close(dbTemp)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+        Finally
+            If rsTemp IsNot Nothing AndAlso rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then
+                rsTemp.Close()
+            End If
+            If dbTemp IsNot Nothing Then
+                mysql.Close(dbTemp)
+            End If
         End Try
 
     End Sub
