@@ -31,6 +31,6 @@ Public Class frmSupportRequest
     End Sub
 
     Private Sub frmSupportRequest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        translate()
     End Sub
 End Class
