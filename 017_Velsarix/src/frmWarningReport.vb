@@ -44,13 +44,11 @@ Public Class frmWarningReport
             Loop
             rs.Close()
         Catch ex As Exception
-            con.Execute("delete from tblwarning;")
             mysql.Errorhandler(ex.Message, ex.ToString)
         Finally
             mysql.Close(con)
             vswarning.AutoSizeRows()
             vswarning.Redraw = True
-            Mainform.btwarningmessage.visible = False
         End Try
     End Sub
 
