@@ -133,13 +133,16 @@ Public Class frmWelbelixBarrier
         CommandString &= "&key=" & ST3(268) & "&version=" & guid
 
         Dim http As New Chilkat.Http
-        ' If the unlock fails, no request is made and an empty string comes back. Callers only act
-        ' when the JSON loads, so they then show nothing.
+        ' If the unlock or the request fails, a warning is shown and an empty string comes back.
+        ' Callers only act when the JSON loads, so they then show nothing further.
         Dim success As Boolean = http.UnlockComponent("CHILKAT_UNLOCK_CODE")
         If success = True Then
             Dim response As String = http.QuickGetStr(CommandString)
-            Return response
+            If response IsNot Nothing Then
+                Return response
+            End If
         End If
+        MessageBox.Show("Fout bij communicatie met de slagboom", "Waarschuwing")
         Return ""
 
     End Function
