@@ -110,7 +110,7 @@ Public Class frmproxytest
         End If
         Challick.SocksVersion = NumericUpDown1.Value
         Challick.SocksHostname = txtProxyDomain.Text
-        Challick.SocksPort = CType(txtProxyPort.Text, Integer)
+        Challick.SocksPort = CInt(Val(txtProxyPort.Text))
         Challick.SocksUsername = txtProxyLogin.Text
         Challick.SocksPassword = txtProxyPassword.Text
 
