@@ -10,11 +10,10 @@ Public Class frmshowConnections
     ''' Rebuilds the grid from tblconnections. It runs on load and on every timer tick.
     ''' </summary>
     Private Sub LoadConnections()
+        Dim db As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             vs.Redraw = False
-
-            Dim db As ADODB.Connection
-            Dim rs As ADODB.Recordset
 
             db = mysql.open("", "", "", "", True)
             rs = New ADODB.Recordset
@@ -34,6 +33,8 @@ Public Class frmshowConnections
             mysql.Close(db)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0L, False, False)
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If db IsNot Nothing AndAlso db.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(db)
         End Try
         ' Redraw is switched back on outside the Try so the grid repaints even when loading fails.
         vs.Redraw = True
