@@ -36,12 +36,14 @@ Public Class testpdf
 
         MsgBox(lines.Length)
 
-        ' Starting at 1 means the first line of the file is never imported. An empty line gives a
-        ' single field, so indexing detail(7) throws.
+        ' Starting at 1 means the first line of the file is never imported. Empty lines are
+        ' skipped.
         For nLoop As Integer = 1 To lines.Length - 1
+            If lines(nLoop).Length = 0 Then Continue For
             detail = Split(lines(nLoop), ";")
             Dim currentdate As Date
             Dim conn As ADODB.Connection = MySQL1.open("", "", "", "", True)
+            Try
 
             Dim customerstr As String = "insert into tblcustomerids (fldcustomerid,fldtypecustomer,fldcreatedate,flduserid,fldsociety,fldmailing,fldemailimported,fldlanguage,fldcountry,fldtva,flddeleted,fldrefused,fldreclame,fldphone1,fldphone2,fldfax1,fldfax2,fldmobile1,fldmobile2,fldemail1,fldemail2,fldemail3,fldcarid1,fldcarid2,fldcarid3,fldupdate,fldtitle)values("
             Dim languageid As Integer = 0
@@ -69,14 +71,15 @@ Public Class testpdf
             ' the customer through it.
             Dim customerid As Long = MySQL1.GetInsertID(conn, "")
 
-            ' When column 8 is empty, currentdate is not reset. A loop local without an
-            ' initializer keeps the previous row's value, and holds 0001-01-01 on the first row.
+            ' When column 8 is empty, the birthdate is stored empty, as for the second contact.
+            Dim birthdate As String = ""
             If detail(8).Length > 0 Then
                 currentdate = CDate(detail(8))
+                birthdate = Format(currentdate, "yyyy-MM-dd")
             Else
 
             End If
-            Dim customercontactstr As String = "insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1,fldfirstname2,fldadress,fldzipcode,fldcity,fldstate,fldnation,fldbirthdate,fldbirthplace,fldidcard,fldidgiveby,fldsex,fldprofession,fldidtitle,fldnationalnumber,fldchipid,fldidvalidtill,fldcivilstatus)values" & "(" & customerid & ",0,'" & EscapeSql(detail(1)) & "','" & EscapeSql(detail(2)) & "','','" & EscapeSql(detail(3)) & "','" & EscapeSql(detail(4)) & "','" & EscapeSql(detail(5)) & "',''," & countryid & ",'" & Format(currentdate, "yyyy-MM-dd") & "','" & EscapeSql(detail(9)) & "','" & EscapeSql(detail(6)) & "','',0,'',0,'','','','')"
+            Dim customercontactstr As String = "insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1,fldfirstname2,fldadress,fldzipcode,fldcity,fldstate,fldnation,fldbirthdate,fldbirthplace,fldidcard,fldidgiveby,fldsex,fldprofession,fldidtitle,fldnationalnumber,fldchipid,fldidvalidtill,fldcivilstatus)values" & "(" & customerid & ",0,'" & EscapeSql(detail(1)) & "','" & EscapeSql(detail(2)) & "','','" & EscapeSql(detail(3)) & "','" & EscapeSql(detail(4)) & "','" & EscapeSql(detail(5)) & "',''," & countryid & ",'" & birthdate & "','" & EscapeSql(detail(9)) & "','" & EscapeSql(detail(6)) & "','',0,'',0,'','','','')"
             ' The second contact is added only when column 12 has text. It reuses the address
             ' columns 3-5 and the country.
             If detail(12).Length > 0 Then
@@ -86,7 +89,9 @@ Public Class testpdf
             ' customer row in place.
             conn.Execute(customercontactstr)
 
-            MySQL1.Close(conn)
+            Finally
+                MySQL1.Close(conn)
+            End Try
         Next
 
     End Sub
@@ -134,12 +139,16 @@ Public Class testpdf
         reader.WhitespaceHandling = WhitespaceHandling.Significant
 
 
+        Try
         Do While reader.Read()
 
             MessageBox.Show(reader.ReadString())
 
             Console.WriteLine("{0}: {1}", reader.NodeType.ToString(), reader.Name)
         Loop
+        Finally
+            reader.Close()
+        End Try
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
