@@ -44,6 +44,7 @@ Module Procedures
                         Maxdigit = 9999999999
                 End Select
             End If
+            Rs.Close()
 
             ' A plain rise within the meter's range is simple usage. Anything else, including a
             ' reading above the maximum, is priced as a pass through zero.
@@ -71,7 +72,7 @@ Module Procedures
         Dim arr1() As String
         Dim tl As String
         Dim descr As String
-        Dim Rs As ADODB.Recordset
+        Dim Rs As ADODB.Recordset = Nothing
 
         Try
             If ST3(121).Length > 0 Then
@@ -132,6 +133,7 @@ Module Procedures
                 End If
             End If
         Catch ex As Exception
+            If Rs IsNot Nothing AndAlso Rs.State = ObjectStateEnum.adStateOpen Then Rs.Close()
             mysql.Errorhandler(ex.Message, ex.ToString, True, lsql)
         End Try
     End Sub
