@@ -56,7 +56,7 @@ Public Class RentingProducts
                 CurrentSQL = " delete from tblreservationitems where fldreservationid = " & reservationid & ";"
                 dbconn.Execute(CurrentSQL)
                 'insert the right products (if extra and qty <> 0)
-                CurrentSQL = " select tblreservationproducts.fldproductid, tblreservationproducts.fldqty from tblreservationproducts where tblreservationproducts.fldreservationid = " & reservationid & " and tblreservationproducts.fldproductid <> 0 and tblreservationproducts.fldqty <> 0 and tblreservationproducts.fldproductid in (select fldproductid  from tblproducts where fldqtyextra > 0) GROUP BY tblreservationproducts.fldproductid ORDER BY tblreservationproducts.fldsequence;"
+                CurrentSQL = " select tblreservationproducts.fldproductid, sum(tblreservationproducts.fldqty) as fldqty from tblreservationproducts where tblreservationproducts.fldreservationid = " & reservationid & " and tblreservationproducts.fldproductid <> 0 and tblreservationproducts.fldqty <> 0 and tblreservationproducts.fldproductid in (select fldproductid  from tblproducts where fldqtyextra > 0) GROUP BY tblreservationproducts.fldproductid ORDER BY tblreservationproducts.fldsequence;"
                 Dim dbsql As New ADODB.Recordset
                 dbsql.Open(CurrentSQL, dbconn)
                 Dim I As Integer = 1
@@ -88,8 +88,8 @@ Public Class RentingProducts
     ''' </summary>
     Public Sub checkReservation(ByVal lReservationid As Object)
         Dim CurrentSQL As String = ""
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection
             dbconn = mysql.open("", "", "", "", True)
             CurrentSQL = " select fldbegindate,fldenddate from tblreservation where fldreservationid = " & CLng(lReservationid) & ";"
             Dim DBSQL As New ADODB.Recordset
@@ -103,6 +103,7 @@ Public Class RentingProducts
             ' CheckRenting opens its own connection.
             CheckRenting(_From, _Till, lReservationid)
         Catch ex As Exception
+            If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, CurrentSQL, 0, False, False)
         End Try
 
@@ -112,8 +113,8 @@ Public Class RentingProducts
     End Sub
     Private Sub CheckRenting(ByVal From As Date, ByVal till As Date, ByVal Reservationid As Long)
         Dim CurrentSQL As String = ""
+        Dim dbconn As ADODB.Connection = Nothing
         Try
-            Dim dbconn As ADODB.Connection
             Dim I As Integer
             Dim DAT As Date
             Dim Warning As Boolean
@@ -168,6 +169,7 @@ Public Class RentingProducts
                 lform.ShowDialog()
             End If
         Catch ex As Exception
+            If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, CurrentSQL, 0, False, False)
         End Try
     End Sub
