@@ -5,22 +5,23 @@ Public Class frmAddTimeRegistration
     Dim sql As String = ""
 
     Private Sub frmAddTimeRegistration_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As New ADODB.Recordset
         Try
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             sql = "select * from tbltimeusers order by fldname;"
-            Dim rs As New ADODB.Recordset
             rs.Open(sql, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
             While Not rs.EOF
                 cbNames.Items.Add(rs.Fields("fldname").Value)
 
                 rs.MoveNext()
             End While
-            rs.Close()
-            mysql.Close(cn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql, 0L, False, False)
 
         Finally
+            If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
             ' Runs in Finally so whatever names were loaded before an error still get a selection.
             If cbNames.Items.Count > 0 Then cbNames.SelectedIndex = 0
         End Try
@@ -46,12 +47,13 @@ Public Class frmAddTimeRegistration
         ' Text rather than SelectedItem, so typed text is saved as well.
         Dim name As String = cbNames.Text
         Dim sql As String = ""
+        Dim cn As ADODB.Connection = Nothing
         Try
             ' Values are bound to the ? markers by position, so the parameters must be appended in
             ' column order: name, in, out, description.
             sql = "insert into tbltimeregistrations (fldid,fldname,fldin,fldout,fldchanged,flddescription,flddeleted)" & _
                 "values(0,?,?,?,1,?,0);"
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             Dim cmd As New ADODB.Command
             cmd.ActiveConnection = cn
             cmd.CommandText = sql
@@ -63,9 +65,11 @@ Public Class frmAddTimeRegistration
             cmd.Parameters.Append(cmd.CreateParameter("fldout", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 19, Format(t2, "yyyy-MM-dd HH:mm:ss")))
             cmd.Parameters.Append(cmd.CreateParameter("flddescription", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, description.Length), description))
             cmd.Execute()
-            mysql.Close(cn)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql, 0L, False, False)
+            Exit Sub
+        Finally
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
