@@ -7,8 +7,8 @@ Public Class frmContactList
     Dim cm As New clCommon
     Public Sub Loadcontacts(ByVal dbconn As Connection, ByVal lcustomerid As Int64)
         Try
-            ' Redraw stays off while the rows are filled and is switched back on only after the
-            ' columns are sized.
+            ' Redraw stays off while the rows are filled and is switched back on after the
+            ' columns are sized, or when an error ends the load.
             vs.Redraw = False
             currentcustomer = lcustomerid
             Dim strsql As String = " SELECT trim(concat(fldname,' ',fldfirstname1)) from tblcustomercontacts where fldcustomerid = " & currentcustomer & " and fldindex = 0;"
@@ -46,6 +46,8 @@ Public Class frmContactList
             vs.Redraw = True
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            vs.Redraw = True
         End Try
 
     End Sub
@@ -54,6 +56,7 @@ Public Class frmContactList
         Try
             If MsgBox(IIf(_ML, _TL(672), "Geselecteerde contacten loskoppelen?"), vbQuestion + vbYesNo, IIf(_ML, _TL(17), "Waarschuwing")) = MsgBoxResult.Yes Then
                 Dim lcn As Connection = mysql.open
+                Try
                 Dim x As Integer = 0
                 ' Walk from the last row up to row 1 so RemoveItem does not shift rows still to be
                 ' checked; row 0 is the header and is never touched.
@@ -65,7 +68,9 @@ Public Class frmContactList
                         vs.RemoveItem(x)
                     End If
                 Next
+                Finally
                 mysql.Close(lcn)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
