@@ -112,6 +112,10 @@ Public Class frmCustomerHistory
             If cID = 0 Then
                 cID = mysql.GetInsertID(dbconn, "")
                 LoadLine(dbconn, cID)
+            Else
+                For r As Integer = 1 To vs.Rows.Count - 1
+                    If CLng(vs.Item(r, 1)) = cID Then vs.Item(r, 4) = messageText
+                Next
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -122,6 +126,7 @@ Public Class frmCustomerHistory
         Try
             If MsgBox(IIf(_ML, _TL(698), "Geselecteerde historiek verwijderen?"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, IIf(_ML, _TL(17), "Waarschuwing")) = MsgBoxResult.Yes Then
                 Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                Try
                 Dim i As Integer = 0
                 ' This walks backwards so removing a row does not shift the rows still to be
                 ' checked. It stops at 1 so the header row is never deleted.
@@ -134,7 +139,9 @@ Public Class frmCustomerHistory
                 Next
                 ' The shown note may have been deleted, so the editor is reset to a new note.
                 emptyFields()
+                Finally
                 mysql.Close(dbconn)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
