@@ -54,9 +54,11 @@ Public Class frmDatabaseMaintenance
     End Sub
 
     Private Sub DatabaseAdministration(ByVal Index As Integer)
+        Dim c As ADODB.Connection = Nothing
+        Dim R As ADODB.Recordset = Nothing
         Try
-            Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim R As New ADODB.Recordset
+            c = mysql.open("", "", "", "", True)
+            R = New ADODB.Recordset
             Select Case Index
                 Case 1
                     R.Open(" SHOW TABLE STATUS;", c, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
@@ -78,6 +80,7 @@ Public Class frmDatabaseMaintenance
 
 
             Me.vs.Redraw = False
+            Me.vs.Cols.Count = 1
             ' Row 0 holds the field names, so data starts at row 1.
             Me.vs.Rows.Count = R.RecordCount + 1
             Dim I As Integer = 1
@@ -103,21 +106,27 @@ Public Class frmDatabaseMaintenance
             Call vs.AutoSizeCols(1)
             Me.vs.Redraw = True
         Catch Ex As Exception
+            Me.vs.Redraw = True
             mysql.Errorhandler(Ex.Message, Ex.ToString, True, "", 0, False, False)
+            If R IsNot Nothing AndAlso R.State <> ADODB.ObjectStateEnum.adStateClosed Then R.Close()
+            If c IsNot Nothing AndAlso c.State <> ADODB.ObjectStateEnum.adStateClosed Then Call mysql.Close(c)
         End Try
     End Sub
     Private Sub DatabaseAdministrationShow(ByVal Index As Integer)
+        Dim c As ADODB.Connection = Nothing
+        Dim T As ADODB.Recordset = Nothing
+        Dim R As ADODB.Recordset = Nothing
         Try
-            Dim c As ADODB.Connection = mysql.open("", "", "", "", True)
+            c = mysql.open("", "", "", "", True)
             ' Reset to only the fixed row and column, so the check above sees a fresh grid and
             ' rebuilds the headers for the chosen task.
             Me.vs.Cols.Count = 1
             vs.Rows.Count = 1
             Dim I As Integer = 1
-            Dim T As New ADODB.Recordset
+            T = New ADODB.Recordset
             T.Open(" SHOW tables;", c, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             Do Until T.EOF
-                Dim R As New ADODB.Recordset
+                R = New ADODB.Recordset
                 ' Wrap the name in backticks and double any backtick inside it, so a table name
                 ' with spaces, reserved words or backticks still forms one identifier in the
                 ' statement.
@@ -176,7 +185,11 @@ Public Class frmDatabaseMaintenance
             Call vs.AutoSizeCols(1)
             Me.vs.Redraw = True
         Catch Ex As Exception
+            Me.vs.Redraw = True
             mysql.Errorhandler(Ex.Message, Ex.ToString, True, "", 0, False, False)
+            If R IsNot Nothing AndAlso R.State <> ADODB.ObjectStateEnum.adStateClosed Then R.Close()
+            If T IsNot Nothing AndAlso T.State <> ADODB.ObjectStateEnum.adStateClosed Then T.Close()
+            If c IsNot Nothing AndAlso c.State <> ADODB.ObjectStateEnum.adStateClosed Then Call mysql.Close(c)
         End Try
     End Sub
     Private Sub btPerform_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPerform.Click
