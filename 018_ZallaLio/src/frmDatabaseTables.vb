@@ -85,14 +85,17 @@ Public Class frmDatabaseTables
 
             '-- load queries ------------------------>
             Dim db = mysql.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
-            rs.Open("select fldid,fldname,fldsql from tblquerys where flddeleted = 0 ORDER BY fldname;", db, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
-            While Not rs.EOF
-                cbquery.Items.Add(New lstItem(rs.Fields("fldid").Value, rs.Fields("fldname").Value, rs.Fields("fldsql").Value, 0))
-                rs.MoveNext()
-            End While
-            rs.Close()
-            mysql.Close(db)
+            Try
+                Dim rs As New ADODB.Recordset
+                rs.Open("select fldid,fldname,fldsql from tblquerys where flddeleted = 0 ORDER BY fldname;", db, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+                While Not rs.EOF
+                    cbquery.Items.Add(New lstItem(rs.Fields("fldid").Value, rs.Fields("fldname").Value, rs.Fields("fldsql").Value, 0))
+                    rs.MoveNext()
+                End While
+                rs.Close()
+            Finally
+                mysql.Close(db)
+            End Try
             '<-- load queries -------------------------
 
         Catch ex As Exception
@@ -120,14 +123,17 @@ Public Class frmDatabaseTables
 
             If Not IsNothing(selecteditem) Then
                 Dim db = mysql.open("", "", "", "", True)
-                ' This is a soft delete. Load lists only rows with flddeleted = 0.
-                db.Execute("update tblquerys set flddeleted = 1 where fldid = " & selecteditem.GetID() & ";")
-                ' The item is removed before ClearQuery, because ClearQuery resets SelectedIndex
-                ' to -1.
-                cbquery.Items.RemoveAt(cbquery.SelectedIndex)
+                Try
+                    ' This is a soft delete. Load lists only rows with flddeleted = 0.
+                    db.Execute("update tblquerys set flddeleted = 1 where fldid = " & selecteditem.GetID() & ";")
+                    ' The item is removed before ClearQuery, because ClearQuery resets SelectedIndex
+                    ' to -1.
+                    cbquery.Items.RemoveAt(cbquery.SelectedIndex)
 
-                ClearQuery()
-                mysql.Close(db)
+                    ClearQuery()
+                Finally
+                    mysql.Close(db)
+                End Try
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
@@ -149,10 +155,14 @@ Public Class frmDatabaseTables
                     ' The backslash is doubled before the quote is escaped. In the other order the
                     ' backslash added for the quote would be doubled again. For example, O'Brien
                     ' is stored as O\'Brien.
-                    db.Execute("insert into tblquerys (fldid,fldname,fldsql,flddeleted)values(0,'" & naam.Replace("\", "\\").Replace("'", "\'") & "','" & sql.Text.Replace("\", "\\").Replace("'", "\'") & "',0);")
-                    ' GetInsertID is given the same connection, so it must run before Close.
-                    Dim id As Long = mysql.GetInsertID(db, "")
-                    mysql.Close(db)
+                    Dim id As Long
+                    Try
+                        db.Execute("insert into tblquerys (fldid,fldname,fldsql,flddeleted)values(0,'" & naam.Replace("\", "\\").Replace("'", "\'") & "','" & sql.Text.Replace("\", "\\").Replace("'", "\'") & "',0);")
+                        ' GetInsertID is given the same connection, so it must run before Close.
+                        id = mysql.GetInsertID(db, "")
+                    Finally
+                        mysql.Close(db)
+                    End Try
 
                     cbquery.Items.Add(New lstItem(CStr(id), naam, sql.Text, 0))
                     cbquery.SelectedIndex = cbquery.Items.Count - 1
@@ -162,8 +172,12 @@ Public Class frmDatabaseTables
             Else
                 'goto update
                 Dim db = mysql.open("", "", "", "", True)
-                db.Execute("update tblquerys set fldsql = '" & sql.Text.Replace("\", "\\").Replace("'", "\'") & "' where fldid = " & selecteditem.GetID() & ";")
-                mysql.Close(db)
+                Try
+                    db.Execute("update tblquerys set fldsql = '" & sql.Text.Replace("\", "\\").Replace("'", "\'") & "' where fldid = " & selecteditem.GetID() & ";")
+                Finally
+                    mysql.Close(db)
+                End Try
+                cbquery.Items(cbquery.SelectedIndex) = New lstItem(selecteditem.GetID(), selecteditem.GetDescription(), sql.Text, 0)
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
