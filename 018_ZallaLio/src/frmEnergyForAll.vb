@@ -210,6 +210,8 @@ Public Class frmEnergyForAll
 
                         s = 103
 
+                    Else
+                        vs.SetCellStyle(i, 2, CType(Nothing, C1.Win.C1FlexGrid.CellStyle))
                     End If
                     s = 104
                     vs(i, "reservationid") = rs.Fields("reservationid").Value
@@ -218,8 +220,9 @@ Public Class frmEnergyForAll
                     vs(i, "vtype") = rs.Fields("fldtype").Value
                     s = 106
                     ' Only electricity and water get a metering-service id (fldbeflex01 and
-                    ' fldbeflex02). Night electricity and gas rows leave the valvadex cell unset, so
+                    ' fldbeflex02). Night electricity and gas rows get an empty valvadex cell, so
                     ' btReadValvaDex_Click reads 0 and skips them.
+                    vs(i, "valvadex") = Nothing
                     Select Case rs.Fields("fldtype").Value
                         Case clGlobal.enEnergy.Electricity
                             s = 107
@@ -285,7 +288,7 @@ Public Class frmEnergyForAll
                     ' new tblenergydata row instead of replacing the old one.
                     vs(i, "nd2") = Now.Date
                     s = 186
-                    vs(i, "od3") = rs.Fields("valueid").Value
+                    vs(i, "od3") = If(IsDBNull(rs.Fields("valueid").Value), 0, rs.Fields("valueid").Value)
                     s = 187
                     vs(i, "nd3") = 0
                     s = 188
@@ -1007,6 +1010,7 @@ Public Class frmEnergyForAll
                             mysql.Errorhandler(Http1.LastErrorText, "", False, "", 0, False, False)
                             MessageBox.Show("Error connection to ValvaDex System", "Waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Close()
+                            Exit For
                         Else
                             Dim respBody As String = resp.BodyStr
 
