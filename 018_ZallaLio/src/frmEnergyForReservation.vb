@@ -532,6 +532,7 @@ Public Class frmEnergyForReservation
                             mysql.Errorhandler(http.LastErrorText, "", False, "", 0, False, False)
                             MessageBox.Show("Error connection to ValvaDex System", "Waarschuwing", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Me.Close()
+                            Exit For
                         Else
                             Dim respString As String = resp.BodyStr
                             Dim json As Chilkat.JsonObject
@@ -539,11 +540,11 @@ Public Class frmEnergyForReservation
                             success = json.Load(respString)
                             If json.StringOf("result") = "valid" Then
                                 Dim stype As Object = json.StringOf("type")
-                                Dim decreaseValue As Integer = CInt(json.StringOf("decreaseforprice"))
 
                                 ' Only types "me" and "mw" update the row. Any other type, or a
                                 ' result other than "valid", leaves the row as it was.
                                 If stype = "me" Or stype = "mw" Then
+                                    Dim decreaseValue As Integer = CInt(json.StringOf("decreaseforprice"))
                                     ' The reading is the pulse counter divided by
                                     ' decreaseforprice. For example, c_tillpulse 125000 with
                                     ' decreaseforprice 1000 gives 125. A divisor of 0 makes the
