@@ -72,6 +72,8 @@ Public Class frmListAlotment
     Private Sub GetAlotment()
         Dim qy As String = ""
         Dim dt As Date
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
 
         Try
             txtPeriod.Text = from & " <-> " & till
@@ -86,7 +88,7 @@ Public Class frmListAlotment
             vs.Cols.Count = 2
             vs.Clear(ClearFlags.Content)
 
-            Dim cn As ADODB.Connection = mysql.open
+            cn = mysql.open
             Dim curdate = 0
 
             dt = from
@@ -150,7 +152,7 @@ Public Class frmListAlotment
                     "where fldreservationid in (select fldreservationid from tblreservation where flddeleted = 0 " & _
                     "and fldcustomer <> 0 and fldtariffid = " & obj.GetID & " and fldbegindate <= '" & Format(dt, "yyyy-MM-dd") & _
                     "' and fldenddate > '" & Format(dt, "yyyy-MM-dd") & "');"
-                    Dim rs As New ADODB.Recordset
+                    rs = New ADODB.Recordset
                     rs.Open(qy, cn)
                     If rs.EOF = False Then
 
@@ -170,7 +172,7 @@ Public Class frmListAlotment
 
                         ' Flags a day in red when more objects are booked than the allotment
                         ' allows.
-                        If rs.Fields("qty").Value > rs.Fields("alot").Value Then
+                        If CLng(vs(curdate + 2, col)) > CLng(vs(curdate + 2, col + 1)) Then
                             vs.SetCellStyle((curdate + 2), col, "objectswarning")
                             vs.SetCellStyle((curdate + 2), col + 1, "alotmentwarning")
                         End If
@@ -186,10 +188,17 @@ Public Class frmListAlotment
             Next
 
             mysql.Close(cn)
+            cn = Nothing
 
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, qy)
         Finally
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                rs.Close()
+            End If
+            If cn IsNot Nothing Then
+                mysql.Close(cn)
+            End If
             vs.AutoSizeCols()
             vs.Redraw = True
         End Try
@@ -269,8 +278,8 @@ Public Class frmListAlotment
         vs.Redraw = False
 
         'Set data for rows 
-        For row As Integer = e.Row To vs.RowSel
-            ' Copies the edited value into every row of the selection, from e.Row down to RowSel.
+        For row As Integer = Math.Min(e.Row, vs.RowSel) To Math.Max(e.Row, vs.RowSel)
+            ' Copies the edited value into every row of the selection between e.Row and RowSel.
             vs.SetData(row, e.Col, vs.GetData(e.Row, e.Col))
 
             'Calculate
