@@ -46,13 +46,14 @@ Public Class frmListRentingINOUT
     End Sub
     Private Sub Loadview()
         Dim query As String = ""
+        Dim MyConn As ADODB.Connection = Nothing
         Try
             vs.Redraw = False
             ' Keeps only the fixed header row, so a reload after a new period starts from an empty
             ' list.
             vs.Rows.Count = 1
             txtPeriod.Text = _From & " <-> " & _Till
-            Dim MyConn As ADODB.Connection = mysql.open
+            MyConn = mysql.open
             Dim Currentdate As Date = _From
             ' The loop includes both ends: 1 Jan to 1 Feb gives DateDiff 31, so 32 days (I = 0 to
             ' 31). If _Till is before _From, the loop never runs and only the header row stays.
@@ -97,9 +98,11 @@ Public Class frmListRentingINOUT
                     vs(row, "diff") = diff
                     products.MoveNext()
                 End While
+                products.Close()
             Next
             mysql.Close(MyConn)
         Catch ex As Exception
+            If MyConn IsNot Nothing AndAlso MyConn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(MyConn)
             ' query holds the last statement built, so the error report shows that SQL.
             mysql.Errorhandler(ex.Message, ex.ToString, True, query)
         Finally
