@@ -39,13 +39,13 @@ Public Class frmListRequest
             If (from.AddDays(1) = till) Then
                 txtPeriod.Text = Format(from, "dd/MM/yyyy")
             Else
-                txtPeriod.Text = Format(from, "dd/MM/yyyy") + "  -  " + Format(till, "dd/MM/yyyy")
+                txtPeriod.Text = Format(from, "dd/MM/yyyy") + "  -  " + Format(till.AddDays(-1), "dd/MM/yyyy")
             End If
 
             sql = "select tblwebmodule.fldid,tblwebmodule.flduuid,tblwebmodule.flddatetime,tblwebmodule.fldreservationid,tblwebmodule.fldstatus," &
                    "(select fldcustomer from tblreservation where tblreservation.fldreservationid = tblwebmodule.fldreservationid) as fldcustomerid," &
                    "(select concat(fldname,' ',fldfirstname1) from tblcustomercontacts where tblcustomercontacts.fldindex = 0 and tblcustomercontacts.fldcustomerid = (select fldcustomer from tblreservation where tblreservation.fldreservationid = tblwebmodule.fldreservationid)) as name " &
-                   "from tblwebmodule where flddatetime >= '" & Format(from, "yyyy-MM-dd") & "' and flddatetime <= '" & Format(till, "yyyy-MM-dd") & "' ORDER BY flddatetime DESC;"
+                   "from tblwebmodule where flddatetime >= '" & Format(from, "yyyy-MM-dd") & "' and flddatetime < '" & Format(till, "yyyy-MM-dd") & "' ORDER BY flddatetime DESC;"
 
             rs = New ADODB.Recordset
             rs.Open(sql, cn, 0, 1)
