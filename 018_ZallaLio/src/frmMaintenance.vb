@@ -183,6 +183,7 @@ Public Class frmMaintenance
                 Else
                     dbconn.Execute("update tblreservation set fldresnr = 1 where fldreservationid = " & cReservationid & ";")
                 End If
+                rs.Close()
             End If
             Dim str As String = " update tblreservation" &
                 " set fldcustomer = 0" &
