@@ -15,6 +15,7 @@ Public Class frmNotes
     ''' 0 means no note is selected and Save will insert.
     ''' </summary>
     Private cID As Long
+    Private cSaved As Boolean
     Dim cm As New clCommon
 
     Private Sub Translate()
@@ -66,6 +67,7 @@ Public Class frmNotes
         Dim strSql As String = ""
         Dim lIndex As Integer = 0
         Dim cmdSearch As ADODB.Command = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             cnType = lnType
             cLink = lLink
@@ -138,7 +140,7 @@ Public Class frmNotes
             lIndex = 50
             ' Redraw stays off during the fill and is switched back on after the sizing.
             vs.Redraw = False
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             If cmdSearch IsNot Nothing Then
                 rs.Open(cmdSearch, Type.Missing, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             Else
@@ -175,6 +177,9 @@ Public Class frmNotes
             vs.Row = 0
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, False, strSql, lIndex, False, False)
+        Finally
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            vs.Redraw = True
         End Try
     End Sub
 
@@ -249,16 +254,22 @@ Public Class frmNotes
                 ' The new note is appended as the last grid row, whatever the sort order of the
                 ' loaded list.
                 LoadLine(dbconn, cID)
+            Else
+                For lRow As Integer = 1 To vs.Rows.Count - 1
+                    If CLng(vs.Item(lRow, "fldid")) = cID Then vs.Item(lRow, "fldtext") = Me.txtMessage.Text
+                Next
             End If
+            cSaved = True
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
     Private Sub btDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDelete.Click
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             If MsgBox(IIf(_ML, _TL(809), "Geselecteerde nota's verwijderen?"), CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo, MsgBoxStyle), IIf(_ML, _TL(17), "Waarschuwing")) = MsgBoxResult.Yes Then
-                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                dbconn = mysql.open("", "", "", "", True)
                 Dim i As Integer = 0
                 ' Rows are walked from the bottom up because RemoveItem shifts the indexes of
                 ' every later row. Counting upwards would skip the row that follows each removed
@@ -273,6 +284,7 @@ Public Class frmNotes
                 mysql.Close(dbconn)
             End If
         Catch ex As Exception
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
@@ -308,13 +320,17 @@ Public Class frmNotes
     End Sub
 
     Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btok.Click
+        cSaved = (cID = 0 AndAlso txtMessage.Text = "")
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-            Save(dbconn)
-            mysql.Close(dbconn)
+            If Not cSaved Then
+                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                Save(dbconn)
+                mysql.Close(dbconn)
+            End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
+        If Not cSaved Then Exit Sub
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
