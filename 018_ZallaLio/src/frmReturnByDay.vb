@@ -30,6 +30,8 @@ Public Class frmReturnByDay
     End Sub
     Private Sub GetReturn(dtbegin As Date, dtend As Date)
         Dim strsql As String = ""
+        Dim conn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             Me.vs.Redraw = False
             Me.Cursor = Cursors.WaitCursor
@@ -55,12 +57,12 @@ Public Class frmReturnByDay
                 strsql &= " and tblreservation.fldtype <> 1 "
             End If
             strsql &= ";"
-            Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
+            conn = mysql.open("", "", "", "", True)
+            rs = New ADODB.Recordset
             rs.Open(strsql, conn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             Do While Not rs.EOF
                 Dim pricebyday As Double = 0
-                If Not IsDBNull(rs.Fields("total").Value) Then
+                If Not IsDBNull(rs.Fields("total").Value) AndAlso rs.Fields("diff").Value <> 0 Then
                     ' The invoiced total is spread evenly over the nights and rounded to cents.
                     ' For example, 1000 over 3 nights gives 333.33 per night.
                     pricebyday = Math.Round(rs.Fields("total").Value / rs.Fields("diff").Value, 2)
@@ -100,6 +102,8 @@ Public Class frmReturnByDay
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         Finally
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If conn IsNot Nothing AndAlso conn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(conn)
             vs.Redraw = True
             vs.AutoSizeCols()
             Me.Cursor = Cursors.Default
