@@ -64,6 +64,8 @@ Public Class frmReturnByMonth
     Private Function GetReturnByMonth(ByVal lYear As Integer, Optional ByVal col As Integer = 0) As Double
         Dim strSQL As String = ""
         Dim dblResult As Double = 0
+        Dim conn As ADODB.Connection = Nothing
+        Dim rsReser As ADODB.Recordset = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             vs.Redraw = False
@@ -103,8 +105,8 @@ Public Class frmReturnByMonth
             ' Type 1 reservations stay out unless the year-contract box is ticked.
             If chkIncludeYearContracts.Checked = False Then strSQL &= " and tblreservation.fldtype <> " & 1
             strSQL &= ";"
-            Dim conn As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim rsReser As New ADODB.Recordset
+            conn = mysql.open("", "", "", "", True)
+            rsReser = New ADODB.Recordset
             rsReser.Open(strSQL, conn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
             Dim dblTotal As Decimal
             Dim dblcalc As Decimal
@@ -132,7 +134,7 @@ Public Class frmReturnByMonth
                 ' Each reservation's amount is spread evenly per night and rounded to cents, so a
                 ' spread total can drift from the source. For example, 100 over 3 nights gives
                 ' 33.33 a day, which sums to 99.99.
-                dblDay = Math.Round(dblToCalc / rsReser.Fields("diff").Value, 2)
+                If rsReser.Fields("diff").Value <> 0 Then dblDay = Math.Round(dblToCalc / rsReser.Fields("diff").Value, 2)
                 ' Zero amounts are skipped, so they add nothing to any period.
                 If dblDay <> 0 Then
                     Dim idx As Integer = 0
@@ -187,6 +189,8 @@ Public Class frmReturnByMonth
             mysql.Errorhandler(ex.Message, ex.ToString, False, strSQL, 0, False, False)
         Finally
             ' Redraw and the cursor are restored here even when the query or the loop fails.
+            If rsReser IsNot Nothing AndAlso rsReser.State <> ADODB.ObjectStateEnum.adStateClosed Then rsReser.Close()
+            If conn IsNot Nothing AndAlso conn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(conn)
             vs.AutoSizeCols()
             vs.Redraw = True
             Me.Cursor = Cursors.Default
