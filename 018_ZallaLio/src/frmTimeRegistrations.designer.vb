@@ -211,8 +211,8 @@ Partial Class frmTimeRegistrations
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(987, 640)
-        Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.vs)
+        Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "frmTimeRegistrations"
         Me.Text = "Tijdsregistraties"
         Me.ToolStrip1.ResumeLayout(False)
