@@ -26,10 +26,12 @@ Public Class frmTimeRegistrations
         txtPeriod.Text = dtFrom
         cbNames.Items.Add("Allemaal")
         Dim strsql As String = ""
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             strsql = "select * from tbltimeusers order by fldname;"
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             rs.Open(strsql, cn, 0, 3)
             Do Until rs.EOF
                 cbNames.Items.Add(rs.Fields("fldname").Value)
@@ -38,6 +40,8 @@ Public Class frmTimeRegistrations
             rs.Close()
             mysql.Close(cn)
         Catch ex As Exception
+            If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         Finally
             ' Setting index 0 ("Allemaal") raises SelectedIndexChanged, so the first grid load
@@ -53,6 +57,8 @@ Public Class frmTimeRegistrations
     End Sub
     Private Sub Loadregistrations()
         Dim strsql As String = ""
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
             If vs.Rows.Count > 1 Then
                 ' Clears the cell contents from row 1 onward in columns 0 to 8 and leaves the
@@ -76,8 +82,8 @@ Public Class frmTimeRegistrations
             ' stays on its start day.
             strsql = "select * from tbltimeregistrations where flddeleted = 0 and fldin >= '" & Format(dtFrom, "yyyy-MM-dd") & "' and fldin < '" _
                 & Format(dtTill.AddDays(1), "yyyy-MM-dd") & "'" & namefilter & "  ORDER BY fldname,fldin;"
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
+            cn = mysql.open("", "", "", "", True)
+            rs = New ADODB.Recordset
             ' Cursor 0 is forward-only and lock 1 is read-only, because the rows are only read
             ' into the grid.
             rs.Open(strsql, cn, 0, 1)
@@ -107,6 +113,8 @@ Public Class frmTimeRegistrations
             rs.Close()
             mysql.Close(cn)
         Catch ex As Exception
+            If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         Finally
             ' Runs in Finally so the subtotal rows are rebuilt even when the query failed and the
@@ -135,6 +143,7 @@ Public Class frmTimeRegistrations
 
     Private Sub vs_AfterEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles vs.AfterEdit
         Dim strsql As String = ""
+        Dim cn As ADODB.Connection = Nothing
         Try
             ' Every editable column recomputes the worked minutes, then writes only its own field
             ' and sets fldchanged.
@@ -142,7 +151,7 @@ Public Class frmTimeRegistrations
                 Case "in"
                     Dim dtin As DateTime = vs.Item(e.Row, "in")
                     Dim dtout As DateTime = vs.Item(e.Row, "out")
-                    Dim diff As Double = DateDiff(DateInterval.Minute, dtin, dtout)
+                    Dim diff As Double = If(vs.Item(e.Row, "out") Is Nothing, 0, DateDiff(DateInterval.Minute, dtin, dtout))
                     vs.Item(e.Row, "time") = diff
                     strsql = "update tbltimeregistrations set fldin = '" & Format(dtin, "yyyy-MM-dd HH:mm:ss") & "',fldchanged = 1 where fldid = " & vs.Item(e.Row, "id") & ";"
                 Case "out"
@@ -154,22 +163,24 @@ Public Class frmTimeRegistrations
                 Case "remark"
                     Dim dtin As DateTime = vs.Item(e.Row, "in")
                     Dim dtout As DateTime = vs.Item(e.Row, "out")
-                    Dim diff As Double = DateDiff(DateInterval.Minute, dtin, dtout)
+                    Dim diff As Double = If(vs.Item(e.Row, "out") Is Nothing, 0, DateDiff(DateInterval.Minute, dtin, dtout))
                     vs.Item(e.Row, "time") = diff
                     Dim remark As String = vs.Item(e.Row, "remark")
                     strsql = "update tbltimeregistrations set flddescription = '" & remark.Replace("\", "\\").Replace("'", "\'") & "',fldchanged = 1 where fldid = " & vs.Item(e.Row, "id") & ";"
             End Select
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             cn.Execute(strsql)
             mysql.Close(cn)
+            vs.Item(e.Row, "changed") = True
         Catch ex As Exception
+            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         End Try
-        vs.Item(e.Row, "changed") = True
     End Sub
 
     Private Sub btDeleteRegistration_Click(sender As System.Object, e As System.EventArgs) Handles btDeleteRegistration.Click
         Dim id As Int32
+        Dim cn As ADODB.Connection = Nothing
         Try
             id = vs.Item(vs.Row, "id")
             ' Subtotal rows and empty rows have no id and read as 0, so nothing is deleted for
@@ -178,12 +189,13 @@ Public Class frmTimeRegistrations
             If MessageBox.Show("Het verwijderen van een registratie is definitief. Wilt U verdergaan?", "Registratie verwijderen.", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then Exit Sub
             ' This is a soft delete. Loadregistrations skips rows with flddeleted = 1.
             Dim strsql = "update tbltimeregistrations set flddeleted = 1 where fldid = " & id & ";"
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             cn.Execute(strsql)
             mysql.Close(cn)
 
             Call Loadregistrations()
         Catch ex As Exception
+            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
@@ -202,13 +214,14 @@ Public Class frmTimeRegistrations
 
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
         Dim strsql As String = ""
+        Dim cn As ADODB.Connection = Nothing
         Try
             Dim oldid As String = InputBox("Kaart id :", "Geef het te wijzigen kaart id", "")
             If oldid.Length > 0 Then
                 Dim newname As String = InputBox("Naam : ", "Geef de naam waarin het kaart id moet gewijzigd worden.", "")
                 If newname.Length > 0 Then
                     If MessageBox.Show("Weet U zeker dat U " & oldid & " wilt wijzigen in " & newname & "." & vbLf & "We wijziging wordt doorgevoerd in de geselecteerde periode.", "Bevestiging", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.Yes Then
-                        Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+                        cn = mysql.open("", "", "", "", True)
                         ' The rename only touches rows that are not deleted and fall in the
                         ' selected period, using the same bounds as the grid query.
                         strsql = "update tbltimeregistrations set fldname = '" & newname.Replace("\", "\\").Replace("'", "\'") & "' where fldname = '" & oldid.Replace("\", "\\").Replace("'", "\'") & "' and flddeleted = 0 and fldin >= '" & Format(dtFrom, "yyyy-MM-dd") & "' and fldin < '" & Format(dtTill.AddDays(1), "yyyy-MM-dd") & "';"
@@ -220,6 +233,7 @@ Public Class frmTimeRegistrations
                 End If
             End If
         Catch ex As Exception
+            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         End Try
     End Sub
