@@ -218,7 +218,8 @@ Public Class frmCommunication
         End Try
     End Sub
     ''' <summary>
-    ''' Any service error returns Nothing, which callers treat the same as "guest not found".
+    ''' A service fault returns Nothing, which callers treat the same as "guest not found".
+    ''' Communication errors and timeouts are logged and rethrown.
     ''' </summary>
     Private Function ReadCustomer(ByVal keyinfo As ServiceReference1.employeeKeyInfo) As ServiceReference1.employeeInfo
         Dim emp As ServiceReference1.employeeInfo = Nothing
@@ -228,6 +229,10 @@ Public Class frmCommunication
             Dim logfile As String = Now() & vbCrLf
             logfile = logfile & ex.Message & vbCrLf
             logfile = logfile & keyinfo.ToString() & vbCrLf
+            CreateLog(logfile)
+            If (TypeOf ex Is System.ServiceModel.CommunicationException AndAlso Not TypeOf ex Is System.ServiceModel.FaultException) OrElse TypeOf ex Is TimeoutException Then
+                Throw
+            End If
         End Try
 
         Return emp
