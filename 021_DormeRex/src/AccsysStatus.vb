@@ -29,7 +29,7 @@ Public Class AccsysStatus
         If intClientnumber > 0 And cbantipassback.SelectedIndex > -1 Then
             ' The flag is True while the code itself sets the selection, so only a user's choice
             ' is written.
-            If boAutochangeAntipassback = False Then
+            If boAutochangeAntipassback = False And IsNothing(cboZones.SelectedItem) = False Then
                 Dim clickedItem As clsLibrary.lstItem = CType(cboZones.SelectedItem, clsLibrary.lstItem)
                 Dim strrecord As String = "select * from tblantipassback where fldclient = " & intClientnumber & " and fldzoneid = " & clickedItem.GetID & ";"
                 Dim command As New OleDbCommand(strrecord, con)
@@ -40,7 +40,7 @@ Public Class AccsysStatus
                     ' indexes 1 to 5 match the numbered items.
                     straction = "update tblantipassback set fldantipassback = " & cbantipassback.SelectedIndex & " where fldclient = " & intClientnumber & " and fldzoneid = " & clickedItem.GetID & ";"
                 Else
-                    straction = "insert into tblantipassback (fldclientid,fldzoneid,fldantipassback)values(" & intClientnumber & "," & clickedItem.GetID & "," & cbantipassback.SelectedIndex & ");"
+                    straction = "insert into tblantipassback (fldclient,fldzoneid,fldantipassback)values(" & intClientnumber & "," & clickedItem.GetID & "," & cbantipassback.SelectedIndex & ");"
                 End If
                 reader.Close()
                 Dim newLog As Long = 0
