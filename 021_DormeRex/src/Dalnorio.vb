@@ -80,7 +80,7 @@ Public Class Dalnorio
                 Dim lvalues As String
                 lvalues = "insert into tblclients (fldclient,fldname,fldprename,fldadress,fldzip,fldcity,fldcountry,fldtel,fldfax,fldmobile,fldemail,fldextra,fldimportclient,flddeleted)values("
                 lvalues = lvalues & Trim(Str(lCustomerid))
-                Dim lname As String = rs.Fields("fldname").Value
+                Dim lname As String = rs.Fields("fldname").Value & ""
                 ' Values are pasted into the SQL text, so single quotes are turned into spaces
                 ' first. Lengths are cut after that replacement.
                 lname = lname.Replace("'", " ")
@@ -95,7 +95,7 @@ Public Class Dalnorio
 
                 lvalues = lvalues & ",'" & lname & "'"
 
-                Dim lfirstname As String = rs.Fields("fldfirstname1").Value
+                Dim lfirstname As String = rs.Fields("fldfirstname1").Value & ""
                 lfirstname = lfirstname.Replace("'", " ")
                 If lfirstname.Length > 50 Then
                     lfirstname = lfirstname.Substring(0, 50)
@@ -103,7 +103,7 @@ Public Class Dalnorio
 
                 lvalues = lvalues & ",'" & lfirstname & "'"
 
-                Dim ladress As String = rs.Fields("fldadress").Value
+                Dim ladress As String = rs.Fields("fldadress").Value & ""
                 ladress = ladress.Replace("'", " ")
 
                 If ladress.Length > 50 Then
@@ -117,7 +117,7 @@ Public Class Dalnorio
                 lzip = lzip.Replace("'", " ")
                 lvalues = lvalues & ",'" & lzip & "'"
 
-                Dim lcity As String = rs.Fields("fldcity").Value
+                Dim lcity As String = rs.Fields("fldcity").Value & ""
                 lcity = lcity.Replace("'", " ")
 
                 If lcity.Length > 25 Then
@@ -130,7 +130,7 @@ Public Class Dalnorio
                 lcountry = lcountry.Replace("'", " ")
                 lvalues = lvalues & ",'" & lcountry & "'"
 
-                Dim ltel As String = rs.Fields("fldphone1").Value
+                Dim ltel As String = rs.Fields("fldphone1").Value & ""
                 ltel = ltel.Replace("'", " ")
                 If ltel.Length > 25 Then
                     ltel = ltel.Substring(0, 25)
@@ -138,7 +138,7 @@ Public Class Dalnorio
 
                 lvalues = lvalues & ",'" & ltel & "'"
 
-                Dim lfax As String = rs.Fields("fldfax1").Value
+                Dim lfax As String = rs.Fields("fldfax1").Value & ""
                 lfax = lfax.Replace("'", " ")
                 If lfax.Length > 25 Then
                     lfax = lfax.Substring(0, 25)
@@ -146,7 +146,7 @@ Public Class Dalnorio
 
                 lvalues = lvalues & ",'" & lfax & "'"
 
-                Dim lmobile As String = rs.Fields("fldmobile1").Value
+                Dim lmobile As String = rs.Fields("fldmobile1").Value & ""
                 lmobile = lmobile.Replace("'", " ")
                 If lmobile.Length > 25 Then
                     lmobile = lmobile.Substring(0, 25)
@@ -154,7 +154,7 @@ Public Class Dalnorio
 
                 lvalues = lvalues & ",'" & lmobile & "'"
 
-                Dim lemail As String = rs.Fields("fldemail1").Value
+                Dim lemail As String = rs.Fields("fldemail1").Value & ""
                 lemail = lemail.Replace("'", " ")
                 If lemail.Length > 50 Then
                     lemail = lemail.Substring(0, 50)
@@ -167,20 +167,23 @@ Public Class Dalnorio
                 lvalues = lvalues & "," & 1
                 lvalues = lvalues & "," & 0 & ");"
 
-                Dim Conn2 As New OleDbConnection
+                Using Conn2 As New OleDbConnection
                 Conn2.ConnectionString = provider & dbsource
                 Conn2.Open()
                 Dim Cmd As OleDbCommand
                 Dim Rows As Integer = 0
+                Dim Tx As OleDbTransaction = Conn2.BeginTransaction()
 
                 ' The existing row is deleted and then inserted again, so the copy replaces it
-                ' rather than adding a duplicate. The two statements are not in a transaction.
-                Cmd = New OleDbCommand("delete * from tblclients where fldclient = " & lCustomerid & ";", Conn2)
+                ' rather than adding a duplicate. The two statements run in one transaction.
+                Cmd = New OleDbCommand("delete * from tblclients where fldclient = " & lCustomerid & ";", Conn2, Tx)
                 Rows = Cmd.ExecuteNonQuery
 
-                Cmd = New OleDbCommand(lvalues, Conn2)
+                Cmd = New OleDbCommand(lvalues, Conn2, Tx)
                 Rows = Cmd.ExecuteNonQuery
+                Tx.Commit()
                 Conn2.Close()
+                End Using
 
             End If
             rs.Close()
@@ -199,7 +202,7 @@ Public Class Dalnorio
         Try
             Dim strsql = "update tblclients set flddeleted = 1 where fldclient = " & lcustomerid & ";"
 
-            Dim Conn2 As New OleDbConnection
+            Using Conn2 As New OleDbConnection
             Conn2.ConnectionString = provider & dbsource
             Conn2.Open()
             Dim Cmd As OleDbCommand
@@ -208,6 +211,7 @@ Public Class Dalnorio
             Cmd = New OleDbCommand(strsql, Conn2)
             Rows = Cmd.ExecuteNonQuery
             Conn2.Close()
+            End Using
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
             Exit Sub
