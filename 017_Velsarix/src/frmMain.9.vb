@@ -26,6 +26,7 @@ Partial Public Class frmMain
         Dim location As String
         Dim useragent As String
         Dim browserUniqueID As String
+        Dim virtual_db As ADODB.Connection = Nothing
         While True
             Try
                 IPaddress = "" & mVirtualUI.BrowserInfo.IPAddress
@@ -61,7 +62,6 @@ Partial Public Class frmMain
 
                 Dim MaximumConnections As Integer = 0
 
-                Dim virtual_db As ADODB.Connection
                 virtual_db = mysql.open(ACCOUNTSERVER, ACCOUNTDATABASE, ACCOUNTUID, ACCOUNTPWD, True)
                 Dim rs As New ADODB.Recordset
 
@@ -109,7 +109,6 @@ Partial Public Class frmMain
                         tmrStatusMessages.Enabled = True
 
                         Dim do_cu_action_connection As ADODB.Connection
-                        do_cu_action_connection = mysql.open("", "", "", "", True)
                         Dim USERFOUND As Boolean = True
                         If Not My.Computer.FileSystem.DirectoryExists(PRESYSFOLDER & Database) Then
                             My.Computer.FileSystem.CreateDirectory(PRESYSFOLDER & Database)
@@ -117,7 +116,8 @@ Partial Public Class frmMain
                         End If
                         If Not Initdatabase(DatabaseAction.open) Then
                             CM.WriteLog(UniqueBrowserID & " ==> Error login")
-                            Continue While
+                            Shutdown()
+                            Exit While
                         End If
                         ST3(128) = PRESYSFOLDER & Database
                         _ML = ST1(214)
@@ -168,12 +168,13 @@ Partial Public Class frmMain
                     virtual_db.Execute(SQL)
                     Shutdown()
                 End If
-                mysql.Close(virtual_db)
             Catch ex As Exception
                 CM.WriteLog(UniqueBrowserID & " ==> error (global)" & vbNewLine &
                             ex.Message)
                 MsgBox(ex.Message)
                 Shutdown()
+            Finally
+                If virtual_db IsNot Nothing Then mysql.Close(virtual_db)
             End Try
             Exit While
         End While
@@ -221,6 +222,7 @@ Partial Public Class frmMain
         'Voert de bewerkingen uit voor connectie met de database en het 
         'initialiseren van de globale variabelen
         Initdatabase = False
+        Dim mycon As ADODB.Connection = Nothing
         Try
 
             If Action = DatabaseAction.open Then
@@ -230,7 +232,6 @@ Partial Public Class frmMain
                     If mysql.Open_SSH_Tunnel(ssh_message) Then btSSH.Visible = True
                 End If
                 Dim mysetup As New clSetup
-                Dim mycon As ADODB.Connection
                 mycon = mysql.open("", "", "", "", True)
                 Try
                     lblStatus.Text = "Inladen van de instellingen" & IIf(ssh_message.Length = 0, "", "==>" & ssh_message)
@@ -352,6 +353,8 @@ Partial Public Class frmMain
         Catch e As Exception
             blnDBOK = False
             mysql.Errorhandler(e.Message, e.ToString)
+        Finally
+            If mycon IsNot Nothing Then mysql.Close(mycon)
         End Try
 
     End Function

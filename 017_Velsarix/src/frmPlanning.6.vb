@@ -40,7 +40,7 @@ Partial Public Class frmPlanning
 
   Private Sub UpdatePlanningSections(ByVal lYear As Integer)
     Dim sSql As String
-    Dim cn As Connection
+    Dim cn As Connection = Nothing
 
     ' Only objects with a tblobjectsections row for this year are changed; the others keep their
     ' current section.
@@ -52,9 +52,10 @@ Partial Public Class frmPlanning
     Try
       cn = mysql.open()
       cn.Execute(sSql)
-      mysql.Close(cn)
     Catch ex As Exception
       mysql.Errorhandler(ex.Message, ex.ToString, True, sSql)
+    Finally
+      If cn IsNot Nothing Then mysql.Close(cn)
     End Try
 
   End Sub
@@ -147,6 +148,7 @@ Partial Public Class frmPlanning
       sFileName = Me.cm.GetDownloadDir() & "\planning" & Format(Now(), "yyyyMMddHHmmss") & ".jpg"
       bmp.Save(sFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
       clGlobal.mainform.mVirtualUI.DownloadFile(sFileName, "planning.jpg")
+      bmp.Dispose() ' the clipboard branch hands bmp to the clipboard, which still reads it (Mono)
     End If
 
   End Sub
@@ -175,6 +177,7 @@ Partial Public Class frmPlanning
       sFileName = Me.cm.GetDownloadDir() & "\planning" & Format(Now(), "yyyyMMddHHmmss") & ".jpg"
       bmp.Save(sFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
       clGlobal.mainform.mVirtualUI.DownloadFile(sFileName, "planning.jpg")
+      bmp.Dispose() ' the clipboard branch hands bmp to the clipboard, which still reads it (Mono)
     End If
     Call Me.refreshplanning(False)
     Me.vsPlanning.LeftCol = lLeft
