@@ -236,7 +236,7 @@ Partial Public Class frmMain
                                                                     ' it, but any new insert placed before this line
                                                                     ' would link the bank line to the wrong payment.
                                                                     qry = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid)  values (?,?,'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & Trim(Str(tabv)) & ",?,?,last_insert_id());"
-                                                                    CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                    CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication & omschrijving3).Execute()
 
                                                                     isCreditcard = False
                                                                     Dim rsReservation = New Recordset()
@@ -331,7 +331,7 @@ Partial Public Class frmMain
                                                                         cn.Execute(qry)
 
                                                                         qry = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid)  values (?,?,'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & Trim(Str(tabv)) & ",?,?,last_insert_id());"
-                                                                        CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                        CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication & omschrijving3).Execute()
                                                                         ' The payment document is sent even when
                                                                         ' CreateAdvanceInvoice returned 0.
                                                                         SendPaymentDocument(cn, reservationid, advanceInvoiceId)
@@ -365,7 +365,7 @@ Partial Public Class frmMain
                                                                         qry = " update tblinvoice     set fldpayed =  CASE                           WHEN (select sum(fldsum) from tblinvoicepayment where fldinvoiceid = tblinvoice.fldinvoiceid)                               <(select sum(fldqty*fldnights*fldprice) from tblinvoicedetail where fldinvoiceid = tblinvoice.fldinvoiceid)                           THEN 0                     ELSE 1 END  where fldinvoiceid=" & frm.cInvoiceID & ";"
                                                                         cn.Execute(qry)
                                                                         qry = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid)  values (?,?,'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & Trim(Str(tabv)) & ",?,?,last_insert_id());"
-                                                                        CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                        CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication & omschrijving3).Execute()
                                                                         Dim rsReservation = New Recordset()
                                                                         rsReservation.Open("select fldreservationid from tblinvoice where fldinvoiceid = " & frm.cInvoiceID & ";", cn)
                                                                         If (Not rsReservation.EOF) Then
@@ -383,7 +383,7 @@ Partial Public Class frmMain
                                                                             Dim qry As String = "insert into tblinvoicepayment (fldinvoiceid,fldsum,fldinfo,fldmethod,flddatetime,flduserid,fldterminal,fldcustomerid,fldreservationid) values (" & invoiceid & "," & Trim(Str(tabv)) & ",?,ifnull((select fldpayid from tblpaymethods where fldmethod like '%codas%' and flddeleted = 0 limit 1),1),'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & CurrentUser & "," & intTerminal & ",(select fldcustomer from tblreservation where fldreservationid=" & frm.cReservationID & ")," & frm.cReservationID & ");"
                                                                             CreateTextCommand(cn, qry, communication & vbCrLf & omschrijving3).Execute()
                                                                             qry = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid)  values (?,?,'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & Trim(Str(tabv)) & ",?,?,last_insert_id());"
-                                                                            CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                            CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication & omschrijving3).Execute()
                                                                             If (invoiceid > 0) Then
                                                                                 qry = "update tblinvoice set fldpayed = 1 where fldinvoiceid = " & invoiceid & ";"
                                                                                 cn.Execute(qry)
@@ -391,22 +391,22 @@ Partial Public Class frmMain
                                                                             SendPaymentDocument(cn, frm.cReservationID, invoiceid)
                                                                         ElseIf (frm.cCustomerID > 0) Then
                                                                             Dim qry As String = "insert into tblinvoicepayment (fldinvoiceid,fldsum,fldinfo,fldmethod,flddatetime,flduserid,fldterminal,fldcustomerid,fldreservationid) values (0," & Trim(Str(tabv)) & ",?,ifnull((select fldpayid from tblpaymethods where fldmethod like '%codas%' and flddeleted = 0 limit 1),1),'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & CurrentUser & "," & intTerminal & "," & frm.cCustomerID & ",0);"
-                                                                            CreateTextCommand(cn, qry, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                            CreateTextCommand(cn, qry, communication & omschrijving3).Execute()
 
                                                                             qry = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid)  values (?,?,'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & Trim(Str(tabv)) & ",?,?,last_insert_id());"
-                                                                            CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                            CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication & omschrijving3).Execute()
                                                                         Else
                                                                             ' fldpayid 0 records the line as seen but not linked
                                                                             ' to any payment, so the duplicate check skips it on
                                                                             ' the next import.
                                                                             Dim qry As String = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid)  values (?,?,'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & Trim(Str(tabv)) & ",?,?,0);"
-                                                                            CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                            CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication & omschrijving3).Execute()
                                                                         End If
 
                                                                     End If
                                                                 Else
                                                                     Dim qry As String = " insert into tblpayments (fldaccount,fldid,flddate,fldamount,fldcounterparty,flddetail,fldpayid)  values (?,?,'" & Format(reservationinfo, "yyyy-MM-dd") & "'," & Trim(Str(tabv)) & ",?,?,0);"
-                                                                    CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication.Replace("'", "\") & omschrijving3).Execute()
+                                                                    CreateTextCommand(cn, qry, CStr(myAccount), TransactieReferentie, tegenRekening, communication & omschrijving3).Execute()
                                                                 End If
                                                             End If
 
