@@ -4,6 +4,7 @@ Public Class frmCustomerHistory
     Dim currentcustomer As Long
     Dim mysql As New clMySQL
     Dim cID As Long
+    Dim cSaved As Boolean
     Dim CM As New clCommon
 
     ''' <summary>
@@ -117,6 +118,7 @@ Public Class frmCustomerHistory
                     If CLng(vs.Item(r, 1)) = cID Then vs.Item(r, 4) = messageText
                 Next
             End If
+            cSaved = True
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
@@ -178,14 +180,17 @@ Public Class frmCustomerHistory
     End Sub
 
     Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click
+        cSaved = (cID = 0 AndAlso txtMessage.Text = "")
         Try
-            Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-            Save(dbconn)
-            mysql.Close(dbconn)
+            If Not cSaved Then
+                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                Save(dbconn)
+                mysql.Close(dbconn)
+            End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
-
+        If Not cSaved Then Exit Sub
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 

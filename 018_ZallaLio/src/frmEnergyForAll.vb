@@ -1018,8 +1018,8 @@ Public Class frmEnergyForAll
                             success = json.Load(respBody)
                             If json.StringOf("result") = "valid" Then
                                 Dim t As Object = json.StringOf("type")
-                                Dim decreaseforprice As Integer = json.StringOf("decreaseforprice")
                                 If t = "me" Or t = "mw" Then
+                                    Dim decreaseforprice As Integer = json.StringOf("decreaseforprice")
                                     Dim v As Decimal
                                     Dim vd As Date
                                     ' The reading is c_tillpulse divided by decreaseforprice:
