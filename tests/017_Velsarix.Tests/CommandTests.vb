@@ -93,4 +93,41 @@ Public Class CommandTests
         Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (191,0,0)")
         Run(Main, "frmmain_Load", Main, EventArgs.Empty)
     End Sub
+
+    ' Onderhoud -> Opruimen van de verwijderde klanten: a customer still in use keeps its history.
+    <Fact>
+    Public Sub CleaningDeletedCustomersKeepsTheHistoryOfOthers()
+        Dim c = Open()
+        c.Execute("insert into tblcustomerids (flddeleted) values (0)")
+        Dim customer = New clMySQL().GetInsertID(c, "")
+        c.Execute("insert into tblcustomerhistory (fldcustomerid,fldtext,flddatetime) values (" & customer & ",'v17',now())")
+        c.Close()
+        Click("OpruimenVanDeVerwijderdeKlantenToolStripMenuItem")
+        Assert.Equal(1L, CLng(Scalar("select count(*) from tblcustomerhistory where fldcustomerid = " & customer)))
+    End Sub
+
+    ' A start with December of last year still to send to the camping barometer sends it and keeps
+    ' January of this year as the next month.
+    <Fact>
+    Public Sub TheStartSendsDecemberToTheCampingBarometer()
+        Dim licence = ST1(208), id = ST3(120), proxy = Net.WebRequest.DefaultWebProxy, started = Now.AddSeconds(-1)
+        Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (208,0,1)",
+             "replace into tblsettings3 (fldid,fldterminal,fldvalue) values (120,0,'v17baro')",
+             "replace into tblsettings2 (fldid,fldterminal,fldvalue) values (197,0," & Today.Year - 1 & "),(198,0,12)")
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9") ' the site's post goes nowhere outside
+        Try
+            Run(Main, "frmmain_FormClosing", Main, New FormClosingEventArgs(CloseReason.UserClosing, False))
+            Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (191,0,0)")
+            Run(Main, "frmmain_Load", Main, EventArgs.Empty)
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+            Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (208,0," & If(licence, 1, 0) & ")",
+                 "replace into tblsettings3 (fldid,fldterminal,fldvalue) values (120,0,'" & id & "')")
+            ST1(208) = licence : ST3(120) = id
+            For Each f In IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "*.xml").Where(Function(x) IO.File.GetLastWriteTime(x) >= started AndAlso IO.File.ReadAllText(x).Contains("v17baro"))
+                IO.File.Delete(f)
+            Next
+        End Try
+        Assert.Equal(Today.Year & "/1", Scalar("select fldvalue from tblsettings2 where fldterminal = 0 and fldid = 197") & "/" & Scalar("select fldvalue from tblsettings2 where fldterminal = 0 and fldid = 198"))
+    End Sub
 End Class

@@ -181,4 +181,68 @@ Public Class JobTests
             ST1(7) = False
         End Try
     End Sub
+
+    ' The warnings button lists the open warnings; one that can't be shown (no text) leaves the
+    ' others in the table and the button up.
+    <Fact>
+    Public Sub TheWarningListKeepsTheWarnings()
+        Exec("insert into tblwarning (fldwarning,flddatetime,flduserid) values ('v17 open',now(),0),(null,now(),0)")
+        Try
+            UI(Sub() Main.btWarningMessage.Available = True)
+            Click("btWarningMessage")
+            Assert.Single(Children().OfType(Of Velsarix.frmWarningReport))
+            Assert.Equal(1L, CLng(Scalar("select count(*) from tblwarning where fldwarning = 'v17 open'")))
+            Assert.True(UI(Function() Main.btWarningMessage.Available))
+        Finally
+            Exec("delete from tblwarning where fldwarning = 'v17 open' or fldwarning is null")
+        End Try
+    End Sub
+
+    ' Grondplan, Koppelen: after an object is detached the reservation colours stay on their own objects.
+    <Fact>
+    Public Sub DetachingAnObjectKeepsTheColoursOnTheirObjects()
+        Reservation("Los", ResStatus.Definitief, -1, 3, Objs(1))
+        Click("GrondplanToolStripMenuItem")
+        Dim f = Children().OfType(Of Velsarix.frmLayout).Single()
+        UI(Sub() f.cbLayouts.SelectedItem = f.cbLayouts.Items.Cast(Of clsLibrary.cllayout).First(Function(l) l.GetID = Layout))
+        Dim label = Function(i As Integer) UI(Function() f.PictureBox1.Controls("lblobject" & Objs(i)))
+        Try
+            UI(Sub() CType(M(f, "rbADD"), RadioButton).Checked = True)
+            Answers.Reply("Yes")
+            Run(f, "Objecthandler_MouseDown", label(0), New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+            UI(Sub() CType(M(f, "rbNormal"), RadioButton).Checked = True)
+            Click("btRefresh", f)
+            Assert.Equal(Color.Orange.ToArgb, UI(Function() label(1).BackColor.ToArgb))
+        Finally
+            Exec("update tblobjects set fldlayoutid = " & Layout & " where fldobjectid = " & Objs(0))
+        End Try
+    End Sub
+
+    ' Grondplan, Koppelen on a second plan: a new object is stored on that plan.
+    <Fact>
+    Public Sub ANewObjectIsStoredOnThePlanItIsPlacedOn()
+        Exec("insert into tbllayouts (fldlayoutname,fldfilename,fldversion,fldpicturedata) select 'v17 plan 2',fldfilename,fldversion,fldpicturedata from tbllayouts where fldlayoutid = " & Layout)
+        Dim second = CLng(Scalar("select max(fldlayoutid) from tbllayouts where fldlayoutname = 'v17 plan 2'"))
+        Click("GrondplanToolStripMenuItem")
+        Dim f = Children().OfType(Of Velsarix.frmLayout).Single()
+        UI(Sub() f.cbLayouts.SelectedItem = f.cbLayouts.Items.Cast(Of clsLibrary.cllayout).First(Function(l) l.GetID = second))
+        UI(Sub() CType(M(f, "rbADD"), RadioButton).Checked = True)
+        ' The object dialog is modal: the dialog answers wait while this test fills it in.
+        Dim answering = CType(M(Answers, "timer"), Timer)
+        UI(Sub() answering.Enabled = False)
+        Try
+            Main.BeginInvoke(New MethodInvoker(Sub() Run(f, "PictureBox1_MouseUp", f.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, 40, 40, 0))))
+            Assert.True(WaitFor(Function() UI(Function() Application.OpenForms.OfType(Of EvleVan.frmNewObject).Any(Function(x) x.Visible))))
+            UI(Sub()
+                   Dim n = Application.OpenForms.OfType(Of EvleVan.frmNewObject).First()
+                   CType(M(n, "txtObject"), TextBox).Text = "v17 nieuw"
+                   CType(M(n, "btok"), ToolStripItem).PerformClick()
+               End Sub)
+            UI(Sub() answering.Enabled = True) ' after the dialog's caller has stored the object
+            Assert.Equal(second, CLng(Scalar("select fldlayoutid from tblobjects where fldobjectname = 'v17 nieuw'")))
+        Finally
+            UI(Sub() answering.Enabled = True)
+            Exec("delete from tblobjects where fldobjectname = 'v17 nieuw'", "delete from tbllayouts where fldlayoutid = " & second)
+        End Try
+    End Sub
 End Class

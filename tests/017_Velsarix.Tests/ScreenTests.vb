@@ -57,4 +57,69 @@ Public Class ScreenTests
         Assert.Equal("Bord Test", item._Name)
         If Not was Then Click("MBR2") ' the user's choice back
     End Sub
+
+    ' The day the calendar dialog gives on OK: today, at most the last day of MaxYear.
+    Private Shared Function CalendarDay() As String
+        Return Format(If(Today.Year > CInt(MaxYear), New Date(CInt(MaxYear), 12, 31), Today), "yyyy-MM-dd")
+    End Function
+
+    Private Shared Function Invoice(number As Integer, day As String) As Object
+        Exec("insert into tblinvoice (fldinvoiceyear,fldinvoicenumber,fldinvoicedate,fldpaydate,fldcustomerid,fldreservationid,fldpayed) values (2047," & number & ",'" & day & "',curdate(),0,0,0)")
+        Return Scalar("select max(fldinvoiceid) from tblinvoice")
+    End Function
+
+    ' Onderhoud -> unpaid invoices of a day purged: one without reservation takes no agenda entry along.
+    <Fact>
+    Public Sub PurgingAnInvoiceWithoutReservationKeepsTheAgenda()
+        Exec("delete from tblagenda where fldfrom = '2047-01-01'", "insert into tblagenda (fldfrom,fldreservationid) values ('2047-01-01',0)")
+        Dim id = Invoice(2, CalendarDay())
+        Answers.Clear()
+        Answers.Reply("Yes", "Yes") ' then the calendar's OK (its last button)
+        Click("OpruimenOnbetaaldeFacturenToolStripMenuItem")
+        Assert.Equal(0L, CLng(Scalar("select count(*) from tblinvoice where fldinvoiceid = " & id)))
+        Assert.Equal(1L, CLng(Scalar("select count(*) from tblagenda where fldfrom = '2047-01-01'")))
+    End Sub
+
+    ' Onderhoud -> period closed up to a day: that day's invoice is locked, the next day's is not.
+    <Fact>
+    Public Sub ClosingThePeriodLocksNoInvoiceAfterItsEnd()
+        Dim was = Scalar("select ifnull(group_concat(fldinvoiceid),0) from tblinvoice where fldnochange = 0")
+        Dim last = Invoice(3, CalendarDay()), after = Invoice(3, Format(CDate(CalendarDay()).AddDays(1), "yyyy-MM-dd"))
+        Answers.Clear()
+        Click("PeriodeFacturatieAfsluitenToolStripMenuItem") ' the calendar's OK (its last button)
+        Assert.Equal(1, CInt(Scalar("select fldnochange from tblinvoice where fldinvoiceid = " & last)))
+        Assert.Equal(0, CInt(Scalar("select fldnochange from tblinvoice where fldinvoiceid = " & after)))
+        Exec("update tblinvoice set fldnochange = 0 where fldinvoiceid in (" & was & ")") ' the others as they were
+    End Sub
+
+    ' Tools -> ING codas: a reservation's payment, on a reservation without product lines whose
+    ' guest has no e-mail address, becomes its paid advance, line 1.
+    <Fact>
+    Public Sub CodaPaysAnAdvanceOnAReservation()
+        Dim r = Reservation("Voorschot", ResStatus.Definitief, 30, 32)
+        Exec("update tblreservation set fldyear = 2048, fldresnr = " & r Mod 100000 & " where fldreservationid = " & r,
+             "update tblcustomerids set fldemail1 = null where fldcustomerid = (select fldcustomer from tblreservation where fldreservationid = " & r & ")",
+             "insert into tblproducts (flddescription,flddescnl) values ('v17 voorschot','v17 voorschot')",
+             "insert into tblpaymethods (fldmethod,flddeleted) select 'v17 codas',0 from dual where not exists (select * from tblpaymethods where fldmethod like '%codas%' and flddeleted = 0)")
+        Dim advance = ST2(133)
+        ST2(133) = CLng(Scalar("select max(fldproductid) from tblproducts"))
+        Dim line = Function(x As String) x.PadRight(128).Substring(0, 128)
+        Dim file = IO.Path.Combine(Files, "v17advance.bc2")
+        IO.File.WriteAllText(file, String.Join(vbCrLf,
+            line("0000014124930005        "),
+            line("12001BE71096123456769           EUR"),
+            line("2100010000" & ("V17R" & r).PadRight(21) & "0" & "000000000100000" & "141249" & "00000000" & "0" & ("101" & "92048" & (r Mod 100000).ToString("00000") & "97").PadRight(53) & "141249" & "001" & "0" & "1" & "00"),
+            line("2200010000" & "v17 voorschot".PadRight(53)).Substring(0, 125) & "100",
+            line("2300010000" & "BE68539007547034".PadRight(30)).Substring(0, 125) & "000",
+            line("9")) & vbCrLf)
+        Answers.Clear()
+        Answers.Reply(file)
+        Try
+            Click("INGcodasToolStripMenuItem")
+        Finally
+            ST2(133) = advance
+        End Try
+        Assert.Equal(1, CInt(Scalar("select fldsequence from tblreservationproducts where fldreservationid = " & r)))
+        Assert.Equal(100D, CDec(Scalar("select sum(fldsum) from tblinvoicepayment where fldreservationid = " & r)))
+    End Sub
 End Class
