@@ -52,4 +52,16 @@ Public Class CheckTests
         Dim rows = Warned(Sub() renting.checkReservation(last), "vs")
         Assert.Equal(Format(d, "dd/MM/yyyy") & ";ZallaTest fiets;2;1", rows(0))
     End Sub
+
+    <Fact>
+    Public Sub RentedItemsAddUpLinesOfOneProduct()
+        Dim tandem = Product("ZallaTest tandem", 10, 5)
+        Dim d = Now.Date.AddDays(70)
+        Dim r = Res(Customer("Huur3"), Format(d, "yyyy-MM-dd"), Format(d.AddDays(2), "yyyy-MM-dd"))
+        Exec("insert into tblreservationproducts (fldreservationid,fldsequence,fldproductid,fldqty,fldnights) values (" & r & ",1," & tandem & ",1,1),(" & r & ",2," & tandem & ",2,1)")
+        Dim cn = New clMySQL().open()
+        Call New ZallaLio.RentingProducts().DetectProducts(cn, r)
+        cn.Close()
+        Assert.Equal(3.0, CDbl(Scalar("select fldqty from tblreservationitems where fldreservationid = " & r)))
+    End Sub
 End Class

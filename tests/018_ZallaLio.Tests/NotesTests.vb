@@ -32,6 +32,19 @@ Public Class NotesTests
     End Sub
 
     <Fact>
+    Public Sub OkWithoutANoteSavesNothing()
+        Start()
+        Dim r = Res(Customer("Nota leeg"), "2026-07-01", "2026-07-08")
+        Dim cn = New clMySQL().open()
+        Dim f As New ZallaLio.frmNotes
+        f.LoadNotes(cn, 2, r)
+        cn.Close()
+        f.Show()
+        f.btok.PerformClick()
+        Assert.Equal(0L, CLng(Scalar("select count(*) from tblnotes where fldtype = 2 and fldlink = " & r)))
+    End Sub
+
+    <Fact>
     Public Sub CustomerHistoryIsAddedAndDeleted()
         Start()
         Dim c = Customer("Historiek")

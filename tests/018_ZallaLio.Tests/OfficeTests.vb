@@ -104,6 +104,18 @@ Public Class OfficeTests
     End Sub
 
     <Fact>
+    Public Sub OpenRegistrationKeepsZeroMinutesWhenItsRemarkChanges()
+        Start()
+        Dim id = Exec("insert into tbltimeregistrations (fldname,fldin) values ('ZallaTest Jan','" & Format(Now.Date.AddHours(8), "yyyy-MM-dd HH:mm:ss") & "')")
+        Dim f = Open(Of ZallaLio.frmTimeRegistrations)()
+        Dim row = Enumerable.Range(1, f.vs.Rows.Count - 1).First(Function(i) CLng(f.vs(i, "id")) = id)
+        Edit(f.vs, row, "remark", "Nog binnen")
+        Assert.Equal(0.0, CDbl(f.vs(row, "time")))
+        Assert.Equal("Nog binnen", CStr(Scalar("select flddescription from tbltimeregistrations where fldid = " & id)))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub DatabaseMaintenanceShowsTheTables()
         Dim f = Open(Of ZallaLio.frmDatabaseMaintenance)()
         f.cbCommand.SelectedIndex = 0
