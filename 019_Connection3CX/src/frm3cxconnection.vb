@@ -28,6 +28,7 @@ Public Class frm3cxconnection
                     col = My.Computer.FileSystem.GetFiles(ST3(147), Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.txt")
                     If col.Count > 0 Then
                         Dim dbconn As ADODB.Connection = mysql.open()
+                        Try
                         For Each filen In col
                             Addmessage(Now & " : Retreive CDR data >> " & System.IO.Path.GetFileName(filen) & vbCrLf)
                             Dim rec As String = cm.GetFileContents(filen)
@@ -52,7 +53,7 @@ Public Class frm3cxconnection
                                 dparts = Split(strprice, ".")
                                 If dparts.Length <> 2 Then dparts = Split(strprice, ",")
                                 price = CLng(dparts(0))
-                                If dparts.Length = 2 Then price += CLng(dparts(1).Substring(0, 2)) / 100
+                                If dparts.Length = 2 Then price += CLng((dparts(1) & "00").Substring(0, 2)) / 100
                             End If
                             Addmessage("                      Price : " & price & vbCrLf)
                             Dim l_extention As Long = Val(extention)
@@ -111,7 +112,9 @@ Public Class frm3cxconnection
                             InsertIntoDB(dbconn, "CDR", "", dest, l_extention, meld)
                             My.Computer.FileSystem.DeleteFile(filen)
                         Next
+                        Finally
                         mysql.Close(dbconn)
+                        End Try
                     End If
                 End If
             End If
@@ -190,7 +193,7 @@ Public Class frm3cxconnection
         While (True)
             Try
                 Me.readBuffer = New Byte(100) {}
-                Me.stm.Read(Me.readBuffer, 0, 100)
+                If Me.stm.Read(Me.readBuffer, 0, 100) = 0 Then Throw New IOException("Connection closed by server")
 
                 lmsg = ""
                 For Each b As Byte In Me.readBuffer
@@ -199,6 +202,7 @@ Public Class frm3cxconnection
 
                 Addmessage(Now & " : readsocket >> " & lmsg & " [lengte : " & lmsg.Length & "]" & vbCrLf)
                 ProcessIncoming(Trim(lmsg))
+            Catch ex As ThreadAbortException
             Catch ex As Exception
                 Addmessage(Now & " : " & ex.Message & vbCrLf)
                 Addmessage(Now & " : No response from server ==> restarting" & vbCrLf)
@@ -206,7 +210,11 @@ Public Class frm3cxconnection
                 stopserver()
                 System.Threading.Thread.Sleep(1000)
                 Application.DoEvents()
-                startServer(ST3(146), CInt(ST2(226)))
+                Try
+                    startServer(ST3(146), CInt(ST2(226)))
+                Catch ex2 As Exception
+                    Addmessage(Now & " : " & ex2.Message & vbCrLf)
+                End Try
                 System.Threading.Thread.Sleep(1000)
                 Exit Sub
             End Try
@@ -231,7 +239,7 @@ Public Class frm3cxconnection
     Private Sub stopserver()
         Addmessage("Logging out from the server!!!" & vbCrLf)
         Thread.Sleep(1000)
-        If tcpThd IsNot Nothing AndAlso tcpThd.IsAlive = True Then tcpThd.Abort()
+        If tcpThd IsNot Nothing AndAlso tcpThd.IsAlive = True AndAlso tcpThd IsNot Thread.CurrentThread Then tcpThd.Abort()
         If Me.stm IsNot Nothing Then
             Me.stm.Close()
         End If
@@ -375,7 +383,7 @@ Public Class frm3cxconnection
                     Dim meld As String = Now & "/"
                     Addmessage("                      Reservationid : " & res & vbCrLf)
                     If res = 0 Then meld = "Geen reservering gevonden! / "
-                    lresult = lresult.Substring(1, lresult.Length - 5)
+                    lresult = lresult.Substring(0, lresult.Length - 5)
                     lresult = Trim(lresult)
                     If res > 0 Then
                         Dim parts() As String = Split(lresult, "*")
@@ -484,6 +492,7 @@ Public Class frm3cxconnection
                 Addmessage(Now & " : Message to send : " & sendmes_s & vbCrLf)
                 If SendMessage(sendmes_s) Then
                     dbconn = mysql.open()
+                    Try
                     query = ""
                     If function_s = "CHK" Then
                         query = "update tblobjects set fld3cxchk = '" & Trim(status).Replace("\", "\\").Replace("'", "\'") & "' where fld3cxextention = " & extention & ";"
@@ -501,7 +510,9 @@ Public Class frm3cxconnection
                     End If
                     query = "update tbl3cxmessages set fldprocessed = 1,fldinfo = '" & Now & "' where fldid = " & messageid & ";"
                     dbconn.Execute(query)
+                    Finally
                     mysql.Close(dbconn)
+                    End Try
                 Else
                     If blnresponse = True Then
                         Addmessage(Now & " : " & "Command not accepted by the 3cx system" & vbCrLf)
