@@ -79,6 +79,32 @@ Namespace Desk
             f.Close()
         End Sub
 
+        ''' <summary>An article code typed on a contractor's invoice, prices shown excluding VAT
+        ''' (ST1(4)): the price as the screen shows it, the contractor's rate TVA(1).</summary>
+        <Fact>
+        Public Sub ArticleCodeTypedOnAContractorsInvoice()
+            Dim name = Tag(), product = Tag(), rates = CType(TVA.Clone(), Integer())
+            NewCustomer(name)
+            Exec("update tblproducts set fldtva = 3 where fldproductid = " & NewProduct(product, 121))
+            TVA(1) = 6 : TVA(3) = 21 : ST1(4) = True
+            Try
+                Dim f = Open(New ZenneRo.frmInvoice)
+                PickCustomer(name)
+                Click(f, "mnbtNew")
+                Ctl(Of CheckBox)(f, "chkContractant").Checked = True
+                Dim vs = Ctl(Of C1FlexGrid)(f, "vsdetail"), row = vs.Rows.Count - 1
+                vs.Select(row, 2)
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                vs.GetType().GetMethod("StartEditing", flags).Invoke(vs, {row, 2, product})
+                vs.GetType().GetMethod("FinishEditing", flags).Invoke(vs, {False})
+                Assert.Equal(100.0, CDbl(vs(row, 6)))
+                Assert.Equal(6, CInt(vs(row, 8)))
+                f.Close()
+            Finally
+                TVA = rates
+            End Try
+        End Sub
+
         <Fact>
         Public Sub PaymentIsRegisteredOnTheInvoice()
             Dim cust = NewCustomer(Tag()), id = NewInvoice(cust)

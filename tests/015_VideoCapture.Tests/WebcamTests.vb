@@ -83,4 +83,15 @@ Public Class WebcamTests
         Press("Button1", "btCancel")
         Assert.Null(New clVideo().GetPhoto())
     End Sub
+
+    ''' <summary>With no camera, an earlier photo still on the clipboard is not taken as this one.</summary>
+    <Fact>
+    Public Sub NoCameraGivesNoPhotoFromTheClipboard()
+        Camera(Color.Red)
+        Press("Button1", "btOK")
+        Assert.NotNull(New clVideo().GetPhoto())
+        IO.File.Delete("/var/lib/presysfolder/webcam.jpg")
+        Press("Button1", "btOK")
+        Assert.Null(New clVideo().GetPhoto())
+    End Sub
 End Class

@@ -134,6 +134,14 @@ Public Class PhoneLinkTests
     End Sub
 
     <Fact>
+    Public Sub CallPricedWithOneDecimalIsLoggedAndItsFileDeleted()
+        Dim ext = L.Ext + 2, name = "8" & L.Code
+        WriteCdr(name, ext, "1.5")
+        Assert.Contains("| 1,5 |", CStr(PhoneLink.WaitFor("select fldinfo from tbl3cxmessages where fldfunction = 'CDR' and fldextention = @p0", ext)))
+        Assert.True(Threading.SpinWait.SpinUntil(Function() Not File.Exists(Path.Combine(L.CdrDir, name & ".txt")), 5000))
+    End Sub
+
+    <Fact>
     Public Sub WakeUpTimeReachesThePhoneWithItsLeadingZero()
         ' As 021's frm3CXObjectStatus queues it: "Wekdienst" 07:30, then the cancel (four spaces).
         JalveRix.clGlobal.Server = "127.0.0.1" : JalveRix.clGlobal.Database = "velsarix" : JalveRix.clGlobal.UID = "velsarix" : JalveRix.clGlobal.PWD = "velsarix"
