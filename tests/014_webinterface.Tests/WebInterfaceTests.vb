@@ -205,4 +205,18 @@ Public Class WebInterfaceTests
         Assert.False(IO.File.Exists(file))
         Assert.NotNull(Sql("select fldsendid from tblsendmails where fldemail = @p0", "guest-" & W.Tag & "@ok.example"))
     End Sub
+
+    <Fact>
+    Public Sub QueuedMailStaysWhenTheServerCannotBeReached()
+        Dim file = Queue("Later " & W.Tag)
+        Dim port = JalveRix.clGlobal.ST2(265)
+        JalveRix.clGlobal.ST2(265) = 1 ' nothing listens there
+        Try
+            W.Form.SendQueuedMail(New Chilkat.MailMan, file)
+        Finally
+            JalveRix.clGlobal.ST2(265) = port
+        End Try
+        Assert.True(IO.File.Exists(file))
+        IO.File.Delete(file)
+    End Sub
 End Class

@@ -149,6 +149,19 @@ Public Class EditorTests
         Assert.Contains("<<21>>, tot ziens", Blob("select fldletter from tbldefaultletters where fldletterid = ", id))
     End Sub
 
+    ' A template saved again keeps its HTML as the editor wrote it (the quotes of O'Brien and of the fonts).
+    <Fact>
+    Public Sub ResavedTemplateKeepsItsHtmlAsWritten()
+        Dim c = Db.open(), tpl = NewTemplate("Beste O'Brien", 255)
+        Call New editor().SetupEditor()
+        PickTemplate("Brief " & tag)
+        Editor.FileOpen(c)
+        Editor.FileSave(c)
+        Dim html = CStr(c.Execute("select fldhtml from tbldefaultletters where fldletterid = " & tpl).Fields(0).Value)
+        Assert.Contains("Beste O'Brien", html)
+        Assert.DoesNotContain("\'", html)
+    End Sub
+
     ' Inside a program started with its own argument (017's server;db;uid;pwd, the test host's
     ' options here) the editor starts on a new document, not on a file named after it.
     <Fact>
@@ -181,6 +194,23 @@ Public Class EditorTests
         PickTemplate("Brief " & tag)
         Call New editor().MergeEditor(Db.open(), cust, res)
         Assert.Equal("Beste Jan Merge" & tag & ", van 01/07/2026 tot 08/07/2026 (2026, 77) ", Editor.textControl1.Text)
+    End Sub
+
+    ' Closing a changed letter and answering Cancel keeps it open.
+    <Fact>
+    Public Sub CancelOnClosingAChangedLetterKeepsItOpen()
+        Dim cust = NewCustomer("Blijf"), tpl = NewTemplate("Beste <<21>>")
+        Call New editor().Opendocument(Db.open(), tpl, cust, 0, 0)
+        Dim f = Editor()
+        f.textControl1.Text &= ", tot ziens"
+        WhenShown("MessageBoxForm", Function(m)
+                                        m.DialogResult = DialogResult.Cancel
+                                        Return True
+                                    End Function)
+        f.Close()
+        Assert.False(f.IsDisposed)
+        f.blnDirty = False
+        f.Close()
     End Sub
 
     <Fact>
