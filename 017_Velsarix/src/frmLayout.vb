@@ -904,6 +904,7 @@ Public Class frmLayout
                         img.Save(filepath, System.Drawing.Imaging.ImageFormat.Png)
                         mainform.mVirtualUI.DownloadFile(filepath, "layout.png")
                     End If
+                    img.Dispose()
                 Case clGlobal.PrintHandling.Print
 
                     Dim prev As New clPrintPreview
@@ -919,6 +920,7 @@ Public Class frmLayout
                         Dim filepath = CM.GetDownloadDir() + "\layout-" + Format(Now(), "yyyyMMddHHmmss") + ".jpg"
                         img.Save(filepath, System.Drawing.Imaging.ImageFormat.Jpeg)
                         mainform.mVirtualUI.DownloadFile(filepath, "layout.jpg")
+                        img.Dispose() ' only here: the clipboard above keeps the image it is handed
                     End If
                 Case clGlobal.PrintHandling.clipboard_partial
                     ' The crop takes the part of the plan currently scrolled into view, sized like
@@ -938,11 +940,10 @@ Public Class frmLayout
                         End If
                     End Using
                     If VIRTUAL Then target.Dispose()
+                    img.Dispose()
 
             End Select
             gr.Dispose()
-            ' Print, preview and the clipboard keep the image they are handed.
-            If Not (Action = clGlobal.PrintHandling.Print OrElse Action = clGlobal.PrintHandling.preview OrElse (Action = clGlobal.PrintHandling.clipboard AndAlso Not VIRTUAL)) Then img.Dispose()
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True)
         End Try
