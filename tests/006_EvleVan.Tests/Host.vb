@@ -53,8 +53,11 @@ Public Module Host
         If started Then Return
         clGlobal.Server = "127.0.0.1" : clGlobal.UID = "velsarix" : clGlobal.PWD = "velsarix"
         clGlobal.Database = If(Environment.GetEnvironmentVariable("EVLEVAN_DB"), "velsarix")
-        ' File dialogs open in the working folder; a small one of its own keeps them quick.
-        Files = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "evlevan-tests")).FullName
+        ' File dialogs open in the working folder; a small one of its own keeps them quick. Mono's
+        ' dialog makes thumbnails of the pictures in it, so the pictures of earlier runs go first.
+        Files = IO.Path.Combine(IO.Path.GetTempPath(), "evlevan-tests")
+        If IO.Directory.Exists(Files) Then IO.Directory.Delete(Files, True)
+        IO.Directory.CreateDirectory(Files)
         IO.Directory.SetCurrentDirectory(Files)
         LoadSettings()
         Main = New MainHost
@@ -200,6 +203,7 @@ Public Module Dialogs
     ''' <summary>Answers the open-file dialog with file.</summary>
     Public Sub OpenFile(file As String)
         Dim seen As Boolean
+        Dim waits As Integer
         Dim tm As New Timer With {.Interval = 200}
         AddHandler tm.Tick, Sub()
                                 Dim d = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
@@ -208,6 +212,10 @@ Public Module Dialogs
                                     Return
                                 End If
                                 seen = True
+                                ' Mono's dialog makes picture thumbnails on a thread; closing it before they are done
+                                ' hangs. It is answered a second after it shows.
+                                waits += 1
+                                If waits < 5 Then Return
                                 d.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = file
                                 Ui.Press(d.Controls.OfType(Of Button)().First(Function(x) x.Text = "Open"))
                             End Sub
