@@ -202,20 +202,18 @@ Public Module Dialogs
 
     ''' <summary>Answers the open-file dialog with file.</summary>
     Public Sub OpenFile(file As String)
-        Dim seen As Boolean
-        Dim waits As Integer
+        Dim ticksShown As Integer
         Dim tm As New Timer With {.Interval = 200}
         AddHandler tm.Tick, Sub()
                                 Dim d = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
                                 If d Is Nothing Then
-                                    If seen Then tm.Stop()
+                                    If ticksShown > 0 Then tm.Stop()
                                     Return
                                 End If
-                                seen = True
                                 ' Mono's dialog makes picture thumbnails on a thread; closing it before they are done
                                 ' hangs. It is answered a second after it shows.
-                                waits += 1
-                                If waits < 5 Then Return
+                                ticksShown += 1
+                                If ticksShown < 5 Then Return
                                 d.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = file
                                 Ui.Press(d.Controls.OfType(Of Button)().First(Function(x) x.Text = "Open"))
                             End Sub
