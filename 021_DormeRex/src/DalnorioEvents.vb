@@ -40,6 +40,7 @@ Public Class DalnorioEvents
         status.Text = "Huidige transacties"
         vsEvents.Rows.Count = 1
         blnPeriodloaded = False
+        lastid = 0
         Dim straccess As String
         straccess = "select (select concat(cu_lastname,' ',cu_firstname) from customers where customers.cu_id = events.ev_customers_id)as customer,"
         straccess = straccess + " events.ev_id,events.ev_customers_id,events.ev_reservations_id,(select cd_card from cards where cards.cd_cardHEX = events.ev_cardHex) as card,ev_action_id,"
@@ -56,14 +57,14 @@ Public Class DalnorioEvents
         straccess = "select (select concat(cu_lastname,' ',cu_firstname) from customers where customers.cu_id = events.ev_customers_id)as customer,"
         straccess = straccess + " events.ev_id,events.ev_customers_id,events.ev_reservations_id,(select cd_card from cards where cards.cd_cardHEX = events.ev_cardHex) as card,ev_action_id,"
         straccess = straccess + " (select ac_description from actions where actions.ac_id = events.ev_action_id) as ac_decription, events.ev_additionalinformation, Events.ev_createdOn, Events.ev_type, Events.ev_zone"
-        ' Fetches only events newer than the last one shown. This also picks up events that
-        ' today's 2500 limit left out.
-        straccess = straccess + " from events where  events.ev_id > " & lastid & " order by events.ev_id ASC;"
+        ' Fetches only events newer than the last one shown, or today's while none is shown. This
+        ' also picks up events that today's 2500 limit left out.
+        straccess = straccess + " from events where  events.ev_id > " & lastid & If(lastid = 0, " and ev_createdOn >= '" & Format(Now, "yyyy-MM-dd") & " 00:00:00'", "") & " order by events.ev_id ASC;"
         GetEvents(straccess)
 
         ' Cutting the row count drops rows from the bottom, which are the oldest because new rows
         ' go in at row 1.
-        If vsEvents.Rows.Count = 20000 Then vsEvents.Rows.Count = 10000
+        If vsEvents.Rows.Count >= 20000 Then vsEvents.Rows.Count = 10000
 
     End Sub
 
@@ -73,18 +74,20 @@ Public Class DalnorioEvents
     ''' Also advances lastid for the next timer poll.
     ''' </summary>
     Private Sub GetEvents(straccess As String)
+        Dim mydbcon As ADODB.Connection = Nothing
+        Dim myrs As ADODB.Recordset = Nothing
+        Dim myconn As ADODB.Connection = Nothing
         Try
             ' Redraw is switched back on in Finally, so a failed query does not leave the grid
             ' frozen.
             vsEvents.Redraw = False
-            Dim mydbcon As ADODB.Connection
             mydbcon = mysql.open(ST3(159), ST3(160), ST3(161), ST3(162), True)
-            Dim myrs As New ADODB.Recordset
+            myrs = New ADODB.Recordset
             myrs.Open(straccess, mydbcon, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
             If myrs.EOF = False Then
                 ' Reservation objects are looked up on a second connection while myrs is still
                 ' being read on mydbcon.
-                Dim myconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                myconn = mysql.open("", "", "", "", True)
                 While myrs.EOF = False
                     Dim resid As Long = 0
                     ' The leading tab leaves column 0 empty.
@@ -118,24 +121,31 @@ Public Class DalnorioEvents
                     myrs.MoveNext()
                 End While
                 mysql.Close(myconn)
+                myconn = Nothing
             End If
             myrs.Close()
+            myrs = Nothing
             mysql.Close(mydbcon)
+            mydbcon = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
             vsEvents.Redraw = True
+            If myrs IsNot Nothing AndAlso myrs.State <> ADODB.ObjectStateEnum.adStateClosed Then myrs.Close()
+            If myconn IsNot Nothing Then mysql.Close(myconn)
+            If mydbcon IsNot Nothing Then mysql.Close(mydbcon)
         End Try
     End Sub
 
     Private Sub vsEvents_DoubleClick(sender As Object, e As EventArgs) Handles vsEvents.DoubleClick
+        If vsEvents.Row < vsEvents.Rows.Fixed Then Exit Sub
         ' A resid of 0 means the event had no reservation, so the customer id is used instead.
         If vsEvents(vsEvents.Row, "resid") <> 0 Then
             Mainform.showreservation(vsEvents(vsEvents.Row, "resid"))
         Else
             If vsEvents(vsEvents.Row, "customerid") <> 0 Then
                 Dim resid As Long
-                resid = cm.getLastReservationfromCustomer(vsEvents(vsEvents.Row, "customerid"))
+                resid = vsEvents(vsEvents.Row, "customerid")
                 Dim lastrid As Long
                 lastrid = cm.getLastReservationfromCustomer(resid)
                 If lastrid <> 0 Then
