@@ -2,6 +2,7 @@ Imports JalveRix
 
 Public Class DalnorioParameters
     Dim mysql As New clMySQL
+    Dim saveFailed As Boolean
 
     Private Sub DalnorioParameters_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         GetParameters()
@@ -20,19 +21,22 @@ Public Class DalnorioParameters
                                 clGlobal.ST3(162), True)
 
             Dim rs = New ADODB.Recordset
-            rs.Open("select pm_id,pm_key,pm_type,pm_value1,pm_value2 from parameters order by pm_id;", db, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
-            While Not rs.EOF
-                vsparameters.Rows.Count += 1
-                Dim r = vsparameters.Rows.Count - 1
-                vsparameters(r, "id") = rs.Fields("pm_id").Value
-                vsparameters(r, "key") = rs.Fields("pm_key").Value
-                vsparameters(r, "type") = rs.Fields("pm_type").Value
-                vsparameters(r, "value1") = rs.Fields("pm_value1").Value
-                vsparameters(r, "value2") = rs.Fields("pm_value2").Value
-                rs.MoveNext()
-            End While
-            rs.Close()
-            mysql.Close(db)
+            Try
+                rs.Open("select pm_id,pm_key,pm_type,pm_value1,pm_value2 from parameters order by pm_id;", db, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
+                While Not rs.EOF
+                    vsparameters.Rows.Count += 1
+                    Dim r = vsparameters.Rows.Count - 1
+                    vsparameters(r, "id") = rs.Fields("pm_id").Value
+                    vsparameters(r, "key") = rs.Fields("pm_key").Value
+                    vsparameters(r, "type") = rs.Fields("pm_type").Value
+                    vsparameters(r, "value1") = rs.Fields("pm_value1").Value
+                    vsparameters(r, "value2") = rs.Fields("pm_value2").Value
+                    rs.MoveNext()
+                End While
+            Finally
+                If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+                mysql.Close(db)
+            End Try
         Catch ex As Exception
             MessageBox.Show(ex.Message, "FOUT", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -43,7 +47,9 @@ Public Class DalnorioParameters
 
 
     Private Sub SavePAramters()
+        saveFailed = False
         Try
+            If vsparameters.Rows.Count <= 1 Then Exit Sub
             ' All rows go out in one REPLACE statement; for example, 3 data rows give three
             ' "(?,?,?,?,?)" groups and 15 parameters.
             Dim query As String = "replace into parameters (pm_id,pm_key,pm_type,pm_value1,pm_value2)values"
@@ -67,16 +73,20 @@ Public Class DalnorioParameters
                                 clGlobal.ST3(160),
                                 clGlobal.ST3(161),
                                 clGlobal.ST3(162), True)
-            Dim cmd As New ADODB.Command
-            cmd.ActiveConnection = db
-            cmd.CommandText = query
-            ' Parameters are bound by position, so this order must match the placeholder groups.
-            For Each value As String In values
-                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, value.Length), value))
-            Next
-            cmd.Execute()
-            mysql.Close(db)
+            Try
+                Dim cmd As New ADODB.Command
+                cmd.ActiveConnection = db
+                cmd.CommandText = query
+                ' Parameters are bound by position, so this order must match the placeholder groups.
+                For Each value As String In values
+                    cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, value.Length), value))
+                Next
+                cmd.Execute()
+            Finally
+                mysql.Close(db)
+            End Try
         Catch ex As Exception
+            saveFailed = True
             MessageBox.Show(ex.Message, "FOUT", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -86,8 +96,9 @@ Public Class DalnorioParameters
     End Sub
 
     Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOk.Click
-        ' SavePAramters catches its own errors, so the form closes after a failed save too.
+        ' SavePAramters catches its own errors and sets saveFailed, so the form stays open after a failed save.
         SavePAramters()
+        If saveFailed Then Exit Sub
         Me.Close()
     End Sub
 End Class
