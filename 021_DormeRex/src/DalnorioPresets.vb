@@ -127,7 +127,7 @@ Public Class DalnorioPresets
         cm.GetCombo(sender, 0, 0)
     End Sub
 
-    Private Sub cboZone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboZone.KeyDown
+    Private Sub cboZone_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboZone.DropDown
         cm.GetCombo(sender, 0, 0)
     End Sub
 
