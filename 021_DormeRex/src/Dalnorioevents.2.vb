@@ -48,6 +48,7 @@ Public Class Dalnorioevents
         vsEvents.Rows.Count = 1
         ' Clearing the flag lets the timer resume, continuing after the last id loaded here.
         blnPeriodloaded = False
+        lastid = 0
         Dim straccess As String = "select (select concat(cu_lastname,' ',cu_firstname) from customers where customers.cu_id = events.ev_customers_id)as customer,"
         straccess += " events.ev_id,events.ev_customers_id,events.ev_reservations_id,(select cd_card from cards where cards.cd_cardHEX = events.ev_cardHex) as card,ev_action_id,"
         straccess += " (select ac_description from actions where actions.ac_id = events.ev_action_id) as ac_decription, events.ev_additionalInformation, events.ev_createdOn, events.ev_type, events.ev_zone"
@@ -65,11 +66,11 @@ Public Class Dalnorioevents
             Dim straccess As String = "select (select concat(cu_lastname,' ',cu_firstname) from customers where customers.cu_id = events.ev_customers_id)as customer,"
             straccess += " events.ev_id,events.ev_customers_id,events.ev_reservations_id,(select cd_card from cards where cards.cd_cardHEX = events.ev_cardHex) as card,ev_action_id,"
             straccess += " (select ac_description from actions where actions.ac_id = events.ev_action_id) as ac_decription, events.ev_additionalInformation, events.ev_createdOn, events.ev_type, events.ev_zone"
-            straccess += " from events where  events.ev_id > " + CStr(lastid) + " order by events.ev_id ASC;"
+            straccess += " from events where  events.ev_id > " + CStr(lastid) + If(lastid = 0, " and ev_createdOn >= '" + Format(Now, "yyyy-MM-dd") + " 00:00:00'", "") + " order by events.ev_id ASC;"
             Getevents(straccess)
             ' AddItem inserts at row 1, so the newest rows are on top. Cutting Count from 20000 to
             ' 10000 drops the oldest rows at the bottom, including the fixed header row.
-            If vsEvents.Rows.Count = 20000 Then vsEvents.Rows.Count = 10000
+            If vsEvents.Rows.Count >= 20000 Then vsEvents.Rows.Count = 10000
         End If
 
     End Sub
@@ -78,13 +79,14 @@ Public Class Dalnorioevents
     ''' 1, so the newest ends up on top.
     ''' </summary>
     Private Sub Getevents(ByVal straccess As String)
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As New ADODB.Recordset
+        Dim cn2 As ADODB.Connection = Nothing
         Try
             Dim id As Long
             ' Drawing stays off during the loop and is always turned back on in Finally.
             vsEvents.Redraw = False
-            Dim cn As ADODB.Connection = mysql.open(clGlobal.ST3(159), clGlobal.ST3(160), clGlobal.ST3(161), clGlobal.ST3(162), True)
-            Dim rs As New ADODB.Recordset
-            Dim cn2 As ADODB.Connection
+            cn = mysql.open(clGlobal.ST3(159), clGlobal.ST3(160), clGlobal.ST3(161), clGlobal.ST3(162), True)
 
             rs.Open(straccess, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.EOF = False Then
@@ -126,30 +128,36 @@ Public Class Dalnorioevents
                     rs.MoveNext()
                 Loop
                 mysql.Close(cn2)
+                cn2 = Nothing
             End If
 
             rs.Close()
             mysql.Close(cn)
+            cn = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
             vsEvents.Redraw = True
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn2 IsNot Nothing Then mysql.Close(cn2)
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
 
     End Sub
 
     Private Sub vsevents_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vsEvents.DoubleClick
         ' A non-zero reservation id opens that reservation; otherwise the customer id is used.
+        If vsEvents.Row < vsEvents.Rows.Fixed Then Exit Sub
         If vsEvents.Item(vsEvents.Row, "resid") <> 0 Then
             clGlobal.Mainform.showreservation(vsEvents.Item(vsEvents.Row, "resid"))
         ElseIf vsEvents.Item(vsEvents.Row, "customerid") <> 0 Then
             Dim resid As Long = cm.getLastReservationfromCustomer(vsEvents.Item(vsEvents.Row, "customerid"))
-            Dim custid As Long = cm.getLastReservationfromCustomer(resid)
-            If custid <> 0 Then
-                clGlobal.Mainform.showreservation(custid)
+            Dim custid As Long = CLng(vsEvents.Item(vsEvents.Row, "customerid"))
+            If resid <> 0 Then
+                clGlobal.Mainform.showreservation(resid)
             Else
                 Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
-                clGlobal.Mainform.showcustomer(cn, resid)
+                clGlobal.Mainform.showcustomer(cn, custid)
                 mysql.Close(cn)
                 '1. see last reservation of that customer
                 '2. if no reservation then open detail page of customer.
