@@ -10,8 +10,9 @@ Public Class ExportFicheLU
 
     Public Sub ExportXML()
         Dim structstr As String = ""
+        Dim dbconn As Connection = Nothing
         Try
-            Dim dbconn As Connection = mysql.open("", "", "", "", True)
+            dbconn = mysql.open("", "", "", "", True)
             Dim checkincnt As Long = 0
             Dim rs As New Recordset
             ' The count only decides whether to export. When nothing is pending, the transmission
@@ -49,7 +50,7 @@ Public Class ExportFicheLU
                 Dim xmlstr As String = "<?xml version=""1.0"" encoding=""UTF-8"" standalone=""yes"" ?>"
 
                 'Write XML start tag
-                xmlstr = xmlstr & "<Transmission xmlns=""http://xml.public.lu/schema"" TransmissionDate=""" & Format(Now.Date, "yyyy-MM-dd") & "T" & Format(Now, "HH:mm:ss") & "Z"" TransmissionId=""" & transmissionid & """ xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"">"
+                xmlstr = xmlstr & "<Transmission xmlns=""http://xml.public.lu/schema"" TransmissionDate=""" & Format(DateTime.UtcNow, "yyyy-MM-dd'T'HH:mm:ss") & "Z"" TransmissionId=""" & transmissionid & """ xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"">"
                 xmlstr &= "<EstablishmentCode EstablishmentId=""" & establishmentcode & """/>"
                 xmlstr &= "<RegistrationCards>"
 
@@ -59,12 +60,15 @@ Public Class ExportFicheLU
                 Dim rs2 As New Recordset
                 rs2.Open(structstr, dbconn)
                 While rs2.EOF <> True
-                    ' AddReservation handles its own errors and returns whatever text it built, so
-                    ' the reservation is still marked when its card is empty or partial.
-                    xmlstr &= AddReservation(rs2.Fields("fldreservationid").Value, dbconn)
-                    ' mark record
-                    structstr = "update tblreservation set fldlufichestate = 2 where fldreservationid = " & rs2.Fields("fldreservationid").Value & ";"
-                    dbconn.Execute(structstr)
+                    ' AddReservation handles its own errors and returns an empty string when a card
+                    ' cannot be built, so such a reservation is left unmarked.
+                    Dim card As String = AddReservation(rs2.Fields("fldreservationid").Value, dbconn)
+                    If card.Length > 0 Then
+                        xmlstr &= card
+                        ' mark record
+                        structstr = "update tblreservation set fldlufichestate = 2 where fldreservationid = " & rs2.Fields("fldreservationid").Value & ";"
+                        dbconn.Execute(structstr)
+                    End If
                     rs2.MoveNext()
                 End While
 
@@ -75,9 +79,10 @@ Public Class ExportFicheLU
                 ' written.
                 mysql.Close(dbconn)
 
-                ' Field values are joined into the XML without escaping. A raw ampersand would
-                ' make the file invalid, so every one becomes a space.
-                xmlstr = xmlstr.Replace("&", " ")
+                ' Guest names and addresses are escaped when joined; other field values are not. A raw
+                ' ampersand would make the file invalid, so every one becomes a space, while the
+                ' escapes for quotes and angle brackets are kept.
+                xmlstr = System.Text.RegularExpressions.Regex.Replace(xmlstr, "&(?!(quot|lt|gt);)", " ")
                 Dim targetfile As String = Format(Now, "yyyyMMddhhmmss") & ".xml"
                 Dim exportfile As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, targetfile)
                 If VIRTUAL = True Then
@@ -103,6 +108,10 @@ Public Class ExportFicheLU
             ' Any error goes to the shared handler. The counter and the markings already written
             ' are not undone.
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If dbconn IsNot Nothing AndAlso dbconn.State <> CInt(ObjectStateEnum.adStateClosed) Then
+                mysql.Close(dbconn)
+            End If
         End Try
     End Sub
 
@@ -135,27 +144,27 @@ Public Class ExportFicheLU
                 If IsDBNull(rs.Fields("fldbirthdate").Value) <> True Then
                     birthdate = rs.Fields("fldbirthdate").Value
                 End If
-                Dim birthplace As String = rs.Fields("fldbirthplace").Value
+                Dim birthplace As String = NzStr(rs.Fields("fldbirthplace").Value)
                 If birthplace.Length = 0 Then
                     birthplace = "-----"
                 End If
-                Dim woonplaats As String = rs.Fields("fldcity").Value
+                Dim woonplaats As String = NzStr(rs.Fields("fldcity").Value)
                 If woonplaats.Length = 0 Then
                     woonplaats = "-----"
                 End If
-                Dim passportnr As String = rs.Fields("fldidcard").Value
+                Dim passportnr As String = NzStr(rs.Fields("fldidcard").Value)
                 If passportnr.Length = 0 Then
                     passportnr = "-----"
                 End If
-                Dim hoofdgastname As String = rs.Fields("fldfirstname1").Value
+                Dim hoofdgastname As String = NzStr(rs.Fields("fldfirstname1").Value)
                 If hoofdgastname.Length = 0 Then
                     hoofdgastname = "-----"
                 End If
-                Dim adress As String = rs.Fields("fldadress").Value
+                Dim adress As String = NzStr(rs.Fields("fldadress").Value)
                 If adress.Length = 0 Then
                     adress = "-----"
                 End If
-                Dim zipcode As String = rs.Fields("fldzipcode").Value
+                Dim zipcode As String = NzStr(rs.Fields("fldzipcode").Value)
                 If zipcode.Length = 0 Then
                     ' The zip code placeholder has four dashes, unlike the five used for the other
                     ' fields.
@@ -166,10 +175,10 @@ Public Class ExportFicheLU
                 xmlstr &= "<Journey Purpose=""" & rs.Fields("fldjourneypurpose").Value & """ CampJourneyType=""" & rs.Fields("fldjourneytype").Value & """ EndDate=""" & Format(dend, "yyyy-MM-dd") & """ BeginDate=""" & Format(dbegin, "yyyy-MM-dd") & """ /> "
 
                 ' Write MainTraveller tag
-                xmlstr &= "<MainTraveler PassportNumber=""" & passportnr & """ Nationality=""" & cm.getCountryIso3(dbconn, rs.Fields("fldnation").Value) & """ BirthPlace=""" & birthplace & """ BirthDay=""" & birthdate & """ FirstName=""" & hoofdgastname & """ LastName=""" & rs.Fields("fldname").Value & """>"
+                xmlstr &= "<MainTraveler PassportNumber=""" & XmlAttr(passportnr) & """ Nationality=""" & cm.getCountryIso3(dbconn, If(IsDBNull(rs.Fields("fldnation").Value), 0, rs.Fields("fldnation").Value)) & """ BirthPlace=""" & XmlAttr(birthplace) & """ BirthDay=""" & birthdate & """ FirstName=""" & XmlAttr(hoofdgastname) & """ LastName=""" & XmlAttr(NzStr(rs.Fields("fldname").Value)) & """>"
 
                 ' Write Address tag
-                xmlstr &= "<Address Country=""" & cm.getCountryIso3(dbconn, rs.Fields("country").Value) & """ Town=""" & woonplaats & """ ZipCode=""" & zipcode & """ StreetNumber=""  "" StreetAddress=""" & adress & """ /> "
+                xmlstr &= "<Address Country=""" & cm.getCountryIso3(dbconn, rs.Fields("country").Value) & """ Town=""" & XmlAttr(woonplaats) & """ ZipCode=""" & XmlAttr(zipcode) & """ StreetNumber=""  "" StreetAddress=""" & XmlAttr(adress) & """ /> "
 
                 Dim rs2 As New Recordset
                 structstr = "select date_format(fldbirthdate,'%d/%m/%Y') as fldbirthdate,fldbirthplace,fldname,fldfirstname1 from tblcustomercontacts where fldcustomerid = " & rs.Fields("fldcustomer").Value & " and fldindex = 1;"
@@ -182,20 +191,20 @@ Public Class ExportFicheLU
                     If IsDBNull(rs2.Fields("fldbirthdate").Value) <> True Then
                         dbirth = rs2.Fields("fldbirthdate").Value
                     End If
-                    Dim companionbirthplace As String = rs2.Fields("fldbirthplace").Value
+                    Dim companionbirthplace As String = NzStr(rs2.Fields("fldbirthplace").Value)
                     If companionbirthplace.Length = 0 Then
                         companionbirthplace = " "
                     End If
-                    Dim companionname As String = rs2.Fields("fldfirstname1").Value
+                    Dim companionname As String = NzStr(rs2.Fields("fldfirstname1").Value)
                     If companionname.Length = 0 Then
                         companionname = " "
                     End If
-                    Dim companionlastname As String = rs2.Fields("fldname").Value
+                    Dim companionlastname As String = NzStr(rs2.Fields("fldname").Value)
                     If companionlastname.Length = 0 Then
                         companionlastname = " "
                     End If
                     ' write AccompanyingPerson tag
-                    xmlstr &= "<AccompanyingPerson BirthPlace=""" & companionbirthplace & """ BirthDay=""" & dbirth & """ FirstName=""" & companionname & """ LastName=""" & companionlastname & """ /> "
+                    xmlstr &= "<AccompanyingPerson BirthPlace=""" & XmlAttr(companionbirthplace) & """ BirthDay=""" & dbirth & """ FirstName=""" & XmlAttr(companionname) & """ LastName=""" & XmlAttr(companionlastname) & """ /> "
                 Else
                     ' no companion... don't write any tag
                 End If
@@ -216,12 +225,22 @@ Public Class ExportFicheLU
             End If
             rs.Close()
         Catch ex As Exception
+            xmlstr = ""
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
 
         Return xmlstr
 
+    End Function
+
+    Private Function NzStr(value As Object) As String
+        If value Is Nothing OrElse IsDBNull(value) Then Return ""
+        Return CStr(value)
+    End Function
+
+    Private Function XmlAttr(value As String) As String
+        Return value.Replace("&", " ").Replace("""", "&quot;").Replace("<", "&lt;").Replace(">", "&gt;")
     End Function
 
 End Class
