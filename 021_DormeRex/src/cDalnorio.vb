@@ -44,8 +44,11 @@ Public Class cDalnorio
             ' The source recordset and its connection are closed before the target connection
             ' opens.
             Dim conn3 As ADODB.Connection = mysql.open(ST3(159), ST3(160), ST3(161), ST3(162))
-            conn3.Execute(lSql2)
-            mysql.Close(conn3)
+            Try
+                conn3.Execute(lSql2)
+            Finally
+                mysql.Close(conn3)
+            End Try
 
             InsertALLCustomers = True
         Catch ex As Exception
@@ -56,7 +59,7 @@ Public Class cDalnorio
         UpdateCustomer = False
         Try
             Dim conn3 As ADODB.Connection = mysql.open(ST3(159), ST3(160), ST3(161), ST3(162))
-            Dim lSql As String = "insert into customers (cu_id,cu_firstname,cu_lastname)values(" & lid & ",'" & lFirstname.Replace("\", "\\").Replace("'", "\'") & "','" & lname.Replace("\", "\\").Replace("'", "\'") & "');"
+            Dim lSql As String = "insert into customers (cu_id,cu_firstname,cu_lastname)values(" & lid & ",'" & lFirstname.Replace("\", "\\").Replace("'", "\'") & "','" & lname.Replace("\", "\\").Replace("'", "\'") & "') on duplicate key update cu_firstname = values(cu_firstname), cu_lastname = values(cu_lastname);"
             conn3.Execute(lSql)
             mysql.Close(conn3)
             UpdateCustomer = True
@@ -195,9 +198,12 @@ Public Class cDalnorio
             ' ones back to '0'. Reversing the two statements would leave everything 'd'. Rows no
             ' longer in the source stay 'd' rather than being removed.
             lsql = "update reservations set res_recordstatus = 'd';"
-            conn3.Execute(lsql)
-            conn3.Execute(lSql2)
-            mysql.Close(conn3)
+            Try
+                conn3.Execute(lsql)
+                conn3.Execute(lSql2)
+            Finally
+                mysql.Close(conn3)
+            End Try
             ResetAllReservations = True
         Catch ex As Exception
             MsgBox(ex.Message)
