@@ -23,6 +23,8 @@ Public Class campingbarometer
     Public Sub CreateXML(lYear As Integer, lMonth As Integer, Optional lPath As String = "", Optional ByVal lVersion As Byte = 1)
         Dim lBegin As Date
         Dim lEnd As Date
+        Dim xtw As XmlTextWriter = Nothing
+        Dim lConnection As ADODB.Connection = Nothing
         Try
 
             Dim lFile As String = lPath
@@ -38,14 +40,14 @@ Public Class campingbarometer
             ' month minus one day gives the 29th.
             lEnd = CDate(lBegin.AddMonths(1)).AddDays(-1)
 
-            Dim xtw As New XmlTextWriter(lFile, Nothing)
+            xtw = New XmlTextWriter(lFile, Nothing)
             xtw.WriteStartDocument()
             xtw.WriteStartElement("boekingen")
             xtw.WriteElementString("bedrijf", clGlobal.ST3(120))
             xtw.WriteElementString("vanaf", Format(lBegin, "yyyyMMdd"))
             xtw.WriteElementString("totm", Format(lEnd, "yyyyMMdd"))
 
-            Dim lConnection As ADODB.Connection = mysql.open("", "", "", "", True)
+            lConnection = mysql.open("", "", "", "", True)
             Dim lsql As String
             Dim lResultset As ADODB.Recordset
 
@@ -71,9 +73,9 @@ Public Class campingbarometer
             While (Not lResultset.EOF)
                 xtw.WriteStartElement("boeking")
 
-                ' A customer with no country row gives DBNull here, CStr throws, and the whole
-                ' export stops in the catch.
-                Dim lIso As String = CStr(lResultset.Fields("country").Value)
+                ' A customer with no country row gives DBNull here, which is treated as the
+                ' placeholder "??".
+                Dim lIso As String = If(IsDBNull(lResultset.Fields("country").Value), "??", CStr(lResultset.Fields("country").Value))
                 ' The placeholder "??" is sent as "XX".
                 If (lIso = "??") Then lIso = "XX"
 
@@ -121,7 +123,7 @@ Public Class campingbarometer
                     xtw.WriteElementString("leeftijdcat3", CStr(lPersons))
                 End If
 
-                xtw.WriteElementString("postkd", CStr(lResultset.Fields("zipcode").Value))
+                xtw.WriteElementString("postkd", If(IsDBNull(lResultset.Fields("zipcode").Value), "", CStr(lResultset.Fields("zipcode").Value)))
                 xtw.WriteElementString("acc", Trim(Str(lObjectCode)))
 
                 ' Stays of up to 30 nights are type 1, and longer stays are type 2.
@@ -173,6 +175,7 @@ Public Class campingbarometer
 
                 lResultset.MoveNext()
             End While
+            lResultset.Close()
 
             xtw.WriteEndElement()
             xtw.Flush()
@@ -185,13 +188,15 @@ Public Class campingbarometer
             ' Reservations are flagged only after the post succeeds, so a failed post leaves them
             ' unexported for the next run.
             If (lPosted = True) Then
-                lsql = "update tblreservation set fldcbexported = 1 where flddeleted = 0 and fldcbexported = 0 and fldbegindate >= '" + Format(lBegin, "yyyy-MM-dd") + "' and fldenddate <= '" + Format(lEnd, "yyyy-MM-dd") + "';"
+                lsql = "update tblreservation set fldcbexported = 1 where flddeleted = 0 and fldcbexported = 0 and fldbegindate >= '" + Format(lBegin, "yyyy-MM-dd") + "' and fldbegindate <= '" + Format(lEnd, "yyyy-MM-dd") + "';"
                 lConnection.Execute(lsql)
             End If
 
             mysql.Close(lConnection)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString(), True, "", 0L, False, False)
+            If (xtw IsNot Nothing AndAlso xtw.WriteState <> WriteState.Closed) Then xtw.Close()
+            If (lConnection IsNot Nothing) Then mysql.Close(lConnection)
         End Try
     End Sub
 
