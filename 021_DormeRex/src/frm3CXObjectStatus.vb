@@ -22,13 +22,13 @@ Public Class frm3CXObjectStatus
     ''' </summary>
     Sub Getobjects(ByVal lReservationid As Long)
         Dim szSQL As String = ""
+        Dim pcnMovein As Connection = Nothing, prsMovein As Recordset = Nothing
         Try
             Reservationid = lReservationid
             ' The condition on fld3cxextention leaves out objects with a zero extension. It also
             ' leaves out reservation rows that have no matching object, so only rooms with a phone
             ' are listed.
             szSQL = "select tblobjects.fldobjectid,tblobjects.fldobjectname,tblobjects.fld3cxextention from tblreservationobjects left join tblobjects on tblreservationobjects.fldobjectid = tblobjects.fldobjectid where tblreservationobjects.fldreservationid = " & Reservationid & " and tblobjects.fld3cxextention <> 0;"
-            Dim pcnMovein As Connection, prsMovein As Recordset
             pcnMovein = mysql.open("", "", "", "", True)
             prsMovein = New Recordset
             prsMovein.Open(szSQL, pcnMovein, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
@@ -48,6 +48,13 @@ Public Class frm3CXObjectStatus
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, szSQL, 0, False, False)
+        Finally
+            If prsMovein IsNot Nothing AndAlso prsMovein.State <> ObjectStateEnum.adStateClosed Then
+                prsMovein.Close()
+            End If
+            If pcnMovein IsNot Nothing Then
+                mysql.Close(pcnMovein)
+            End If
         End Try
     End Sub
 
@@ -57,12 +64,12 @@ Public Class frm3CXObjectStatus
     ''' </summary>
     Private Sub cbObject_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbObject.SelectedIndexChanged
         Dim szSQL As String = ""
+        Dim pcnMovein As Connection = Nothing, prsMovein As Recordset = Nothing
         Try
             Dim ls As clsLibrary.lstItem
             ls = cbObject.SelectedItem
             txtExtention.Text = ls.GetInfo
             szSQL = "select fld3cxchk,fld3cxnam,fld3cxdnd,fld3cxmw,fld3cxrst,fld3cxsts from tblobjects where fldobjectid = " & ls.GetID & ";"
-            Dim pcnMovein As Connection, prsMovein As Recordset
             pcnMovein = mysql.open("", "", "", "", True)
             prsMovein = New Recordset
             prsMovein.Open(szSQL, pcnMovein, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
@@ -131,10 +138,15 @@ Public Class frm3CXObjectStatus
                 cbHour.SelectedIndex = -1
                 cbMinute.SelectedIndex = -1
             End If
-            prsMovein.Close()
-            mysql.Close(pcnMovein)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
+        Finally
+            If prsMovein IsNot Nothing AndAlso prsMovein.State <> ObjectStateEnum.adStateClosed Then
+                prsMovein.Close()
+            End If
+            If pcnMovein IsNot Nothing Then
+                mysql.Close(pcnMovein)
+            End If
         End Try
     End Sub
 
@@ -408,10 +420,11 @@ Public Class frm3CXObjectStatus
             Dim ls As clsLibrary.lstItem
             ls = cbObject.SelectedItem
             ' Four spaces take the place of the four-digit time to reset the wake-up call. If this
-            ' fails, no message is shown.
+            ' fails, the error handler reports it.
             CM.InsertInto3xcDB("WKP", "    ", "", ls.GetInfo)
             MsgBox("Wekdienst geannuleerd!", MsgBoxStyle.Information, "Waarschuwing")
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
     End Sub
 
@@ -425,6 +438,7 @@ Public Class frm3CXObjectStatus
             Dim ls As clsLibrary.lstItem
             ls = cbObject.SelectedItem
             CM.InsertInto3xcDB("WKP", cbHour.SelectedItem & cbMinute.SelectedItem, "", ls.GetInfo)
+            MsgBox("Wekdienst ingesteld op " & szSQL & ".", MsgBoxStyle.Information, "Waarschuwing")
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, False, szSQL, 0, False, False)
         Finally
@@ -433,7 +447,6 @@ Public Class frm3CXObjectStatus
             ' btSetWakeUp disabled.
             cbHour.SelectedIndex = -1
             cbMinute.SelectedIndex = -1
-            MsgBox("Wekdienst ingesteld op " & szSQL & ".", MsgBoxStyle.Information, "Waarschuwing")
         End Try
     End Sub
 End Class
