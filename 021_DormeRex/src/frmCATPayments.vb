@@ -14,6 +14,8 @@ Public Class frmCATPayments
             Dim reservation As Long = 0
             Dim Method As Long = 0
         Catch ex As Exception
+            TextBox1.Clear()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Melding")
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -29,9 +31,11 @@ Public Class frmCATPayments
         If card <> 0 Then
             ' Remove the "Via reservering" entry (id 99999) left by an earlier read, so it appears
             ' at most once and only for a card that has a reservation.
-            Dim lastid As lstItem = cbPaymethod.Items.Item(cbPaymethod.Items.Count - 1)
-            If lastid.GetID = 99999 Then
-                cbPaymethod.Items.RemoveAt(cbPaymethod.Items.Count - 1)
+            If cbPaymethod.Items.Count > 0 Then
+                Dim lastid As lstItem = cbPaymethod.Items.Item(cbPaymethod.Items.Count - 1)
+                If lastid.GetID = 99999 Then
+                    cbPaymethod.Items.RemoveAt(cbPaymethod.Items.Count - 1)
+                End If
             End If
             TextBox3.Text = card
             btValidate.Enabled = True
@@ -68,6 +72,8 @@ Public Class frmCATPayments
                 End If
                 rst.Close()
             Catch ex As Exception
+                tmpreservation = 0
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Melding")
             End Try
             mysql.Close(db)
         End If
@@ -101,6 +107,9 @@ Public Class frmCATPayments
                 MsgBox("Bedrag moet numeriek zijn!", MsgBoxStyle.Critical, "Melding")
             End If
         Catch ex As Exception
+            btCancel.Enabled = True
+            btValidate.Enabled = True
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Melding")
         End Try
     End Sub
 
@@ -121,11 +130,15 @@ Public Class frmCATPayments
                 cbPaymethod.SelectedIndex = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Melding")
         End Try
         db.Close()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Readcard(InputBox("kaart"))
+        Dim kaart As Long
+        If Long.TryParse(InputBox("kaart"), kaart) Then
+            Readcard(kaart)
+        End If
     End Sub
 End Class
