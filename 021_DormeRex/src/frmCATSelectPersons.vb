@@ -16,11 +16,13 @@ Public Class frmCATSelectPersons
     Public Sub setPersons(ByVal lcustomerid As Int64)
         ccustomerid = lcustomerid
         Dim qry As String = ""
+        Dim cn As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
         Try
-            Dim cn As ADODB.Connection = mysql.open("", "", "", "", True)
+            cn = mysql.open("", "", "", "", True)
             ' Ordering by fldindex fixes the list order and therefore the order of Persons.
             qry = "select fldname,fldfirstname1,fldbirthdate,fldindex from tblcustomercontacts where fldcustomerid = " & ccustomerid & " order by fldindex;"
-            Dim rs As New adodb.Recordset
+            rs = New ADODB.Recordset
             rs.Open(qry, cn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly, -1)
             While Not rs.EOF
                 Dim lstitem As New clsLibrary.lstItem(rs.Fields.Item("fldindex").Value, rs.Fields.Item("fldfirstname1").Value & " " & rs.Fields.Item("fldname").Value, "", 0)
@@ -33,6 +35,8 @@ Public Class frmCATSelectPersons
         Catch ex As Exception
             ' The failing query is passed along, and rows added before the error stay in the list.
             mysql.Errorhandler(ex.Message, ex.ToString, False, qry, 0, False, False)
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing Then mysql.Close(cn)
         End Try
 
     End Sub
