@@ -23,6 +23,7 @@ Public Class frmCATconnection
         Try
             Try
                 ' Connectiegegevens ophalen
+                If Not TCPclnt Is Nothing Then StopServer()
                 TCPclnt = New TcpClient()
                 txtStatus.AppendText(Now & " > Start connection." & vbCrLf)
                 ' Host and port come from settings ST3(132) and ST3(133).
@@ -46,6 +47,7 @@ Public Class frmCATconnection
                     txtStatus.AppendText(Now & " > Receive buffer failed" & vbCrLf)
                 End If
             Catch ex As Exception
+                If Not TCPclnt Is Nothing Then TCPclnt.Close()
                 MsgBox(ex.Message)
             End Try
         Catch ex As Exception
@@ -76,13 +78,14 @@ Public Class frmCATconnection
             Try
                 ' ReDim gives a fresh zeroed 101-byte buffer on each pass, so bytes from an
                 ' earlier, longer read are not handed on again. At most 100 bytes are read per
-                ' pass. The loop ends only when Read throws, as it does after StopServer closes
-                ' the stream or aborts the thread.
+                ' pass. The loop ends when Read throws, as it does after StopServer closes
+                ' the stream or aborts the thread, or when Read returns zero bytes.
                 ReDim readBuffer(100)
                 'Read the data now
-                stm.Read(readBuffer, 0, 100)
+                Dim lcount As Integer = stm.Read(readBuffer, 0, 100)
+                If lcount = 0 Then Exit Sub
                 ' Decodes as ASCII, so bytes above 127 become '?'.
-                Dim SocketData As String = System.Text.Encoding.ASCII.GetString(readBuffer)
+                Dim SocketData As String = System.Text.Encoding.ASCII.GetString(readBuffer, 0, lcount)
                 Dim chatmsg As String = SocketData.Trim
                 Addmessage(chatmsg)
             Catch ex As Exception
@@ -150,8 +153,11 @@ Public Class frmCATconnection
                                      & "'" & strn.Replace("\", "\\").Replace("'", "\'") _
                                      & "','0');"
 
-                lconnection.Execute(lSQL)
-                mysql.Close(lconnection)
+                Try
+                    lconnection.Execute(lSQL)
+                Finally
+                    mysql.Close(lconnection)
+                End Try
             Else
                 txtStatus.AppendText("Server not connected" & vbCrLf)
             End If
@@ -186,14 +192,20 @@ Public Class frmCATconnection
                         Application.DoEvents()
                         If memory.Length > 0 Then
                             WRITE = memory
-                            Dim lconnection As ADODB.Connection = mysql.open("", "", "", "", True)
-                            Dim lSQL As String = "insert into tblcatcom (fldid,flddatetime,fldsource,fldmessage,fldsend)values(0,now()," _
-                                                 & "'" & My.Computer.Name.Replace("\", "\\").Replace("'", "\'") & "'," _
-                                                 & "'" & WRITE.Replace("\", "\\").Replace("'", "\'") _
-                                                 & "','1');"
+                            Dim lconnection As ADODB.Connection = Nothing
+                            Try
+                                lconnection = mysql.open("", "", "", "", True)
+                                Dim lSQL As String = "insert into tblcatcom (fldid,flddatetime,fldsource,fldmessage,fldsend)values(0,now()," _
+                                                     & "'" & My.Computer.Name.Replace("\", "\\").Replace("'", "\'") & "'," _
+                                                     & "'" & WRITE.Replace("\", "\\").Replace("'", "\'") _
+                                                     & "','1');"
 
-                            lconnection.Execute(lSQL)
-                            mysql.Close(lconnection)
+                                lconnection.Execute(lSQL)
+                            Catch ex As Exception
+                                mysql.Errorhandler(ex.Message, ex.ToString, False, "", 0, False, False)
+                            Finally
+                                If Not lconnection Is Nothing Then mysql.Close(lconnection)
+                            End Try
                             Exit Do
                         End If
                     Loop
@@ -450,7 +462,7 @@ Public Class frmCATconnection
                     ' (frmCATkeys' print) and books nothing. An lMethod of -1 uses payment method
                     ' ST2(288). With a reservation and lMethod 99999, the amount is added to the
                     ' reservation as product ST2(289) with quantity -1 or 1 instead of a payment.
-                    ' A booking failure is ignored and True is still returned, since the card is
+                    ' A booking failure is reported and True is still returned, since the card is
                     ' already written.
                     If Action = "-" Then
                         If lMethod <> -1 Then
@@ -482,7 +494,7 @@ Public Class frmCATconnection
                         End If
                     End If
                 Catch ex As Exception
-
+                    mysql.Errorhandler(ex.Message, ex.ToString)
                 End Try
                 mysql.Close(lcn)
                 ' bookkeeping
