@@ -132,7 +132,7 @@ Partial Public Class frmCATkeys
 
             strMessage &= "<superkey>" & sAddonBegin & "</superkey>"
 
-            strMessage &= "<title>" & Me.txtDescription.Text & "</title>"
+            strMessage &= "<title>" & System.Security.SecurityElement.Escape(Me.txtDescription.Text) & "</title>"
 
             If ST1(243) Then
                 Dim idx As Integer = -1
@@ -174,8 +174,12 @@ Partial Public Class frmCATkeys
 
             Dim con As ADODB.Connection
             con = mysql.open("", "", "", "", True)
-            Dim l As Languages = cm.CustomerLanguage(con, customerid)
-            mysql.Close(con)
+            Dim l As Languages
+            Try
+                l = cm.CustomerLanguage(con, customerid)
+            Finally
+                mysql.Close(con)
+            End Try
 
             ' Languages not listed here send no language element. NotDefined is sent as NL.
             Select Case l
@@ -229,10 +233,10 @@ Partial Public Class frmCATkeys
     End Function
 
     Private Sub SaveKeys()
+        Dim con As ADODB.Connection = Nothing
         Try
             Dim sAddSql As String = ""
             Dim strSQL As String = ""
-            Dim con As ADODB.Connection
             con = mysql.open("", "", "", "", True)
             For i As Integer = 0 To lstKeys.Items.Count - 1
                 Dim l As lstItem = lstKeys.Items(i)
@@ -266,17 +270,18 @@ Partial Public Class frmCATkeys
                 sAddSql = "REPLACE INTO tblkeys (fldcustomerid,fldindex,fldkey,fldcustomerindex)VALUES" & sAddSql & ";"
                 con.Execute(sAddSql)
             End If
-            mysql.Close(con)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
+        Finally
+            If con IsNot Nothing Then mysql.Close(con)
         End Try
     End Sub
 
 
     Public Sub LoadKeys(ByVal lcustomer As Long)
+        Dim con As ADODB.Connection = Nothing
         Try
             customerid = lcustomer
-            Dim con As ADODB.Connection
             con = mysql.open("", "", "", "", True)
             ' A customer ID of 0 or less loads the keys of all customers, sorted by key. In that
             ' mode the date button is hidden and Delete is turned off.
@@ -322,10 +327,11 @@ Partial Public Class frmCATkeys
                 Me.lblcustomer.Visible = True
                 Me.btDelete.Enabled = False
             End If
-            mysql.Close(con)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString)
         Finally
+            ' Closing the connection also closes any recordset still open on it.
+            If con IsNot Nothing Then mysql.Close(con)
             ' This is in Finally, so the button also turns red when loading fails.
             Me.Button1.ForeColor = Color.Red
         End Try

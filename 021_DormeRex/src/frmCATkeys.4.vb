@@ -72,7 +72,7 @@ Partial Class frmCATkeys
 
 
                         vv = CATCONNECTION.GetXMLValue(xx, "title")
-                        txtDescription.Text = vv
+                        txtDescription.Text = System.Net.WebUtility.HtmlDecode(vv)
                         ' Lock and counter fields are read only when the same setting that shows
                         ' the lock group on load is on.
                         If ST1(243) Then
