@@ -164,11 +164,11 @@ Partial Public Class frmCATkeys
             End If
             s += "<line3>"
             s += "<center>true</center><bold>false</bold><height>10</height>"
-            s += "<text>" & name & "</text>"
+            s += "<text>" & System.Security.SecurityElement.Escape(name) & "</text>"
             s += "</line3>"
             s += "<line4>"
             s += "<center>true</center><bold>false</bold><height>10</height>"
-            s += "<text>" & address & "</text>"
+            s += "<text>" & System.Security.SecurityElement.Escape(address) & "</text>"
             s += "</line4>"
             s += "<line5>"
             s += "<center>true</center><bold>false</bold><height>10</height>"
@@ -393,6 +393,7 @@ Partial Public Class frmCATkeys
             End While
             rs.Close()
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString, True)
         Finally
             personloading = False
         End Try
