@@ -45,10 +45,11 @@ Partial Public Class frmCATkeys
                         If result Then
                             Dim MySQLconnection As ADODB.Connection = mysql.open()
                             ' The card is already written here, so a failure to register the
-                            ' payment is not reported and the card change stays.
+                            ' payment is reported but the card change stays.
                             Try
                                 cm.RegisterPayment(MySQLconnection, 0, newAmount, "opwaarding kaart", 0, 0, 14, Now().Date, -1)
                             Catch ex As Exception
+                                mysql.Errorhandler(ex.Message, ex.ToString)
                             End Try
                             ' Close sits outside the inner Try so the connection is released even
                             ' when registering the payment fails.
@@ -254,6 +255,7 @@ Partial Public Class frmCATkeys
                             Try
                                 cm.RegisterPayment(MySQLconnection, 0, newAmount, "opwaarding kaart", 0, 0, 14, Now().Date, -1)
                             Catch ex As Exception
+                                mysql.Errorhandler(ex.Message, ex.ToString)
                             End Try
                             mysql.Close(MySQLconnection)
                             txtAmount.Text = CurrentAmount + newAmount
@@ -307,6 +309,7 @@ Partial Public Class frmCATkeys
                                 ' lowers the recorded total.
                                 cm.RegisterPayment(MySQLconnection, 0, newAmount * -1, "afwaarding kaart", 0, 0, 14, Now().Date, -1)
                             Catch ex As Exception
+                                mysql.Errorhandler(ex.Message, ex.ToString)
                             End Try
                             mysql.Close(MySQLconnection)
                             txtAmount.Text = CurrentAmount - newAmount
@@ -429,7 +432,7 @@ Partial Public Class frmCATkeys
             Dim NotSelectedKeys As List(Of clsLibrary.lstItem) = New List(Of clsLibrary.lstItem)
 
             'Fill List with unselected items
-            For loopitems As Integer = lstselectedlocks.Items.Count - 1 To 0 Step -1
+            For loopitems As Integer = 0 To lstselectedlocks.Items.Count - 1
                 If lstselectedlocks.GetSelected(loopitems) = False Then
                     NotSelectedKeys.Add(lstselectedlocks.Items(loopitems))
                 End If
