@@ -225,9 +225,9 @@ Partial Public Class frmCATkeys
     End Sub
 
     Private Sub cbPerson_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles cbPerson.SelectedIndexChanged
-        ' This runs only while personloading is False and a key other than the first in lstKeys is
+        ' This runs only while personloading is False and a key in lstKeys is
         ' selected. The key then gets the chosen person's ID and all keys are saved.
-        If lstKeys.SelectedIndex > 0 And personloading = False Then
+        If lstKeys.SelectedIndex > -1 And personloading = False Then
             Dim p As lstItem
             p = lstKeys.SelectedItem
             Dim p2 As lstItem
