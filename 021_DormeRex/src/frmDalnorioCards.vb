@@ -50,13 +50,15 @@ Public Class frmDalnorioCards
 
     Private Sub GetCards()
 
+        Dim cndtpx As Connection = Nothing
+        Dim cnd As Connection = Nothing
         Try
             Dim success As Boolean = False
 
             ' Keeps only the header row.
             vsKeys.Rows.Count = 1
 
-            Dim cndtpx As Connection = mysql.open("", "", "", "", True)
+            cndtpx = mysql.open("", "", "", "", True)
 
             Dim strsql As String = "select fldname,fldfirstname1 from tblcustomercontacts where fldcustomerid = " & customerid & " and fldindex = 0;"
 
@@ -70,7 +72,7 @@ Public Class frmDalnorioCards
             End If
             rstpx.Close()
 
-            Dim cnd As Connection = mysql.open(clGlobal.ST3(159), clGlobal.ST3(160), clGlobal.ST3(161), clGlobal.ST3(162), True)
+            cnd = mysql.open(clGlobal.ST3(159), clGlobal.ST3(160), clGlobal.ST3(161), clGlobal.ST3(162), True)
 
             Dim rst2 As New Recordset
             rst2.Open("select cu_zone1,cu_zone2,cu_zone3 from customers where cu_id = " & customerid & " ;", cnd, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockOptimistic)
@@ -168,10 +170,10 @@ Public Class frmDalnorioCards
                     vsKeys.Item(cnt, "current") = "Geen"
 
                     vsKeys.Item(cnt, "change") = Now
-                    vsKeys.Item(cnt, "from") = Now.Date
-                    vsKeys.Item(cnt, "till") = Now.Date
-                    vsKeys.Item(cnt, "resid") = 0
-                    vsKeys.Item(cnt, "extra") = ""
+                    vsKeys.Item(cnt, "from") = rst.Fields("fldbegindate").Value
+                    vsKeys.Item(cnt, "till") = rst.Fields("fldenddate").Value
+                    vsKeys.Item(cnt, "resid") = rst.Fields("fldreservationid").Value
+                    vsKeys.Item(cnt, "extra") = rst.Fields("fldextra1").Value
 
                 End If
 
@@ -180,11 +182,15 @@ Public Class frmDalnorioCards
             Loop
             rst.Close()
             mysql.Close(cndtpx)
+            cndtpx = Nothing
             mysql.Close(cnd)
+            cnd = Nothing
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If cndtpx IsNot Nothing Then mysql.Close(cndtpx)
+            If cnd IsNot Nothing Then mysql.Close(cnd)
             ' Runs on error too, so the grid is never left with redraw off.
             vsKeys.AutoSizeCols()
 
@@ -285,8 +291,10 @@ Public Class frmDalnorioCards
     ''' </summary>
     Public Sub SaveCards()
 
+        Dim cnd As Connection = Nothing
+        Dim cndparksystem As Connection = Nothing
         Try
-            Dim cnd As Connection = mysql.open("", "", "", "", True)
+            cnd = mysql.open("", "", "", "", True)
 
             Dim strsql As String = "delete from tblkeys where fldcustomerid = " & customerid & ";"
 
@@ -316,11 +324,12 @@ Public Class frmDalnorioCards
                 End If
             Next
             mysql.Close(cnd)
+            cnd = Nothing
 
-            Dim cndparksystem As Connection = mysql.open(clGlobal.ST3(159), clGlobal.ST3(160), clGlobal.ST3(161), clGlobal.ST3(162), True)
+            cndparksystem = mysql.open(clGlobal.ST3(159), clGlobal.ST3(160), clGlobal.ST3(161), clGlobal.ST3(162), True)
             ' The zone levels are the combo indexes, which equal the shown numbers.
             strsql = "replace into customers (cu_id,cu_firstname,cu_lastname,cu_zone1,cu_zone2,cu_zone3,cu_recordstatus)values(" & _
-                      customerid & ",'" & firstname.Replace("\", "\\").Replace("'", "\'") & "','" & cname.Replace("\", "\\").Replace("'", "\'") & "'," & _
+                      customerid & ",'" & SqlText(firstname) & "','" & cname.Replace("\", "\\").Replace("'", "\'") & "'," & _
                       cbzone1.SelectedIndex & "," & cbzone2.SelectedIndex & "," & cbzone3.SelectedIndex & _
                       ",'0');"
             cndparksystem.Execute(strsql)
@@ -383,10 +392,14 @@ Public Class frmDalnorioCards
 
             Next
             mysql.Close(cndparksystem)
+            cndparksystem = Nothing
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+        Finally
+            If cnd IsNot Nothing Then mysql.Close(cnd)
+            If cndparksystem IsNot Nothing Then mysql.Close(cndparksystem)
         End Try
 
     End Sub
@@ -466,11 +479,7 @@ Public Class frmDalnorioCards
 
     End Sub
 
-    ''' <summary>
-    ''' Unlike the other two combos, this runs on every index change, including the ones GetCards
-    ''' sets.
-    ''' </summary>
-    Private Sub cbzone3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbzone3.SelectedIndexChanged
+    Private Sub cbzone3_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbzone3.DropDown
         cm.GetCombo(sender, 0, 0)
 
     End Sub
