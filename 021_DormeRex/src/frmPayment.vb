@@ -21,9 +21,10 @@ Public Class frmPayment
         exUID = luid
         exPWD = lpwd
 
+        Dim mycon As ADODB.Connection = Nothing
         Try
 
-            Dim mycon As ADODB.Connection = mysql.open(exHost, exDatabase, exUID, exPWD, True)
+            mycon = mysql.open(exHost, exDatabase, exUID, exPWD, True)
 
             Dim ADORs As ADODB.Recordset = New Recordset
             Dim cReservationid As Long = 0
@@ -59,10 +60,10 @@ Public Class frmPayment
                 If IsDBNull(ADORs.Fields("payed").Value) = False Then
                     payed = ADORs.Fields("payed").Value
                 End If
-                ADORs.Close()
                 Dim common As New JalveRix.clCommon
                 txtSum.Text = common.GetCurformat(total - payed)
             End If
+            ADORs.Close()
 
 
             'fill methods
@@ -85,6 +86,9 @@ Public Class frmPayment
             mysql.Close(mycon)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strSQL)
+            If mycon IsNot Nothing AndAlso mycon.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                mysql.Close(mycon)
+            End If
         End Try
     End Sub
 
@@ -96,6 +100,7 @@ Public Class frmPayment
 
     Private Sub btOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btok.Click
         Dim strSQL As String = ""
+        Dim mycon As ADODB.Connection = Nothing
         Try
             ' Non-numeric input does nothing, and the dialog stays open.
             If IsNumeric(txtSum.Text) = True Then
@@ -118,7 +123,7 @@ Public Class frmPayment
                 ' a quote is not doubled again. Str always writes a period as the decimal
                 ' separator, whatever the culture.
                 strSQL = "INSERT INTO tblinvoicepayment (fldid,fldinvoiceid,fldsum,fldinfo,fldmethod,flddatetime,flduserid,fldterminal,fldcustomerid,fldreservationid,fldexport) values(0," & cInvoiceid & "," & Str(num) & ",'" & txtInfo.Text.Replace("\", "\\").Replace("'", "\'") & "'," & lst.GetID() & ",'" & Format(datetim, "yyyy-MM-dd HH:mm:ss") & " ',1,1," & cCustomerid & ",0,0)"
-                Dim mycon As ADODB.Connection = mysql.open(exHost, exDatabase, exUID, exPWD, True)
+                mycon = mysql.open(exHost, exDatabase, exUID, exPWD, True)
 
                 mycon.Execute(strSQL)
 
@@ -148,6 +153,9 @@ Public Class frmPayment
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, , strSQL)
+            If mycon IsNot Nothing AndAlso mycon.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                mysql.Close(mycon)
+            End If
         End Try
 
     End Sub
