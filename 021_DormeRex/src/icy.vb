@@ -69,7 +69,11 @@ Public Class icy
             DoLog(3, ex.Message)
         End Try
 
-        clGlobal.icyOrganization = lOrganisation.organization
+        If lOrganisation IsNot Nothing AndAlso lOrganisation.organization IsNot Nothing Then
+            clGlobal.icyOrganization = lOrganisation.organization
+        Else
+            clGlobal.icyOrganization = ""
+        End If
     End Sub
 
     Public Sub GetBranch()
@@ -112,7 +116,11 @@ Public Class icy
                 DoLog(3, ex.Message)
             End Try
 
-            clGlobal.icyBranch = lBranch.branch
+            If lBranch IsNot Nothing AndAlso lBranch.branch IsNot Nothing Then
+                clGlobal.icyBranch = lBranch.branch
+            Else
+                clGlobal.icyBranch = ""
+            End If
         End If
     End Sub
 
