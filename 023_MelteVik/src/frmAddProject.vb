@@ -26,6 +26,7 @@ Public Class frmAddProject
     Private Sub SaveProject()
         ' Without a project name nothing is written, yet btOK still closes the dialog.
         If txtproject.Text.Length > 0 Then
+            Dim conn As ADODB.Connection = Nothing
             Try
                 ' The row is written under fldid, and Projectid 0 marks a project not saved yet.
                 Dim strSQL As String = "replace into tblprojects (fldid,fldproject,fldmembers,fldcustomerid,fldfrom,fldduration,fldcolor,flddescription1, flddescription2)values("
@@ -82,25 +83,26 @@ Public Class frmAddProject
 
                 strSQL = strSQL & intcolor & ",'" & txtDescription1.Text.Replace("\", "\\").Replace("'", "\'") & "','" & txtDescription2.Text.Replace("\", "\\").Replace("'", "\'") & "');"
 
-                Dim conn As ADODB.Connection
                 conn = mysql.open()
                 conn.Execute(strSQL)
                 'bij een insert, pas dan de ID op van het project
                 If Projectid = 0 Then Projectid = mysql.GetInsertID(conn)
-                mysql.Close(conn)
             Catch myerror As Exception
                 mysql.Errorhandler(myerror.Message, myerror.ToString)
+            Finally
+                If conn IsNot Nothing Then mysql.Close(conn)
             End Try
         End If
 
     End Sub
 
     Public Sub LoadProject(ByVal lID As Long)
+        Dim conn As ADODB.Connection = Nothing
+        Dim mypaducts As ADODB.Recordset = Nothing
         Try
-            Dim conn As ADODB.Connection
             conn = mysql.open()
             Dim strSQL As String = "Select * from tblprojects where fldid = " & lID & ";"
-            Dim mypaducts As New ADODB.Recordset
+            mypaducts = New ADODB.Recordset
             mypaducts.Open(strSQL, conn)
             If mypaducts.EOF = False Then
                 Projectid = mypaducts.Fields("fldid").Value
@@ -143,11 +145,11 @@ Public Class frmAddProject
                 cbFrom.Text = sTime
                 cbDuration.Text = (mypaducts.Fields("fldduration").Value)
             End If
-            mypaducts.Close()
-
-            mysql.Close(conn)
         Catch myerror As Exception
             mysql.Errorhandler(myerror.Message, myerror.ToString)
+        Finally
+            If mypaducts IsNot Nothing AndAlso mypaducts.State = ADODB.ObjectStateEnum.adStateOpen Then mypaducts.Close()
+            If conn IsNot Nothing Then mysql.Close(conn)
         End Try
     End Sub
 
