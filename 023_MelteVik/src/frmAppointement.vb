@@ -69,19 +69,22 @@ Public Class frmAppointement
             Dim sSql As String = " REPLACE INTO tblschedule (fldid,fldstart,fldduration,fldsubject,fldlocation,fldbody,fldimportance,fldlabel,fldlinkedcustomer,fldlinkedreservation,flddeleted,flddismiss,fldupdate,flduserid,fldreminder)values(" & ItemID & ",'" & Format(dtStart, "yyyy-MM-dd HH:mm:ss") & "'," & Duration & ",?,?,?," & Importance & "," & Label & "," & cCustomerID & "," & cReservationID & ",0," & Dismiss & ",now()," & selecteduserid & "," & Reminder & ");"
 
             Dim cn As Connection = MySQL.open("", "", "", "", True)
-            Dim cmd As New Command
-            cmd.ActiveConnection = cn
-            cmd.CommandText = sSql
-            cmd.CommandType = CommandTypeEnum.adCmdText
-            ' The size is at least 1, so an empty text box still gives a usable parameter size.
-            cmd.Parameters.Append(cmd.CreateParameter("subject", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, sSubject.Length), sSubject))
-            cmd.Parameters.Append(cmd.CreateParameter("location", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, sLocation.Length), sLocation))
-            cmd.Parameters.Append(cmd.CreateParameter("body", DataTypeEnum.adLongVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, sBody.Length), sBody))
-            cmd.Execute()
-            ' Keeping the new id makes the next save replace this row instead of inserting another
-            ' one.
-            If ItemID = 0 Then ItemID = MySQL.GetInsertID(cn, "")
-            MySQL.Close(cn)
+            Try
+                Dim cmd As New Command
+                cmd.ActiveConnection = cn
+                cmd.CommandText = sSql
+                cmd.CommandType = CommandTypeEnum.adCmdText
+                ' The size is at least 1, so an empty text box still gives a usable parameter size.
+                cmd.Parameters.Append(cmd.CreateParameter("subject", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, sSubject.Length), sSubject))
+                cmd.Parameters.Append(cmd.CreateParameter("location", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, sLocation.Length), sLocation))
+                cmd.Parameters.Append(cmd.CreateParameter("body", DataTypeEnum.adLongVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, sBody.Length), sBody))
+                cmd.Execute()
+                ' Keeping the new id makes the next save replace this row instead of inserting another
+                ' one.
+                If ItemID = 0 Then ItemID = MySQL.GetInsertID(cn, "")
+            Finally
+                MySQL.Close(cn)
+            End Try
         Catch ex As Exception
             MySQL.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
@@ -92,70 +95,73 @@ Public Class frmAppointement
             Dim myCn As Connection = MySQL.open("", "", "", "", True)
             Dim sSql As String = " SELECT tblschedule.fldstart,tblschedule.fldduration,tblschedule.fldsubject,tblschedule.fldlocation,tblschedule.fldbody,tblschedule.fldimportance,tblschedule.fldlabel,tblschedule.fldlinkedcustomer,tblschedule.fldlinkedreservation,tblschedule.flddismiss,tblschedule.flduserid,tblschedule.fldreminder,(select trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1)) from tblcustomercontacts WHERE tblcustomercontacts.fldcustomerid = tblschedule.fldlinkedcustomer AND tblcustomercontacts.fldindex = 0) as name from tblschedule where fldid = " & lItemid & ";"
             Dim rs As New Recordset
-            rs.Open(sSql, myCn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly, -1)
-            If Not rs.EOF Then
-                ItemID = lItemid
-                Dim dTime As Date = rs.Fields("fldstart").Value
-                dtDate.Value = dTime.Date
-                ' Each cbtime entry is a 15-minute slot, so 14:30 gives 14 * 4 + 2 = 58. The
-                ' division yields a Double, so minutes off the quarter round to a slot when
-                ' assigned.
-                Dim iTime As Integer = (dTime.Hour * 4) + (dTime.Minute / 15)
-                cbtime.SelectedIndex = iTime
+            Try
+                rs.Open(sSql, myCn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly, -1)
+                If Not rs.EOF Then
+                    ItemID = lItemid
+                    Dim dTime As Date = rs.Fields("fldstart").Value
+                    dtDate.Value = dTime.Date
+                    ' Each cbtime entry is a 15-minute slot, so 14:30 gives 14 * 4 + 2 = 58. The
+                    ' division yields a Double, so minutes off the quarter round to a slot when
+                    ' assigned.
+                    Dim iTime As Integer = (dTime.Hour * 4) + (dTime.Minute / 15)
+                    cbtime.SelectedIndex = iTime
 
-                ' cbDuration starts at 00:15, hence the minus one. 90 minutes gives 6 - 1 = 5, the
-                ' "01:30" entry.
-                Dim Duration As Integer = ((rs.Fields("fldduration").Value / 15) - 1)
-                cbDuration.SelectedIndex = Duration
+                    ' cbDuration starts at 00:15, hence the minus one. 90 minutes gives 6 - 1 = 5, the
+                    ' "01:30" entry.
+                    Dim Duration As Integer = ((rs.Fields("fldduration").Value / 15) - 1)
+                    cbDuration.SelectedIndex = Duration
 
-                txtSubject.Text = rs.Fields("fldsubject").Value
-                txtLocation.Text = rs.Fields("fldlocation").Value
+                    txtSubject.Text = rs.Fields("fldsubject").Value
+                    txtLocation.Text = rs.Fields("fldlocation").Value
 
-                txtBody.Text = rs.Fields("fldbody").Value
+                    txtBody.Text = rs.Fields("fldbody").Value
 
-                ' The list must be filled before the stored label is used as an index.
-                LoadLabels()
-                cbType.SelectedIndex = rs.Fields("fldlabel").Value
+                    ' The list must be filled before the stored label is used as an index.
+                    LoadLabels()
+                    cbType.SelectedIndex = rs.Fields("fldlabel").Value
 
-                If rs.Fields("fldimportance").Value = 0 Then
-                    rbLow.Checked = True
-                ElseIf rs.Fields("fldimportance").Value = 1 Then
-                    rbNormal.Checked = True
+                    If rs.Fields("fldimportance").Value = 0 Then
+                        rbLow.Checked = True
+                    ElseIf rs.Fields("fldimportance").Value = 1 Then
+                        rbNormal.Checked = True
+                    Else
+                        rbHigh.Checked = True
+                    End If
+
+                    Dim hasreminder As Boolean = CBool(rs.Fields("fldreminder").Value)
+                    chkReminder.Checked = hasreminder
+
+                    Dim isdisimiss As Boolean = CBool(rs.Fields("flddismiss").Value)
+                    chkDismiss.Checked = isdisimiss
+
+                    cCustomerID = rs.Fields("fldlinkedcustomer").Value
+                    cReservationID = rs.Fields("fldlinkedreservation").Value
+                    ' name is NULL when no customer is linked or that customer has no contact with
+                    ' fldindex 0.
+                    If IsDBNull(rs.Fields("name").Value) Then
+                        txtCustomer.Clear()
+                    Else
+                        txtCustomer.Text = rs.Fields("name").Value
+                    End If
+                    If cReservationID = 0 Then
+                        txtReservation.Clear()
+                    Else
+                        txtReservation.Text = CM.getReservationDescription(myCn, rs.Fields("fldlinkedreservation").Value, False)
+                    End If
+                    ' Users are loaded only once per form. A stored user missing from the list, for
+                    ' instance one marked deleted, falls back to "Algemeen".
+                    LoadUsers(False, -1)
+                    SelectUser(rs.Fields("flduserid").Value)
                 Else
-                    rbHigh.Checked = True
+                    ' An unknown id resets the form to a blank new item, so a later save inserts
+                    ' rather than overwrites.
+                    PrepareNewItem(0, 0)
                 End If
-
-                Dim hasreminder As Boolean = CBool(rs.Fields("fldreminder").Value)
-                chkReminder.Checked = hasreminder
-
-                Dim isdisimiss As Boolean = CBool(rs.Fields("flddismiss").Value)
-                chkDismiss.Checked = isdisimiss
-
-                cCustomerID = rs.Fields("fldlinkedcustomer").Value
-                cReservationID = rs.Fields("fldlinkedreservation").Value
-                ' name is NULL when no customer is linked or that customer has no contact with
-                ' fldindex 0.
-                If IsDBNull(rs.Fields("name").Value) Then
-                    txtCustomer.Clear()
-                Else
-                    txtCustomer.Text = rs.Fields("name").Value
-                End If
-                If cReservationID = 0 Then
-                    txtReservation.Clear()
-                Else
-                    txtReservation.Text = CM.getReservationDescription(myCn, rs.Fields("fldlinkedreservation").Value, False)
-                End If
-                ' Users are loaded only once per form. A stored user missing from the list, for
-                ' instance one marked deleted, falls back to "Algemeen".
-                LoadUsers(False, -1)
-                SelectUser(rs.Fields("flduserid").Value)
-            Else
-                ' An unknown id resets the form to a blank new item, so a later save inserts
-                ' rather than overwrites.
-                PrepareNewItem(0, 0)
-            End If
-            rs.Close()
-            MySQL.Close(myCn)
+            Finally
+                If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+                MySQL.Close(myCn)
+            End Try
         Catch ex As Exception
             MySQL.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
