@@ -14,14 +14,15 @@ Public Class frmReminders
     End Sub
 
     Sub LoadItems()
-        Dim db As ADODB.Connection
+        Dim db As ADODB.Connection = Nothing
+        Dim rs As ADODB.Recordset = Nothing
 
         Try
             vs.Redraw = False
 
 
             db = mysql.open("", "", "", "", True)
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             ' The customer name comes only from the contact with fldindex 0.
             rs.Open(" SELECT fldid,fldstart,fldsubject,fldid,fldlinkedcustomer,fldlinkedreservation," & _
                     "(select trim(concat(fldname,' ',fldfirstname1)) " & _
@@ -75,6 +76,8 @@ Public Class frmReminders
         Finally
             ' This runs even when loading fails, so the grid is never left with redraw switched
             ' off.
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If db IsNot Nothing AndAlso db.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(db)
             vs.AutoSizeCols(1)
             vs.Redraw = True
         End Try
@@ -107,17 +110,23 @@ Public Class frmReminders
             If e.NewRange.r1 > 0 Then
 
                 Dim Cust As JalveRix.clsLibrary.lstItem = vs(e.NewRange.r1, "customer")
-                ' The buttons are only ever switched on here. Only LoadItems hides them again and
+                ' The buttons follow the selected row; a row without a link hides them and
                 ' resets the stored ids.
                 If Not IsNothing(Cust) Then
                     btcustomer.Visible = True
                     cCustomerid = Cust.GetID
+                Else
+                    btcustomer.Visible = False
+                    cCustomerid = 0
                 End If
 
                 Dim Res As JalveRix.clsLibrary.lstItem = vs(e.NewRange.r1, "reservation")
                 If Not IsNothing(Res) Then
                     btReservation.Visible = True
                     cReservation = Res.GetID
+                Else
+                    btReservation.Visible = False
+                    cReservation = 0
                 End If
 
             End If
