@@ -57,7 +57,7 @@ Public Class frmEmployees
 
         Dim ltelnorexcustomer As New telnorex.TelnorexCustomer(lCode)
 
-        ltelnorexcustomer.fromFile()
+        Dim sFile As String = ltelnorexcustomer.fromFile()
         Try
             chkActive.Checked = ltelnorexcustomer.GetActive
             ckhIgnoreAntiPassback.Checked = ltelnorexcustomer.GetIgnoreAntipassback
@@ -70,9 +70,15 @@ Public Class frmEmployees
                 vsCards(rowindex, "till") = bd.GetTill
             Next bd
 
-            For i = 0 To lstAccessProfiles.Items.Count - 1
-                lstAccessProfiles.SetSelected(i, False)
-            Next
+            ' A contact without a file (not yet in the door system) starts from the default
+            ' profiles, as on the first load; any other contact shows only its own profiles.
+            If sFile.Length = 0 Then
+                ClearAccessProfiles()
+            Else
+                For i = 0 To lstAccessProfiles.Items.Count - 1
+                    lstAccessProfiles.SetItemChecked(i, False)
+                Next
+            End If
 
             Dim lacc As telnorex.Access
             For i = 0 To lstAccessProfiles.Items.Count - 1
@@ -108,6 +114,7 @@ Public Class frmEmployees
 
     Public Function WriteCustomer() As Boolean
         Dim Result As Boolean = False
+        Dim dbconn As ADODB.Connection = Nothing
         Try
             ' Row 0 is the header, so nothing is written when no contact is selected.
             If vsCustomer.Row > 0 Then
@@ -136,7 +143,7 @@ Public Class frmEmployees
 
                 lTelnorexCustomer.tofile()
 
-                Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
+                dbconn = mysql.open("", "", "", "", True)
                 Dim query As String
 
                 ' lNumber must have the form prefix-id.index. With prefix "abcdefg",
@@ -188,6 +195,9 @@ Public Class frmEmployees
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            If dbconn IsNot Nothing AndAlso dbconn.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                dbconn.Close()
+            End If
         End Try
 
         Return Result
@@ -522,6 +532,7 @@ Public Class frmEmployees
             vs.Close()
             GetAccessProfiles(dbconn)
         Catch ex
+            MsgBox(ex.Message)
         Finally
             vsCustomer.ResumeLayout()
         End Try
