@@ -42,10 +42,10 @@ Public Class telnorex
         End Sub
         Public Sub DeleteBadge(lNumber As String)
             For i As Integer = 0 To Badges.Count - 1
-                ' Removes the first badge whose number occurs anywhere inside lNumber, ignoring
+                ' Removes the first badge whose number equals lNumber, ignoring
                 ' case. Exit For is required: RemoveAt shifts later items down, and the loop bound
                 ' was fixed at the old count.
-                If InStr(lNumber, Badges(i).GetNumber, CompareMethod.Text) Then
+                If String.Compare(lNumber, Badges(i).GetNumber, True) = 0 Then
                     Badges.RemoveAt(i)
                     Exit For
                 End If
