@@ -19,6 +19,15 @@ Public Class CatTests
         Return id
     End Function
 
+    ' A guest with two persons and one key, whose card on the server has dates.
+    Private Function KeyOfGuest(customer As Long) As Long
+        Dim id = CLng(Cat.GetXMLValue(Cat.WRITE("<MESSAGE><insert><card><cardtypeid>1</cardtypeid><begindate>01-06-2031</begindate><enddate>10-06-2031</enddate><begintime>08:00</begintime><endtime>23:59</endtime></card></insert></MESSAGE>"), "id"))
+        Guest(customer, "Kaart", customer)
+        Exec("velsarix", "insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1) values (" & customer & ",1,'Kaart','Dora')",
+             "insert into tblkeys (fldcustomerid,fldcustomerindex,fldindex,fldkey,fldtype) values (" & customer & ",0,0,'" & id & "',0)")
+        Return id
+    End Function
+
     <Fact>
     Public Sub ConnectsWritesCreditsAndReadsAmountAndPoints()
         Dim id = CardOnReader()
@@ -117,5 +126,33 @@ Public Class CatTests
             Assert.Equal(2, f.lstBarcodes.Select(Function(b) b.GetInfo).Distinct().Count(Function(b) b.StartsWith("9000")))
             Assert.Equal(2D, CDec(Scalar("velsarix", "select fldqty from tblticketdetail where fldproductid = 2101 and fldticketid = " & f.NewTicket)))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub KeyUpdateSendsADescriptionWithAnAmpersand()
+        Dim id = KeyOfGuest(2101042)
+        Using f As New frmCATkeys, answers As New Dialogs()
+            f.LoadKeys(2101042)
+            f.Show()
+            Find(Of ListBox)(f, "lstKeys").SelectedIndex = 0
+            Find(Of TextBox)(f, "txtDescription").Text = "Bed & Breakfast"
+            Click(f, "Button1")
+            Find(Of ListBox)(f, "lstKeys").SelectedIndex = -1
+            Find(Of ListBox)(f, "lstKeys").SelectedIndex = 0
+            Assert.Equal("Bed & Breakfast", Find(Of TextBox)(f, "txtDescription").Text)
+        End Using
+        Assert.Contains("<title>Bed &amp; Breakfast</title>", Cat.WRITE("<MESSAGE><select><condition><id>" & id & "</id></condition></select></MESSAGE>"))
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAPersonLinksTheFirstKey()
+        KeyOfGuest(2101043)
+        Using f As New frmCATkeys, answers As New Dialogs()
+            f.LoadKeys(2101043)
+            f.Show()
+            Find(Of ListBox)(f, "lstKeys").SelectedIndex = 0
+            Find(Of ComboBox)(f, "cbPerson").SelectedIndex = 1
+        End Using
+        Assert.Equal(1L, CLng(Scalar("velsarix", "select fldcustomerindex from tblkeys where fldcustomerid = 2101043")))
     End Sub
 End Class

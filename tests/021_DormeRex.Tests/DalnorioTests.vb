@@ -115,6 +115,33 @@ Public Class DalnorioTests
     End Sub
 
     <Fact>
+    Public Sub EventLogOnADayWithoutEventsPollsOnlyNewOnes()
+        Exec("dalnorio", "replace into actions values (21014,'Ingang toegelaten')", "delete from events where ev_createdOn >= curdate()",
+             "insert into events (ev_action_id,ev_additionalInformation,ev_createdOn) values (21014,'oud',now() - interval 2 day)")
+        Using f As New DalnorioEvents
+            f.Show()
+            f.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+            Assert.Equal(1, Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "vsEvents").Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EventLogDoubleClickOpensTheLastReservationOfTheCustomer()
+        Guest(2101008, "Klik", 2101009)
+        Exec("dalnorio", "replace into actions values (21014,'Ingang toegelaten')", "insert into events (ev_customers_id,ev_action_id,ev_type,ev_zone) values (2101008,21014,'IN',1)")
+        Main.Opened.Clear()
+        Using f As New DalnorioEvents
+            f.Show()
+            Dim grid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "vsEvents")
+            For Each row In {0, 1}
+                grid.Row = row
+                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+            Next
+        End Using
+        Assert.Equal({"reservation 2101009"}, Main.Opened)
+    End Sub
+
+    <Fact>
     Public Sub CustomerCardsFormSavesFlagsZonesAndReservations()
         Guest(2101005, "Kaarts", 2101005)
         Card("2101005", "C2101005")
@@ -130,6 +157,19 @@ Public Class DalnorioTests
         Assert.Equal("2101005|1|2|0", Scalar("dalnorio", "select concat(cd_customers_id,'|',cd_superKey,'|',cd_zone,'|',cd_active) from cards where cd_card = '2101005'"))
         Assert.Equal(4, CInt(Scalar("dalnorio", "select cu_zone2 from customers where cu_id = 2101005")))
         Assert.Equal(2101005, CInt(Scalar("dalnorio", "select res_customers_id from reservations where res_id = 2101005")))
+    End Sub
+
+    <Fact>
+    Public Sub CustomerCardsFormKeepsTheReservationOfACardTheAccessSystemLacks()
+        Guest(2101007, "Nieuw", 2101007)
+        Exec("dalnorio", "delete from cards where cd_card = '2101007'")
+        Exec("velsarix", "delete from tblkeys where fldkey = '2101007'", "insert into tblkeys (fldkey,fldcustomerid,fldextra1) values ('2101007',2101007,'plaats 7')")
+        Using f As New frmDalnorioCards With {.customerid = 2101007}
+            f.Show()
+            f.SaveCards()
+        End Using
+        Assert.Equal("plaats 7", Scalar("velsarix", "select fldextra1 from tblkeys where fldkey = '2101007'"))
+        Assert.Equal(2101007, CInt(Scalar("dalnorio", "select res_customers_id from reservations where res_id = 2101007")))
     End Sub
 
     <Fact>

@@ -24,6 +24,29 @@ Public Class IcyAndExportTests
     End Sub
 
     <Fact>
+    Public Sub APostOfAnOrganisationWithoutBranchReadsAsEmpty()
+        icyOrganization = "elders" : icyBranch = ""
+        Try
+            Assert.Null(New icy().GetDevice(2101).campereparameters)
+        Finally
+            icyOrganization = "" : icyBranch = ""
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LuxembourgPoliceCardOfAGuestWithoutCityGetsThePlaceholder()
+        Guest(2101041, "Stad", 2101041)
+        Exec("velsarix", "update tblreservation set fldlufichestate = 1 where fldreservationid = 2101041",
+             "update tblcustomercontacts set fldcity = null where fldcustomerid = 2101041")
+        Dim start = Now.AddSeconds(-1)
+        Using answers As New Dialogs("OK")
+            Call New ExportFicheLU().ExportXML()
+        End Using
+        Dim xml = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "*.xml").Where(Function(p) File.GetLastWriteTime(p) >= start).Select(Function(p) File.ReadAllText(p)).First(Function(x) x.Contains("CheckInId=""2101041"""))
+        Assert.Contains("Town=""-----""", xml)
+    End Sub
+
+    <Fact>
     Public Sub LuxembourgPoliceExportWritesTheRegistrationCardsAndMarksThem()
         Guest(2101040, "Lux", 2101040)
         Exec("velsarix", "update tblreservation set fldlufichestate = 1 where fldreservationid = 2101040",
@@ -57,6 +80,20 @@ Public Class IcyAndExportTests
         Assert.Contains("<boeknr>2101050</boeknr>", kept)
         Assert.Contains("<nachten>7</nachten>", kept)
         Assert.Equal(1, CInt(Scalar("velsarix", "select fldcbexported from tblreservation where fldreservationid = 2101050")))
+    End Sub
+
+    <Fact>
+    Public Sub CampingBarometerSendsAGuestWithoutCountryAndFlagsAStayIntoTheNextMonth()
+        Guest(2101051, "Grens", 2101051)
+        Exec("velsarix", "update tblcustomerids set fldcountry = 0 where fldcustomerid = 2101051",
+             "update tblreservation set fldbegindate = '2033-04-28', fldenddate = '2033-05-03', fldcbexported = 0 where fldreservationid = 2101051")
+        ST3(120) = "PARK2101051"
+        Dim before = Directory.GetFiles("/var/lib/campingbarometer")
+        Using answers As New Dialogs()
+            Call New campingbarometer().CreateXML(2033, 4, Path.Combine(Path.GetTempPath(), "barometer921051.xml"))
+        End Using
+        Assert.Contains("<land>XX</land>", IO.File.ReadAllText(Directory.GetFiles("/var/lib/campingbarometer").Except(before).Single()))
+        Assert.Equal(1, CInt(Scalar("velsarix", "select fldcbexported from tblreservation where fldreservationid = 2101051")))
     End Sub
 
     <Fact>

@@ -169,6 +169,25 @@ Public Class AgendaTests
         r.MdiParent.Close()
     End Sub
 
+    <Fact>
+    Public Sub TheCustomerButtonFollowsTheSelectedReminder()
+        Db.Start()
+        Dim tag = NewTag()
+        Db.Exec("insert into tblschedule (fldstart,fldduration,fldsubject,fldreminder,flddismiss,fldupdate,fldlinkedcustomer) values (now() - interval 1 hour,15,'" & tag & "a',1,0,now(),0),(now() - interval 1 hour,15,'" & tag & "b',1,0,now()," & Db.NewCustomer(tag) & ")")
+        Dim r As New frmReminders With {.MdiParent = NewMain()}
+        Try
+            r.Show()
+            Dim vs = Ui.Ctl(Of C1FlexGrid)(r, "vs")
+            vs.Row = Enumerable.Range(1, vs.Rows.Count - 1).First(Function(i) CStr(vs(i, "subject")) = tag & "b")
+            Assert.True(Ui.Item(r, "btcustomer").Visible)
+            vs.Row = Enumerable.Range(1, vs.Rows.Count - 1).First(Function(i) CStr(vs(i, "subject")) = tag & "a")
+            Assert.False(Ui.Item(r, "btcustomer").Visible)
+        Finally
+            Db.Exec("update tblschedule set flddismiss = 1 where fldsubject like '" & tag & "%'")
+            r.MdiParent.Close()
+        End Try
+    End Sub
+
     ''' <summary>Of two due reminders, the one deleted in its appointment dialog is no longer reminded.</summary>
     <Fact>
     Public Sub ADeletedAppointmentIsNoLongerReminded()

@@ -29,6 +29,20 @@ Public Class EmployeesTests
     End Sub
 
     <Fact>
+    Public Sub AContactInTheDoorSystemShowsOnlyItsOwnProfiles()
+        Dim g = NewGuest(#2031-06-01#, #2031-06-10#)
+        Dim tom As New Global.Telnorex.telnorex.TelnorexCustomer(Code(g.Cid, 1))
+        tom.SetNames("Tom", "Maes")
+        tom.AddBadge(True, CStr(9400000 + g.Cid), #2031-06-01#, #2031-06-10 18:00#)
+        tom.ToFile()
+        Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rallalor.exe"), "w" & Code(g.Cid, 1)).WaitForExit(30000)
+        Using f = OpenEmployees(g.Rid, #2031-06-01#, #2031-06-10#)
+            Ctl(Of C1FlexGrid)(f, "vsCustomer").Row = 2 ' from Els, who has the default profiles
+            Assert.Empty(Ctl(Of CheckedListBox)(f, "lstAccessProfiles").CheckedItems)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AScannedCardIsWrittenToKeysAndTheDoorSystem()
         Dim g = NewGuest(#2031-06-01#, #2031-06-10#)
         Dim card = CStr(9000000 + g.Cid)

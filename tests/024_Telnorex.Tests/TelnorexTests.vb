@@ -22,4 +22,13 @@ Public Class TelnorexTests
         Assert.Equal("Zwembad", r.getAccessProfiles().Single().GetDesciption())
         Assert.Equal("00000042.005", New Global.Telnorex.telnorex().CreateCustomerSearch(42, 5))
     End Sub
+
+    <Fact>
+    Public Sub DeleteBadgeRemovesOnlyTheSameNumber()
+        Dim c As New Global.Telnorex.telnorex.TelnorexCustomer("t024-x")
+        c.AddBadge(True, "12", #2031-01-02 14:00#, #2031-01-09 13:00#)
+        c.AddBadge(True, "123", #2031-01-02 14:00#, #2031-01-09 13:00#)
+        c.DeleteBadge("123")
+        Assert.Equal("12", c.GetBadges().Single().GetNumber())
+    End Sub
 End Class
