@@ -116,8 +116,8 @@ Public Class DalnorioTests
 
     <Fact>
     Public Sub EventLogOnADayWithoutEventsPollsOnlyNewOnes()
-        Exec("dalnorio", "replace into actions values (21014,'Ingang toegelaten')", "delete from events where ev_createdOn >= curdate()",
-             "insert into events (ev_action_id,ev_additionalInformation,ev_createdOn) values (21014,'oud',now() - interval 2 day)")
+        Exec("dalnorio", "replace into actions values (21014,'Ingang toegelaten')", "delete from events where ev_createdOn >= curdate() or ev_additionalInformation = 'oud'",
+             "insert into events (ev_action_id,ev_cardHex,ev_additionalInformation,ev_createdOn) values (21014,null,'oud',now() - interval 2 day)")
         Using f As New DalnorioEvents
             f.Show()
             f.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
@@ -128,7 +128,7 @@ Public Class DalnorioTests
     <Fact>
     Public Sub EventLogDoubleClickOpensTheLastReservationOfTheCustomer()
         Guest(2101008, "Klik", 2101009)
-        Exec("dalnorio", "replace into actions values (21014,'Ingang toegelaten')", "insert into events (ev_customers_id,ev_action_id,ev_type,ev_zone) values (2101008,21014,'IN',1)")
+        Exec("dalnorio", "replace into actions values (21014,'Ingang toegelaten')", "insert into events (ev_customers_id,ev_cardHex,ev_action_id,ev_type,ev_zone) values (2101008,null,21014,'IN',1)")
         Main.Opened.Clear()
         Using f As New DalnorioEvents
             f.Show()
