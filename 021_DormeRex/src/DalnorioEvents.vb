@@ -121,12 +121,9 @@ Public Class DalnorioEvents
                     myrs.MoveNext()
                 End While
                 mysql.Close(myconn)
-                myconn = Nothing
             End If
             myrs.Close()
-            myrs = Nothing
             mysql.Close(mydbcon)
-            mydbcon = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally

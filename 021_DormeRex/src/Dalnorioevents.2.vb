@@ -128,12 +128,10 @@ Public Class Dalnorioevents
                     rs.MoveNext()
                 Loop
                 mysql.Close(cn2)
-                cn2 = Nothing
             End If
 
             rs.Close()
             mysql.Close(cn)
-            cn = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally

@@ -109,9 +109,7 @@ Public Class ExportFicheLU
             ' are not undone.
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
-            If dbconn IsNot Nothing AndAlso dbconn.State <> CInt(ObjectStateEnum.adStateClosed) Then
-                mysql.Close(dbconn)
-            End If
+            If dbconn IsNot Nothing Then mysql.Close(dbconn)
         End Try
     End Sub
 

@@ -182,9 +182,7 @@ Public Class frmDalnorioCards
             Loop
             rst.Close()
             mysql.Close(cndtpx)
-            cndtpx = Nothing
             mysql.Close(cnd)
-            cnd = Nothing
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -324,7 +322,6 @@ Public Class frmDalnorioCards
                 End If
             Next
             mysql.Close(cnd)
-            cnd = Nothing
 
             cndparksystem = mysql.open(clGlobal.ST3(159), clGlobal.ST3(160), clGlobal.ST3(161), clGlobal.ST3(162), True)
             ' The zone levels are the combo indexes, which equal the shown numbers.
@@ -392,7 +389,6 @@ Public Class frmDalnorioCards
 
             Next
             mysql.Close(cndparksystem)
-            cndparksystem = Nothing
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "WAARSCHUWING", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -86,9 +86,7 @@ Public Class frmPayment
             mysql.Close(mycon)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, strSQL)
-            If mycon IsNot Nothing AndAlso mycon.State <> ADODB.ObjectStateEnum.adStateClosed Then
-                mysql.Close(mycon)
-            End If
+            If mycon IsNot Nothing Then mysql.Close(mycon)
         End Try
     End Sub
 
@@ -153,9 +151,7 @@ Public Class frmPayment
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, , strSQL)
-            If mycon IsNot Nothing AndAlso mycon.State <> ADODB.ObjectStateEnum.adStateClosed Then
-                mysql.Close(mycon)
-            End If
+            If mycon IsNot Nothing Then mysql.Close(mycon)
         End Try
 
     End Sub

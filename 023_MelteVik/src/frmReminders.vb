@@ -77,7 +77,7 @@ Public Class frmReminders
             ' This runs even when loading fails, so the grid is never left with redraw switched
             ' off.
             If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
-            If db IsNot Nothing AndAlso db.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(db)
+            If db IsNot Nothing Then mysql.Close(db)
             vs.AutoSizeCols(1)
             vs.Redraw = True
         End Try
