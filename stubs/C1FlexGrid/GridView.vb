@@ -96,8 +96,7 @@ Namespace C1.Win.C1FlexGrid
             If Not cl.Visible Then Return 0
             Dim w = cl.WidthDisplay
             If ExtendLastCol AndAlso c = LastVisibleCol() AndAlso c >= _leftCol Then
-                Dim x = ColX(c)
-                w = Math.Max(w, DataArea().Width - x)
+                w = Math.Max(w, DataArea().Width - ColX(c))
             End If
             Return w
         End Function
@@ -447,14 +446,14 @@ Namespace C1.Win.C1FlexGrid
                 End Using
             End If
             ' Sort glyph in the header of the sorted column.
-            If Not forPrint AndAlso _showSortGlyph(r, c) Then
+            If Not forPrint AndAlso ShowsSortGlyph(r, c) Then
                 Dim x = rect.Right - 10, cy = rect.Top + rect.Height \ 2
                 Dim pts = If(_sortDescending, {New Point(x, cy - 2), New Point(x + 6, cy - 2), New Point(x + 3, cy + 2)}, {New Point(x, cy + 2), New Point(x + 6, cy + 2), New Point(x + 3, cy - 2)})
                 g.FillPolygon(Brushes.Gray, pts)
             End If
         End Sub
 
-        Private Function _showSortGlyph(r As Integer, c As Integer) As Boolean
+        Private Function ShowsSortGlyph(r As Integer, c As Integer) As Boolean
             Return ShowSort AndAlso c = _sortCol AndAlso r = _rows.Fixed - 1
         End Function
 

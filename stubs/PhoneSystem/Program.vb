@@ -60,13 +60,13 @@ Module Program
                     If c = ETX Then
                         Dim taken = Take(frame.ToString())
                         Console.WriteLine("< " & frame.ToString() & If(taken, " (ACK)", " (NACK)"))
-                        link.Stream.WriteByte(If(taken, 6, 21))
+                        link.Stream.WriteByte(If(taken, AscW(ACK), AscW(NACK)))
                         frame = Nothing
                     Else
                         frame.Append(c)
                     End If
                 ElseIf c = ENQ Then
-                    link.Stream.WriteByte(6)
+                    link.Stream.WriteByte(AscW(ACK))
                 ElseIf c = STX Then
                     frame = New Text.StringBuilder
                 ElseIf c = ACK OrElse c = NACK Then
@@ -127,7 +127,7 @@ Module Program
             Try
                 Dim reply As Char
                 While link.Replies.TryTake(reply) : End While
-                link.Stream.WriteByte(5)
+                link.Stream.WriteByte(AscW(ENQ))
                 If Not link.Replies.TryTake(reply, 3000) OrElse reply <> ACK Then Continue For
                 Dim bytes = System.Text.Encoding.ASCII.GetBytes(STX & text & ETX)
                 link.Stream.Write(bytes, 0, bytes.Length)

@@ -200,7 +200,7 @@ Friend Class Render
         FontResolver.Install()
         Dim xfonts As New Dictionary(Of Font, XFont)
         Dim xf = Function(f As Font) As XFont
-                     If Not xfonts.ContainsKey(f) Then xfonts(f) = New XFont(TextControl.FontName(f), f.SizeInPoints, CType(CInt(f.Style), XFontStyleEx))
+                     If Not xfonts.ContainsKey(f) Then xfonts(f) = New XFont(TextControl.FontName(f), f.SizeInPoints, CType(f.Style, XFontStyleEx))
                      Return xfonts(f)
                  End Function
         Dim lay As Render
