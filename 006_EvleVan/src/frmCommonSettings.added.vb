@@ -1,4 +1,4 @@
-' Written for this build: the constructor and the handlers that frmCommonSettings lost. Each
+' The constructor and the handlers of the select buttons and options. Each
 ' button stores what it picks in the ST slot that LoadSettings shows in the text box beside it,
 ' and SaveCommonSettings writes the ST arrays to tblsettings1/2/3.
 Imports JalveRix
@@ -13,14 +13,14 @@ Partial Public Class frmCommonSettings
         Languages = New List(Of lstItem)
     End Sub
 
-    ' The layouts the web module can show; ST2(231) is the one chosen.
+    ' The layouts the web module can show; ST2(S2.enInternetLayout) is the one chosen.
     Private Sub LoadLayouts(ByVal dbconn As ADODB.Connection)
         cbInternetLayout.Items.Clear()
         Dim rs As New ADODB.Recordset
         rs.Open("select fldlayoutid,fldlayoutname from tbllayouts order by fldlayoutname;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         Do Until rs.EOF
             cbInternetLayout.Items.Add(New lstItem(rs.Fields("fldlayoutid").Value, rs.Fields("fldlayoutname").Value, "", 0))
-            If rs.Fields("fldlayoutid").Value = ST2(231) Then cbInternetLayout.SelectedIndex = cbInternetLayout.Items.Count - 1
+            If rs.Fields("fldlayoutid").Value = ST2(S2.enInternetLayout) Then cbInternetLayout.SelectedIndex = cbInternetLayout.Items.Count - 1
             rs.MoveNext()
         Loop
         rs.Close()
@@ -29,21 +29,21 @@ Partial Public Class frmCommonSettings
     Private Sub SelectProduct_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click, Button16.Click, Button17.Click, Button19.Click, Button21.Click, btEnergy1_3.Click, btenergy2_3.Click, btEnergy3_3.Click, btenergy4_3.Click, btEnergyRefundProduct.Click, btSelectRestoProduct.Click
         Dim txt As TextBox, id As Integer
         Select Case CType(sender, Control).Name
-            Case "Button2" : id = 83 : txt = txtDiscountProduct
-            Case "Button16" : id = 133 : txt = txtInvoiceAdvance
-            Case "Button17" : id = 162 : txt = txtInvoiceEnergy
-            Case "Button19" : id = 152 : txt = txtWarrantyProduct
-            Case "Button21" : id = 188 : txt = txthourPrice
-            Case "btEnergy1_3" : id = 245 : txt = txtenergy1_3
-            Case "btenergy2_3" : id = 246 : txt = txtenergy2_3
-            Case "btEnergy3_3" : id = 247 : txt = txtenergy3_3
-            Case "btenergy4_3" : id = 248 : txt = txtEnergy4_3
-            Case "btEnergyRefundProduct" : id = 253 : txt = txtenergyrefundproduct
-            Case Else : id = 250 : txt = txtrestoproduct
+            Case "Button2" : id = S2.DiscountProduct : txt = txtDiscountProduct
+            Case "Button16" : id = S2.Advance_Product : txt = txtInvoiceAdvance
+            Case "Button17" : id = S2.enEnergyPrePay : txt = txtInvoiceEnergy
+            Case "Button19" : id = S2.WarrantyProduct : txt = txtWarrantyProduct
+            Case "Button21" : id = S2.enProductHourPrice : txt = txthourPrice
+            Case "btEnergy1_3" : id = S2.envoorschotelectriciteit : txt = txtenergy1_3
+            Case "btenergy2_3" : id = S2.envoorschotelectriciteitnacht : txt = txtenergy2_3
+            Case "btEnergy3_3" : id = S2.envoorschotwater : txt = txtenergy3_3
+            Case "btenergy4_3" : id = S2.envoorschotgas : txt = txtEnergy4_3
+            Case "btEnergyRefundProduct" : id = S2.enEnergyRefundProduct : txt = txtenergyrefundproduct
+            Case Else : id = S2.enProductforResto : txt = txtrestoproduct
         End Select
         Dim dbconn As ADODB.Connection = Me.mysql.open("", "", "", "", True)
         Try
-            ST2(id) = CM.SelectProduct(dbconn, txt.Text, CType(255, enTypeProduct), False)
+            ST2(id) = CM.SelectProduct(dbconn, txt.Text, enTypeProduct.ALL, False)
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
@@ -55,7 +55,7 @@ Partial Public Class frmCommonSettings
         Dim id As Long = CM.GetCustomerID(enCustomerType.Common, "")
         If id > 0 Then
             Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-            ST2(136) = id
+            ST2(S2.CommonCustomer) = id
             txtinvoiceCommonCustomer.Text = CM.GetCustomerName(dbconn, id)
             mysql.Close(dbconn)
         End If
@@ -64,33 +64,33 @@ Partial Public Class frmCommonSettings
     Private Sub SelectDocument_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click, Button22.Click, Button15.Click, Button14.Click, Button13.Click, Button11.Click, Button12.Click, Button4.Click, Button5.Click, Button6.Click, Button10.Click, Button9.Click, Button8.Click, Button7.Click, btLogementDocButton.Click, btMaildocNL.Click, btMaildocFR.Click, btMailDocEN.Click, btMaildocDE.Click, btSetDocBeforeNL.Click, btSetDocBeforeFR.Click, btSetDocBeforeEN.Click, btSetDocBeforeDE.Click, btSetDocAfterNL.Click, btSetDocAfterFR.Click, btSetDocAfterEN.Click, btSetDocAfterDE.Click
         Dim txt As TextBox, id As Integer
         Select Case CType(sender, Control).Name
-            Case "Button3" : id = 187 : txt = txtDocument1
-            Case "Button22" : id = 189 : txt = txtDocument2
-            Case "Button15" : id = 50 : txt = txtDocument5
-            Case "Button14" : id = 51 : txt = txtDocument6
-            Case "Button13" : id = 52 : txt = txtDocument7
-            Case "Button11" : id = 53 : txt = txtDocument8
-            Case "Button12" : id = 74 : txt = txtDocument9
-            Case "Button4" : id = 75 : txt = txtDocument10
-            Case "Button5" : id = 76 : txt = txtDocument11
-            Case "Button6" : id = 77 : txt = txtDocument12
-            Case "Button10" : id = 78 : txt = txtDocument13
-            Case "Button9" : id = 79 : txt = txtDocument14
-            Case "Button8" : id = 80 : txt = txtDocument15
-            Case "Button7" : id = 81 : txt = txtDocument16
-            Case "btLogementDocButton" : id = 199 : txt = txtLogementdoc
-            Case "btMaildocNL" : id = 220 : txt = txtMailDocNL
-            Case "btMaildocFR" : id = 221 : txt = txtMailDocFR
-            Case "btMailDocEN" : id = 222 : txt = txtMailDocEN
-            Case "btMaildocDE" : id = 223 : txt = txtMailDocDE
-            Case "btSetDocBeforeNL" : id = 211 : txt = txtDocBeforeNL
-            Case "btSetDocBeforeFR" : id = 212 : txt = txtDocBeforeFR
-            Case "btSetDocBeforeEN" : id = 213 : txt = txtDocBeforeEN
-            Case "btSetDocBeforeDE" : id = 214 : txt = txtDocBeforeDE
-            Case "btSetDocAfterNL" : id = 216 : txt = txtDocAfterNL
-            Case "btSetDocAfterFR" : id = 217 : txt = txtDocAfterFR
-            Case "btSetDocAfterEN" : id = 218 : txt = txtDocAfterEN
-            Case Else : id = 219 : txt = txtDocAfterDE
+            Case "Button3" : id = S2.enEnveloppeDocument : txt = txtDocument1
+            Case "Button22" : id = S2.enSheetDocument : txt = txtDocument2
+            Case "Button15" : id = S2.OfferLetterDutch : txt = txtDocument5
+            Case "Button14" : id = S2.OfferLetterFrench : txt = txtDocument6
+            Case "Button13" : id = S2.OfferLetterEnglish : txt = txtDocument7
+            Case "Button11" : id = S2.OfferLetterGerman : txt = txtDocument8
+            Case "Button12" : id = S2.InvoiceLetterDutch : txt = txtDocument9
+            Case "Button4" : id = S2.InvoiceLetterFrench : txt = txtDocument10
+            Case "Button5" : id = S2.InvoiceLetterEnglish : txt = txtDocument11
+            Case "Button6" : id = S2.InvoiceLetterGerman : txt = txtDocument12
+            Case "Button10" : id = S2.InvoicePayLetterDutch : txt = txtDocument13
+            Case "Button9" : id = S2.InvoicePayLetterFrench : txt = txtDocument14
+            Case "Button8" : id = S2.InvoicePayLetterEnglish : txt = txtDocument15
+            Case "Button7" : id = S2.InvoicePayLetterGerman : txt = txtDocument16
+            Case "btLogementDocButton" : id = S2.enLogementDocument : txt = txtLogementdoc
+            Case "btMaildocNL" : id = S2.enDocMailNL : txt = txtMailDocNL
+            Case "btMaildocFR" : id = S2.enDocMailFR : txt = txtMailDocFR
+            Case "btMailDocEN" : id = S2.enDocMailEN : txt = txtMailDocEN
+            Case "btMaildocDE" : id = S2.enDocMailDE : txt = txtMailDocDE
+            Case "btSetDocBeforeNL" : id = S2.enDocBeforeNL : txt = txtDocBeforeNL
+            Case "btSetDocBeforeFR" : id = S2.enDocBeforeFR : txt = txtDocBeforeFR
+            Case "btSetDocBeforeEN" : id = S2.enDocBeforeEN : txt = txtDocBeforeEN
+            Case "btSetDocBeforeDE" : id = S2.enDocBeforeDE : txt = txtDocBeforeDE
+            Case "btSetDocAfterNL" : id = S2.enDocAfterNL : txt = txtDocAfterNL
+            Case "btSetDocAfterFR" : id = S2.enDocAfterFR : txt = txtDocAfterFR
+            Case "btSetDocAfterEN" : id = S2.enDocAfterEN : txt = txtDocAfterEN
+            Case Else : id = S2.enDocAfterDE : txt = txtDocAfterDE
         End Select
         Dim edit As New ValdeNia.editor
         edit.GetDocument(ST2(id), txt.Text)
@@ -103,12 +103,12 @@ Partial Public Class frmCommonSettings
         bt.BackColor = ColorDialog1.Color
         bt.Text = ColorTranslator.ToHtml(bt.BackColor)
         Select Case bt.Name
-            Case "btinternetGetBGcolor" : ST2(232) = bt.BackColor.ToArgb
-            Case "btinternetbgbar" : ST2(233) = bt.BackColor.ToArgb
-            Case "btInternetbgcurrentbar" : ST2(234) = bt.BackColor.ToArgb
-            Case "btInternetText1" : ST2(235) = bt.BackColor.ToArgb
-            Case "btInternetText2" : ST2(236) = bt.BackColor.ToArgb
-            Case Else : ST2(237) = bt.BackColor.ToArgb
+            Case "btinternetGetBGcolor" : ST2(S2.enInternetBGcolor) = bt.BackColor.ToArgb
+            Case "btinternetbgbar" : ST2(S2.enInternetGBBAR) = bt.BackColor.ToArgb
+            Case "btInternetbgcurrentbar" : ST2(S2.enInternetBGCurrentBar) = bt.BackColor.ToArgb
+            Case "btInternetText1" : ST2(S2.enInternetText1) = bt.BackColor.ToArgb
+            Case "btInternetText2" : ST2(S2.enInternetText2) = bt.BackColor.ToArgb
+            Case Else : ST2(S2.enInternetBGCalculation) = bt.BackColor.ToArgb
         End Select
     End Sub
 
@@ -213,24 +213,24 @@ Partial Public Class frmCommonSettings
 
     Private Sub chkPlanningPerYear_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkPlanningPerYear.CheckedChanged
         If blnLoading Then Exit Sub
-        ST1(232) = chkPlanningPerYear.Checked
+        ST1(S1.enplanningPerYear) = chkPlanningPerYear.Checked
     End Sub
 
     Private Sub chkTariffTO_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkTariffTO.CheckedChanged
         If blnLoading Then Exit Sub
-        ST1(86) = chkTariffTO.Checked
+        ST1(S1.TarifTO) = chkTariffTO.Checked
         CM.InsertReservationType(cbReservationType)
     End Sub
 
     Private Sub chkTariffMidWeekEnd_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkTariffMidWeekEnd.CheckedChanged
         If blnLoading Then Exit Sub
-        ST1(87) = chkTariffMidWeekEnd.Checked
+        ST1(S1.TariffMidWeekEnd) = chkTariffMidWeekEnd.Checked
         CM.InsertReservationType(cbReservationType)
     End Sub
 
     Private Sub chkTariffVisitors_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkTariffVisitors.CheckedChanged
         If blnLoading Then Exit Sub
-        ST1(88) = chkTariffVisitors.Checked
+        ST1(S1.TariffVisitor) = chkTariffVisitors.Checked
         CM.InsertReservationType(cbReservationType)
     End Sub
 
@@ -241,7 +241,7 @@ Partial Public Class frmCommonSettings
         If vsEnergyProducts.Cols(e.Col).Name <> "product" Then Exit Sub
         Dim description As String = ""
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-        Dim id As Long = CM.SelectProduct(dbconn, description, CType(255, enTypeProduct), False)
+        Dim id As Long = CM.SelectProduct(dbconn, description, enTypeProduct.ALL, False)
         mysql.Close(dbconn)
         If id > 0 Then vsEnergyProducts(e.Row, e.Col) = New lstItem(id, description, "", 0)
     End Sub
@@ -258,7 +258,7 @@ Partial Public Class frmCommonSettings
     Private Sub btAddDefaultProduct_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btAddDefaultProduct.Click
         Dim description As String = ""
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
-        Dim id As Long = CM.SelectProduct(dbconn, description, CType(255, enTypeProduct), False)
+        Dim id As Long = CM.SelectProduct(dbconn, description, enTypeProduct.ALL, False)
         mysql.Close(dbconn)
         If id > 0 Then lstDefaultProducts.Items.Add(New lstItem(id, description, "", 0))
     End Sub

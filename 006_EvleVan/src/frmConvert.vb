@@ -1,4 +1,4 @@
-' Written for this build: File -> Converteren database in 017 opens this screen (offered when no
+' File -> Converteren database in 017 opens this screen (offered when no
 ' database is open); it brings the database named here (server, database, user and password, as a
 ' .pdn holds them) up to the program's schema version through ZenneRo's Procedures.ConvertDB
 ' (clSetup.UpgradeDB).

@@ -7,36 +7,36 @@ Public Class frmGenetecPermanent
     ' An access group as frmGenetec stores it in tblregister (section genetec_group, value
     ' "id;description;guid;default").
     Private Class GenetecGroup
-        Private v() As String
+        Private parts() As String
         Public Sub New(ByVal value As String)
-            v = value.Split(";"c)
+            parts = value.Split(";"c)
         End Sub
         Public Function getID() As Long
-            Return CLng(v(0))
+            Return CLng(parts(0))
         End Function
         Public Function getDescription() As String
-            Return String.Join(";", v, 1, v.Length - 3)
+            Return String.Join(";", parts, 1, parts.Length - 3)
         End Function
         Public Function getGUID() As String
-            Return v(v.Length - 2)
+            Return parts(parts.Length - 2)
         End Function
         Public Function getDefault() As Boolean
-            Return v(v.Length - 1) = "1"
+            Return parts(parts.Length - 1) = "1"
         End Function
     End Class
 
     Private Function GenetecGroups() As List(Of GenetecGroup)
-        Dim l As New List(Of GenetecGroup)
+        Dim groups As New List(Of GenetecGroup)
         Dim dbconn As ADODB.Connection = mysql.open("", "", "", "", True)
         Dim rs As New ADODB.Recordset
         rs.Open("select fldvalue from tblregister where fldterminal = 0 and fldsection = 'genetec_group' order by fldkey;", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
         Do Until rs.EOF
-            l.Add(New GenetecGroup(rs.Fields("fldvalue").Value))
+            groups.Add(New GenetecGroup(rs.Fields("fldvalue").Value))
             rs.MoveNext()
         Loop
         rs.Close()
         mysql.Close(dbconn)
-        Return l
+        Return groups
     End Function
 
     ' The groups a customer gets when none are stored for him: the default groups' ids together.

@@ -1,4 +1,4 @@
-' Written for this build: the small input dialog frmTariff asks a new tariff's name with.
+' The small input dialog frmTariff asks a new tariff's name with.
 Public Class frmInput
     Inherits Form
 

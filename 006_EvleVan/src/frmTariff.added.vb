@@ -1,4 +1,5 @@
-' Written for this build: the helpers and handlers frmTariff calls but lost.
+' Helpers and handlers of frmTariff: the price lines, their default labels, arrival and departure
+' days, the New button and the discount rows.
 Imports JalveRix.clGlobal
 
 Partial Public Class frmTariff
@@ -145,7 +146,7 @@ Partial Public Class frmTariff
                 Dim beginDate As Date = Now.Date, endDate As Date = Now.Date
                 If CM.Selectdates(beginDate, endDate) Then
                     Dim rs As ADODB.Recordset = JalveRix.RunSql(dbconn, "select fldperiodid from tbltariffperiod where fldtariffid = ? and fldtill >= ? and fldfrom <= ?;", lTariff, beginDate.Date, endDate.Date)
-                    Dim free As Boolean = rs.EOF Or (CType(node.Tag, TNAME).gettType = 3 And ST1(260))
+                    Dim free As Boolean = rs.EOF Or (CType(node.Tag, TNAME).gettType = ReservationType.Type_Period And ST1(260))
                     rs.Close()
                     If free Then
                         JalveRix.RunSql(dbconn, "insert into tbltariffperiod (fldperiodid,fldtariffid,fldfrom,fldtill,fldupdate)values(0,?,?,?,now());", lTariff, beginDate.Date, endDate.Date)

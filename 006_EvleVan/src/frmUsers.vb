@@ -1,4 +1,4 @@
-' Written for this build: 017's Instellingen -> Gebruikers opens this screen. It keeps the users in
+' 017's Instellingen -> Gebruikers opens this screen. It keeps the users in
 ' tblusers with their log-on name and password, alias and description, language, the rights they
 ' have (fldfunction: administrator, manager, user, light user, as clGlobal.UserFunction), the mail
 ' queue and time registration. Deleting flags a user deleted on save.

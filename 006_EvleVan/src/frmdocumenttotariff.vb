@@ -1,4 +1,4 @@
-' Written for this build: frmTariff's "documents" button opens this dialog. It links one letter
+' frmTariff's "documents" button opens this dialog. It links one letter
 ' (tbldefaultletters) for one moment and language to several tariffs at once, in the
 ' tbltarifflanguage columns that frmTariff's common tab shows per tariff.
 Imports JalveRix

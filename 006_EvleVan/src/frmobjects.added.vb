@@ -1,4 +1,4 @@
-' Written for this build: Loadobjects, which Loading and the year combo call, fills the grid with
+' Loadobjects, which Loading and the year combo call, fills the grid with
 ' the objects as Save writes them; the section is the one stored for the chosen year.
 Partial Public Class frmobjects
 
