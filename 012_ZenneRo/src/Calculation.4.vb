@@ -186,7 +186,7 @@ Partial Public Class Calculation
             ElseIf e.Col = 3 Then
                 Dim sProductid As String = vs(e.Row, "productid")
                 ' A description typed without a product id makes a free line: id "0" and type
-                ' TYPE_PRODUCT.
+                ' enAutomatic.
                 If sProductid = "" Then
                     vs(e.Row, "productid") = "0"
                     vs.Rows(e.Row).UserData = clGlobal.calcType.enAutomatic
@@ -224,7 +224,7 @@ Partial Public Class Calculation
             Dim total As Double = 0
             Dim discountedsum As Double = 0
             Dim rowsum As Double
-            ' Every row counts toward total. TYPE_DISCOUNT rows are also summed apart as the
+            ' Every row counts toward total. TO rows are also summed apart as the
             ' tour-operator share. With rows of 300 and 100, where the 100 is TO, the box shows
             ' 400, the label shows TO 100 / Res 300, and 300 is returned.
             For row = 1 To vs.Rows.Count - 1

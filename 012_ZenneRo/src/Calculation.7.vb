@@ -323,7 +323,7 @@ Partial Public Class Calculation
     End Function
     ''' <summary>
     ''' The caller owns the connection; it stays open. The ticket uses the first payment method,
-    ''' gets the lines, and then only CompuBonus rows stay in the grid.
+    ''' gets the lines, and then only TO rows stay in the grid.
     ''' </summary>
     Public Sub CreateTicket(ByVal dbConn As ADODB.Connection)
         Try
@@ -359,7 +359,7 @@ Partial Public Class Calculation
     End Sub
 
     ''' <summary>
-    ''' Keeps only CompuBonus rows and saves. The backward loop keeps the indices still to be
+    ''' Keeps only TO rows and saves. The backward loop keeps the indices still to be
     ''' checked valid.
     ''' </summary>
     Private Sub DeleteNonTO(ByVal dbconn As ADODB.Connection)
@@ -378,7 +378,7 @@ Partial Public Class Calculation
         End Try
     End Sub
     ''' <summary>
-    ''' Removes only CompuBonus rows and saves; this is the counterpart of DeleteNonTO.
+    ''' Removes only TO rows and saves; this is the counterpart of DeleteNonTO.
     ''' </summary>
     Private Sub DeleteTO(ByVal dbconn As ADODB.Connection)
         Try

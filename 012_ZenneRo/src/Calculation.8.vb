@@ -189,7 +189,7 @@ Partial Public Class Calculation
             ' voucher line gives the voucher 1 and grid row 1 gets 2.
             For i As Integer = 1 To vs.Rows.Count - 2
                 If lTO = False Then
-                    ' Outside TO mode, category rows are never written. With selected set, only
+                    ' Outside TO mode, TO rows are never written. With selected set, only
                     ' selected rows are written.
                     If vs.Rows(i).UserData <> JalveRix.clGlobal.calcType.enTO Then
                         If selected = False Or (selected = True And vs.Rows(i).Selected = True) Then
@@ -197,7 +197,7 @@ Partial Public Class Calculation
                             Dim voldproductid As Long = vs.GetData(i, 1)
                             If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.enComment Then
                                 If insertSQL.Length > 0 Then insertSQL = insertSQL & ","
-                                ' Service rows become comment lines with every amount at zero.
+                                ' Comment rows are written as comment lines with every amount at zero.
                                 insertSQL = insertSQL & "(" & linvoiceid & "," & (i + voldindex) & ",1,'',700000,'" & vs.GetDataDisplay(i, 3).Replace("\", "\\").Replace("'", "\'") & "',0,0,0,0,0)"
                             Else
                                 Dim voldomschrijving As String = vs.GetDataDisplay(i, 3)
@@ -241,7 +241,7 @@ Partial Public Class Calculation
                         End If
                     End If
                 Else
-                    ' In TO mode only category rows are written.
+                    ' In TO mode only TO rows are written.
                     If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.enTO Then
                         Dim voldproductid As Long = vs.GetData(i, 1)
                         If vs.Rows(i).UserData = JalveRix.clGlobal.calcType.enComment Then

@@ -435,7 +435,7 @@ Partial Public Class Calculation
             ' already gone.
             If AnnulationSub <> 0 Then
                 ' The premium is a percentage of the base. For example, a base of 800 and ST2(91)
-                ' = 5 give 40. Being typed TouristTax, this line is also copied onto tickets.
+                ' = 5 give 40. Being typed enManual, this line is also copied onto tickets.
                 Addproduct(dbconn, clGlobal.ST2(90), clGlobal.calcType.enManual, 1, 1.0R, (AnnulationSub * clGlobal.ST2(91)) / 100, "", 0)
             End If
             mysql.Close(dbconn)

@@ -39,9 +39,8 @@ Public Class frmDetectDoubleCustomer
             vs.Rows.Count = 1
             Do While Not rs.EOF
                 Dim id As Long = CLng(rs.Fields("fldcustomerid").Value)
-                Dim birth As String = If(IsDBNull(rs.Fields("fldbirthdate").Value), "", CStr(rs.Fields("fldbirthdate").Value))
-                Dim other As Long = CM.CheckExistingCustomer(Str0(rs, "fldemail1"), Str0(rs, "fldname"), Str0(rs, "fldfirstname1"), Str0(rs, "fldzipcode"),
-                                                             Str0(rs, "fldcity"), Str0(rs, "fldadress"), birth, id, id)
+                Dim other As Long = CM.CheckExistingCustomer(TextOrEmpty(rs, "fldemail1"), TextOrEmpty(rs, "fldname"), TextOrEmpty(rs, "fldfirstname1"), TextOrEmpty(rs, "fldzipcode"),
+                                                             TextOrEmpty(rs, "fldcity"), TextOrEmpty(rs, "fldadress"), TextOrEmpty(rs, "fldbirthdate"), id, id)
                 If other > 0 Then
                     Dim r = vs.Rows.Count
                     vs.Rows.Count = r + 1
@@ -59,7 +58,7 @@ Public Class frmDetectDoubleCustomer
         End Try
     End Sub
 
-    Private Shared Function Str0(rs As ADODB.Recordset, field As String) As String
+    Private Shared Function TextOrEmpty(rs As ADODB.Recordset, field As String) As String
         Return If(IsDBNull(rs.Fields(field).Value), "", CStr(rs.Fields(field).Value))
     End Function
 

@@ -668,12 +668,12 @@ Public Class frmExtraPersons
 
     Private Sub btPrint_Click(sender As Object, e As EventArgs) Handles btPrint.Click
         Dim print As New clPrintPreview
-        print.PrintFlex(vs, Me, 0, , Me.Text)
+        print.PrintFlex(vs, Me, PrintGridFlags.None, , Me.Text)
     End Sub
 
     Private Sub btPreview_ButtonClick(sender As System.Object, e As System.EventArgs) Handles btPreview.ButtonClick
         Dim print As New clPrintPreview
-        print.PrintFlex(vs, Me, 0, True, Me.Text)
+        print.PrintFlex(vs, Me, PrintGridFlags.None, True, Me.Text)
     End Sub
 
     Private Sub SchermToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SchermToolStripMenuItem.Click

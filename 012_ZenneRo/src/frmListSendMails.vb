@@ -114,13 +114,13 @@ Public Class frmListSendMails
 
     Private Sub btPrint_Click(sender As Object, e As System.EventArgs) Handles btPrint.Click
         Dim p As New clPrintPreview
-        p.PrintFlex(vs, Mainform, 0, False, Me.Text + " ==> " + txtPeriod.Text)
+        p.PrintFlex(vs, Mainform, PrintGridFlags.None, False, Me.Text + " ==> " + txtPeriod.Text)
     End Sub
 
 
     Private Sub btPreview_ButtonClick(sender As Object, e As System.EventArgs) Handles btPreview.ButtonClick
         Dim p As New clPrintPreview
-        p.PrintFlex(vs, Mainform, 0, True, Me.Text + " ==> " + txtPeriod.Text)
+        p.PrintFlex(vs, Mainform, PrintGridFlags.None, True, Me.Text + " ==> " + txtPeriod.Text)
     End Sub
 
     Private Sub SchermToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles SchermToolStripMenuItem.Click

@@ -253,7 +253,7 @@ Public Class frmListingArrDep
 
     Private Sub btPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrint.Click
         Dim pre As New clPrintPreview
-        pre.PrintFlex(vs, Mainform, 0, , Me.Text)
+        pre.PrintFlex(vs, Mainform, C1.Win.C1FlexGrid.PrintGridFlags.None, , Me.Text)
     End Sub
 
     Private Sub SchermToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SchermToolStripMenuItem.Click

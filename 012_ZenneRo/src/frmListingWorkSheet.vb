@@ -175,13 +175,13 @@ Public Class frmListingWorkSheet
     End Sub
     Private Sub btPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrint.Click
         Dim lsPrint As New JalveRix.clPrintPreview
-        lsPrint.PrintFlex(vs, MainForm, 0, , Me.Text & " ==> " & txtDates.Text)
+        lsPrint.PrintFlex(vs, MainForm, C1.Win.C1FlexGrid.PrintGridFlags.None, , Me.Text & " ==> " & txtDates.Text)
     End Sub
 
     Private Sub btPreview_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPreview.ButtonClick
         Dim lsPrint As New JalveRix.clPrintPreview
         ' The True argument makes this a preview; btPrint passes nothing there.
-        lsPrint.PrintFlex(vs, MainForm, 0, True, Me.Text & " ==> " & txtDates.Text)
+        lsPrint.PrintFlex(vs, MainForm, C1.Win.C1FlexGrid.PrintGridFlags.None, True, Me.Text & " ==> " & txtDates.Text)
     End Sub
 
 

@@ -210,11 +210,11 @@ Public Class frmOverviewAccount
 
     Private Sub btPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrint.Click
         Dim printFlex As New clPrintPreview
-        printFlex.PrintFlex(vs, Mainform, 0, , Me.Text & " ==> " & txtDates.Text)
+        printFlex.PrintFlex(vs, Mainform, PrintGridFlags.None, , Me.Text & " ==> " & txtDates.Text)
     End Sub
     Private Sub btPreview_ButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles btPreview.ButtonClick
         Dim printFlex As New clPrintPreview
-        printFlex.PrintFlex(vs, Mainform, 0, True, Me.Text & " ==> " & txtDates.Text)
+        printFlex.PrintFlex(vs, Mainform, PrintGridFlags.None, True, Me.Text & " ==> " & txtDates.Text)
     End Sub
     Private Sub SchermToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SchermToolStripMenuItem.Click
         Dim printFlex As New clPrintPreview

@@ -214,8 +214,8 @@ Partial Public Class frmReservation
         Dim Data As ADODB.Recordset
         Dim intCount As Integer
         Try
-            ' Only Admin and sysadmin users may delete a reservation.
-            If CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Or CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Then
+            ' Only administrators may delete a reservation.
+            If CurrentUserFunction = clGlobal.UserFunction.uf_Administrator Then
                 If cReservationid > 0 Then
                     ' DefaultButton2 makes No the default answer, so pressing Enter does not
                     ' delete.

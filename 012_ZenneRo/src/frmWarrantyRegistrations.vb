@@ -210,12 +210,12 @@ Public Class frmWarrantyRegistrations
     End Sub
     Private Sub btPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrint.Click
         Dim print As New clPrintPreview()
-        print.PrintFlex(vs, Mainform, 0, , Text & " ==> " & txtPeriod.Text)
+        print.PrintFlex(vs, Mainform, PrintGridFlags.None, , Text & " ==> " & txtPeriod.Text)
     End Sub
     Private Sub btPreview_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPreview.ButtonClick
 
         Dim print As New clPrintPreview()
-        print.PrintFlex(vs, Mainform, 0, True, Text & " ==> " & txtPeriod.Text)
+        print.PrintFlex(vs, Mainform, PrintGridFlags.None, True, Text & " ==> " & txtPeriod.Text)
     End Sub
     Private Sub btExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExport.Click
         Dim common As New JalveRix.clCommon
