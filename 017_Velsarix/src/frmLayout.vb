@@ -1014,8 +1014,8 @@ Public Class frmLayout
         Dim dbconn As ADODB.Connection
         dbconn = mysql.open("", "", "", "", True)
         ' With this setting on, a reservation that ends on the selected start day, has a late
-        ' departure and is not LCin triggers a warning whose default answer is No. The connection
-        ' is closed inside this check and opened again afterwards.
+        ' departure and is not checked out (fldinout 2) triggers a warning whose default answer
+        ' is No. The connection is closed inside this check and opened again afterwards.
         If ST1(S1.encheckLongStay) Then
             Dim latedeparture As Boolean = False
             Dim mystr As String = "select fldlatedeparture,fldinout from tblreservation where flddeleted = 0 and fldenddate = '" & Format(MC.SelectionRange.Start, "yyyy-MM-dd") & "' and fldreservationid in (select fldreservationid from tblreservationobjects where fldobjectid = " & objectid & ");"

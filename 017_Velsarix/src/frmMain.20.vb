@@ -204,7 +204,7 @@ Partial Public Class frmMain
             ' 2000-01-01.
             sql = " update tblsettings3 set fldvalue = '2000-01-01 00:00:00' where fldterminal = 0 and fldid = " & clGlobal.S3.enLastInternetReservationCheck & ";"
             cn.Execute(sql)
-            ' DoSync is set to 1 after the timestamp, so the sync flag is raised only once the
+            ' The reset flag is set to 1 after the timestamp, so it is raised only once the
             ' date is reset.
             sql = " update tblsettings1 set fldvalue = 1 where fldterminal = 0 and fldid = " & clGlobal.S1.enResetInternetModule & ";"
             cn.Execute(sql)
@@ -348,7 +348,7 @@ Partial Public Class frmMain
         Try
             import = New DraveZa.frmImportedPayements
             ' Parented to clGlobal.Mainform rather than Me, and shown before OpenImport loads the
-            ' Visa import.
+            ' Cyteren import.
             import.MdiParent = clGlobal.Mainform
             import.Show()
             import.OpenImport(DraveZa.frmImportedPayements.PaymentImport.Cyteren)

@@ -157,7 +157,7 @@ Partial Public Class frmMain
                         MessageBox.Show("Geen 3cx server of extentie ingesteld voor deze computer", "3cx Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 Catch ex As Exception
-                    If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
+                    If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
                     If con IsNot Nothing Then mysql.Close(con)
                     mysql.Errorhandler(ex.Message, ex.ToString, True, lsql)
                 End Try

@@ -18,7 +18,7 @@ Partial Public Class frmMain
                 dbconn = mysql.open
 
                 ' This is a soft delete that only sets flddeleted. It hits every reservation with
-                ' status RESTPROV, with no date filter, which is what the warning text says.
+                ' status voorbehoud, with no date filter, which is what the warning text says.
                 Dim sqlstring As Object = "update tblreservation set flddeleted = 1  where fldstatus = " & ResStatus.voorbehoud & ";"
                 dbconn.Execute(sqlstring)
 

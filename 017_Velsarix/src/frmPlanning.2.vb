@@ -299,7 +299,7 @@ Partial Public Class frmPlanning
                     Case clGlobal.ReservationType.Type_MidWeekEnd
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "M : " & rs.Fields("fldtariffname").Value, "", 0))
                     Case clGlobal.ReservationType.Touroperator
-                        ' Tariff-type entries also show the name of the index-0 contact of the
+                        ' Tour-operator entries also show the name of the index-0 contact of the
                         ' fldto customer.
                         cbTarief.Items.Add(New lstItem(CStr(rs.Fields("fldtariffid").Value), "T : " & rs.Fields("name").Value & " > " & rs.Fields("fldtariffname").Value, "", 0))
                 End Select
