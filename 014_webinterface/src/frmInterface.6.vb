@@ -92,7 +92,7 @@ Partial Public Class frmInterface
         End Try
     End Function
 
-    ' One queued file sent by an unlocked mailman: the part of SendMessages behind its unlock.
+    ' Sends one queued file with a mailman that SendMessages has unlocked.
     Sub SendQueuedMail(ByVal mailman As Chilkat.MailMan, ByVal foundFile As String)
                     Dim success As Boolean
                     Dim email As Chilkat.Email
@@ -198,7 +198,7 @@ Partial Public Class frmInterface
                             adotmp.Update()
                             Finally
                                 mysql.Close(mcConn)
-                                If adotmp.State <> 0 Then adotmp.Close()
+                                If adotmp.State <> ADODB.ObjectStateEnum.adStateClosed Then adotmp.Close()
                             End Try
                         End If
                     End If

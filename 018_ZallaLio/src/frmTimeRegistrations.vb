@@ -40,8 +40,8 @@ Public Class frmTimeRegistrations
             rs.Close()
             mysql.Close(cn)
         Catch ex As Exception
-            If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
-            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         Finally
             ' Setting index 0 ("Allemaal") raises SelectedIndexChanged, so the first grid load
@@ -113,8 +113,8 @@ Public Class frmTimeRegistrations
             rs.Close()
             mysql.Close(cn)
         Catch ex As Exception
-            If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
-            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         Finally
             ' Runs in Finally so the subtotal rows are rebuilt even when the query failed and the
@@ -173,7 +173,7 @@ Public Class frmTimeRegistrations
             mysql.Close(cn)
             vs.Item(e.Row, "changed") = True
         Catch ex As Exception
-            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         End Try
     End Sub
@@ -195,7 +195,7 @@ Public Class frmTimeRegistrations
 
             Call Loadregistrations()
         Catch ex As Exception
-            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         End Try
 
@@ -233,7 +233,7 @@ Public Class frmTimeRegistrations
                 End If
             End If
         Catch ex As Exception
-            If cn IsNot Nothing AndAlso cn.State <> 0 Then mysql.Close(cn)
+            If cn IsNot Nothing AndAlso cn.State <> ADODB.ObjectStateEnum.adStateClosed Then mysql.Close(cn)
             mysql.Errorhandler(ex.Message, ex.ToString, True, strsql, 0, False, False)
         End Try
     End Sub

@@ -141,15 +141,15 @@ Public Class DalnorioEvents
             Mainform.showreservation(vsEvents(vsEvents.Row, "resid"))
         Else
             If vsEvents(vsEvents.Row, "customerid") <> 0 Then
-                Dim resid As Long
-                resid = vsEvents(vsEvents.Row, "customerid")
+                Dim custid As Long
+                custid = vsEvents(vsEvents.Row, "customerid")
                 Dim lastrid As Long
-                lastrid = cm.getLastReservationfromCustomer(resid)
+                lastrid = cm.getLastReservationfromCustomer(custid)
                 If lastrid <> 0 Then
                     Mainform.showreservation(lastrid)
                 Else
                     Dim myconn As ADODB.Connection = mysql.open("", "", "", "", True)
-                    Mainform.showcustomer(myconn, resid)
+                    Mainform.showcustomer(myconn, custid)
                     mysql.Close(myconn)
                 End If
             End If

@@ -167,8 +167,7 @@ Public Class frmReminders
     End Sub
 
     ''' <summary>
-    ''' Soft delete as in the agenda; the reminder is dismissed with it, since the list shows
-    ''' deleted rows too.
+    ''' Soft delete as in the agenda; the reminder is dismissed with it.
     ''' </summary>
     Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
         Try

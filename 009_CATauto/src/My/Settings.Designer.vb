@@ -3,8 +3,7 @@ Option Explicit On
 
 Namespace My
 
-    'The database the daily run works on (it was written into the program); CATauto.exe.config can
-    'point it elsewhere.
+    'The database the daily run works on; CATauto.exe.config can point it elsewhere.
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()> _
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase

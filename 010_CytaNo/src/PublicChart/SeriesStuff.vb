@@ -1,6 +1,6 @@
-' Missing from the project: PublicChart.SeriesStuff, one slot per chart series that a legend click
-' steps through line patterns and marker shapes (NextStuff) and that restores the series' look from
-' before the first step (GetStuff).
+' PublicChart.SeriesStuff: one slot per chart series that a legend click steps through line patterns
+' and marker shapes (NextStuff) and that restores the series' look from before the first step
+' (GetStuff).
 Imports C1.Win.C1Chart
 
 Namespace Global.PublicChart

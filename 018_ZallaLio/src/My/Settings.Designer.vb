@@ -55,7 +55,7 @@ Namespace My
             End Set
         End Property
         
-        ''' <summary>The ValvaDex metering web API (was a fixed host in frmEnergyForAll and frmEnergyForReservation).</summary>
+        ''' <summary>The ValvaDex metering web API that frmEnergyForAll and frmEnergyForReservation post to.</summary>
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:27050/velsarix.php")>  _
