@@ -1,5 +1,5 @@
 ''' <summary>
-''' Runs SQL whose values are bound to its "?" marks, for the code written for this build.
+''' Runs SQL whose values are bound to its "?" marks.
 ''' </summary>
 Public Module DbParams
     Public Function RunSql(cn As ADODB.Connection, sql As String, ParamArray values() As Object) As ADODB.Recordset

@@ -57,7 +57,7 @@ Partial Public Class clCommon
                         lblproduct = "Beginstand : "
                     Case Languages.French
                         lblproduct = "La valeur début : "
-                    Case Languages.English, clGlobal.Languages.English
+                    Case Languages.English
                         lblproduct = "Begin value : "
                     Case Languages.German
                         lblproduct = "der Angang Wert : "
@@ -82,7 +82,7 @@ Partial Public Class clCommon
                         lblproduct = "Eindstand : "
                     Case Languages.French
                         lblproduct = "La valeur fin : "
-                    Case Languages.English, clGlobal.Languages.English
+                    Case Languages.English
                         lblproduct = "End value : "
                     Case Languages.German
                         lblproduct = "der Ende Wert : "
@@ -122,7 +122,7 @@ Partial Public Class clCommon
                             lblproduct = "Vrijgestelde eenheden : "
                         Case Languages.French
                             lblproduct = "Unités exonérées : "
-                        Case Languages.English, clGlobal.Languages.English
+                        Case Languages.English
                             lblproduct = "Free units : "
                         Case Languages.German
                             lblproduct = "Freigestellte einheiten : "
@@ -172,7 +172,7 @@ Partial Public Class clCommon
                                 lblproduct = "" & advancedeposit.Fields("flddescnl").Value
                             Case Languages.French
                                 lblproduct = "" & advancedeposit.Fields("flddescfr").Value
-                            Case Languages.English, clGlobal.Languages.English
+                            Case Languages.English
                                 lblproduct = "" & advancedeposit.Fields("flddescen").Value
                             Case Languages.German
                                 lblproduct = "" & advancedeposit.Fields("flddescdu").Value
@@ -228,7 +228,7 @@ Partial Public Class clCommon
                                 lblproduct = "" & energydeposit.Fields("flddescnl").Value
                             Case Languages.French
                                 lblproduct = "" & energydeposit.Fields("flddescfr").Value
-                            Case Languages.English, clGlobal.Languages.English
+                            Case Languages.English
                                 lblproduct = "" & energydeposit.Fields("flddescen").Value
                             Case Languages.German
                                 lblproduct = "" & energydeposit.Fields("flddescdu").Value

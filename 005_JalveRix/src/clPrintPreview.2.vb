@@ -548,10 +548,10 @@ Partial Public Class clPrintPreview
                                 doc.MdiParent = Mainform
                                 doc.Show()
                             End If
-                        ' default_format builds the document but neither shows nor saves it.
+                        ' print builds the document but neither shows nor saves it.
                         Case InvoiceDestination.print
                         Case InvoiceDestination.pfd
-                            ' Only the two overview destinations set the return value.
+                            ' Only the two PDF destinations set the return value.
                             _secondarylanguage = doc.SaveAsPDF(lID, True)
                             Application.DoEvents()
                     End Select

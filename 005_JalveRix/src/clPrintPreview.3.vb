@@ -206,7 +206,7 @@ Partial Public Class clPrintPreview
     Public Sub OpenDrawer()
         Try
             ' Only when either drawer setting is on.
-            If CBool(ST1(78)) Or CBool(ST1(79)) Then
+            If ST1(78) Or ST1(79) Then
                 Dim prn As New Epsonprn
 
                 prn.OpenPrint(ST3(106))

@@ -139,8 +139,8 @@ Partial Public Class clPrintPreview
         Catch Ex As Exception
             mysql.Errorhandler(Ex.Message, Ex.ToString, True, "", 0, False, False)
         Finally
-            If rs2 IsNot Nothing AndAlso rs2.State <> 0 Then rs2.Close()
-            If rs IsNot Nothing AndAlso rs.State <> 0 Then rs.Close()
+            If rs2 IsNot Nothing AndAlso rs2.State <> ADODB.ObjectStateEnum.adStateClosed Then rs2.Close()
+            If rs IsNot Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
             If prn IsNot Nothing Then prn.ClosePrint()
         End Try
     End Sub
