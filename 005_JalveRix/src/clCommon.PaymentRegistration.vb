@@ -155,7 +155,7 @@ Partial Public Class clCommon
                     ElseIf Sum1 <= Sum2 Then
                         Select Case ResStatus
                             Case 0, 1, 2, 7, 8
-                                ' InOutStatus 2 gives Vertrokken, anything else gives Bezet.
+                                ' InOutStatus 2 gives Afgewerkt, anything else gives Aangekomen.
                                 If InOutStatus = 2 Then
                                     dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Afgewerkt & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
                                 Else
@@ -164,8 +164,8 @@ Partial Public Class clCommon
                             Case 4
                             Case 5
                             Case 3
-                                ' Status 3 with InOutStatus 0 becomes Vertrokken, otherwise
-                                ' Onder_optie.
+                                ' Status 3 with InOutStatus 0 becomes Afgewerkt, otherwise
+                                ' Prospect.
                                 If InOutStatus = 0 Then
                                     dbconn.Execute("update tblreservation set fldstatus = " & ResStatus.Afgewerkt & ",fldchangedate = now() where fldreservationid = " & ReservationId & ";")
                                 Else

@@ -12,7 +12,7 @@ Partial Public Class frmTariff
         GetDiscount = 0
         Try
             ' Trim turns Nothing into an empty string, so Nothing, empty and all-blank input all
-            ' give discount_none.
+            ' give _nothing.
             If (Trim(lString).Length = 0) Then
                 GetDiscount = enDiscountMethods._nothing
             ElseIf (lString = "10/14") Then
@@ -54,7 +54,7 @@ Partial Public Class frmTariff
     ''' </summary>
     Private Function Setdiscount(ByVal value As enDiscountMethods) As String
         ' This value is kept only if the Select fails; a blank result still reads back as
-        ' discount_none.
+        ' _nothing.
         Setdiscount = " "
         Try
             Select Case value
@@ -84,8 +84,8 @@ Partial Public Class frmTariff
                     Setdiscount = "12/14"
                 Case enDiscountMethods._68
                     Setdiscount = "6/8"
-                ' discount_none and unknown values give "", which GetDiscount turns back into
-                ' discount_none.
+                ' _nothing and unknown values give "", which GetDiscount turns back into
+                ' _nothing.
                 Case Else
                     Setdiscount = ""
             End Select
@@ -102,7 +102,7 @@ Partial Public Class frmTariff
         ' This is the result for labels not listed below.
         GetDefault = 0
         Try
-            ' Nothing, empty and all-blank labels mean Notused.
+            ' Nothing, empty and all-blank labels mean Default_0.
             If (Trim(lString).Length = 0) Then
                 GetDefault = enDefaultValue.Default_0
             ElseIf (lString = IIf(_ML, _TL(2953), "Object")) Then
