@@ -49,9 +49,9 @@ Partial Public Class clCommon
             End If
 
 
-            ' When ST1(245) is 0, labels follow the customer's language. Otherwise, and for
+            ' When ST1(246) is 0, labels follow the customer's language. Otherwise, and for
             ' unknown languages, the Dutch label is used.
-            If ST1(245) = 0 Then
+            If ST1(246) = 0 Then
                 Select Case Customerlanguage
                     Case Languages.Dutch
                         lblproduct = "Beginstand : "
@@ -76,7 +76,7 @@ Partial Public Class clCommon
             lquery = lquery & " (" & lreservationid & "," & commentlang & ",0,1,'" & lblproduct & lOldValue & "    (" & Format(lOldDate, "dd/MM/yyyy") & ")',0,0,1)"
             commentlang = commentlang + 1
 
-            If ST1(245) = 0 Then
+            If ST1(246) = 0 Then
                 Select Case Customerlanguage
                     Case Languages.Dutch
                         lblproduct = "Eindstand : "
@@ -116,7 +116,7 @@ Partial Public Class clCommon
             End Select
 
             If totalfreeunits > 0 Then
-                If ST1(245) = 0 Then
+                If ST1(246) = 0 Then
                     Select Case Customerlanguage
                         Case Languages.Dutch
                             lblproduct = "Vrijgestelde eenheden : "
@@ -166,7 +166,7 @@ Partial Public Class clCommon
 
                     ' Product descriptions follow the same language rule. An unknown language
                     ' falls back to flddescription, not to the Dutch text.
-                    If ST1(245) = 0 Then
+                    If ST1(246) = 0 Then
                         Select Case Customerlanguage
                             Case Languages.Dutch
                                 lblproduct = "" & advancedeposit.Fields("flddescnl").Value
@@ -222,7 +222,7 @@ Partial Public Class clCommon
                 energydeposit = New ADODB.Recordset
                 energydeposit.Open("SELECT fldproductid,flddescription,flddescnl,flddescfr,flddescen,flddescdu,flddefaultprice from tblproducts where fldproductid = " & lEnergyProduct & ";", dbconn, 0, 1)
                 If Not energydeposit.EOF Then
-                    If ST1(245) = 0 Then
+                    If ST1(246) = 0 Then
                         Select Case Customerlanguage
                             Case Languages.Dutch
                                 lblproduct = "" & energydeposit.Fields("flddescnl").Value

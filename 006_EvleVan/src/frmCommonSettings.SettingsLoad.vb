@@ -477,7 +477,7 @@ Partial Public Class frmCommonSettings
             txtDalnorio.Text = ST3(137)
 
             chkTransCalc.Checked = ST1(245)
-            chkNotranslationEnergy.Checked = ST1(245)
+            chkNotranslationEnergy.Checked = ST1(246)
             chkBreakfast.Checked = ST1(247)
             chkDefaultMaildoc.Checked = ST1(248)
 

@@ -275,7 +275,7 @@ Partial Public Class frmCommonSettings
             ST3(138) = txtCATPrinter.Text
             ST3(137) = txtDalnorio.Text
             ST1(245) = chkTransCalc.Checked
-            ST1(245) = chkNotranslationEnergy.Checked
+            ST1(246) = chkNotranslationEnergy.Checked
 
             ST1(247) = chkBreakfast.Checked
             ST1(248) = chkDefaultMaildoc.Checked
@@ -425,6 +425,10 @@ Partial Public Class frmCommonSettings
 
             ST3(223) = txtSMSACCOUNT.Text
             ST3(224) = TXTSMSPASSWORD.Text
+            ' Both Camping Care pairs show settings 227 and 228; the box changed since the last save
+            ' gives its value to the other, so an edit on either tab is kept.
+            If txt_cc_private.Text = ST3(227) Then txt_cc_private.Text = txtccPrivateKey.Text Else txtccPrivateKey.Text = txt_cc_private.Text
+            If txt_cc_endpoint.Text = ST3(228) Then txt_cc_endpoint.Text = txtccEndPoint.Text Else txtccEndPoint.Text = txt_cc_endpoint.Text
             ST3(227) = txtccPrivateKey.Text
             ST3(228) = txtccEndPoint.Text
             ST3(228) = txt_cc_endpoint.Text

@@ -53,7 +53,8 @@ Partial Public Class frmCommonSettings
     Friend WithEvents txtccEndPoint As System.Windows.Forms.TextBox
     ''' <summary>
     ''' txtccEndPoint with txtccPrivateKey and txt_cc_endpoint with txt_cc_private are four
-    ''' separate fields. Filling one pair does not fill the other.
+    ''' separate fields for settings 227 and 228; saving copies a box changed since the last save
+    ''' into its twin in the other pair.
     ''' </summary>
     Friend WithEvents txtccPrivateKey As System.Windows.Forms.TextBox
     Friend WithEvents Label54 As System.Windows.Forms.Label

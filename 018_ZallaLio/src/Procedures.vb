@@ -183,9 +183,9 @@ Module Procedures
                     i = i + 1
                 End If
 
-                ' When ST1(245) is set, labels stay Dutch whatever the customer's language. The
+                ' When ST1(246) is set, labels stay Dutch whatever the customer's language. The
                 ' product descriptions further down follow the same rule.
-                If Not ST1(245) Then
+                If Not ST1(246) Then
 
                     Select Case lang
                         Case Languages.Dutch : ltl = "Beginstand : "
@@ -204,7 +204,7 @@ Module Procedures
                 lsql = lsql & ",(" & lreservationid & "," & i & ",0,1,'" & ltl & lOldValue & "    (" & Format(lOldDate, "dd/MM/yyyy") & ")',0,0,1)"
                 i = i + 1
 
-                If Not ST1(245) Then
+                If Not ST1(246) Then
 
                     Select Case lang
                         Case Languages.Dutch : ltl = "Eindstand : "
@@ -235,7 +235,7 @@ Module Procedures
 
                     i = i + 1
 
-                    If Not ST1(245) Then
+                    If Not ST1(246) Then
 
                         Select Case lang
                             Case Languages.Dutch : ltl = "Vrijgestelde eenheden : "
@@ -264,7 +264,7 @@ Module Procedures
                     Rs.Open("SELECT fldproductid,flddescription,flddescnl,flddescfr,flddescen,flddescdu,flddefaultprice from tblproducts where fldproductid = " & pr1 & ";", dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                     If Not Rs.EOF Then
 
-                        If Not ST1(245) Then
+                        If Not ST1(246) Then
                             Select Case lang
                                 Case Languages.Dutch : descr = "" & Rs.Fields("flddescnl").Value
                                 Case Languages.French : descr = "" & Rs.Fields("flddescfr").Value
@@ -298,7 +298,7 @@ Module Procedures
                     Rs.Open("SELECT fldproductid,flddescription,flddescnl,flddescfr,flddescen,flddescdu,flddefaultprice from tblproducts where fldproductid = " & pr2 & ";", dbconn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                     If Not Rs.EOF Then
 
-                        If Not ST1(245) Then
+                        If Not ST1(246) Then
                             Select Case lang
                                 Case Languages.Dutch : descr = "" & Rs.Fields("flddescnl").Value
                                 Case Languages.French : descr = "" & Rs.Fields("flddescfr").Value

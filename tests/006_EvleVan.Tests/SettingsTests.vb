@@ -85,6 +85,40 @@ Public Class SettingsTests
             Exec("replace into tblsettings2 (fldid,fldterminal,fldvalue) values (238,0," & CInt(keep) & ")")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TransferHidingAndEnergyTranslationAreSavedApart()
+        Dim keep = (ST1(245), ST1(246))
+        Try
+            Dim f = Settings()
+            f.chkTransCalc.Checked = True
+            f.chkNotranslationEnergy.Checked = False
+            Boxes(Sub() Press(f.mnbtSave))
+            f.Close()
+            Assert.Equal(1, CInt(Scalar("select fldvalue from tblsettings1 where fldterminal = 0 and fldid = 245")))
+            Assert.Equal(0, CInt(Scalar("select fldvalue from tblsettings1 where fldterminal = 0 and fldid = 246")))
+        Finally
+            ST1(245) = keep.Item1 : ST1(246) = keep.Item2
+            Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (245,0," & If(keep.Item1, 1, 0) & "),(246,0," & If(keep.Item2, 1, 0) & ")")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CampingCareKeyEditedOnItsTabIsSaved()
+        Dim keep = ST3(227)
+        Dim key = "EvleTest" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Try
+            Dim f = Settings()
+            f.txtccPrivateKey.Text = key
+            Boxes(Sub() Press(f.mnbtSave))
+            Boxes(Sub() Press(f.mnbtSave))
+            f.Close()
+            Assert.Equal(key, Scalar("select fldvalue from tblsettings3 where fldterminal = 0 and fldid = 227"))
+        Finally
+            ST3(227) = keep
+            Exec("replace into tblsettings3 (fldid,fldterminal,fldvalue) values (227,0,'" & (keep & "").Replace("'", "''") & "')")
+        End Try
+    End Sub
 End Class
 
 ' Company data, countries and the SSH tunnel (Instellingen menu of 017).

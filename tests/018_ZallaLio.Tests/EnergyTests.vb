@@ -14,7 +14,7 @@ Public Class EnergyTests
         pFix = Product("ZallaTest meterhuur", 5)
         ST2(S2.enEnergyElectricityUsed) = 1 : ST2(S2.enEnergyElectricityNightUsed) = 0 : ST2(S2.enEnergyWaterUsed) = 0 : ST2(S2.enEnergyGasUsed) = 0
         ST2(S2.enEnergyElectricityProduct) = pUse : ST2(S2.enEnergyElectricityStraight) = pFix : ST2(S2.enEnergyElectricityFreeUnits) = 0
-        ST2(S2.enEnergyRefundProduct) = 0 : ST3(S3.enExtraEnergyProducts) = "" : ST1(S1.enICY) = False : ST1(245) = False
+        ST2(S2.enEnergyRefundProduct) = 0 : ST3(S3.enExtraEnergyProducts) = "" : ST1(S1.enICY) = False : ST1(246) = False
         cust = Customer("Energie")
         o = Obj("Energie")
         Exec("insert into tblenergysettings (fldobjectid,fldtype,fldused,flddigit) values (" & o & ",1,1,5)")
