@@ -8,7 +8,7 @@ Public Class clGlobal
     ''' Each S1 value is an index into ST1 and names one on/off setting. The number counts, not the
     ''' position in the list: CapitalZipcode = 59 is listed between 24 and 25. These numbers are the
     ''' keys kept in the database, so renumbering a member makes it read another stored setting.
-    ''' Values must stay within 0 to 400, the bounds of ST1; the highest in use is 335.
+    ''' Values must stay within 0 to 400, the bounds of ST1; the highest in use is 338.
     ''' </summary>
     Public Enum S1 '(smallint)(samesize all tables) st1val(x) true or false
         MainNormal = 1 '(S1) Besturingscode voor normaal of big calculations
@@ -266,7 +266,7 @@ Public Class clGlobal
         enOldInvoicePrinter = 230
         enMailList = 231
         en3CX = 232
-        enplanningPerYear = 232
+        enplanningPerYear = 338
         enReservationScreenProtection = 233
         enWings = 234
         enTerminalServer = 235

@@ -416,7 +416,7 @@ Partial Public Class frmCommonSettings
             btStatusSpecial09.BackColor = ReservationStatus(ResStatus.Special09)
             btStatusSpecial10.BackColor = ReservationStatus(ResStatus.Special10)
 
-            chkPlanningPerYear.Checked = ST1(232)
+            chkPlanningPerYear.Checked = ST1(S1.enplanningPerYear)
             upDefaultObjectSize.Value = ST2(201)
             chkNoMessagePayterm.Checked = ST1(321)
 

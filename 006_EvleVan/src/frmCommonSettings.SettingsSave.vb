@@ -243,7 +243,7 @@ Partial Public Class frmCommonSettings
 
             ST1(230) = chkOldInvoicePrinter.Checked
             ST3(128) = txtFileLocation.Text
-            ST1(232) = chkPlanningPerYear.Checked
+            ST1(S1.enplanningPerYear) = chkPlanningPerYear.Checked
 
             ST1(233) = chkreservationTabProtection.Checked
 

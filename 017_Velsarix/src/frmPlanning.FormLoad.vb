@@ -94,9 +94,9 @@ Partial Public Class frmPlanning
         End If
         txtFilter.Clear()
         Try
-            ' ST1(232) switches between year selection and free date selection; exactly one of the
-            ' two sets of controls is visible.
-            If ST1(232) Then
+            ' ST1(S1.enplanningPerYear) switches between year selection and free date selection; exactly
+            ' one of the two sets of controls is visible.
+            If ST1(S1.enplanningPerYear) Then
                 cboyear.Text = CStr(Now.Year)
                 txtYear.Visible = True
                 btSelectYear.Visible = True

@@ -87,19 +87,22 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub TransferHidingAndEnergyTranslationAreSavedApart()
-        Dim keep = (ST1(245), ST1(246))
+    Public Sub SettingsThatSharedASlotAreSavedApart()
+        Dim keep = (ST1(245), ST1(246), ST1(232), ST1(338))
         Try
             Dim f = Settings()
             f.chkTransCalc.Checked = True
             f.chkNotranslationEnergy.Checked = False
+            ST1(S1.en3CX) = False : f.chkPlanningPerYear.Checked = True
             Boxes(Sub() Press(f.mnbtSave))
             f.Close()
             Assert.Equal(1, CInt(Scalar("select fldvalue from tblsettings1 where fldterminal = 0 and fldid = 245")))
             Assert.Equal(0, CInt(Scalar("select fldvalue from tblsettings1 where fldterminal = 0 and fldid = 246")))
+            Assert.Equal(0, CInt(Scalar("select fldvalue from tblsettings1 where fldterminal = 0 and fldid = 232")))
+            Assert.Equal(1, CInt(Scalar("select fldvalue from tblsettings1 where fldterminal = 0 and fldid = 338")))
         Finally
-            ST1(245) = keep.Item1 : ST1(246) = keep.Item2
-            Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (245,0," & If(keep.Item1, 1, 0) & "),(246,0," & If(keep.Item2, 1, 0) & ")")
+            ST1(245) = keep.Item1 : ST1(246) = keep.Item2 : ST1(232) = keep.Item3 : ST1(338) = keep.Item4
+            Exec("replace into tblsettings1 (fldid,fldterminal,fldvalue) values (245,0," & If(keep.Item1, 1, 0) & "),(246,0," & If(keep.Item2, 1, 0) & "),(232,0," & If(keep.Item3, 1, 0) & "),(338,0," & If(keep.Item4, 1, 0) & ")")
         End Try
     End Sub
 
