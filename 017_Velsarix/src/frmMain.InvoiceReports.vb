@@ -163,21 +163,25 @@ Partial Public Class frmMain
                 Dim dbPlanning As ADODB.Connection = mysql.open()
                 Try
                 Dim blnRecords As Boolean = False
+                Dim lngLastTicket As Long = 0
                 Dim rs As New ADODB.Recordset
 
                 Dim sql As String = ""
 
                 If blnOneDay Then
-                    sql = "SELECT COUNT(fldticketid) as totalrecords from tblticket where fldaccounting = 0 and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "';"
+                    sql = "SELECT COUNT(fldticketid) as totalrecords, max(fldticketid) as lastticket from tblticket where fldaccounting = 0 and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "';"
                 Else
-                    sql = "SELECT COUNT(fldticketid) as totalrecords from tblticket where fldaccounting = 0 and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "';"
+                    sql = "SELECT COUNT(fldticketid) as totalrecords, max(fldticketid) as lastticket from tblticket where fldaccounting = 0 and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "';"
                 End If
 
                 ' Counting first means no invoice is created when there is nothing to bill. COUNT
-                ' always returns exactly one row, so no EOF check is needed.
+                ' always returns exactly one row, so no EOF check is needed. The highest ticket id
+                ' counted bounds every query below, so a ticket saved meanwhile waits for the
+                ' next run.
                 rs.Open(sql, dbPlanning, 0, 1)
                 If rs.Fields("totalrecords").Value > 0 Then
                     blnRecords = True
+                    lngLastTicket = rs.Fields("lastticket").Value
                 End If
                 rs.Close()
                 If blnRecords Then
@@ -197,14 +201,14 @@ Partial Public Class frmMain
                               "(select fldarticlenr from tblproducts where tblproducts.fldproductid = tblticketdetail.fldproductid) as fldarticlenr," & _
                               "(select fldaccount from tblproducts where tblproducts.fldproductid = tblticketdetail.fldproductid) as fldaccount " & _
                               "from tblticketdetail LEFT JOIN tblticket on tblticketdetail.fldticketid = tblticket.fldticketid WHERE tblticket.fldaccounting = 0 " & _
-                        "and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' " & _
+                        "and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' and tblticket.fldticketid <= " & lngLastTicket & " " & _
                         "GROUP BY fldproductid,flddescription,fldprice,fldtva order by fldproductid,flddescription,fldprice,fldtva;"
                     Else
                         sql = " SELECT fldproductid,flddescription,fldprice,fldtva,sum(fldqty*fldnights) as qty," & _
                               "(select fldarticlenr from tblproducts where tblproducts.fldproductid = tblticketdetail.fldproductid) as fldarticlenr," & _
                               "(select fldaccount from tblproducts where tblproducts.fldproductid = tblticketdetail.fldproductid) as fldaccount " & _
                               "from tblticketdetail LEFT JOIN tblticket on tblticketdetail.fldticketid = tblticket.fldticketid WHERE tblticket.fldaccounting = 0 " & _
-                        "and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' " & _
+                        "and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' and tblticket.fldticketid <= " & lngLastTicket & " " & _
                         "GROUP BY fldproductid,flddescription,fldprice,fldtva order by fldproductid,flddescription,fldprice,fldtva;"
                     End If
 
@@ -270,12 +274,12 @@ Partial Public Class frmMain
                         ' total and is skipped below.
                         sql = "SELECT tblticket.fldTicketid,fldPayementID, fldUserid, fldTerminal, fldDateTime, SUM(fldPrice*fldQTY*fldNights) as total " & _
                                           "FROM tblticket LEFt JOIN tblticketdetail ON tblticket.fldticketid = tblticketdetail.fldticketid WHERE tblticket.fldaccounting = 0 " & _
-                                          "and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' " & _
+                                          "and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' and tblticket.fldticketid <= " & lngLastTicket & " " & _
                                           "GROUP BY tblticket.fldticketid ORDER BY fldticketID;"
                     Else
                         sql = "SELECT tblticket.fldTicketid,fldPayementID, fldUserid, fldTerminal, fldDateTime, SUM(fldPrice*fldQTY*fldNights) as total " & _
                                           "FROM tblticket LEFt JOIN tblticketdetail ON tblticket.fldticketid = tblticketdetail.fldticketid WHERE tblticket.fldaccounting = 0  " & _
-                                          "and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' " & _
+                                          "and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' and tblticket.fldticketid <= " & lngLastTicket & " " & _
                                           "GROUP BY tblticket.fldticketid ORDER BY fldticketID;"
                     End If
 
@@ -307,14 +311,14 @@ Partial Public Class frmMain
                         dbPlanning.Execute(SQLDetails)
                     End If
 
-                    ' Marking comes last and uses the same filter as the three queries above, so
-                    ' until here every query sees the same set of tickets. Setting fldaccounting
+                    ' Marking comes last and uses the same filter and last ticket id as the three
+                    ' queries above, so it marks the tickets they billed. Setting fldaccounting
                     ' to 2 keeps these tickets out of the next run, because every query here
                     ' requires fldaccounting = 0.
                     If blnOneDay Then
-                        dbPlanning.Execute("update tblticket SET fldaccounting = 2,fldupdatable = 0 where fldaccounting = 0 and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "';")
+                        dbPlanning.Execute("update tblticket SET fldaccounting = 2,fldupdatable = 0 where fldaccounting = 0 and flddatetime >= '" & Format(dtmDay, "yyyy-MM-dd") & "' and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' and fldticketid <= " & lngLastTicket & ";")
                     Else
-                        dbPlanning.Execute("update tblticket SET fldaccounting = 2,fldupdatable = 0 where fldaccounting = 0 and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "';")
+                        dbPlanning.Execute("update tblticket SET fldaccounting = 2,fldupdatable = 0 where fldaccounting = 0 and flddatetime < '" & Format(dtmEndDay, "yyyy-MM-dd") & "' and fldticketid <= " & lngLastTicket & ";")
                     End If
 
                     ' The invoice is shown while the connection is still open. The connection is

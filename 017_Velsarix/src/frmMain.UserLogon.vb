@@ -101,8 +101,8 @@ Partial Public Class frmMain
         If blnMailThread = False Then
             MailThread = New Thread(AddressOf HandleMail)
             MailThread.IsBackground = True
-            MailThread.Start()
             blnMailThread = True
+            MailThread.Start()
             lstStatusMessages.Add(Now & " : " & IIf(_ML = True, _TL(244), "Mail thread is gestart!"))
 
         Else

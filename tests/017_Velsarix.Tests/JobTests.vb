@@ -245,4 +245,35 @@ Public Class JobTests
             Exec("delete from tblobjects where fldobjectname = 'v17 nieuw'", "delete from tbllayouts where fldlayoutid = " & second)
         End Try
     End Sub
+
+    ' Rekeningen -> Rekening exporteren naar een factuur (one day): a ticket another terminal saves
+    ' while the invoice is written is not marked billed, so the next run bills it.
+    <Fact>
+    Public Sub ATicketSavedDuringTheExportStaysForTheNextRun()
+        Dim billed = Today.AddDays(-4000), at = "'" & Today.AddDays(-4000).ToString("yyyy-MM-dd") & " 12:00:00'"
+        Exec("insert into tblcustomerids (flddeleted,fldemail1,fldlanguage) values (0,'v17algemeen@example.org',0)",
+             "insert into tblticket (flddatetime,fldaccounting,fldref1) values (" & at & ",0,'v17 eerst')",
+             "insert into tblticketdetail (fldticketid,fldproductid,flddescription,fldnights,fldqty,fldprice) values (last_insert_id(),0,'v17',1,1,10)",
+             "create trigger v17_laterticket after insert on tblinvoicepayment for each row insert into tblticket (flddatetime,fldaccounting,fldref1) values (" & at & ",0,'v17 later')") ' the other terminal, just before the marking
+        Dim oneday = ST1(268), general = ST2(136), answering = CType(M(Answers, "timer"), Timer)
+        ST1(268) = True : ST2(136) = CLng(Scalar("select max(fldcustomerid) from tblcustomerids where fldemail1 = 'v17algemeen@example.org'"))
+        UI(Sub() answering.Enabled = False)
+        Try
+            Main.BeginInvoke(New MethodInvoker(Sub() CType(M(Main, "RekeningExporterenNaarEenFactuurToolStripMenuItem"), ToolStripItem).PerformClick()))
+            Assert.True(WaitFor(Function() UI(Function() Application.OpenForms.OfType(Of frmCalendar).Any(Function(x) x.Visible))))
+            UI(Sub()
+                   Dim cal = Application.OpenForms.OfType(Of frmCalendar).First()
+                   CType(M(cal, "MC"), MonthCalendar).SetDate(billed)
+                   CType(M(cal, "cmdOK"), Button).PerformClick()
+               End Sub)
+            Assert.True(WaitFor(Function() CInt(Scalar("select fldaccounting from tblticket where fldref1 = 'v17 eerst'")) = 2))
+            Assert.Equal(0, CInt(Scalar("select fldaccounting from tblticket where fldref1 = 'v17 later'")))
+        Finally
+            UI(Sub() answering.Enabled = True)
+            ST1(268) = oneday : ST2(136) = general
+            Exec("drop trigger if exists v17_laterticket",
+                 "delete d from tblticketdetail d join tblticket t using (fldticketid) where t.fldref1 in ('v17 eerst','v17 later')",
+                 "delete from tblticket where fldref1 in ('v17 eerst','v17 later')")
+        End Try
+    End Sub
 End Class
