@@ -58,8 +58,10 @@ Partial Public Class Calculation
                         lLastNights = 14
                     ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p10 Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p15 Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p20 Or rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._p25 Then
                         ' For percentage rules one block spans the whole clipped range, so the
-                        ' loop below runs once over all nights.
+                        ' loop below runs once over all nights. A range of no nights (a period
+                        ' that only touches the stay) gives no discount.
                         lLastNights = DateDiff(DateInterval.Day, dtFrom, dtTill)
+                        If lLastNights <= 0 Then dtBenhalveerr = False
                     ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._68 Then
                         lLastNights = 8
                     End If

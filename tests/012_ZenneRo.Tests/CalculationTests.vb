@@ -51,6 +51,19 @@ Public Class CalculationTests
     End Sub
 
     <Fact>
+    Public Sub PercentageRuleFromTheDepartureDayGivesNoDiscount()
+        ST1(222) = True
+        Try
+            Exec("insert into tbltariffdiscount (fldtariffid,fldfrom,fldtill,fldtype) select fldtariffid,'2030-06-13','2030-06-20'," & enDiscountMethods._p10 & " from tbltariffnames where fldtariffname = '" & Tag & " tarief'")
+            Calc()
+            Assert.Equal("150,00", Total(f))
+            f.Close()
+        Finally
+            ST1(222) = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InvoiceIsMadeFromTheCalculation()
         Using New Dialogs(Ans("frmInvoiceQuestion", Sub(d) Ctl(Of Button)(d, "btShow").PerformClick()))
             CType(Item(Calc, "FactuurToolStripMenuItem"), ToolStripSplitButton).PerformButtonClick()
