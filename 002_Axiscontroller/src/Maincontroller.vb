@@ -107,7 +107,9 @@ Public Class Maincontroller
                     rs.Close()
                     XMLstring = XMLstring + "</bw_list>"
                     ' Comparing the full XML with the last one built means the cameras are only
-                    ' contacted when the sorted plate list has changed.
+                    ' contacted when the sorted plate list has changed. The list counts as sent only
+                    ' when every camera took it, so a failed upload is tried again next refresh.
+                    Dim sent As Boolean = True
                     If PreviousXML <> XMLstring Then
                         txtstatus.Clear()
                         ' Each camera setting is a ";"-separated list. Index 0 is the name shown
@@ -132,7 +134,8 @@ Public Class Maincontroller
                                 Dim URL As String = "http://" & arrampmax(1) & "/local/fflprapp/allow_list.cgi"
                                 Dim resp As Chilkat.HttpResponse = Nothing
                                 resp = http.PostXml(URL, XMLstring, "utf-8")
-                                If http.LastMethodSuccess <> True Then
+                                If http.LastMethodSuccess <> True OrElse resp.StatusCode >= 400 Then
+                                    sent = False
                                     txtstatus.AppendText(Now & " : " & http.LastErrorText & "(" & arrampmax(0) & ")")
                                 Else
                                     txtstatus.AppendText(vbNewLine & Now & " : whitelist goed doorgestuurd. (" & arrampmax(0) & ")")
@@ -157,7 +160,8 @@ Public Class Maincontroller
                                 Dim URL As String = "http://" & arrfbgates(1) & "/local/fflprapp/allow_list.cgi"
                                 Dim resp As Chilkat.HttpResponse = Nothing
                                 resp = http.PostXml(URL, XMLstring, "utf-8")
-                                If http.LastMethodSuccess <> True Then
+                                If http.LastMethodSuccess <> True OrElse resp.StatusCode >= 400 Then
+                                    sent = False
                                     txtstatus.AppendText(vbNewLine & Now & " : " & http.LastErrorText & "(" & arrfbgates(0) & ")")
                                 Else
                                     txtstatus.AppendText(vbNewLine & Now & " : whitelist goed doorgestuurd. (" & arrfbgates(0) & ")")
@@ -167,7 +171,7 @@ Public Class Maincontroller
                             End If
                         End If
                     End If
-                    PreviousXML = XMLstring
+                    If sent Then PreviousXML = XMLstring
                 Catch ex As Exception
                     ' Any database or upload error in this refresh lands here. The Finally below
                     ' still closes the connection.
