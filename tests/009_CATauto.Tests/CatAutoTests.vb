@@ -91,6 +91,23 @@ Public Class CatAutoTests
     End Sub
 
     <Fact>
+    Public Sub AnEnglishGuestGetsTheLetterOfSetting314()
+        Dim k = Card()
+        Guest(909005, 0, 2, k)
+        Exec("update tblcustomerids set fldlanguage = 2 where fldcustomerid = 909005",
+             "replace into tbldefaultletters (fldletterid,fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter) values (909005,'Your card 909005',2,0,1,'{\\rtf1\\ansi Welcome\\par}')",
+             "update tblsettings2 set fldvalue = 909005 where fldid = 314 and fldterminal = 0")
+        File.Delete(Path.Combine(PRESYSFOLDER, "zenvanex", "bookdirect.example", "zenvanex", "defaultdocuments", "0090900500000001.doc"))
+        Dim start = Now.AddSeconds(-1)
+        Try
+            Run()
+        Finally
+            Exec("update tblsettings2 set fldvalue = 0 where fldid = 314 and fldterminal = 0")
+        End Try
+        Assert.Equal("gast909005@cat.example", Assert.Single(Mails(start, "Your card 909005")).To.ToString())
+    End Sub
+
+    <Fact>
     Public Sub TestMailButtonMailsLetter118()
         Exec("replace into tbldefaultletters (fldletterid,fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter) values (118,'Testbrief',0,0,1,'{\\rtf1\\ansi Dit is een test\\par}')")
         GlobalDir = Path.Combine(PRESYSFOLDER, "zenvanex", "bookdirect.example", "zenvanex")
