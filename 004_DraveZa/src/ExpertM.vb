@@ -262,6 +262,7 @@ Public Class ExpertM
                     Dim strImportToExpertString As String = ""
                     Dim strImportToExpertString2 As String = ""
                     Dim strImportToExpertString5 As String = ""
+                    Dim strInvoiceIds As String = ""
 
                     Dim conn_customers As ADODB.Connection = mysql.open("", "", "", "", True)
                     Dim rsheader As New Recordset
@@ -624,32 +625,32 @@ Public Class ExpertM
                         End While
                         rs.Close()
 
-                        ' The invoice is flagged as exported here, inside the loop and before any
-                        ' file is written. If a later invoice throws, or a SaveTextToFile call
-                        ' fails, the invoices already handled keep fldaccounting = 1 and are not
-                        ' selected again on the next run.
-                        conn_customers.Execute(" update tblinvoice set fldnochange = 1, fldaccounting = 1 where fldinvoiceid = " & rsheader.Fields("fldinvoiceid").Value & ";")
+                        ' The invoice is flagged as exported only after all its files were saved,
+                        ' below; an exception or a failed save leaves it for the next run.
+                        strInvoiceIds &= "," & rsheader.Fields("fldinvoiceid").Value
 
                         rsheader.MoveNext()
                     End While
                     rsheader.Close()
 
-                    mysql.Close(conn_customers)
-
                     ' Files are saved in order: V1, then V2, then V5 only when ST1(98) is set.
-                    ' Each save runs only if the previous one succeeded. The message appears only
-                    ' when all required files were saved.
+                    ' Each save runs only if the previous one succeeded. The invoices are flagged
+                    ' and the message appears only when all required files were saved.
                     If CM.SaveTextToFile(CM.ReplaceAccountingChar(strImportToExpertString2), strExportFolder & "V1.txt", "", ST1(219)) Then
                         If CM.SaveTextToFile(CM.ReplaceAccountingChar(strImportToExpertString), strExportFolder & "V2.txt", "", ST1(219)) Then
                             If ST1(98) Then
                                 If CM.SaveTextToFile(CM.ReplaceAccountingChar(strImportToExpertString5), strExportFolder & "V5.txt", "", ST1(219)) Then
+                                    If strInvoiceIds.Length > 0 Then conn_customers.Execute(" update tblinvoice set fldnochange = 1, fldaccounting = 1 where fldinvoiceid in (" & strInvoiceIds.Substring(1) & ");")
                                     If lMessage Then MessageBox.Show("Facturen werden geëxporteerd!", "Expert M", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 End If
                             Else
+                                If strInvoiceIds.Length > 0 Then conn_customers.Execute(" update tblinvoice set fldnochange = 1, fldaccounting = 1 where fldinvoiceid in (" & strInvoiceIds.Substring(1) & ");")
                                 If lMessage Then MessageBox.Show("Facturen werden geëxporteerd!", "Expert M", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
                         End If
                     End If
+
+                    mysql.Close(conn_customers)
                 End If
             End If
 

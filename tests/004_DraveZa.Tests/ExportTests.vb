@@ -46,6 +46,16 @@ Public Class ExportTests
         Assert.Equal(1, CInt(Scalar("select fldexport from tblinvoicepayment where fldid = ?", pay)))
     End Sub
     <Fact>
+    Public Sub ExpertMLeavesInvoicesUnflaggedWhenItsFilesAreNotSaved()
+        Start()
+        Dim nr = Rnd.Next(100000, 999999), payref = ""
+        Dim inv = NewInvoice(NewCustomer("Nietbewaard"), nr, 60.5, payref)
+        ' A folder that does not exist: V1.txt cannot be written.
+        Dim x As New ExpertM
+        x.ExportInvoices(Path.Combine(TempDir(), "weg", "Facturen(1)"), False, True)
+        Assert.Equal(0, CInt(Scalar("select fldaccounting from tblinvoice where fldinvoiceid = ?", inv)))
+    End Sub
+    <Fact>
     Public Sub EasiExportsTheSameLayoutIntoTheDossierFolder()
         Start()
         ST3(164) = "dossierE" : ST2(136) = 0
