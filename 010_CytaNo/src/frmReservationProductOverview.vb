@@ -107,9 +107,10 @@ Public Class frmReservationProductOverview
 
 
                 ' Keeps every non-deleted reservation with a nonzero customer whose stay overlaps
-                ' the month by at least one night. The invoice and reservation amounts are summed
-                ' over the whole stay, and each becomes 0 when the product has no lines.
-                sql = "select tblreservation.fldreservationid, tblreservation.fldbegindate,tblreservation.fldenddate,datediff(tblreservation.fldenddate,tblreservation.fldbegindate)as diff, " & _
+                ' the month by at least one night; a day stay counts as one night on its begin
+                ' date. The invoice and reservation amounts are summed over the whole stay, and
+                ' each becomes 0 when the product has no lines.
+                sql = "select tblreservation.fldreservationid, tblreservation.fldbegindate,tblreservation.fldenddate,greatest(datediff(tblreservation.fldenddate,tblreservation.fldbegindate),1)as diff, " & _
                                      "ifnull((select sum(fldprice*fldqty*fldnights) from tblinvoice left join tblinvoicedetail " & _
                                        " on tblinvoice.fldinvoiceid = tblinvoicedetail.fldinvoiceid " & _
                                        " where tblinvoice.fldreservationid = tblreservation.fldreservationid and fldproductid = " & rsProducts("fldproductid").Value & "),0) as total, " & _
@@ -118,7 +119,7 @@ Public Class frmReservationProductOverview
                                         " from tblreservation " & _
                                         " where flddeleted = 0 And fldcustomer <> 0 " & _
                                         " and fldbegindate < '" & db & "' " & _
-                                        " and fldenddate > '" & de & "' " & _
+                                        " and (fldenddate > '" & de & "' or fldbegindate = '" & de & "') " & _
                              ";"
 
 

@@ -155,7 +155,7 @@ Partial Public Class frmSReservation
                                 ' is 3 nights, in April.
                                 dbMain.Execute("update `" & intTerminal & "_tmp` set fldbegindate = '" & Format(firstDate, "yyyy-MM-dd") & "' WHERE fldbegindate < '" & Format(firstDate, "yyyy-MM-dd") & "';")
                                 dbMain.Execute("update `" & intTerminal & "_tmp` set fldenddate = '" & Format(endDate, "yyyy-MM-dd") & "' WHERE fldenddate > '" & Format(endDate, "yyyy-MM-dd") & "';")
-                                cLabel = " select ((select count(fldobjectid) from tblreservationobjects where tblreservationobjects.fldreservationid = " & intTerminal & "_tmp.fldreservationid)*datediff(fldenddate,fldbegindate))as qty FROM " & intTerminal & "_tmp;"
+                                cLabel = " select sum((select count(fldobjectid) from tblreservationobjects where tblreservationobjects.fldreservationid = " & intTerminal & "_tmp.fldreservationid)*datediff(fldenddate,fldbegindate))as qty FROM " & intTerminal & "_tmp;"
                             Case Enums.TypeStatistic._AveragePerReservation
                                 ' A reservation's total is the sum of nights*qty*price over its
                                 ' invoice lines, and those totals are averaged here.

@@ -28,10 +28,8 @@ Public Class PeriodTests
         End Try
     End Sub
 
-    ' Statistiek > product per maand, year 2011 typed in its search: the product invoiced for the
-    ' March 2011 stay (2 x 121) is listed.
-    <Fact>
-    Public Sub PastYearsInvoicedProductIsListed()
+    ''' <summary>Statistiek > product per maand, with year typed in its search.</summary>
+    Private Function Overview(year As String) As frmReservationProductOverview
         Open(Of frmGetAges)().Close() ' the test database with this part's rows, as every screen here
         Dim h As New ProgressHost
         clGlobal.Mainform = h
@@ -43,12 +41,42 @@ Public Class PeriodTests
                                 Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
                                 If d Is Nothing Then Return
                                 tm.Stop()
-                                d.Controls.OfType(Of TextBox)().First().Text = "2011"
+                                d.Controls.OfType(Of TextBox)().First().Text = year
                                 d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                             End Sub
         tm.Start()
         f.btSearch.PerformClick()
-        Dim row = Enumerable.Range(1, f.vs.Rows.Count - 1).First(Function(r) Not f.vs.Rows(r).IsNode AndAlso CStr(f.vs(r, "description")) = "CytaNoTest product")
-        Assert.Equal(242D, CDec(f.vs(row, "maa")))
+        Return f
+    End Function
+
+    Private Function ProductRow(f As frmReservationProductOverview) As Integer
+        Return Enumerable.Range(1, f.vs.Rows.Count - 1).First(Function(r) Not f.vs.Rows(r).IsNode AndAlso CStr(f.vs(r, "description")) = "CytaNoTest product")
+    End Function
+
+    ' Year 2011: the product invoiced for the March 2011 stay (2 x 121) is listed.
+    <Fact>
+    Public Sub PastYearsInvoicedProductIsListed()
+        Dim f = Overview("2011")
+        Assert.Equal(242D, CDec(f.vs(ProductRow(f), "maa")))
+    End Sub
+
+    ' A day stay counts as one night in its month, also on the first of a month.
+    <Fact>
+    Public Sub DayStaysCountInTheirMonth()
+        Open(Of frmGetAges)().Close()
+        Dim cust = Scalar("select fldcustomerid from tblcustomercontacts where fldname = 'CytaNoTest Aerts'")
+        Dim p = Scalar("select fldproductid from tblproducts where flddescription = 'CytaNoTest product'")
+        Dim ids As New List(Of Long)
+        For Each d In {"2011-03-20", "2011-06-01"}
+            ids.Add(Exec("insert into tblreservation (fldcustomer,fldtype,fldyear,fldbegindate,fldenddate,fldmakedate,fldadults,fldextratext) values (" & cust & ",1,2011,'" & d & "','" & d & "','2011-01-05',2,'CytaNoTest')"))
+            Exec("insert into tblreservationproducts (fldreservationid,fldproductid,fldnights,fldqty,fldsum) values (" & ids.Last() & "," & p & ",1,1,50)")
+        Next
+        Try
+            Dim f = Overview("2011")
+            Assert.Equal({292D, 50D}, {CDec(f.vs(ProductRow(f), "maa")), CDec(f.vs(ProductRow(f), "jun"))})
+        Finally
+            Exec("delete from tblreservationproducts where fldreservationid in (" & String.Join(",", ids) & ")")
+            Exec("delete from tblreservation where fldreservationid in (" & String.Join(",", ids) & ")")
+        End Try
     End Sub
 End Class

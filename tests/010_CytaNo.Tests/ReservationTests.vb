@@ -63,6 +63,13 @@ Public Class ReservationTests
         Assert.Null(Scalar("show tables like '" & JalveRix.clGlobal.intTerminal & "_tmp'"))
     End Sub
     <Fact>
+    Public Sub ObjectsPerNightAddUpTheStaysOfTheMonth()
+        Dim f = Screen()
+        Assert.Empty(Boxes(Sub() f.MaandToolStripMenuItem7.PerformClick()))
+        ' March 2011: 4 nights of one object plus 2 nights of another.
+        Assert.Equal(6.0, f.VS(3, Col(f.VS, "2011")))
+    End Sub
+    <Fact>
     Public Sub LegendClicksCycleRestoreAndHideASeries()
         Dim f = Screen()
         f.MaandToolStripMenuItem.PerformClick()
