@@ -113,8 +113,8 @@ Public Class Maincontroller
                     If PreviousXML <> XMLstring Then
                         txtstatus.Clear()
                         ' Each camera setting is a ";"-separated list. Index 0 is the name shown
-                        ' in the log, 1 the host, 3 the login and 4 the password. An empty login
-                        ' or password is not sent.
+                        ' in the log, 1 the host, 3 the login and 4 the password. An empty or
+                        ' left-out login or password is not sent.
                         Dim arrampmax() As String = Split(ST3(249), ";")
                         Dim arrfbgates() As String = Split(ST3(250), ";")
                         If arrampmax.Length > 1 Then
@@ -125,10 +125,10 @@ Public Class Maincontroller
                                 success = http.UnlockComponent("CHILKAT_UNLOCK_CODE")
 
                                 http.SetRequestHeader("Content-Type", "text/xml")
-                                If arrampmax(3) <> "" Then
+                                If arrampmax.Length > 3 AndAlso arrampmax(3) <> "" Then
                                     http.Login = arrampmax(3)
                                 End If
-                                If arrampmax(4) <> "" Then
+                                If arrampmax.Length > 4 AndAlso arrampmax(4) <> "" Then
                                     http.Password = arrampmax(4)
                                 End If
                                 Dim URL As String = "http://" & arrampmax(1) & "/local/fflprapp/allow_list.cgi"
@@ -151,10 +151,10 @@ Public Class Maincontroller
                                 success = http.UnlockComponent("CHILKAT_UNLOCK_CODE")
 
                                 http.SetRequestHeader("Content-Type", "text/xml")
-                                If arrfbgates(3) <> "" Then
+                                If arrfbgates.Length > 3 AndAlso arrfbgates(3) <> "" Then
                                     http.Login = arrfbgates(3)
                                 End If
-                                If arrfbgates(4) <> "" Then
+                                If arrfbgates.Length > 4 AndAlso arrfbgates(4) <> "" Then
                                     http.Password = arrfbgates(4)
                                 End If
                                 Dim URL As String = "http://" & arrfbgates(1) & "/local/fflprapp/allow_list.cgi"

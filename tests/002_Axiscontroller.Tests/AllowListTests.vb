@@ -84,6 +84,20 @@ Public Class AllowListTests
     End Sub
 
     <Fact>
+    Public Sub ACameraSetWithoutLoginFieldsLeavesTheOtherCameraServed()
+        Dim tag = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        File.WriteAllText(ConnFile, "server:127.0.0.1" & vbCrLf & "database:velsarix" & vbCrLf & "uid:velsarix" & vbCrLf & "pwd:velsarix" & vbCrLf & "port:3306" & vbCrLf)
+        Sql("update tblsettings1 set fldvalue = 0 where fldid = 191")
+        Sql("insert into tblsettings3 (fldid,fldterminal,fldvalue) values (249,0,@p0),(250,0,@p1) on duplicate key update fldvalue=values(fldvalue)", "AmpMax;127.0.0.1:27040", "FB gates;127.0.0.1:27041;80;axis;axispass")
+        Sql("insert into tblglobalplates (fldplate) values (@p0)", "G-" & tag)
+        Using f As New Axiscontroller.Maincontroller
+            f.Show()
+            Tick(f, 11)
+            Assert.Contains("<s>G-" & tag & "</s>", Camera(27041))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WithoutConnectionFileWarnsAndStaysIdle()
         If File.Exists(ConnFile) Then File.Delete(ConnFile)
         Dim warning = ""
