@@ -26,6 +26,8 @@ Public Class frmContracts
             ' The customer ID is overwritten even when the picker returns nothing. A result of 0
             ' or less clears the name and disables the reservation button.
             Customer1 = clc.GetCustomerID(enCustomerType.Common, "")
+            Reservation1 = 0
+            txtReservation1.Clear()
             If Customer1 > 0 Then
                 Dim connect As ADODB.Connection = mysql.open("", "", "", "", True)
 
@@ -69,6 +71,8 @@ Public Class frmContracts
             Dim clc As New clCommon
 
             Customer2 = clc.GetCustomerID(enCustomerType.Common, "")
+            Reservation2 = 0
+            txtReservation2.Clear()
             If Customer2 > 0 Then
                 Dim connect As ADODB.Connection = mysql.open("", "", "", "", True)
 

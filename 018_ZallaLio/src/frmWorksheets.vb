@@ -817,6 +817,8 @@ Public Class frmWorksheets
                     lInvoice = CreateInvoice(dbconn, SheetCustomer, CurrentSheet, RapportenOpLaatsteFactuurToevoegenToolStripMenuItem.Checked)
                     If lInvoice <> 0 Then
                         clGlobal.Mainform.showinvoice(dbconn, lInvoice)
+                        CurrentInvoice = lInvoice
+                        BlockSheet()
                         Label6.Visible = True
                     End If
                 Else
@@ -1045,7 +1047,7 @@ Public Class frmWorksheets
             ' This sets the picked customer only for the call below, then restores 0 so the list
             ' filter is unchanged.
             CurrentCustomer = xCM.GetCustomerID(clGlobal.enCustomerType.Common, "")
-            Createinvoices(RapportenOpLaatsteFactuurToevoegenToolStripMenuItem.Checked)
+            If CurrentCustomer > 0 Then Createinvoices(RapportenOpLaatsteFactuurToevoegenToolStripMenuItem.Checked)
             CurrentCustomer = 0
         Else
             Createinvoices(RapportenOpLaatsteFactuurToevoegenToolStripMenuItem.Checked)

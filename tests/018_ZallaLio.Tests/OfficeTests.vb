@@ -79,6 +79,44 @@ Public Class OfficeTests
     End Sub
 
     <Fact>
+    Public Sub ContractDropsTheReservationOfAReplacedCustomer()
+        Start()
+        Dim tag = "Z" & Now.Ticks Mod 1000000
+        Dim a = Customer("Oud1" & tag), c = Customer("Oud2" & tag)
+        Customer("Nieuw1" & tag) : Customer("Nieuw2" & tag)
+        Res(a, "2026-09-01", "2026-09-15") : Res(c, "2026-10-01", "2026-10-15")
+        Dim rtf = "{\rtf1\ansi Contract <<21>> <<121>> en <221>> <2121>>\par}"
+        Exec("insert into tbldefaultletters (fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter) values ('ZallaTest contract " & tag & "',0,0,1,'" & rtf.Replace("\", "\\") & "')")
+        Dim f = Open(Of ZallaLio.frmContracts)()
+        Dim takeRes = Sub(d As Form)
+                          Ctl(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "vsRes").Row = 1
+                          Click(d, "btok")
+                      End Sub
+        ' Each side first gets a customer with a reservation, then another customer.
+        Answer(Find("ZallaTest Oud1" & tag)) : f.btSelectCustomer1.PerformClick()
+        Answer(takeRes) : f.btSelectReservation1.PerformClick()
+        Answer(Find("ZallaTest Nieuw1" & tag)) : f.btSelectCustomer1.PerformClick()
+        Answer(Find("ZallaTest Oud2" & tag)) : f.btSelectCustomer2.PerformClick()
+        Answer(takeRes) : f.btSelectReservation2.PerformClick()
+        Answer(Find("ZallaTest Nieuw2" & tag)) : f.btSelectCustomer2.PerformClick()
+        WhenShown("frmDefault", Function(d)
+                                    Dim l = CType(d.Controls.Find("lstDocuments", True)(0), ListBox)
+                                    Dim doc = l.Items.Cast(Of Object)().FirstOrDefault(Function(x) x.GetDescription() = "ZallaTest contract " & tag)
+                                    If doc Is Nothing Then Return False
+                                    l.SelectedItem = doc
+                                    Click(d, "btOK")
+                                    Return True
+                                End Function)
+        f.btok.PerformClick()
+        Dim editor = Application.OpenForms.Cast(Of Form)().Last(Function(x) x.GetType().FullName = "ValdeNia.frmMain")
+        Dim text = editor.Controls.Find("textControl1", True)(0).Text
+        editor.Close()
+        Assert.Contains("ZallaTest Nieuw1" & tag, text)
+        Assert.Contains("ZallaTest Nieuw2" & tag, text)
+        Assert.DoesNotContain("/2026", text)
+    End Sub
+
+    <Fact>
     Public Sub TimeRegistrationIsAddedAndCorrected()
         Start()
         Exec("insert into tbltimeusers (fldname,fldcardid) values ('ZallaTest Piet',9180)")

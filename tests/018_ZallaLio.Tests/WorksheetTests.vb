@@ -42,4 +42,39 @@ Public Class WorksheetTests
         Assert.Contains("invoice " & inv, CType(Mainform, MainHost).Opened)
         f.Close()
     End Sub
+    <Fact>
+    Public Sub CancelledCustomerPickBillsNoSheets()
+        Start()
+        Dim c = Customer("Open rapport")
+        Exec("insert into tblsheet (flddate,fldcustomerid,fldinvoicefrom) values (curdate()," & c & ",curdate())")
+        Dim f = Open(Of ZallaLio.frmWorksheets)()
+        Answer(Sub(d) Click(d, "btCancel"))
+        f.OpenstaandeRapportenVanEenKlantFacturerenToolStripMenuItem.PerformClick()
+        Assert.Equal(0L, CLng(Scalar("select count(*) from tblinvoice where fldcustomerid = " & c)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InvoicedSheetIsNoLongerSaved()
+        Start()
+        ST2(188) = Product("ZallaTest uur", 40) : ST1(16) = False : ST1(4) = False
+        Dim c = Customer("Gefactureerd")
+        Dim sheet = Exec("insert into tblsheet (flddate,fldcustomerid,fldinvoicefrom) values (curdate()," & c & ",curdate())")
+        Exec("insert into tblsheetitems1 (fldsheetid,fldindex,fldfrom,fldtill,flddescription) values (" & sheet & ",1,'08:00','09:00','Maaien')")
+        Dim f = Open(Of ZallaLio.frmWorksheets)(Sub(x) x.fromCustomer = c)
+        Dim cn = New clMySQL().open()
+        f.loadsheets(cn, c, CType(0, ZallaLio.frmWorksheets.Invoiced))
+        cn.Close()
+        f.tvSheet.SelectedNode = f.tvSheet.Nodes.Find("S" & sheet, True)(0)
+        f.RapportFacturereToolStripMenuItem.PerformClick()
+        Assert.NotEqual(0L, CLng(Scalar("select fldinvoiceid from tblsheet where fldsheetid = " & sheet)))
+        ' The sheet now on the invoice is edited and saved.
+        Edit(f.vsTime, 1, "description", "Snoeien")
+        Dim said As New List(Of String)
+        Answer(Read(said, "OK"))
+        f.btSave.PerformClick()
+        Assert.Equal("Maaien", CStr(Scalar("select flddescription from tblsheetitems1 where fldsheetid = " & sheet)))
+        Assert.Contains("gefactureerd", said(0))
+        f.Close()
+    End Sub
 End Class
