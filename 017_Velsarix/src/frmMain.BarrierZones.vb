@@ -209,6 +209,7 @@ Partial Public Class frmMain
                 Rs.Close()
             End If
         Catch ex As Exception
+            mysql.Errorhandler(ex.Message, ex.ToString)
         Finally
             mysql.Close(msyconn)
         End Try

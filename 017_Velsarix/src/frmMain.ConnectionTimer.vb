@@ -324,9 +324,8 @@ Partial Public Class frmMain
                         rsttdl.MoveNext()
                     Loop
                     rsttdl.Close()
-
-                    mysql.Close(sqrtdldb)
                 End If
+                mysql.Close(sqrtdldb)
                 lblStatus.Text = "...."
             End If
         Catch ex As Exception

@@ -291,8 +291,7 @@ Partial Public Class frmMain
                 ImporterenKlantenToolStripMenuItem.Text = _TL(179)
                 OnderhoudObjectenToolStripMenuItem.Text = _TL(180)
                 ExucuteQueryToolStripMenuItem.Text = _TL(181)
-                ' This item uses index 181, the same as the line above.
-                VerlopenReserveringenNaarStatusAfgewerktToolStripMenuItem.Text = _TL(181)
+                VerlopenReserveringenNaarStatusAfgewerktToolStripMenuItem.Text = _TL(182)
                 OpruimenVanDeMeterstandenToolStripMenuItem.Text = _TL(183)
                 OpruimenVanDeVerwijderdeKlantenToolStripMenuItem.Text = _TL(184)
                 OpruimenVanVerwijderdeReserveringenToolStripMenuItem.Text = _TL(185)

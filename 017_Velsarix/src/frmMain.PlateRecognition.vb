@@ -58,10 +58,10 @@ Partial Public Class frmMain
                 dbconn.Execute(strsql)
 
             Catch ex As System.Exception
-
+                mysql.Errorhandler(ex.Message, ex.ToString, False, Jalverix.clglobal.GDPR_data)
             Finally
-                ' Cleared in Finally, so rows from a failed insert are dropped rather than sent
-                ' again on the next call. The exception itself is not reported.
+                ' Cleared in Finally, so rows from a failed insert are not sent again on the next
+                ' call; the error above is logged in tblerrors with those rows as its statement.
                 Jalverix.clglobal.GDPR_data = ""
             End Try
             mysql.close(dbconn)

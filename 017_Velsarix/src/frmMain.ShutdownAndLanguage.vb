@@ -144,7 +144,8 @@ Partial Public Class frmMain
                 e.Cancel = True
                 MessageBox.Show(IIf(_ML, _TL(227), "Programma kan nog niet afgesloten worden. ") & vbCrLf & IIf(_ML, _TL(228), "Er wordt een update gedownloaded!") & vbCrLf & IIf(_ML, _TL(229), "Probeert U het later nog eens opnieuw!"), IIf(_ML, _TL(17), "Waarschuwing"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
-            If VIRTUAL Then
+            ' Only a close that goes ahead logs the browser session off and wipes its documents.
+            If VIRTUAL And Not e.Cancel Then
                 ' Prefixing "" turns a Nothing from the browser info into an empty string, so
                 ' value.Length below cannot fail on it.
                 Dim ip As String = "" & mVirtualUI.BrowserInfo.IPAddress
@@ -225,7 +226,8 @@ Partial Public Class frmMain
                 If currentLine.Length > 0 Then
                     Dim itemSplit As String() = Split(currentLine, ";")
                     ' Lines with fewer than four fields are skipped. Column 3 holds Dutch, 4
-                    ' French and 5 English.
+                    ' French and 5 English; a line without the French or English column gives
+                    ' the Dutch one.
                     If itemSplit.Length >= 4 Then
                         ' Val yields 0 for a non-numeric first field, so such a line fills entry
                         ' 0.
@@ -235,9 +237,9 @@ Partial Public Class frmMain
                                 _TL(itemNumber) = itemSplit(3)
                             ' Danish uses the English column.
                             Case JalveRix.clGlobal.Languages.English, JalveRix.clGlobal.Languages.Danish
-                                _TL(itemNumber) = itemSplit(5)
+                                _TL(itemNumber) = If(itemSplit.Length > 5, itemSplit(5), itemSplit(3))
                             Case JalveRix.clGlobal.Languages.French
-                                _TL(itemNumber) = itemSplit(4)
+                                _TL(itemNumber) = If(itemSplit.Length > 4, itemSplit(4), itemSplit(3))
                         End Select
                         lstStatusMessages.Add(Now() & " : record :" & itemNumber & " ==> " & _TL(itemNumber))
                     End If

@@ -35,6 +35,21 @@ Public Class BackgroundTests
         Assert.True(UI(Function() Main.btWarningMessage.Available))
     End Sub
 
+    ' A GDPR row that the database refuses is logged in tblerrors, with the row, not dropped unseen.
+    <Fact>
+    Public Sub ARefusedGdprRowIsLoggedWithItsRow()
+        Dim queue As New clCommon
+        Exec("delete from tblerrors where fldmessage like '%v17 geweigerd%'",
+             "create trigger v17_gdprrefused before insert on tblgdprtransactions for each row signal sqlstate '45000' set message_text = 'v17 geweigerd'")
+        Try
+            UI(Sub() queue.UpdateGdprTransactions(Nothing, User, 0, "v17 gdpr klant", "Bekijken"))
+            Run(Main, "update_gdpr_data")
+        Finally
+            Exec("drop trigger if exists v17_gdprrefused")
+        End Try
+        Assert.Equal(1L, CLng(Scalar("select count(*) from tblerrors where fldmessage like '%v17 geweigerd%' and flddescription like '%v17 gdpr klant%'")))
+    End Sub
+
     ' A reservation 8 weeks (1 week) ahead whose tariff names an 8-week (1-week) letter gets it on the daily pass.
     <Theory>
     <InlineData("8week", 56, "Achtweken")>

@@ -94,6 +94,52 @@ Public Class CommandTests
         Run(Main, "frmmain_Load", Main, EventArgs.Empty)
     End Sub
 
+    ' In a browser session a close put off by an update download keeps the session's connection row.
+    <Fact>
+    Public Sub AClosePutOffByTheUpdateKeepsTheBrowserSession()
+        Dim account = {ACCOUNTSERVER, ACCOUNTDATABASE, ACCOUNTUID, ACCOUNTPWD}, host = Main.mVirtualUI
+        Dim session = Main.GetType().GetField("VirtualConnectionID", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim c = New clMySQL().open("127.0.0.1", "accounts", "velsarix", "velsarix")
+        c.Execute("insert into tblconnections (fldpc,fldusername) values ('v17 browser','" & User & "')")
+        Dim id = New clMySQL().GetInsertID(c, "")
+        ACCOUNTSERVER = "127.0.0.1" : ACCOUNTDATABASE = "accounts" : ACCOUNTUID = "velsarix" : ACCOUNTPWD = "velsarix"
+        Try
+            UI(Sub()
+                   Main.mVirtualUI = New Velsarix.Cybele.Thinfinity.VirtualUI
+                   session.SetValue(Main, id)
+                   VIRTUAL = True : blnDownloadUpdate = True
+                   Main.GetType().GetMethod("frmmain_FormClosing", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main, {Main, New FormClosingEventArgs(CloseReason.UserClosing, False)})
+                   VIRTUAL = False : blnDownloadUpdate = False
+               End Sub)
+            Assert.Equal(1L, CLng(c.Execute("select count(*) from tblconnections where fldid = " & id).Fields(0).Value))
+        Finally
+            VIRTUAL = False : blnDownloadUpdate = False
+            ACCOUNTSERVER = account(0) : ACCOUNTDATABASE = account(1) : ACCOUNTUID = account(2) : ACCOUNTPWD = account(3)
+            UI(Sub()
+                   session.SetValue(Main, 0L)
+                   Main.mVirtualUI = host
+               End Sub)
+            c.Execute("delete from tblconnections where fldid = " & id)
+            c.Close()
+        End Try
+    End Sub
+
+    ' A language file line without the English column gives its Dutch text, and the lines after it
+    ' still load.
+    <Fact>
+    Public Sub ALanguageLineWithoutEnglishKeepsLoadingTheRest()
+        Dim file = IO.Path.Combine(Application.StartupPath, "lng.csv"), saved = {_TL(1), _TL(2)}
+        Dim kept = If(IO.File.Exists(file), IO.File.ReadAllText(file), Nothing)
+        IO.File.WriteAllText(file, "1;a;b;Dag;Jour" & vbCrLf & "2;a;b;Ja;Oui;Yes" & vbCrLf)
+        Try
+            UI(Sub() Main.LoadLanguage(Languages.English))
+            Assert.Equal("Dag|Yes", _TL(1) & "|" & _TL(2))
+        Finally
+            If kept Is Nothing Then IO.File.Delete(file) Else IO.File.WriteAllText(file, kept)
+            _TL(1) = saved(0) : _TL(2) = saved(1)
+        End Try
+    End Sub
+
     ' Onderhoud -> Opruimen van de verwijderde klanten: a customer still in use keeps its history.
     <Fact>
     Public Sub CleaningDeletedCustomersKeepsTheHistoryOfOthers()

@@ -51,6 +51,26 @@ Public Class MenuTests
         Assert.True(failed.Count = 0, String.Join(vbLf, failed))
     End Sub
 
+    ' With the texts of the language file (_ML), the item that clears finished reservations shows
+    ' its own text (182), not that of Querys uitvoeren (181).
+    <Fact>
+    Public Sub TranslateGivesTheFinishedReservationsItemItsOwnText()
+        Dim saved = {_TL(181), _TL(182)}, ml = _ML, preload = PreLoadConnection, f As Velsarix.frmMain = Nothing
+        _TL(181) = "v17 query" : _TL(182) = "v17 afgewerkt"
+        Try
+            UI(Sub()
+                   f = New Velsarix.frmMain ' a window of its own, so the running one keeps its texts
+                   _ML = True
+                   f.Translate()
+                   _ML = ml
+               End Sub)
+            Assert.Equal("v17 afgewerkt", UI(Function() CType(M(f, "VerlopenReserveringenNaarStatusAfgewerktToolStripMenuItem"), ToolStripItem).Text))
+        Finally
+            _ML = ml : _TL(181) = saved(0) : _TL(182) = saved(1) : PreLoadConnection = preload
+            If f IsNot Nothing Then UI(Sub() f.Dispose())
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ToolbarButtonsOpenTheirScreens()
         For Each b In {"btSHCustomer ZenneRo.frmCustomer", "btshInvoice ZenneRo.frmInvoice", "btSHReservation ZenneRo.frmReservation", "btSHINOUT ZenneRo.frmInOut", "btWarningMessage Velsarix.frmWarningReport", "btChat Velsarix.frmChat", "btReleasecards Telnorex.frmReleaseCards", "btStatusMessages Velsarix.frmStatusMessages"}
