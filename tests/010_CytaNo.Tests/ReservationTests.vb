@@ -90,4 +90,46 @@ Public Class ReservationTests
         click(MouseButtons.Middle)
         Assert.Equal(C1.Win.C1Chart.SeriesDisplayEnum.Hide, series.Display)
     End Sub
+    <Fact>
+    Public Sub AveragePersonsCountTheContactsOfTheCustomer()
+        Dim f = Screen()
+        Only(f.btSection, "CytaNoTest")
+        Dim cust = Scalar("select fldcustomerid from tblcustomercontacts where fldname = 'CytaNoTest Aerts'")
+        Exec("insert into tblcustomercontacts (fldcustomerid,fldindex,fldname,fldfirstname1) values (" & cust & ",1,'CytaNoTest Aerts 2','')")
+        Try
+            Assert.Empty(Boxes(Sub() f.MaandToolStripMenuItem16.PerformClick()))
+            ' March 2011: two stays of a customer with two contacts.
+            Assert.Equal(2.0, f.VS(3, Col(f.VS, "2011")))
+        Finally
+            Exec("delete from tblcustomercontacts where fldname = 'CytaNoTest Aerts 2'")
+        End Try
+    End Sub
+    <Fact>
+    Public Sub CheckedSectionHoldsForBothHalvesOfArrivalsAndRatios()
+        Dim f = Screen()
+        Only(f.btSection, "CytaNoTest")
+        f.cbWeek.Text = "1"
+        Dim a = Scalar("select fldcustomerid from tblcustomercontacts where fldname = 'CytaNoTest Aerts'")
+        Dim b = Scalar("select fldcustomerid from tblcustomercontacts where fldname = 'CytaNoTest Baert'")
+        Dim ids As New List(Of Long)
+        ' Baert, back from 2010, stays in March 2011 without an object; Aerts books an object online.
+        For Each v In {b & ",1,2010,'2010-06-01','2010-06-03','2010-01-05',0", b & ",1,2011,'2011-03-05','2011-03-07','2011-01-05',0", a & ",1,2011,'2011-03-20','2011-03-22','2011-01-05',1"}
+            ids.Add(Exec("insert into tblreservation (fldcustomer,fldtype,fldyear,fldbegindate,fldenddate,fldmakedate,fldemailimported,fldadults,fldextratext) values (" & v & ",2,'CytaNoTest')"))
+        Next
+        Exec("insert into tblreservationobjects (fldreservationid,fldobjectid) select " & ids(2) & ",fldobjectid from tblobjects where fldobjectname = 'CytaNoTest 2'")
+        Try
+            ' March in the section: 3 arrivals and 2 departures.
+            Assert.Empty(Boxes(Sub() f.MaandToolStripMenuItem9.PerformClick()))
+            Assert.Equal(5.0, f.VS(3, Col(f.VS, "2011")))
+            ' No returning customer in the section, so the ratio is left at 0.
+            f.MaandToolStripMenuItem12.PerformClick()
+            Assert.Equal(0.0, f.VS(3, Col(f.VS, "2011")))
+            ' Booked in week 1: one online and one manual stay in the section.
+            f.MaandToolStripMenuItem21.PerformClick()
+            Assert.Equal(1.0, f.VS(3, Col(f.VS, "2011")))
+        Finally
+            Exec("delete from tblreservationobjects where fldreservationid = " & ids(2))
+            Exec("delete from tblreservation where fldreservationid in (" & String.Join(",", ids) & ")")
+        End Try
+    End Sub
 End Class
