@@ -397,7 +397,7 @@ Public Class exInvoice
             ' mirror row with the negated sum is written back to the booking database, marked
             ' "(export)" and carrying the new invoice id. Example: an open 150 becomes +150 on the
             ' exported invoice and -150 in the booking database, so the reservation's payments
-            ' there sum to 0 while the original row stays.
+            ' there sum to 0 while the original row stays, now with the new invoice id.
             rs = New ADODB.Recordset
             rs.Open("select * from tblinvoicepayment where fldinvoiceid = 0 and fldcustomerid = " & cCustomerid & " and fldreservationid = " & cReservationid & ";", Cnn, 0, 1)
             While Not rs.EOF
@@ -414,8 +414,15 @@ Public Class exInvoice
                 lSQL += "values"
                 lSQL += "(0" & "," & invoiceid & "," & Str(rs("fldsum").Value * -1) & ",'" & rs("fldinfo").Value.ToString.Replace("\", "\\").Replace("'", "\'") & vbNewLine & "(export)'," & rs("fldmethod").Value & ",'" & Format(rs("flddatetime").Value, "yyyy-MM-dd HH:mm:ss") & "',1,1," & cCustomerid & "," & cReservationid & ",0);"
                 ' This insert goes to Cnn, not CnnNew. When the invoice was created, the mirror
-                ' row carries a non-zero invoice id, so a later export does not see it as open.
+                ' row and the original row carry a non-zero invoice id, so a later export does not
+                ' see them as open.
                 Cnn.Execute(lSQL)
+                Dim lMark As New ADODB.Command
+                lMark.ActiveConnection = Cnn
+                lMark.CommandText = "update tblinvoicepayment set fldinvoiceid = ? where fldid = ?;"
+                lMark.Parameters.Append(lMark.CreateParameter("fldinvoiceid", ADODB.DataTypeEnum.adBigInt, ADODB.ParameterDirectionEnum.adParamInput, 8, invoiceid))
+                lMark.Parameters.Append(lMark.CreateParameter("fldid", ADODB.DataTypeEnum.adBigInt, ADODB.ParameterDirectionEnum.adParamInput, 8, rs("fldid").Value))
+                lMark.Execute()
                 rs.MoveNext()
             End While
 

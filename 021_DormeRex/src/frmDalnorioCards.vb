@@ -98,15 +98,16 @@ Public Class frmDalnorioCards
             rst2.Close()
             vsKeys.Redraw = False
 
-            ' The filter on tblreservation columns drops cards with no current reservation. The
-            ' cutoff is now minus one day: at 14:00, reservations ending after 14:00 yesterday
-            ' still count. Every card of the guest is paired with every such reservation. Ordering
-            ' by fldkey keeps a card's rows adjacent, and SaveCards depends on that.
+            ' The filter on tblreservation columns is part of the join, so a card with no current
+            ' reservation still gets one row, with empty reservation cells. The cutoff is now
+            ' minus one day: at 14:00, reservations ending after 14:00 yesterday still count.
+            ' Every card of the guest is paired with every such reservation. Ordering by fldkey
+            ' keeps a card's rows adjacent, and SaveCards depends on that.
             strsql = "select tblkeys.fldkey,tblreservation.fldreservationid,tblreservation.fldbegindate,tblreservation.fldenddate,tblkeys.fldextra1 from tblkeys " & _
-                     "left join tblreservation on tblkeys.fldcustomerid = tblreservation.fldcustomer " & _
-                     "where tblkeys.fldcustomerid = " & customerid & " and " & _
+                     "left join tblreservation on tblkeys.fldcustomerid = tblreservation.fldcustomer and " & _
                      "tblreservation.flddeleted = 0 and " & _
                      "tblreservation.fldenddate > '" & Format(Now.AddDays(-1), "yyyy-MM-dd HH:mm:ss") & "' " & _
+                     "where tblkeys.fldcustomerid = " & customerid & " " & _
                      "order by tblkeys.fldkey,tblreservation.fldbegindate,tblreservation.fldenddate,tblreservation.fldreservationid;"
 
 
@@ -380,12 +381,14 @@ Public Class frmDalnorioCards
                     cndparksystem.Execute(strsql)
 
                 End If
-                ' This runs for every row, not only a card's first row. Two cards sharing
-                ' reservation 17 give two rows but one record, because the second replace
-                ' overwrites the first.
-                strsql = "replace into reservations (res_id,res_customers_id,res_startDate,res_endDate,res_recordstatus)values("
-                strsql += vsKeys.Item(rij, "resid") & "," & customerid & ",'" & Format(vsKeys.Item(rij, "from"), "yyyy-MM-dd HH:mm:ss") & "','" & Format(vsKeys.Item(rij, "till"), "yyyy-MM-dd HH:mm:ss") & "','0');"
-                cndparksystem.Execute(strsql)
+                ' This runs for every row with a reservation, not only a card's first row. Two
+                ' cards sharing reservation 17 give two rows but one record, because the second
+                ' replace overwrites the first.
+                If vsKeys.Item(rij, "resid") IsNot Nothing Then
+                    strsql = "replace into reservations (res_id,res_customers_id,res_startDate,res_endDate,res_recordstatus)values("
+                    strsql += vsKeys.Item(rij, "resid") & "," & customerid & ",'" & Format(vsKeys.Item(rij, "from"), "yyyy-MM-dd HH:mm:ss") & "','" & Format(vsKeys.Item(rij, "till"), "yyyy-MM-dd HH:mm:ss") & "','0');"
+                    cndparksystem.Execute(strsql)
+                End If
 
             Next
             mysql.Close(cndparksystem)

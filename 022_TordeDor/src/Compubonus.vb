@@ -397,9 +397,10 @@ Public Class Compubonus
         rs.Open(" SELECT fldcardnumber from tblcompubonuscards WHERE fldcustomerid = " & lCustomerid & ";", dbconn)
         Dim lCustomerExist As Boolean = Not rs.EOF
         If lCustomerExist Then
-            ' The Long result is turned into text, so a failed lookup gives "0" and the card is
-            ' then created for a new service customer.
-            lCompuBonusCustomerid = GetCustomerID(lCardnumber)
+            ' The service customer is looked up by the customer's existing card. The Long result
+            ' is turned into text, so a failed lookup gives "0" and the card is then created for
+            ' a new service customer.
+            lCompuBonusCustomerid = GetCustomerID(rs.Fields("fldcardnumber").Value)
         End If
         rs.Close()
         rs = Nothing
@@ -436,8 +437,8 @@ Public Class Compubonus
                 lCompuBonusPortal = XMLdata("O_Portal", Result)
             End If
 
-            ' After a failed request, the value from before that request is what gets tested here.
-            If lCompuBonusCustomerid <> "0" Then
+            ' A failed request, or a reply without O_CustId (an error reply), counts as failure.
+            If Result <> "ERROR" AndAlso Val(lCompuBonusCustomerid) <> 0 Then
                 'customer exist
                 CreateNewCard = True
                 'toevoegen vd kaartnummer

@@ -173,6 +173,17 @@ Public Class DalnorioTests
     End Sub
 
     <Fact>
+    Public Sub CustomerCardsFormKeepsTheCardOfAGuestWithoutCurrentReservation()
+        Guest(2101010, "Zonder")
+        Exec("velsarix", "delete from tblreservation where fldcustomer = 2101010", "delete from tblkeys where fldkey = '2101010'", "insert into tblkeys (fldkey,fldcustomerid) values ('2101010',2101010)")
+        Using f As New frmDalnorioCards With {.customerid = 2101010}
+            f.Show()
+            Click(f, "btok")
+        End Using
+        Assert.Equal(2101010, CInt(Scalar("velsarix", "select fldcustomerid from tblkeys where fldkey = '2101010'")))
+    End Sub
+
+    <Fact>
     Public Sub PresetsSetTheChosenFlagsOnTheSelectedCustomersCards()
         Guest(2101006, "Preset", 2101006)
         Card("2101006", "P2101006", 2101006)

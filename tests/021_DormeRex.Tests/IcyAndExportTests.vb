@@ -96,8 +96,8 @@ Public Class IcyAndExportTests
         Assert.Equal(1, CInt(Scalar("velsarix", "select fldcbexported from tblreservation where fldreservationid = 2101051")))
     End Sub
 
-    <Fact>
-    Public Sub InvoiceIsCopiedIntoTheSecondCompanyDatabase()
+    ' The second company's database (ST3(115)'s second entry), made like the booking database.
+    Private Shared Sub ExportDatabase()
         Dim tables = New List(Of String)
         Dim c = Open()
         Dim rs = c.Execute("select table_name from information_schema.tables where table_schema = 'velsarix'")
@@ -110,11 +110,16 @@ Public Class IcyAndExportTests
         Exec("velsarix", tables.Select(Function(t) "create table if not exists velsarix_export." & t & " like velsarix." & t).ToArray())
         Exec("velsarix", {"tblsettings1", "tblsettings2", "tblsettings3", "tblinvoicegroup", "tblpaymethods"}.Select(Function(t) "insert ignore into velsarix_export." & t & " select * from velsarix." & t).ToArray())
         Exec("velsarix_export", "insert ignore into tblinvoicegroup (fldid,fldgroup,fldstart) values (1,'export',0)")
+        ST3(115) = "|export;127.0.0.1;velsarix_export;velsarix;velsarix"
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceIsCopiedIntoTheSecondCompanyDatabase()
+        ExportDatabase()
         Guest(2101060, "Export", 2101060)
         Exec("velsarix", "replace into tblproducts (fldproductid,flddescription,flddefaultprice,flddeleted) values (2101,'Zwembad 921',3.5,0)",
              "delete from tblinvoicepayment where fldcustomerid = 2101060",
              "insert into tblinvoicepayment (fldinvoiceid,fldsum,fldinfo,fldmethod,flddatetime,fldcustomerid,fldreservationid) values (0,50,'voorschot',1,now(),2101060,2101060)")
-        ST3(115) = "|export;127.0.0.1;velsarix_export;velsarix;velsarix"
         Dim grid As New C1.Win.C1FlexGrid.C1FlexGrid
         grid.Cols.Count = 8 : grid.Rows.Count = 3
         For Each v In New Object() {"2101", "", "Zwembad 921", "21", "2", 3.5, "7"}.Select(Function(x, i) New With {x, i})
@@ -132,5 +137,24 @@ Public Class IcyAndExportTests
         Assert.Equal(7D, CDec(Scalar("velsarix_export", "select fldqty * fldprice from tblinvoicedetail where fldproductid = 2101 and fldinvoiceid = " & invoice)))
         Assert.Equal(50D, CDec(Scalar("velsarix_export", "select sum(fldsum) from tblinvoicepayment where fldinvoiceid = " & invoice)))
         Assert.Equal(0D, CDec(Scalar("velsarix", "select sum(fldsum) from tblinvoicepayment where fldcustomerid = 2101060")))
+    End Sub
+
+    ''' <summary>An advance export and then the final one copy the open payment once.</summary>
+    <Fact>
+    Public Sub AnAdvanceAndTheFinalExportCopyTheOpenPaymentOnce()
+        ExportDatabase()
+        Guest(2101061, "Tweemaal", 2101061)
+        Exec("velsarix", "delete from tblinvoicepayment where fldcustomerid = 2101061",
+             "insert into tblinvoicepayment (fldinvoiceid,fldsum,fldinfo,fldmethod,flddatetime,fldcustomerid,fldreservationid) values (0,50,'voorschot',1,now(),2101061,2101061)")
+        Exec("velsarix_export", "delete from tblinvoicepayment where fldcustomerid = 2101061")
+        Dim grid As New C1.Win.C1FlexGrid.C1FlexGrid
+        grid.Cols.Count = 8 : grid.Rows.Count = 2
+        Using answers As New Dialogs("0", "btcancel", "No")
+            Assert.True(New exInvoice(2101061, 2101061, Languages.Dutch, grid).ExportInvoice(True) > 0)
+        End Using
+        Using answers As New Dialogs("btcancel", "No")
+            Assert.True(New exInvoice(2101061, 2101061, Languages.Dutch, grid).ExportInvoice() > 0)
+        End Using
+        Assert.Equal(50D, CDec(Scalar("velsarix_export", "select sum(fldsum) from tblinvoicepayment where fldcustomerid = 2101061")))
     End Sub
 End Class

@@ -56,6 +56,15 @@ Public Class CompubonusTests
     End Sub
 
     <Fact>
+    Public Sub ASecondCardJoinsTheServiceCustomerOfTheFirst()
+        Db.Start()
+        Dim cust = Db.NewCustomer("Cb" & NewTag())
+        Dim first = CardFor(cust), second = CardFor(cust)
+        Dim cb As New Compubonus
+        Assert.Equal(cb.GetCustomerID(first), cb.GetCustomerID(second))
+    End Sub
+
+    <Fact>
     Public Sub AddsAndRedeemsPoints()
         Db.Start()
         Dim card = CardFor(Db.NewCustomer("Cb" & NewTag()))
