@@ -140,14 +140,19 @@ Partial Public Class Calculation
                         ' The remaining rules charge 11/14, 7/8, 6/8, 14/16 and 12/14 of the block
                         ' total, so the discount is the other share.
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 14) * 11)
+                        DiscountDescription = "   (11/14)"
                     ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._78 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 8) * 7)
+                        DiscountDescription = "   (7/8)"
                     ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._68 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 8) * 6)
+                        DiscountDescription = "   (6/8)"
                     ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1416 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 16) * 14)
+                        DiscountDescription = "   (14/16)"
                     ElseIf rs0.Fields("fldtype").Value = clGlobal.enDiscountMethods._1214 Then
                         dblDiscount = dblTotalPeriodDiscount - ((dblTotalPeriodDiscount / 14) * 12)
+                        DiscountDescription = "   (12/14)"
                     End If
                     ' Only one rule is applied. The largest discount wins, and on a tie the rule
                     ' read first is kept.

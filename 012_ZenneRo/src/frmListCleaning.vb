@@ -220,7 +220,7 @@ Public Class frmListCleaning
                                 Else
                                     vs(vsrow, vscol + 1) = IIf(_ML, _TL(907), "Aankomers") & " : " & p & " P (" & l & ")"
                                 End If
-                                vs(vs.Rows.Count - 2, vscol) = Val(vs(vs.Rows.Count - 2, vscol)) + p
+                                vs(vs.Rows.Count - 2, vscol + 1) = Val(vs(vs.Rows.Count - 2, vscol + 1)) + p
                             End If
                         Else
                             If BlijversToolStripMenuItem.Checked Then

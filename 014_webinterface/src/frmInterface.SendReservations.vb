@@ -121,6 +121,7 @@ Partial Public Class frmInterface
 					rs.MoveNext()
 				End While
 				rs.Close()
+				IsSomethingSended = True
 
 				' Blocked periods are all resent on every run with reservation id 0. This removes
 				' id-0 rows whose fldupdate is more than 5 seconds old.
@@ -130,8 +131,7 @@ Partial Public Class frmInterface
 				' for the update.
 				mysql.Close(cn)
 				cn = Nothing
-				' Blocked periods and the expiry delete are only sent when a reset happened or a
-				' reservation changed.
+				' The batch goes out on every run, as the blocked periods are resent each time.
 				If IsSomethingSended = True Then
 					If web.ExecuteExternal(sqllijst, True) = True Then
 						Dim cn2 As ADODB.Connection = mysql.open("", "", "", "", True)

@@ -541,7 +541,7 @@ Partial Public Class frmInterface
                                                         End If
                                                         rs.Close()
                                                         Select Case typekorting
-                                                            Case 1 To 12
+                                                            Case 1 To 13
                                                                 Select Case typekorting
                                                                     Case 1
                                                                         description &= "  (10/14)"
@@ -571,6 +571,9 @@ Partial Public Class frmInterface
 
                                                                     Case 12
                                                                         description &= "  (12/14)"
+
+                                                                    Case 13
+                                                                        description &= "  (6/8)"
                                                                 End Select
                                                         End Select
 

@@ -64,6 +64,23 @@ Public Class CalculationTests
     End Sub
 
     <Fact>
+    Public Sub SevenOfEightRuleNamesItsDiscountLine()
+        ST1(222) = True
+        Try
+            Exec("insert into tbltariffdiscount (fldtariffid,fldfrom,fldtill,fldtype) select fldtariffid,'2030-06-01','2030-06-30'," & enDiscountMethods._78 & " from tbltariffnames where fldtariffname = '" & Tag & " tarief'")
+            Using New Dialogs()
+                f = NewCard(cust, 10, 18, "tarief", "A", "B")
+            End Using
+            ' 8 nights of two pitches at 20: one night of the eight (40) off, named after its rule.
+            Dim vs = Grid(f)
+            Assert.Contains(Enumerable.Range(1, vs.Rows.Count - 1).Select(Function(r) CStr(vs(r, 3))), Function(d) d.StartsWith(Tag & " korting") AndAlso d.EndsWith("(7/8)"))
+            f.Close()
+        Finally
+            ST1(222) = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InvoiceIsMadeFromTheCalculation()
         Using New Dialogs(Ans("frmInvoiceQuestion", Sub(d) Ctl(Of Button)(d, "btShow").PerformClick()))
             CType(Item(Calc, "FactuurToolStripMenuItem"), ToolStripSplitButton).PerformButtonClick()

@@ -368,6 +368,25 @@ Namespace Lists
         End Sub
 
         <Fact>
+        Public Sub CleaningListCountsNoArrivalAsDeparture()
+            Start()
+            Dim obj = Scalar("select fldobjectid from tblobjects where fldobjectname = '" & T & "O'")
+            Dim id = Exec("insert into tblreservation (fldcustomer,fldstatus,fldyear,fldresnr,fldbegindate,fldenddate,fldadults,fldtype,fldchangedate,fldmakedate) values (" & Cust & ",3,2011,1,'2011-02-07','2011-02-10',2,4,now(),now())")
+            Exec("insert into tblreservationobjects (fldobjectid,fldreservationid,fldsectionid) values (" & obj & "," & id & ",0)")
+            CalFrom = #2/7/2011# : CalTill = #2/7/2011#
+            Try
+                Dim f = Open(New ZenneRo.frmListCleaning)
+                CType(CType(Item(f, "ToolStripSplitButton1"), ToolStripDropDownItem).DropDownItems("AankomersToolStripMenuItem"), ToolStripMenuItem).Checked = True
+                Press(f, "btSearch")
+                ' Only arrivals on the 7th: the departures total (second row from the bottom) stays empty.
+                Dim vs = Ctl(Of C1FlexGrid)(f, "vs")
+                Assert.Equal(0.0, Val(vs(vs.Rows.Count - 2, 2)))
+            Finally
+                Exec("delete from tblreservation where fldreservationid = " & id)
+            End Try
+        End Sub
+
+        <Fact>
         Public Sub DocumentOfMidnightOnTheFirstDayIsListed()
             Start()
             Exec("insert into tblcustomerletters (fldcustomerid,fldreservationid,flddatetime,flddocument,fldavailable) values (" & Cust & "," & Res23 & ",'2023-10-01 00:00:00','" & T & "E',1)")

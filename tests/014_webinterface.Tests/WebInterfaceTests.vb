@@ -106,6 +106,22 @@ Public Class WebInterfaceTests
     End Sub
 
     <Fact>
+    Public Sub DiscountLineOfASixOfEightRuleIsNamedAfterIt()
+        Dim a = NewObject(700003)
+        Dim korting = CLng(Sql("insert into tblproducts (flddescription,flddescnl) values ('Korting','Korting " & W.Tag & "'); select last_insert_id()"))
+        Dim from = New Date(2031, 1, 1).AddDays(New Random().Next(3000))
+        W.Book(Request("K" & W.Tag, 700003, from, from.AddDays(8), a, "Janssens", "1#F#0#F#8#F#1#F#400") & "#!#DISCOUNT#:#40#!#USEDTYPE#:#13")
+        Dim discount = JalveRix.clGlobal.ST2(83)
+        JalveRix.clGlobal.ST2(83) = korting
+        Try
+            W.Run("CheckRequests", False)
+        Finally
+            JalveRix.clGlobal.ST2(83) = discount
+        End Try
+        Assert.Equal("Korting " & W.Tag & "  (6/8)", CStr(Sql("select p.flddescription from tblwebmodule w join tblreservationproducts p on p.fldreservationid = w.fldreservationid where w.flduuid = @p0 and p.fldproductid = @p1", "K" & W.Tag, korting)))
+    End Sub
+
+    <Fact>
     Public Sub RequestEndingBeforeItBeginsIsKeptButNotBooked()
         Dim from = New Date(2031, 6, 1)
         W.Book(Request("X" & W.Tag, 700001, from, from.AddDays(-2), 0, "Wouters"))
@@ -172,6 +188,21 @@ Public Class WebInterfaceTests
         Assert.Contains("Reset tarief in webmodule", log)
         Assert.EndsWith("Error sending querys", log.TrimEnd()) ' the upload refused at Chilkat's unlock (a dialog says so)
         Assert.NotEmpty(W.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub BlockedPeriodIsSentWithoutChangedReservations()
+        Dim last = CStr(Sql("select fldvalue from tblsettings3 where fldterminal = 0 and fldid = 112"))
+        Sql("update tblsettings1 set fldvalue = 0 where fldterminal = 0 and fldid = 217")
+        Sql("update tblsettings3 set fldvalue = '2099-01-01 00:00:00' where fldterminal = 0 and fldid = 112") ' no reservation changed since
+        Sql("insert into tblobjectsblocked (fldobjectid,fldbegin,fldend,fldupdate) values (@p0,@p1,@p2,now())", NewObject(700002), Today, Today.AddDays(5))
+        Try
+            W.Run("SendReservations")
+        Finally
+            Sql("update tblsettings3 set fldvalue = @p0 where fldterminal = 0 and fldid = 112", last)
+        End Try
+        Dim log = CType(W.Form.GetType().GetProperty("txtMessage", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(W.Form), TextBox).Text
+        Assert.EndsWith("Error sending querys", log.TrimEnd()) ' the batch went to the upload, refused at Chilkat's unlock
     End Sub
 
     Private Function Queue(subject As String) As String
