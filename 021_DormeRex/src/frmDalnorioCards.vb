@@ -384,7 +384,7 @@ Public Class frmDalnorioCards
                 ' This runs for every row with a reservation, not only a card's first row. Two
                 ' cards sharing reservation 17 give two rows but one record, because the second
                 ' replace overwrites the first.
-                If vsKeys.Item(rij, "resid") IsNot Nothing Then
+                If "" & vsKeys.Item(rij, "resid") <> "" Then
                     strsql = "replace into reservations (res_id,res_customers_id,res_startDate,res_endDate,res_recordstatus)values("
                     strsql += vsKeys.Item(rij, "resid") & "," & customerid & ",'" & Format(vsKeys.Item(rij, "from"), "yyyy-MM-dd HH:mm:ss") & "','" & Format(vsKeys.Item(rij, "till"), "yyyy-MM-dd HH:mm:ss") & "','0');"
                     cndparksystem.Execute(strsql)
