@@ -417,12 +417,7 @@ Public Class exInvoice
                 ' row and the original row carry a non-zero invoice id, so a later export does not
                 ' see them as open.
                 Cnn.Execute(lSQL)
-                Dim lMark As New ADODB.Command
-                lMark.ActiveConnection = Cnn
-                lMark.CommandText = "update tblinvoicepayment set fldinvoiceid = ? where fldid = ?;"
-                lMark.Parameters.Append(lMark.CreateParameter("fldinvoiceid", ADODB.DataTypeEnum.adBigInt, ADODB.ParameterDirectionEnum.adParamInput, 8, invoiceid))
-                lMark.Parameters.Append(lMark.CreateParameter("fldid", ADODB.DataTypeEnum.adBigInt, ADODB.ParameterDirectionEnum.adParamInput, 8, rs("fldid").Value))
-                lMark.Execute()
+                JalveRix.RunSql(Cnn, "update tblinvoicepayment set fldinvoiceid = ? where fldid = ?;", invoiceid, rs("fldid").Value)
                 rs.MoveNext()
             End While
 
