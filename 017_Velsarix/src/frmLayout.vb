@@ -847,10 +847,11 @@ Public Class frmLayout
             Dim bmap As Image = Bitmap.FromFile(IO.Path.Combine(clGlobal.GlobalDir, "layouts", stp.getVersionFilename(layoutitem.getFilename(), layoutitem.getversion)))
             Dim mstream As New MemoryStream()
             bmap.Save(mstream, imgformat)
-            ' Re-encoding the plan through a MemoryStream gives an image that no longer depends on
-            ' the file, so bmap can be disposed. JPEG decoding yields a non-indexed bitmap, which
-            ' Graphics.FromImage needs before the labels can be drawn on it.
-            Dim img As Image = Image.FromStream(mstream)
+            ' Re-encoding the plan through a MemoryStream and copying it into a new Bitmap gives an
+            ' image that depends on neither the file nor the stream, so bmap and mstream can be
+            ' closed. The copy is a non-indexed bitmap, which Graphics.FromImage needs before the
+            ' labels can be drawn on it.
+            Dim img As Image = New Bitmap(Image.FromStream(mstream))
 
             bmap.Dispose()
             mstream.Close()

@@ -144,6 +144,7 @@ Partial Public Class frmMain
         Dim sResult As String = ""
         Dim rs1 As Recordset = Nothing
         Dim rs_art As Recordset = Nothing
+        Dim inTrans As Boolean = False
         Try
             Dim svat As Boolean = False
             Dim rs As New Recordset
@@ -173,6 +174,10 @@ Partial Public Class frmMain
 
                 ' t numbers every invoice line, across all reservations of this invoice.
                 t = 0
+                ' The invoice, its lines and the cleared product lines are written as one
+                ' transaction, so an error on the way leaves none of them behind.
+                dbconn.BeginTrans()
+                inTrans = True
                 lInvoiceID = CM.CreateNewInvoice(dbconn, lsociety, 0, "", "", 0, False, 0)
 
                 rs1 = New Recordset
@@ -217,12 +222,15 @@ Partial Public Class frmMain
                     rs1.MoveNext()
                 Loop
                 rs1.Close()
+                dbconn.CommitTrans()
+                inTrans = False
 
                 ' Opened only after all lines of all reservations are written.
                 Mainform.ShowInvoice(dbconn, lInvoiceID)
             End If
 
         Catch ex As Exception
+            If inTrans Then dbconn.RollbackTrans()
             mysql.Errorhandler(ex.Message, ex.ToString, True, "", 0, False, False)
         Finally
             If rs_art IsNot Nothing AndAlso rs_art.State = ObjectStateEnum.adStateOpen Then rs_art.Close()

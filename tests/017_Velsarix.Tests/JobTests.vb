@@ -276,4 +276,27 @@ Public Class JobTests
                  "delete from tblticket where fldref1 in ('v17 eerst','v17 later')")
         End Try
     End Sub
+
+    ' Facturatie -> Alle bedrijven: an invoice line that can't be written leaves no invoice of the
+    ' company and keeps the product lines of both its stays for the next run.
+    <Fact>
+    Public Sub AFailedCompanyInvoiceLeavesNoHalfInvoice()
+        Dim first = Reservation("Firma1", ResStatus.Afgewerkt, -9, -5), second = Reservation("Firma2", ResStatus.Afgewerkt, -4, -1), stays = first & "," & second
+        Dim c = Open()
+        c.Execute("insert into tblproducts (flddescription,flddeleted) values ('v17 verblijf',0)")
+        Dim product = New clMySQL().GetInsertID(c, "")
+        c.Execute("insert into tblcustomerids (flddeleted,fldtypecustomer) values (0," & enCustomerType.company & ")")
+        Dim company = New clMySQL().GetInsertID(c, "")
+        c.Close()
+        Exec("update tblcustomerids set fldsociety = " & company & " where fldcustomerid in (select fldcustomer from tblreservation where fldreservationid in (" & stays & "))",
+             "insert into tblreservationproducts (fldsequence,fldnights,fldqty,fldsum,fldproductid,fldreservationid,flddescription) values (1,1,1,10," & product & "," & first & ",'v17 goed'),(1,1,1,10," & product & "," & second & ",'v17 fout')",
+             "create trigger v17_faileddetail before insert on tblinvoicedetail for each row begin if new.flddescription = 'v17 fout' then signal sqlstate '45000'; end if; end") ' the second stay's line fails
+        Try
+            Click("AlleBedrijvenToolStripMenuItem")
+            Assert.Equal(0L, CLng(Scalar("select count(*) from tblinvoice where fldcustomerid = " & company)))
+            Assert.Equal(2L, CLng(Scalar("select count(*) from tblreservationproducts where fldreservationid in (" & stays & ")")))
+        Finally
+            Exec("drop trigger if exists v17_faileddetail", "delete from tblreservationproducts where fldreservationid in (" & stays & ")")
+        End Try
+    End Sub
 End Class
