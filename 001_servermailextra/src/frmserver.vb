@@ -485,7 +485,7 @@ Public Class frmserver
                 Dim rs As New ADODB.Recordset
                 ' A non-empty fldextra marks a pending password reset and holds the language code
                 ' used below. The email column comes from the customer's fldemail1.
-                rs.Open("select fldcustomerid,fldextra,(select fldemail1 from tblcustomerids where fldcustomerid = tblpasswords.fldcustomerid) as email from tblpasswords where fldgroup='bookdirect' and fldextra<>'';", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+                rs.Open("select fldcustomerid,fldextra,ifnull((select fldemail1 from tblcustomerids where fldcustomerid = tblpasswords.fldcustomerid),'') as email from tblpasswords where fldgroup='bookdirect' and fldextra<>'';", dbconn, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
                 Do Until rs.EOF
                     ' Settings are loaded lazily, so databases with nothing to process cost no
                     ' settings query.

@@ -29,6 +29,8 @@ Public Class ServerMailRun
         Exec(Db, "update tblsettings2 set fldvalue = ? where fldterminal = 0 and fldid = ?", Letter("Your new password, <<22>> <<21>>"), 269)
         Exec(Db, "insert into tbltarifflanguage (fldtariffid,fldlanguage,flddocconfirm,flddocnoconfirm,flddocautodelete) values (1,0,?,?,?)", Letter("Bevestiging <<139>> voor <<21>>"), Letter("Ontvangen <<21>>"), Letter("Geannuleerd <<139>> voor <<21>>"))
         Exec(Db, "insert into tblpasswords (fldgroup,fldextra,fldcustomerid) values ('bookdirect','en',?)", Guest("reset", 0, 0, -1))
+        ' A reset request of a customer id that has no customer record.
+        Exec(Db, "insert into tblpasswords (fldgroup,fldextra,fldcustomerid) values ('bookdirect','nl',999999)")
         Guest("booked", 1, 10, 0)
         Guest("unpaid", 1, 5, -3)
         Guest("notariff", 2, 10, 0)
@@ -118,6 +120,12 @@ Public Class ServerMailTests
     Public Sub APasswordResetIsMailedInTheRequestedLanguageAndCleared()
         Assert.Contains("Your new password, Jan reset" & Run.Tag, Received("reset").HtmlBody)
         Assert.Equal(0L, ServerMailRun.Exec(ServerMailRun.Db, "select count(*) from tblpasswords where fldextra <> ''"))
+    End Sub
+
+    <Fact>
+    Public Sub AResetWithoutCustomerRecordIsWarnedAndCleared()
+        Assert.Equal(1L, Warnings("Geen document voor reset paswoord"))
+        Assert.Equal(0L, ServerMailRun.Exec(ServerMailRun.Db, "select count(*) from tblpasswords where fldcustomerid = 999999 and fldextra <> ''"))
     End Sub
 
     <Fact>
