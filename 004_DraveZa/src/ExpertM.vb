@@ -607,7 +607,7 @@ Public Class ExpertM
                                 strImportToExpertString5 &= CM.Accounting_FixNumber(0)
                             End If
                             'omschrijving
-                            Dim strdesc As String = rs.Fields("flddescription").Value
+                            Dim strdesc As String = rs.Fields("flddescription").Value & ""
                             strdesc &= "                                                                     "
                             strdesc = Microsoft.VisualBasic.Left(strdesc, 50)
                             strImportToExpertString5 &= strdesc
@@ -761,7 +761,7 @@ Public Class ExpertM
                     strImportToExpertString2 &= "EUR"
                     ' Line breaks in fldInfo become two spaces, so each payment stays one record
                     ' per line before being cut to 50 characters.
-                    strImportToExpertString2 &= Microsoft.VisualBasic.Left(CStr(rs.Fields("fldInfo").Value).Replace(vbNewLine, "  ") & "                                                  ", 50)
+                    strImportToExpertString2 &= Microsoft.VisualBasic.Left(CStr(rs.Fields("fldInfo").Value & "").Replace(vbNewLine, "  ") & "                                                  ", 50)
                     If Not IsDBNull(rs.Fields("total").Value) Then
                         If rs.Fields("total").Value >= 0 Then
                             strImportToExpertString2 &= "C"
@@ -830,7 +830,7 @@ Public Class ExpertM
                         strImportToExpertString2 &= CM.Accounting_FixNumber(rs.Fields("fldsum").Value)
                     End If
                     strImportToExpertString2 &= "EUR"
-                    strImportToExpertString2 &= Microsoft.VisualBasic.Left(CStr(rs.Fields("fldInfo").Value).Replace(vbNewLine, "  ") & "                                                  ", 50)
+                    strImportToExpertString2 &= Microsoft.VisualBasic.Left(CStr(rs.Fields("fldInfo").Value & "").Replace(vbNewLine, "  ") & "                                                  ", 50)
                     If Not IsDBNull(rs.Fields("total").Value) Then
                         If rs.Fields("total").Value >= 0 Then
                             strImportToExpertString2 &= "D"

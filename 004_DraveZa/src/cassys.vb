@@ -98,6 +98,8 @@ Public Class cassys
     Public Function CassysBCKInvoice(Optional lCassys As Boolean = True) As Long
         Dim res As Long = 0
         Dim iExportId As Long
+        Dim myconn As ADODB.Connection = Nothing
+        Dim inTrans As Boolean = False
         Try
             ' The product import runs without a message box, and its result is ignored, so a
             ' failed import does not stop the invoice.
@@ -107,7 +109,6 @@ Public Class cassys
             Dim strUser As String = ""
             Dim strTest As String = ""
             Dim CassysConn As ADODB.Connection
-            Dim myconn As ADODB.Connection
             Dim iYear As Integer
             Dim lp As Integer
             Dim rst As ADODB.Recordset
@@ -172,6 +173,10 @@ Public Class cassys
                     myCommon = New JalveRix.clCommon
                     Dim strType As String = "Cassys"
                     If Not lCassys Then strType = "Shop"
+                    ' The invoice, its lines and payments are one transaction, committed only after
+                    ' the receipts are marked exported, so an error leaves neither a partial invoice
+                    ' nor receipts that the next run would bill again.
+                    myconn.BeginTrans() : inTrans = True
                     iInvoiceid = myCommon.CreateNewInvoice(myconn, iExportId, 0, strType)
                     rst = New ADODB.Recordset
                     ' There is one invoice line per distinct PLU, description, price and VAT rate,
@@ -311,11 +316,12 @@ Public Class cassys
                     ' This marks every unexported receipt up to maxBon, including pay methods 8
                     ' and 9 that the queries above leave out, so those are never picked up by a
                     ' later run. It runs only after the invoice lines and payments are written, so an error
-                    ' before this point leaves the sales unexported.
+                    ' before this point leaves the sales unexported and the invoice rolled back.
                     CreateCommand(CassysConn, " UPDATE tblBackupOfficial " & _
                                         " SET fldExport = TRUE " & _
                                         " WHERE NOT fldExport AND fldBonNumber <= ? " & _
                                         " ;", maxBon).Execute()
+                    myconn.CommitTrans() : inTrans = False
 
                     res = iInvoiceid
                 End If
@@ -325,6 +331,7 @@ Public Class cassys
             mysql.Close(myconn)
 
         Catch ex As Exception
+            If inTrans Then myconn.RollbackTrans()
             mysql.Errorhandler(ex.Message, ex.ToString)
         End Try
         Return res

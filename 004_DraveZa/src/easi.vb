@@ -21,11 +21,11 @@ Public Class easi
     ''' <summary>
     ''' Takes a payment reference and replaces the two characters at positions 15-16 with "97" when
     ''' they are "00". For example, "123456789012345" &amp; "00" &amp; "678" gives "123456789012345"
-    ''' &amp; "97" &amp; "678". The input needs at least 20 characters or Substring throws. Anything
-    ''' past character 20 is dropped.
+    ''' &amp; "97" &amp; "678". A NULL or shorter input is first padded with spaces to 20 characters.
+    ''' Anything past character 20 is dropped.
     ''' </summary>
-    Private Function ChangeStrucMed(ByVal ltmp As String) As String
-        Dim tmp As String = ltmp
+    Private Function ChangeStrucMed(ByVal ltmp As Object) As String
+        Dim tmp As String = CStr(ltmp & "").PadRight(20)
         Dim l1, l2, l3 As String
         l1 = tmp.Substring(0, 15)
         l2 = tmp.Substring(15, 2)
@@ -629,7 +629,7 @@ Public Class easi
                             Else
                                 strV5 &= CM.Accounting_FixNumber(0)
                             End If
-                            Dim tmprcd As String = rstInvoiceDetail.Fields("flddescription").Value
+                            Dim tmprcd As String = rstInvoiceDetail.Fields("flddescription").Value & ""
                             tmprcd &= "                                                                     "
                             tmprcd = Left(tmprcd, 50)
                             strV5 &= tmprcd
@@ -775,8 +775,8 @@ Public Class easi
                     End If
                     strMain &= Format(rstSQL.Fields("fldDateTime").Value, "yyyyMM")
                     strMain &= "0"
-                    ' fldpayref comes through a LEFT JOIN and must have at least 20 characters for
-                    ' ChangeStrucMed.
+                    ' fldpayref comes through a LEFT JOIN; ChangeStrucMed pads a NULL or short one to
+                    ' 20 characters.
                     strMain &= "" & ChangeStrucMed(rstSQL.Fields("fldpayref").Value)
 
                     If strDetail.Length > 0 Then strDetail &= vbCrLf

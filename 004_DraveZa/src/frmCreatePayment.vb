@@ -160,11 +160,11 @@ Public Class frmCreatePayment
                 Dim lRef_code, custom, sDescr, mescode As String
 
                 While Not RsInvoice.EOF
-                    lRef_code = RsInvoice.Fields("fldpayref").Value
+                    lRef_code = RsInvoice.Fields("fldpayref").Value & ""
                     ' fldpayref is cut to the 14 characters starting at index 3. A value shorter
-                    ' than 17 characters makes Substring throw, and the catch below then ends the
-                    ' whole detection.
-                    lRef_code = lRef_code.Substring(3, 14)
+                    ' than 17 characters (or NULL) is first padded with NUL characters, which no
+                    ' message holds, so such an invoice can only match on its "year/number " text.
+                    lRef_code = lRef_code.PadRight(17, vbNullChar).Substring(3, 14)
                     ' mescode is the 14-character reference without its characters at index 3 and
                     ' 8, so 12 characters remain, e.g. "ABC/DEFG/HIJKL" gives "ABCDEFGHIJKL". It
                     ' also matches messages where the separators are missing.

@@ -55,4 +55,25 @@ Public Class CassysTests
         Assert.Equal("Overzicht Cassys", f.Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub ARunTheTillFailsToMarkLeavesNoInvoiceAndTheNextBillsOnce()
+        Start()
+        Dim plu = "F" & Rnd.Next()
+        Till(plu, 7, "Dranken", 1, 2)
+        Exec("update drz004till.tblbackupofficial set fldexport = 1 where fldbonnumber not like ?", plu & "-%")
+        Dim customer = NewCustomer("Kassafout")
+        ST2(136) = customer : ST2(131) = 1
+        ' The till refuses to mark its receipts exported.
+        Exec("create trigger drz004till.nomark before update on drz004till.tblbackupofficial for each row signal sqlstate '45000' set message_text = 'till busy'")
+        Dim c As New cassys
+        Try
+            Assert.Equal(0, c.CassysBCKInvoice(True))
+        Finally
+            Exec("drop trigger drz004till.nomark")
+        End Try
+        Assert.Equal(0, CInt(Scalar("select count(*) from tblinvoice where fldcustomerid = ?", customer)))
+        Dim inv = c.CassysBCKInvoice(True)
+        Assert.Equal(inv & "|5", Scalar("select concat(max(i.fldinvoiceid), '|', sum(fldqty*fldprice) + 0e0) from tblinvoice i join tblinvoicedetail d on d.fldinvoiceid = i.fldinvoiceid where fldcustomerid = ?", customer))
+    End Sub
 End Class

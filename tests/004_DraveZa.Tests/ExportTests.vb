@@ -128,4 +128,28 @@ Public Class ExportTests
         Assert.Equal(1, CInt(Scalar("select fldaccounting from tblinvoice where fldinvoiceid = ?", inv)))
         Assert.Empty(Messages)
     End Sub
+
+    <Fact>
+    Public Sub ExpertMExportsAPaymentWithoutInfo()
+        Start()
+        Dim nr = Rnd.Next(100000, 999999), payref = ""
+        Dim c = NewCustomer("Zonderinfo")
+        Dim pay = Exec("insert into tblinvoicepayment (fldinvoiceid, fldsum, fldinfo, fldmethod, flddatetime, fldcustomerid) values (?, 121, null, 1, now(), ?)", NewInvoice(c, nr, 60.5, payref), c)
+        Dim dir = TempDir()
+        Call New ExpertM().ExportPaymentExpertM(Path.Combine(dir, "Betalingen(1)"), False)
+        Assert.Contains("EUR" & Space(50) & "C00F" & Format(nr, "000000000"), Lines(dir, "B2.txt").First(Function(l) l.Substring(10, 9) = Format(pay, "000000000")))
+        Assert.Equal(1, CInt(Scalar("select fldexport from tblinvoicepayment where fldid = ?", pay)))
+    End Sub
+
+    <Fact>
+    Public Sub ExpertMExportsAnInvoiceLineWithoutDescription()
+        Start()
+        Dim nr = Rnd.Next(100000, 999999), payref = ""
+        Dim inv = NewInvoice(NewCustomer("Zonderomschrijving"), nr, 60.5, payref)
+        Exec("update tblinvoicedetail set flddescription = null where fldinvoiceid = ?", inv)
+        Dim dir = TempDir()
+        Call New ExpertM().ExportInvoices(Path.Combine(dir, "Facturen(1)"), False, True)
+        Assert.EndsWith(Space(50) & "C", Lines(dir, "V5.txt").First(Function(l) l.Substring(1, 9) = Format(nr, "000000000")))
+        Assert.Equal(1, CInt(Scalar("select fldaccounting from tblinvoice where fldinvoiceid = ?", inv)))
+    End Sub
 End Class

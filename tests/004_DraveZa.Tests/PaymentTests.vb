@@ -90,4 +90,19 @@ Public Class PaymentTests
         Assert.False(IO.File.Exists(file))
         Assert.Empty(Messages)
     End Sub
+
+    <Fact>
+    Public Sub AnInvoiceWithoutPaymentReferenceDoesNotStopTheMatching()
+        Start()
+        BankMethod()
+        Dim c = NewCustomer("Zonderref")
+        Dim nr = Rnd.Next(100000, 999998), ref0 = "", ref = ""
+        Exec("update tblinvoice set fldpayref = '' where fldinvoiceid = ?", NewInvoice(c, nr, 10, ref0))
+        Dim inv = NewInvoice(c, nr + 1, 60.5, ref)
+        Dim t = "T" & Rnd.Next(), d = Format(Now, "dd/MM/yyyy")
+        Dim csv = Path.Combine(TempDir(), "fortis.csv")
+        File.WriteAllText(csv, "Volgnummer;Datum;Valuta;Bedrag;Munt;Tegenpartij;Details;Rekening" & vbCrLf & t & ";" & d & ";" & d & ";121,00;EUR;JANSSENS;MEDEDELING : " & ref & ";" & Account)
+        Import(frmImportedPayements.PaymentImport.Fortis, csv).Close()
+        Assert.Equal(121.0, CDbl(Scalar("select sum(fldsum) from tblinvoicepayment where fldinvoiceid = ?", inv)))
+    End Sub
 End Class
