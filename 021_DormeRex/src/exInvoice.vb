@@ -280,19 +280,21 @@ Public Class exInvoice
                 ' "year, number" text as description and its dates and objects as data.
                 invoiceid = clcm.CreateNewInvoice(CnnNew, cCustomerid, cReservationid, getReservationDescription(Cnn, cReservationid), getReservationdata(Cnn, cReservationid), 0)
                 If Not lAdvance Then
-                    ' Normal export: the grid lines become invoice lines. Afterwards every row
-                    ' except TVA rows is removed from the grid. The loop runs from the bottom up
-                    ' so that a removal does not shift rows it has still to visit. Row 0 and the
-                    ' last row are left alone, the same bounds AddInvoiceDetail uses.
-                    AddInvoiceDetail(CnnNew, invoiceid)
-                    Dim row As Integer
-                    row = products.Rows.Count - 2
-                    While row >= 1
-                        If products.Rows(row).UserData <> calcType.enAll Then
-                            products.Rows.Remove(row)
-                        End If
-                        row -= 1
-                    End While
+                    ' Normal export: the grid lines become invoice lines. Afterwards, only when
+                    ' the lines were written, every row except TVA rows is removed from the grid.
+                    ' The loop runs from the bottom up so that a removal does not shift rows it
+                    ' has still to visit. Row 0 and the last row are left alone, the same bounds
+                    ' AddInvoiceDetail uses.
+                    If AddInvoiceDetail(CnnNew, invoiceid) Then
+                        Dim row As Integer
+                        row = products.Rows.Count - 2
+                        While row >= 1
+                            If products.Rows(row).UserData <> calcType.enAll Then
+                                products.Rows.Remove(row)
+                            End If
+                            row -= 1
+                        End While
+                    End If
                 Else
                     Dim lPayed As Double = 0
 
@@ -490,9 +492,10 @@ Public Class exInvoice
     ''' Writes the grid rows from 1 to Rows.Count - 2 as lines of the invoice. With lOverwrite, the
     ''' existing lines are deleted only after the new list is built, so an error while reading the
     ''' grid leaves them untouched. An empty list still deletes them. Without lOverwrite, the new
-    ''' lines follow the highest sequence already there.
+    ''' lines follow the highest sequence already there. Returns False when an error stopped the
+    ''' lines from being written.
     ''' </summary>
-    Private Sub AddInvoiceDetail(ByVal dbconn As ADODB.Connection, ByVal linvoiceid As Long, Optional ByVal lOverwrite As Boolean = True)
+    Private Function AddInvoiceDetail(ByVal dbconn As ADODB.Connection, ByVal linvoiceid As Long, Optional ByVal lOverwrite As Boolean = True) As Boolean
         Dim sql As String = ""
         Try
 
@@ -585,10 +588,11 @@ Public Class exInvoice
                 sql = "insert into tblinvoicedetail (fldinvoiceid,fldsequence,fldcomment,fldarticlenr,fldaccount,flddescription,fldprice,fldtva,fldqty,fldnights,fldproductid)values" & sqlDetail
                 dbconn.Execute(sql)
             End If
+            AddInvoiceDetail = True
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, True, sql)
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Prints the invoice from the export database with that database's terminal settings, logo and

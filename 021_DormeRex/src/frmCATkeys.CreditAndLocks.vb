@@ -26,8 +26,14 @@ Partial Public Class frmCATkeys
                 If line.Length > 0 Then
                     If IsNumeric(line) Then
                         Dim newAmount As Double = line
+                        Dim CurrentAmount As Double = 0
                         Dim Points2 As Long = 0
                         Dim Points3 As Long = 0
+                        ' The balance before the write is whatever txtAmount shows (the last card
+                        ' read); text that is not numeric counts as 0.
+                        If IsNumeric(txtAmount.Text) Then
+                            CurrentAmount = txtAmount.Text
+                        End If
                         ' The points on the card are replaced by the current contents of the point
                         ' boxes; an empty or non-numeric box writes 0.
                         If IsNumeric(txtPoints2.Text) Then
@@ -39,7 +45,8 @@ Partial Public Class frmCATkeys
 
                         Dim tmpKeys As clsLibrary.lstItem = lstKeys.SelectedItem
                         ' The entered amount replaces the card balance instead of adding to it,
-                        ' yet the full amount is still registered as a top-up payment.
+                        ' so only the difference with the old balance is registered as a payment:
+                        ' 12.50 shown and 20 entered registers 7.50.
                         Dim result As Boolean = CATCONNECTION.updatecredits(tmpKeys.GetDescription, newAmount, Points2, Points3, False)
 
                         If result Then
@@ -47,7 +54,7 @@ Partial Public Class frmCATkeys
                             ' The card is already written here, so a failure to register the
                             ' payment is reported but the card change stays.
                             Try
-                                cm.RegisterPayment(MySQLconnection, 0, newAmount, "opwaarding kaart", 0, 0, 14, Now().Date, -1)
+                                cm.RegisterPayment(MySQLconnection, 0, newAmount - CurrentAmount, "opwaarding kaart", 0, 0, 14, Now().Date, -1)
                             Catch ex As Exception
                                 mysql.Errorhandler(ex.Message, ex.ToString)
                             End Try

@@ -113,6 +113,22 @@ Public Class CatTests
     End Sub
 
     <Fact>
+    Public Sub SettingANewBalanceBooksOnlyTheDifferenceAsTopUp()
+        Dim id = KeyOfGuest(2101044)
+        Cat.WRITE("<MESSAGE><place><variable><printername>" & ST3(135) & "</printername></variable><condition><id>" & id & "</id></condition></place></MESSAGE>")
+        Assert.True(Cat.UpdateCredits(id, 12.5, 0, 0))
+        Const TopUps = "select count(*) from tblinvoicepayment where fldinfo = 'opwaarding kaart' and fldsum = 7.5"
+        Dim before = CLng(Scalar("velsarix", TopUps))
+        Using f As New frmCATkeys, answers As New Dialogs("20")
+            f.LoadKeys(2101044)
+            f.Show()
+            Click(f, "Button4")
+            Click(f, "btAmount")
+        End Using
+        Assert.Equal(before + 1, CLng(Scalar("velsarix", TopUps)))
+    End Sub
+
+    <Fact>
     Public Sub SwimmingCodesGetABarcodeEachAndATicketWithoutReservation()
         Exec("velsarix", "replace into tblproducts (fldproductid,flddescription,flddefaultprice,flddeleted) values (2101,'Zwembad 921',3.5,0)")
         Using f As New frmCATactivateswimmingcodes

@@ -139,6 +139,24 @@ Public Class IcyAndExportTests
         Assert.Equal(0D, CDec(Scalar("velsarix", "select sum(fldsum) from tblinvoicepayment where fldcustomerid = 2101060")))
     End Sub
 
+    <Fact>
+    Public Sub ALineThatCannotBeWrittenStaysInTheGrid()
+        ExportDatabase()
+        Guest(2101062, "Regel", 2101062)
+        ' The line's product is not in the export database, so its invoice line cannot be written.
+        Exec("velsarix_export", "delete from tblproducts where fldproductid = 2101999")
+        Dim grid As New C1.Win.C1FlexGrid.C1FlexGrid
+        grid.Cols.Count = 8 : grid.Rows.Count = 3
+        For Each v In New Object() {"2101999", "", "Weg 921", "21", "2", 3.5, "7"}.Select(Function(x, i) New With {x, i})
+            grid.SetData(1, v.i + 1, v.x)
+        Next
+        grid.Rows(1).UserData = calcType.enManual
+        Using answers As New Dialogs("OK", "btcancel", "No")
+            Assert.True(New exInvoice(2101062, 2101062, Languages.Dutch, grid).ExportInvoice() > 0)
+        End Using
+        Assert.Equal("Weg 921", grid.GetDataDisplay(1, 3))
+    End Sub
+
     ''' <summary>An advance export and then the final one copy the open payment once.</summary>
     <Fact>
     Public Sub AnAdvanceAndTheFinalExportCopyTheOpenPaymentOnce()
