@@ -601,7 +601,7 @@ Public Class frmRenewreservations
                                 lquery = "select fldid,fldvalue,flddate from tblenergydata where fldobjectid = " & clObject.GetID & " and fldtype = " & clGlobal.enEnergy.electricity & " ORDER BY fldid DESC LIMIT 2;"
                                 Dim rselectricity As New ADODB.Recordset
                                 rselectricity.Open(lquery, dbconn)
-                                Dim lFirstDate As Date
+                                Dim lFirstDate As Date = Nothing
                                 Dim lFirstValue As Single
                                 Dim lLastDate As Date
                                 Dim lLaststValue As Single
@@ -629,7 +629,7 @@ Public Class frmRenewreservations
                                 lquery = "select fldid,fldvalue,flddate from tblenergydata where fldobjectid = " & clObject.GetID & " and fldtype = " & clGlobal.enEnergy.electricitynight & " ORDER BY fldid DESC LIMIT 2;"
                                 Dim rselectricity As New ADODB.Recordset
                                 rselectricity.Open(lquery, dbconn)
-                                Dim lFirstDate As Date
+                                Dim lFirstDate As Date = Nothing
                                 Dim lFirstValue As Single
                                 Dim lLastDate As Date
                                 Dim lLaststValue As Single
@@ -657,7 +657,7 @@ Public Class frmRenewreservations
                                 lquery = "select fldid,fldvalue,flddate from tblenergydata where fldobjectid = " & clObject.GetID & " and fldtype = " & clGlobal.enEnergy.water & " ORDER BY fldid DESC LIMIT 2;"
                                 Dim rsWater As New ADODB.Recordset
                                 rsWater.Open(lquery, dbconn)
-                                Dim lFirstDate As Date
+                                Dim lFirstDate As Date = Nothing
                                 Dim lFirstValue As Single
                                 Dim lLastDate As Date
                                 Dim lLaststValue As Single
@@ -686,7 +686,7 @@ Public Class frmRenewreservations
                                 lquery = "select fldid,fldvalue,flddate from tblenergydata where fldobjectid = " & clObject.GetID & " and fldtype = " & clGlobal.enEnergy.gas & " ORDER BY fldid DESC LIMIT 2;"
                                 Dim rsgas As New ADODB.Recordset
                                 rsgas.Open(lquery, dbconn)
-                                Dim lFirstDate As Date
+                                Dim lFirstDate As Date = Nothing
                                 Dim lFirstValue As Single
                                 Dim lLastDate As Date
                                 Dim lLaststValue As Single
@@ -717,8 +717,8 @@ Public Class frmRenewreservations
                                     'there must be a productnumber defined on this system
                                     Dim lastsequence As Long = cm.getLastCalcSequence(dbconn, newreservationid)
                                     lquery = " insert into tblreservationproducts (fldreservationid,fldsequence,fldproductid,flddescription,fldnights,fldqty,fldsum,fldcalc,fldto,fldextra)values"
-                                    lquery += "(" & newreservationid & "," & lastsequence + 1 & "," & ST2(clGlobal.S2.enEnergyPrePay) & ",'" & cm.GetProductDescription(dbconn, ST2(clGlobal.S2.enEnergyPrePay), cm.CustomerLanguage(dbconn, lCustomer)) & "',1,1," & Trim(Str(lValueEnergy / 2)) & ",1,0,0);"
-                                    dbconn.Execute(lquery)
+                                    lquery += "(" & newreservationid & "," & lastsequence + 1 & "," & ST2(clGlobal.S2.enEnergyPrePay) & ",?,1,1," & Trim(Str(lValueEnergy / 2)) & ",1,0,0);"
+                                    RunSql(dbconn, lquery, cm.GetProductDescription(dbconn, ST2(clGlobal.S2.enEnergyPrePay), cm.CustomerLanguage(dbconn, lCustomer)))
                                 End If
                             End If
 
@@ -738,20 +738,20 @@ Public Class frmRenewreservations
                         Try
                             'check if there is a default language
                             Dim lEditor As New ValdeNia.editor
-                            ' FR and all share one offer document, and DU and NL share another.
-                            ' Any other language prints nothing, and neither does a document
-                            ' setting of 0. The printer returned is kept for the next row.
+                            ' Each language prints its own offer document, an undefined language
+                            ' the Dutch one. Any other language prints nothing, and neither does a
+                            ' document setting of 0. The printer returned is kept for the next row.
                             Select Case lLanguage
-                                Case JalveRix.clGlobal.Languages.French, clGlobal.Languages.Undefined
+                                Case JalveRix.clGlobal.Languages.Dutch, clGlobal.Languages.Undefined
                                     'This reservation is an offer
                                     If ST2(clGlobal.S2.OfferLetterDutch) > 0 Then
                                         UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.S2.OfferLetterDutch), lCustomer, newreservationid, 0, UsedDocumentPrinter)
                                     End If
-                                Case JalveRix.clGlobal.Languages.English
+                                Case JalveRix.clGlobal.Languages.French
                                     If ST2(clGlobal.S2.OfferLetterFrench) > 0 Then
                                         UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.S2.OfferLetterFrench), lCustomer, newreservationid, 0, UsedDocumentPrinter)
                                     End If
-                                Case JalveRix.clGlobal.Languages.Dutch
+                                Case JalveRix.clGlobal.Languages.English
                                     If ST2(clGlobal.S2.OfferLetterEnglish) > 0 Then
                                         UsedDocumentPrinter = lEditor.PrintDocument(dbconn, ST2(clGlobal.S2.OfferLetterEnglish), lCustomer, newreservationid, 0, UsedDocumentPrinter)
                                     End If

@@ -23,7 +23,9 @@ Partial Public Class frmReservation
                     Else
                         dtTill.Value = dtFrom.Value.AddDays(1)
                     End If
-                    ' The control date may never fall after the arrival date.
+                    ' A new reservation's control date starts again from today plus ST2(195) days,
+                    ' and the control date may never fall after the arrival date.
+                    If cReservationid = 0 Then dtControle.Value = Now.Date.AddDays(ST2(195))
                     If dtControle.Value > dtFrom.Value Then dtControle.Value = dtFrom.Value
                     SetPayDates()
 
@@ -31,7 +33,6 @@ Partial Public Class frmReservation
                     ' which would otherwise run Calculation a second time.
                     CalculateOnce()
                 End If
-                If cReservationid <> 0 Then dtControle.Value = Now.Date.AddDays(ST2(195))
             End If
         Catch ex As Exception
             mysql.Errorhandler(ex.Message, ex.ToString, blnErrorMessage)

@@ -560,6 +560,40 @@ Public Class ReservationTests
     End Sub
 
     <Fact>
+    Public Sub StoredControlDateStaysWhenTheArrivalMoves()
+        Dim id = Booking(cust, 10, 13, o1)
+        Exec("update tblreservation set fldcheckdate = '2030-06-05' where fldreservationid = " & id)
+        Using New Dialogs()
+            Dim f = Main.ShowReservation(id)
+            f.dtFrom.Value = New Date(2030, 6, 11)
+            Item(f, "mnBTSave").PerformClick()
+            f.Close()
+        End Using
+        Assert.Equal(New Date(2030, 6, 5), CDate(Scalar("select fldcheckdate from tblreservation where fldreservationid = " & id)))
+    End Sub
+
+    <Fact>
+    Public Sub RenewalBooksThePrepaidEnergyLineNamedWithAnApostrophe()
+        ' The one database that books the energy total as a prepaid line: 80 units at 0.50.
+        Dim prepay = Exec("insert into tblproducts (flddescription,flddescnl) values ('" & Tag & "','Voorschot d''energie " & Tag & "')")
+        ST2(S2.enEnergyPrePay) = prepay : ST2(167) = Product("stroom", 0.5)
+        Dim id = Booking(cust, 10, 13, o1)
+        Exec("update tblreservation set fldtariffid = 999999999 where fldreservationid = " & id)
+        Exec("insert into tblenergydata (fldobjectid,fldtype,fldvalue,flddate) values (" & o1 & ",1,100,curdate() - interval 9 day),(" & o1 & ",1,180,curdate())")
+        Main.Show() ' the window the form merges its toolbar into
+        Dim f As New ZenneRo.frmRenewreservations
+        Ctl(Of CheckBox)(f, "chkenergy").Checked = True
+        Dim cn = New clMySQL().open()
+        clGlobal.Database = "bonanza2"
+        Try
+            f.do_renewreservation(cn, New clsLibrary.lstItem(id, 2030, ""), New Date(2031, 6, 10), New Date(2031, 6, 13), "", True, False, True)
+        Finally
+            clGlobal.Database = "velsarix" : cn.Close()
+        End Try
+        Assert.Equal("Voorschot d'energie " & Tag & "/20.0000", CStr(Scalar("select concat(flddescription,'/',fldsum) from tblreservationproducts where fldproductid = " & prepay)))
+    End Sub
+
+    <Fact>
     Public Sub ExtensionWaitsUntilTheCardIsSaved()
         Dim id = Booking(cust, 10, 13, o1)
         Using New Dialogs(Ans("Form", Sub(d)
