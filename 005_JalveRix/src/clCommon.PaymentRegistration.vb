@@ -211,7 +211,7 @@ Partial Public Class clCommon
         Return year
     End Function
 
-    Public Sub producttoinvoice(ByVal linvoiceid As Long, ByVal lproductid As Long, ByVal lqty As Double, ByVal lnights As Long, ByVal lprice As Long)
+    Public Sub producttoinvoice(ByVal linvoiceid As Long, ByVal lproductid As Long, ByVal lqty As Double, ByVal lnights As Long, ByVal lprice As Double)
         Dim dbconn As ADODB.Connection
         Dim lcustomerid As Long
         Dim lsequence As Long

@@ -61,7 +61,7 @@ Public Class frmSelectReservation
             ' The LEFT JOIN keeps consolidator customers that have no contact row.
             oRs.Open(" SELECT tblcustomerids.fldcustomerid,trim(concat(tblcustomercontacts.fldname,' ',tblcustomercontacts.fldfirstname1))as name from tblcustomerids LEFt JOIN tblcustomercontacts ON tblcustomerids.fldcustomerid = tblcustomercontacts.fldcustomerid WHERE fldtypecustomer = " & clGlobal.enCustomerType.Touroperator & " AND tblcustomerids.flddeleted = 0;", cn, 0, 1)
             While oRs.EOF = False
-                lstTO.Items.Add(New clsLibrary.lstItem(oRs.Fields("fldcustomerid").Value, oRs.Fields("name").Value))
+                lstTO.Items.Add(New clsLibrary.lstItem(oRs.Fields("fldcustomerid").Value, oRs.Fields("name").Value & ""))
                 oRs.MoveNext()
             End While
             oRs.Close()

@@ -10,7 +10,7 @@ Partial Public Class frmCommonSettings
     Inherits System.Windows.Forms.Form
 
     Private Sub btchange_color(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btProspect.Click, btAfgewerkt.Click, btAangekomenBetaald.Click, btBetaald.Click, btwebpending.Click, btVoorbehoud.Click, btVoorlopig.Click, btDefinitief.Click, btAangekomen.Click, btStatusSpecial01.Click, btStatusSpecial10.Click, btStatusSpecial09.Click, btStatusSpecial08.Click, btStatusSpecial07.Click, btStatusSpecial06.Click, btStatusSpecial05.Click, btStatusSpecial04.Click, btStatusSpecial03.Click, btStatusSpecial02.Click, btArrival.Click, btDeparture.Click
-        ColorDialog1.ShowDialog()
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         sender.BackColor = ColorDialog1.Color
         ' Tag holds "status;setting": the first part selects the ResStatus entry, the second the
         ' ST2 setting index.

@@ -150,7 +150,7 @@ Public Class frmcatautomation
                             txtreport.AppendText("email adres = " & rs.Fields("fldemail1").Value & vbCrLf)
 
                             ' Mail needs a non-zero document id and a non-empty address.
-                            If rs.Fields("document").Value <> 0 And rs.Fields("fldemail1").Value <> "" Then
+                            If Val(rs.Fields("document").Value & "") <> 0 And rs.Fields("fldemail1").Value & "" <> "" Then
                                 If Not lstemail.Contains(rs.Fields("fldemail1").Value) Then
                                     lstemail.Add(rs.Fields("fldemail1").Value)
                                     txtreport.AppendText("Mail zal verstuurd worden" & vbCrLf)

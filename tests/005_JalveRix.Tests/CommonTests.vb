@@ -24,4 +24,13 @@ Public Class CommonTests
         IO.File.Delete(file)
         Assert.Equal({&HFF, &HD8}, Convert.FromBase64String(data).Take(2).Select(Function(b) CInt(b)))
     End Sub
+
+    <Fact>
+    Public Sub ProductToInvoiceKeepsTheCentsOfThePrice()
+        Db.Start()
+        Dim product = Exec("insert into tblproducts (flddescription,flddescnl,fldarticlenr) values ('JrTest','JrTest','J1')")
+        Dim invoice = Exec("insert into tblinvoice (fldcustomerid) values (0)")
+        Call New clCommon().producttoinvoice(invoice, product, 1, 0, 12.5D)
+        Assert.Equal(12.5D, CDec(Scalar("select fldprice from tblinvoicedetail where fldinvoiceid = " & invoice & " and fldproductid = " & product)))
+    End Sub
 End Class

@@ -71,6 +71,22 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub CancelledStatusColourChangesNothing()
+        Dim f = Settings()
+        Dim setting = CInt(Split(f.btProspect.Tag, ";")(1))
+        Dim colour = f.btProspect.BackColor, keep = ST2(setting)
+        f.ColorDialog1.Color = If(colour.ToArgb = Color.Red.ToArgb, Color.Blue, Color.Red)
+        WhenShown("DialogForm", Function(d)
+                                    Ui.Press(d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel"))
+                                    Return True
+                                End Function)
+        Press(f.btProspect)
+        f.Close()
+        Assert.Equal(colour, f.btProspect.BackColor)
+        Assert.Equal(keep, ST2(setting))
+    End Sub
+
+    <Fact>
     Public Sub WebLayoutWidthIsSaved()
         Dim keep = ST2(238)
         Dim width = If(CInt(keep) = 450, "460", "450")

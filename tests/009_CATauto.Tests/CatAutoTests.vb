@@ -108,6 +108,17 @@ Public Class CatAutoTests
     End Sub
 
     <Fact>
+    Public Sub AGuestWithoutEmailStillGetsAllKeysWritten()
+        Dim a = Card(), b = Card()
+        Guest(909006, 0, 2, a, b)
+        Exec("update tblcustomerids set fldemail1 = null where fldcustomerid = 909006")
+        Run()
+        Dim stay = Format(Today, "dd-MM-yyyy") & " " & Format(Today.AddDays(2), "dd-MM-yyyy")
+        Assert.Equal(stay, Dates(a))
+        Assert.Equal(stay, Dates(b))
+    End Sub
+
+    <Fact>
     Public Sub TestMailButtonMailsLetter118()
         Exec("replace into tbldefaultletters (fldletterid,fldlettername,fldlanguageid,fldcategoryid,fldversion,fldletter) values (118,'Testbrief',0,0,1,'{\\rtf1\\ansi Dit is een test\\par}')")
         GlobalDir = Path.Combine(PRESYSFOLDER, "zenvanex", "bookdirect.example", "zenvanex")
